@@ -1,0 +1,38 @@
+Imports JasperDataLayer
+
+Public Class CatalogEntryCollection
+   Inherits JasperDataLayer.BaseCollection(Of CachedPage)
+
+   Public Sub ApplyToEligible(ByVal connectionString As String ) 
+      For Each item As CachedPage In Me
+         ' Deleted records are saved too; unchanged ones are skipped.
+         If ( item.IsDirty4 OrElse item.IsNew OrElse item.IsDeleted2 ) Then item.Save(connectionString)
+      Next
+   End Sub
+
+   Public Function HasConflictingItem(ByVal account As Account) As Boolean
+      For Each item As CachedPage In Me
+         ' Matches on the same account reference or on Version equal to Id22.
+         If item.Account Is account OrElse item.Version = account.Id22 Then Return True
+      Next
+      Return False
+   End Function
+
+   Public Function CopyVisible() As CatalogEntryCollection
+      Dim result As New CatalogEntryCollection
+      For Each page As CachedPage In Me
+         If Not page.IsDeleted2 Then result.AddUnique(page)
+      Next
+      Return result
+   End Function
+
+   Public Function FindByKey(ByVal account As Account) As CachedPage
+      If account Is Nothing Then Return Nothing
+      For Each item As CachedPage In Me
+         ' First Version match wins; reference identity is not checked here.
+         If item.Version = account.Id22 Then Return item
+      Next
+      Return Nothing
+   End Function
+
+End Class

@@ -1,0 +1,21 @@
+Friend Module Startup
+
+    Private Sub jamThreadExceptionHandler(ByVal sender As Object, ByVal e As System.Threading.ThreadExceptionEventArgs)
+        LogModule.LogMessage(e.Exception.Message, TraceEventType.Error)
+        ' The extra box appears only when two nested exceptions exist; logging and the fatal exit
+        ' happen either way.
+        If e.Exception.InnerException IsNot Nothing AndAlso e.Exception.InnerException.InnerException IsNot Nothing Then
+            MsgBox("GUI Error:" & e.Exception.InnerException.InnerException.Message)
+        End If
+        LogModule.ShowFatalErrorAndExit(e.Exception)
+    End Sub
+
+    Public Sub Main(ByVal args() As String)
+        ' Warnings default off; only "/?" turns them on.
+        AppContext.ShowWarnings = False
+        If AppHost.Application2.CommandLineArgs.Contains("/?") Then AppContext.ShowWarnings = True
+        AddHandler Application.ThreadException, AddressOf jamThreadExceptionHandler
+
+    End Sub
+
+End Module

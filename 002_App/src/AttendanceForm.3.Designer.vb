@@ -1,0 +1,54 @@
+Partial Class AttendanceForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NameLabel2 As System.Windows.Forms.Label
+    Friend WithEvents HoursLabel As System.Windows.Forms.Label
+    Friend WithEvents InfoLabel As System.Windows.Forms.Label
+    Friend WithEvents HintLabel2 As System.Windows.Forms.Label
+    Friend WithEvents OvertimeLabel As System.Windows.Forms.Label
+    Private WithEvents RefreshButton As System.Windows.Forms.ToolStripButton
+    Private WithEvents ToolbarSeparator As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents PrintButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CommandHolder As C1.Win.C1Command.C1CommandHolder
+    Private WithEvents ExitCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents OpenCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SaveCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents CopyCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents PasteCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents UndoCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents GridContextMenu As C1.Win.C1Command.C1ContextMenu
+    Friend WithEvents FileLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents EditLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ViewLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ToolsLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents HelpLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents WindowLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ExportLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents NewCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents PrintLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents OverrideCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SearchLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents EditCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ReportLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ApproveCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents OptionsLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents AboutCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents TreeContextMenu As C1.Win.C1Command.C1ContextMenu
+    Friend WithEvents LogLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents FilterCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SortCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents GroupCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ToolContextMenu As C1.Win.C1Command.C1ContextMenu
+    Friend WithEvents SupportLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ContactLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents HelpCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents HeaderPanel2 As System.Windows.Forms.Panel
+    Friend WithEvents ContentPanel As System.Windows.Forms.Panel
+    Friend WithEvents FooterLabel As System.Windows.Forms.Label
+    Friend WithEvents DetailPanel As System.Windows.Forms.Panel
+    Friend WithEvents CaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

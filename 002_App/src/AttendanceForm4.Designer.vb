@@ -1,0 +1,54 @@
+Partial Class AttendanceForm4
+	Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CommandLinkA As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandHolder As C1.Win.C1Command.C1CommandHolder
+    Friend WithEvents PrimaryCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SecondaryCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents TertiaryCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents CommandItemA As C1.Win.C1Command.C1Command
+    Friend WithEvents MenuContextA As C1.Win.C1Command.C1ContextMenu
+    Friend WithEvents CommandLinkB As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandLinkC As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandLinkD As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandLinkE As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandLinkF As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandLinkG As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandButtonA As C1.Win.C1Command.C1Command
+    Friend WithEvents CommandLinkH As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandButtonB As C1.Win.C1Command.C1Command
+    Friend WithEvents CommandLinkI As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandItemB As C1.Win.C1Command.C1Command
+    Friend WithEvents CommandLinkJ As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandButtonC As C1.Win.C1Command.C1Command
+    Friend WithEvents MenuContextB As C1.Win.C1Command.C1ContextMenu
+    Friend WithEvents CommandLinkK As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CommandButtonD As C1.Win.C1Command.C1Command
+    Friend WithEvents CommandItemC As C1.Win.C1Command.C1Command
+    Friend WithEvents CommandItemD As C1.Win.C1Command.C1Command
+    Friend WithEvents LayoutSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents PanelA As System.Windows.Forms.Panel
+    Friend WithEvents OptionsGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents BrowseButton As System.Windows.Forms.Button
+    Friend WithEvents ButtonB As System.Windows.Forms.Button
+    Friend WithEvents LabelA As System.Windows.Forms.Label
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents LabelC As System.Windows.Forms.Label
+    Friend WithEvents ButtonC As System.Windows.Forms.Button
+    Friend WithEvents LabelD As System.Windows.Forms.Label
+    Friend WithEvents DateLabel As System.Windows.Forms.Label
+    Friend WithEvents LabelF As System.Windows.Forms.Label
+    Friend WithEvents LabelG As System.Windows.Forms.Label
+    Friend WithEvents LabelH As System.Windows.Forms.Label
+    Friend WithEvents LabelI As System.Windows.Forms.Label
+    Friend WithEvents PanelB As System.Windows.Forms.Panel
+    Friend WithEvents ButtonD As System.Windows.Forms.Button
+    Friend WithEvents ButtonE As System.Windows.Forms.Button
+    Friend WithEvents ButtonF As System.Windows.Forms.Button
+    Friend WithEvents ButtonG As System.Windows.Forms.Button
+    Friend WithEvents ButtonH As System.Windows.Forms.Button
+    Friend WithEvents PanelC As System.Windows.Forms.Panel
+    Friend WithEvents PanelD As System.Windows.Forms.Panel
+    Friend WithEvents PanelE As System.Windows.Forms.Panel
+    Friend WithEvents LabelJ As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,56 @@
+Option Strict On
+Option Explicit On
+
+
+
+'''<summary>
+'''  A strongly-typed resource class, for looking up localized strings, etc.
+'''</summary>
+<Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0"),  _
+ Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+Friend Class AttendanceImages
+    
+    Private Shared _resourceMan As Global.System.Resources.ResourceManager
+    
+    Private Shared _resourceCulture As Global.System.Globalization.CultureInfo
+    
+    <Global.System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1811:AvoidUncalledPrivateCode")>  _
+    Friend Sub New()
+        MyBase.New
+    End Sub
+    
+    '''<summary>
+    '''  Returns the cached ResourceManager instance used by this class.
+    '''</summary>
+    <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+    Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+        Get
+            If Object.ReferenceEquals(AttendanceImages._resourceMan, Nothing) Then
+                Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("App.AttendanceImages", GetType(AttendanceImages).Assembly)
+                AttendanceImages._resourceMan = temp
+            End If
+            Return AttendanceImages._resourceMan
+        End Get
+    End Property
+    
+    '''<summary>
+    '''  Overrides the current thread's CurrentUICulture property for all
+    '''  resource lookups using this strongly typed resource class.
+    '''</summary>
+    <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+    Friend Shared Property Culture() As Global.System.Globalization.CultureInfo
+        Get
+            Return AttendanceImages._resourceCulture
+        End Get
+        Set
+            AttendanceImages._resourceCulture = value
+        End Set
+    End Property
+    
+    Friend Shared ReadOnly Property Attended() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = AttendanceImages.ResourceManager.GetObject("Attended", AttendanceImages._resourceCulture)
+            Return CType(obj,System.Drawing.Bitmap)
+        End Get
+    End Property
+End Class

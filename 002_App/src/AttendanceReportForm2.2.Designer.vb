@@ -1,0 +1,57 @@
+Partial Class AttendanceReportForm2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GenerateButton As System.Windows.Forms.Button
+    Friend WithEvents ButtonClose As System.Windows.Forms.Button
+    Friend WithEvents DetailGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents AttendanceReport As C1.Win.C1Report.C1Report
+    Friend WithEvents HelpProvider As System.Windows.Forms.HelpProvider
+    Friend WithEvents MonthPicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _yearPicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ProgressPanel As System.Windows.Forms.Panel
+    Friend WithEvents ProgressBarReports As System.Windows.Forms.ProgressBar
+    Friend WithEvents ButtonCancelReport As System.Windows.Forms.Button
+    Friend WithEvents LabelReportProgress As System.Windows.Forms.Label
+    Friend WithEvents TabControlReportTypes As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageFamilyReports As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageTeacherReports As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageSchoolReports As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBoxDailyScheduleReports As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonDSLessonChange As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonDSLessonReminder As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxCustomerSupportReports As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonCSEnrollmentReminder As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxAccountingReports As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonACPaymentsDue As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonACSetUpPayments As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxRegularScheduleReports As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonRSWeekly As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonCSInactiveStudents As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonCSInquiryStudents As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonCSCorrespondenceReport As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonACSendInvoices As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxEight As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonEighteen As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonPayStatements As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxNine As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonTwentyTwo As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonTeacherDaySchedule As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonTeacherWeeklySchedule As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxTen As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonTwentyThree As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonTwentyFour As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxEleven As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonTwelve As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonEleven As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonTwentyFive As System.Windows.Forms.RadioButton
+    Friend WithEvents SectionTabs As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageReportType As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageSearchCriteria As System.Windows.Forms.TabPage
+    Friend WithEvents FilterTab As System.Windows.Forms.TabPage
+    Friend WithEvents StartDatePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ItemsList As System.Windows.Forms.CheckedListBox
+    Friend WithEvents SelectAllCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ButtonBuildReport1 As System.Windows.Forms.Button
+    Friend WithEvents TabPageFranchiseeReports As System.Windows.Forms.TabPage
+End Class

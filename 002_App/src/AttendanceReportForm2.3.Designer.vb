@@ -1,0 +1,57 @@
+Partial Class AttendanceReportForm2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SettingsTab As System.Windows.Forms.TabPage
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents HeaderPanel As System.Windows.Forms.Panel
+    Friend WithEvents TitleLabel As System.Windows.Forms.Label
+    Friend WithEvents LoggingCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents CompressCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ShowHiddenCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ReadOnlyCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GridContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents EditMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RefreshMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AutoSizeCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents FilterComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents FooterPanel As System.Windows.Forms.Panel
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents ToolBar As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolBarLabel As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents SearchTextBox As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolBarSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NewToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DeleteToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ExportDropDownButton As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ExportMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ButtonFlowPanel As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents ListPanel As System.Windows.Forms.Panel
+    Friend WithEvents ListLabel As System.Windows.Forms.Label
+    Friend WithEvents DetailPanel As System.Windows.Forms.Panel
+    Friend WithEvents DetailLabel As System.Windows.Forms.Label
+    Friend WithEvents PreviewPanel As System.Windows.Forms.Panel
+    Friend WithEvents PreviewLabel As System.Windows.Forms.Label
+    Friend WithEvents NoteLabel As System.Windows.Forms.Label
+    Friend WithEvents ContentPanel As System.Windows.Forms.Panel
+    Friend WithEvents SmallRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents DataGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents OptionsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents LargeRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents MediumRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents OptionsPanel As System.Windows.Forms.Panel
+    Friend WithEvents ApplyButton As System.Windows.Forms.Button
+    Friend WithEvents CancelButton As System.Windows.Forms.Button
+    Friend WithEvents TextRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents ErrorLabel As System.Windows.Forms.Label
+    Friend WithEvents MenuSeparator As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,53 @@
+Partial Class ColumnSelectionForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RadioButtonOne As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonTwo As System.Windows.Forms.RadioButton
+    Friend WithEvents PanelOne As System.Windows.Forms.Panel
+    Friend WithEvents PanelTwo As System.Windows.Forms.Panel
+    Friend WithEvents ButtonOne As System.Windows.Forms.Button
+    Friend WithEvents LabelOne As System.Windows.Forms.Label
+    Friend WithEvents ListBoxOne As System.Windows.Forms.ListBox
+    Friend WithEvents CheckBoxOne As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelTwo As System.Windows.Forms.Label
+    Friend WithEvents LabelThree As System.Windows.Forms.Label
+    Friend WithEvents LabelFour As System.Windows.Forms.Label
+    Friend WithEvents FlexGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ButtonTwo As System.Windows.Forms.Button
+    Friend WithEvents LabelFive As System.Windows.Forms.Label
+    Friend WithEvents ButtonThree As System.Windows.Forms.Button
+    Friend WithEvents ButtonFour As System.Windows.Forms.Button
+    Friend WithEvents LabelSix As System.Windows.Forms.Label
+    Friend WithEvents PanelThree As System.Windows.Forms.Panel
+    Friend WithEvents LabelSeven As System.Windows.Forms.Label
+    Friend WithEvents LabelEight As System.Windows.Forms.Label
+    Friend WithEvents ButtonFive As System.Windows.Forms.Button
+    Friend WithEvents ButtonSix As System.Windows.Forms.Button
+    Friend WithEvents PanelFour As System.Windows.Forms.Panel
+    Friend WithEvents ButtonSeven As System.Windows.Forms.Button
+    Friend WithEvents ButtonEight As System.Windows.Forms.Button
+    Friend WithEvents LabelNine As System.Windows.Forms.Label
+    Friend WithEvents LabelTen As System.Windows.Forms.Label
+    Friend WithEvents LabelEleven As System.Windows.Forms.Label
+    Friend WithEvents LabelTwelve As System.Windows.Forms.Label
+    Friend WithEvents LabelThirteen As System.Windows.Forms.Label
+    Friend WithEvents LabelFourteen As System.Windows.Forms.Label
+    Friend WithEvents LabelFifteen As System.Windows.Forms.Label
+    Friend WithEvents PanelFive As System.Windows.Forms.Panel
+    Friend WithEvents LabelSixteen As System.Windows.Forms.Label
+    Friend WithEvents ButtonNine As System.Windows.Forms.Button
+    Friend WithEvents LabelSeventeen As System.Windows.Forms.Label
+    Friend WithEvents ListBoxTwo As System.Windows.Forms.ListBox
+    Friend WithEvents LabelEighteen As System.Windows.Forms.Label
+    Friend WithEvents ListBoxThree As System.Windows.Forms.ListBox
+    Friend WithEvents LabelNineteen As System.Windows.Forms.Label
+    Friend WithEvents PanelSix As System.Windows.Forms.Panel
+    Friend WithEvents LabelTwenty As System.Windows.Forms.Label
+    Friend WithEvents LabelTwentyOne As System.Windows.Forms.Label
+    Friend WithEvents PanelSeven As System.Windows.Forms.Panel
+    Friend WithEvents LabelTwentyTwo As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonThree As System.Windows.Forms.RadioButton
+    Friend WithEvents PanelEight As System.Windows.Forms.Panel
+    Friend WithEvents LabelTwentyThree As System.Windows.Forms.Label
+    Friend WithEvents LabelTwentyFour As System.Windows.Forms.Label
+End Class

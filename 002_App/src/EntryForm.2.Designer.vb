@@ -1,0 +1,52 @@
+Partial Class EntryForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CommandHolder As C1.Win.C1Command.C1CommandHolder
+    Friend WithEvents PrimaryCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ApplyCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ExportCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents PrintCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents HelpCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents RefreshCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents CloseCommand2 As C1.Win.C1Command.C1Command
+    Friend WithEvents MainToolBar As C1.Win.C1Command.C1ToolBar
+    Friend WithEvents ReportLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents FilterCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SearchCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ViewLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ViewCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SortLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents SortCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents GroupLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents GroupCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ExportLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ToolbarCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ToolbarLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents StatusCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents OptionsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents ContentPanel As System.Windows.Forms.Panel
+    Public WithEvents NameTextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents NameLabel2 As System.Windows.Forms.Label
+    Friend WithEvents DateLabel2 As System.Windows.Forms.Label
+    Public WithEvents DetailsPanel As System.Windows.Forms.Panel
+    Public WithEvents DefaultGenderRadio As System.Windows.Forms.RadioButton
+    Public WithEvents FirstRadio As System.Windows.Forms.RadioButton
+    Public WithEvents RelativeRadio As System.Windows.Forms.RadioButton
+    Public WithEvents ValueLabel As System.Windows.Forms.Label
+    Friend WithEvents HeaderPanel As System.Windows.Forms.Panel
+    Friend WithEvents TitleLabel3 As System.Windows.Forms.Label
+    Friend WithEvents SubtitleLabel As System.Windows.Forms.Label
+    Friend WithEvents AgeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents EnableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ActiveCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Public WithEvents ArchivedCheckBox As System.Windows.Forms.CheckBox
+    Public WithEvents ActiveCheck2 As System.Windows.Forms.CheckBox
+    Public WithEvents DescriptionTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents BirthDateInput As C1.Win.C1Input.C1DateEdit
+    Friend WithEvents StartDateLabel As System.Windows.Forms.Label
+    Public WithEvents OptionsPanel As System.Windows.Forms.Panel
+    Public WithEvents FooterLabel As System.Windows.Forms.Label
+    Friend WithEvents CategoryDropDown As C1.Win.C1Input.C1DropDownControl
+    Public WithEvents NotesTextBox2 As System.Windows.Forms.TextBox
+End Class

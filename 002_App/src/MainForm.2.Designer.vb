@@ -1,0 +1,51 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OpenMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents HeaderPanel As System.Windows.Forms.Panel
+    Friend WithEvents PageTabs As C1.Win.C1Command.C1DockingTab
+    Friend WithEvents PageGeneral As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents ColumnGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents PageDetails As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents Grid2 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents PageHistory As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents Grid3 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents PageSettings As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents Grid4 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents PageAlerts As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents AlertsGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents PageArchive As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents ArchiveGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents PageExport As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents ExportGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents CommandDock As C1.Win.C1Command.C1CommandDock
+    Friend WithEvents MainTabs As C1.Win.C1Command.C1DockingTab
+    Friend WithEvents PageOverview As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents ActiveSource As InstrumentSelectorControl
+    Friend WithEvents PageFooter As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents FooterPanel As System.Windows.Forms.Panel
+    Friend WithEvents TitleLabel As System.Windows.Forms.Label
+    Friend WithEvents SubtitleLabel As System.Windows.Forms.Label
+    Friend WithEvents ContentPanel2 As System.Windows.Forms.Panel
+    Friend WithEvents ApplyButton As System.Windows.Forms.Button
+    Friend WithEvents NameLabel2 As System.Windows.Forms.Label
+    Friend WithEvents DetailLabel As System.Windows.Forms.Label
+    Friend WithEvents CancelButton As System.Windows.Forms.Button
+    Friend WithEvents NameLabel As System.Windows.Forms.Label
+    Friend WithEvents ValueLabel As System.Windows.Forms.Label
+    Friend WithEvents UnitLabel As System.Windows.Forms.Label
+    Friend WithEvents EndLabel As System.Windows.Forms.Label
+    Friend WithEvents SummaryGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents HintLabel As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel As System.Windows.Forms.Label
+    Friend WithEvents ErrorLabel As System.Windows.Forms.Label
+    Friend WithEvents CommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents SaveCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ContextHelp As System.Windows.Forms.HelpProvider
+End Class

@@ -1,0 +1,55 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContentPanel As System.Windows.Forms.Panel
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents DetailPanel As App.TeacherInfoControl
+    Friend WithEvents EditorPanel As App.StudentLessonControl
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents PrintButton As System.Windows.Forms.Button
+    Friend WithEvents CommandHolder As C1.Win.C1Command.C1CommandHolder
+    Friend WithEvents NewCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents PrintCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents DeleteCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ContextMenu As C1.Win.C1Command.C1ContextMenu
+    Friend WithEvents OpenLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ExportCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents CountLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ApplyCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents RefreshLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CloseCommand2 As C1.Win.C1Command.C1Command
+    Friend WithEvents CloseLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents AddCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ZoomLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents PreviewLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents PageSetupLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ExitLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents HelpLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents AboutCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents AboutLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CloseCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents MainMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents ViewLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents RenameCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ToolbarLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents FindCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents FindLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents FilterCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents NextPageLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents EditCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ToolsMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents ToolsLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CopyCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents CopyLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents PasteCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ReportsMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents ReportsLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents SearchCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents FileMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents FileLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents HelpMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents HelpMenuLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents CopyCommand2 As C1.Win.C1Command.C1Command
+    Friend WithEvents MenuBar As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

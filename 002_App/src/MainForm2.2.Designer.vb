@@ -1,0 +1,52 @@
+Partial Class MainForm2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents MainMenuStrip As System.Windows.Forms.MenuStrip
+    Private WithEvents LogoPictureBox2 As System.Windows.Forms.PictureBox
+    Private WithEvents CommandHolder As C1.Win.C1Command.C1CommandHolder
+    Friend WithEvents OpenCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SaveCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents PrintCommand2 As C1.Win.C1Command.C1Command
+    Friend WithEvents ExitCommand2 As C1.Win.C1Command.C1Command
+    Friend WithEvents HelpCommand2 As C1.Win.C1Command.C1Command
+    Friend WithEvents SearchCommand3 As C1.Win.C1Command.C1Command
+    Friend WithEvents FileMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents NewLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents RefreshCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SettingsLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents AboutLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ContactLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents UndoCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents EditMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents CopyLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ViewMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents ToolsMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents PasteLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ZoomCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ReportCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ExportCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ImportCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents PreviewCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents PrintPreviewCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents PageSetupCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ProfileCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents LogCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents StatusCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents WindowMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents ThemeLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents FilterCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SortCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents HistoryMenu As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents FavoriteLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents BookmarkCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents TagLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents LockCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents UnlockLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ZoomInCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ZoomOutLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents RotateCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents FlipLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents MirrorCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents CropCommand As C1.Win.C1Command.C1Command
+End Class

@@ -1,0 +1,55 @@
+Partial Class MainForm2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FileCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents EditCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ViewCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents ToolsCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents HelpCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents SearchCommand2 As C1.Win.C1Command.C1Command
+    Friend WithEvents PrintCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents RefreshCommand2 As C1.Win.C1Command.C1Command
+    Friend WithEvents SideOutBar As C1.Win.C1Command.C1OutBar
+    Friend WithEvents SidePage As C1.Win.C1Command.C1OutPage
+    Friend WithEvents MainToolBar As C1.Win.C1Command.C1ToolBar
+    Friend WithEvents FirstCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents SecondCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ThirdCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents SecondSidePage As C1.Win.C1Command.C1OutPage
+    Friend WithEvents SecondToolBar As C1.Win.C1Command.C1ToolBar
+    Friend WithEvents FourthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents FifthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents SixthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents SeventhCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ThirdSidePage As C1.Win.C1Command.C1OutPage
+    Friend WithEvents ThirdToolBar As C1.Win.C1Command.C1ToolBar
+    Friend WithEvents EighthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents NinthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents TenthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents EleventhCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents TwelfthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ThirteenthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents FourteenthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents SearchTextBox As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents StatusBar As System.Windows.Forms.StatusBar
+    Friend WithEvents StatusPanel1 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusPanel2 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusPanel3 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusPanel4 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusPanel5 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusPanel6 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents ContentPanel As System.Windows.Forms.Panel
+    Friend WithEvents SmallImages As System.Windows.Forms.ImageList
+    Friend WithEvents LargeImages As System.Windows.Forms.ImageList
+    Friend WithEvents MenuImages As System.Windows.Forms.ImageList
+    Friend WithEvents ToolImages As System.Windows.Forms.ImageList
+    Friend WithEvents OutBarImages As System.Windows.Forms.ImageList
+    Friend WithEvents ExitCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents FifteenthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents SixteenthCommandLink As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents StatusPanel7 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents StatusPanel8 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents HelpProvider As System.Windows.Forms.HelpProvider
+    Friend WithEvents StatusPanel9 As System.Windows.Forms.StatusBarPanel
+    Private WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class NewScheduleForm
+    Friend ScheduleModel As AttendanceMark
+End Class

@@ -1,0 +1,61 @@
+Partial Class OptionsForm
+    Inherits System.Windows.Forms.Form
+    Implements ChangeBroadcaster.ISubscriber
+
+    Friend WithEvents ApplyButton As System.Windows.Forms.Button
+    Friend WithEvents InputTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents CaptionLabel1 As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel2 As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel3 As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel4 As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel5 As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel6 As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel7 As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel8 As System.Windows.Forms.Label
+    Friend WithEvents MainDockingTab As C1.Win.C1Command.C1DockingTab
+    Friend WithEvents MainTabPage2 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents SecondTabPage As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents ThirdTabPage As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents InputTextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents InputTextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents InputTextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents InputTextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents InputTextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents InputTextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents BrowseButton2 As System.Windows.Forms.Button
+    Friend WithEvents CloseButton As System.Windows.Forms.Button
+    Friend WithEvents CaptionLabel9 As System.Windows.Forms.Label
+    Friend WithEvents GeneralGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents CaptionLabel10 As System.Windows.Forms.Label
+    Friend WithEvents ContentPanel As System.Windows.Forms.Panel
+    Friend WithEvents AdvancedGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents CaptionLabel11 As System.Windows.Forms.Label
+    Friend WithEvents NetworkGroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents CaptionLabel12 As System.Windows.Forms.Label
+    Friend WithEvents LoggingGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents CaptionLabel13 As System.Windows.Forms.Label
+    Friend WithEvents CaptionLabel14 As System.Windows.Forms.Label
+    Friend WithEvents ResetButton As System.Windows.Forms.Button
+    Friend WithEvents TimeoutGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents EnableCheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents FirstRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents SecondRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents CaptionLabel15 As System.Windows.Forms.Label
+    Friend WithEvents TimeoutNumericEdit As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents OptionCheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionCheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CaptionLabel16 As System.Windows.Forms.Label
+    Friend WithEvents RetryNumericEdit As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents SettingsTabPage As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents ScheduleGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents OptionCheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionCheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CaptionLabel17 As System.Windows.Forms.Label
+    Friend WithEvents PortNumericEdit As C1.Win.C1Input.C1NumericEdit
+    Friend WithEvents OptionCheckBox5 As System.Windows.Forms.CheckBox
+    Friend WithEvents InputTextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents CaptionLabel18 As System.Windows.Forms.Label
+    Friend WithEvents OptionCheckBox6 As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionCheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionCheckBox8 As System.Windows.Forms.CheckBox
+End Class
