@@ -143,8 +143,8 @@ Namespace C1.C1Excel
             xs = wb.CreateCellStyle()
             xs.Alignment = CType(st.AlignHorz, HorizontalAlignment)
             xs.VerticalAlignment = CType(st.AlignVert, VerticalAlignment)
-            xs.BorderLeft = CType(st.BorderLeft, BorderStyle)
-            xs.BorderRight = CType(st.BorderRight, BorderStyle)
+            If st.BorderLeft <> XLLineStyleEnum.None Then xs.BorderLeft = CType(st.BorderLeft, BorderStyle)
+            If st.BorderRight <> XLLineStyleEnum.None Then xs.BorderRight = CType(st.BorderRight, BorderStyle)
             If Not String.IsNullOrEmpty(fmt) Then xs.DataFormat = wb.CreateDataFormat().GetFormat(fmt)
             If f IsNot Nothing Then
                 Dim xf As IFont = wb.CreateFont()
@@ -156,12 +156,12 @@ Namespace C1.C1Excel
             End If
             If Not st.BackColor.IsEmpty Then
                 Dim c As Color = st.BackColor
+                xs.FillPattern = FillPattern.SolidForeground
                 If TypeOf wb Is HSSFWorkbook Then
                     xs.FillForegroundColor = CType(wb, HSSFWorkbook).GetCustomPalette().FindSimilarColor(c.R, c.G, c.B).Indexed
                 Else
                     CType(xs, XSSFCellStyle).SetFillForegroundColor(New XSSFColor(New Byte() {c.R, c.G, c.B}))
                 End If
-                xs.FillPattern = FillPattern.SolidForeground
             End If
             cache(key) = xs
             Return xs
