@@ -10,6 +10,7 @@ Imports System.IO
 #Region "Jasper"
 
 Partial Public Class LicenseManager2
+    Implements IDisposable
     Public Property IsActivated2() As Boolean
         Get
             ' The getters run ValidateLicense but ignore its result, so the stored value is

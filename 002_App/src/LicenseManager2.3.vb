@@ -4,22 +4,6 @@ Imports System.Runtime.InteropServices
 
 Partial Public Class LicenseManager2
 
-    Friend Const KeyLength As Integer = 37
-    Friend LicenseKey As String
-    Friend KeyMaterial As Byte()
-    Friend Features As FeatureFlags
-    Friend Activation As ActivationState
-    Friend ChecksumSource As Byte()
-    Friend Level As AccessLevel
-    Friend Path As String
-    Private _licenseChanged As EventHandler
-    Friend Edition3 As Edition
-    Private _entropy As Byte()
-    Friend CachedKey As String
-    Friend Initialized As Boolean
-    Friend Exceptions As Hashtable
-    Private _lastError As String
-
     Friend Shared Function IsValidKey(ByVal keyText As String) As Boolean
         If keyText Is Nothing Then Return False
         If keyText.Length <> KeyLength Then Return False
