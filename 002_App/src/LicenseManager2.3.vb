@@ -519,7 +519,7 @@ Partial Public Class LicenseManager2
             End If
             ApplyKeyData(body)
             LicenseKey = String.Empty
-            Edition3 = Edition.Registered
+            Edition3 = Global.App.Edition.Registered
             Activation = ActivationState.Activated
             result = True
         Catch
@@ -628,7 +628,7 @@ Partial Public Class LicenseManager2
             End If
 #If Not jasDevTrace Then
         Catch ex As Exception
-            Exceptions(Edition.Online) = ex
+            Exceptions(Global.App.Edition.Online) = ex
         End Try
 #End If
 

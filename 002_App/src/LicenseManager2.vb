@@ -117,7 +117,7 @@ Partial Public Class LicenseManager2
         ValidUntil = DateTime.MaxValue
         Signature2 = Nothing
         Path = String.Empty
-        Edition3 = Edition.NotChecked
+        Edition3 = Global.App.Edition.NotChecked
         Activation = ActivationState.NotChecked
         ' Limits start at 32767 (unlimited) and SeatLimit starts at 1, so none of the Limited
         ' flags are set initially. This matches what the setters would produce for these values.
@@ -151,7 +151,7 @@ Partial Public Class LicenseManager2
             ' These are the same resets that ResetLicense performs. Keep the two lists matching so
             ' that changing the key and resetting leave identical state.
             CachedKey = Nothing
-            Edition3 = Edition.NotChecked
+            Edition3 = Global.App.Edition.NotChecked
             Activation = ActivationState.NotChecked
             _usageCounts = Nothing
             _licenseToken = Nothing
@@ -165,7 +165,7 @@ Partial Public Class LicenseManager2
     ''' </summary>
     Public Sub ResetLicense()
         CachedKey = Nothing
-        Edition3 = Edition.NotChecked
+        Edition3 = Global.App.Edition.NotChecked
         Activation = ActivationState.NotChecked
         _usageCounts = Nothing
         _licenseToken = Nothing
@@ -197,7 +197,7 @@ Partial Public Class LicenseManager2
                 Activation = If(CheckHost(), ActivationState.Valid, ActivationState.Invalid)
             Catch ex As Exception
                 Activation = ActivationState.Failed
-                Exceptions(Edition.HostError) = ex
+                Exceptions(Global.App.Edition.HostError) = ex
             End Try
         End If
         Return Activation = ActivationState.Valid
