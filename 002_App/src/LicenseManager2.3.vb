@@ -4,22 +4,6 @@ Imports System.Runtime.InteropServices
 
 Partial Public Class LicenseManager2
 
-    Friend Const KeyLength As Integer = 37
-    Friend LicenseKey As String
-    Friend KeyMaterial As Byte()
-    Friend Features As FeatureFlags
-    Friend Activation As ActivationState
-    Friend ChecksumSource As Byte()
-    Friend Level As AccessLevel
-    Friend Path As String
-    Private _licenseChanged As EventHandler
-    Friend Edition3 As Edition
-    Private _entropy As Byte()
-    Friend CachedKey As String
-    Friend Initialized As Boolean
-    Friend Exceptions As Hashtable
-    Private _lastError As String
-
     Friend Shared Function IsValidKey(ByVal keyText As String) As Boolean
         If keyText Is Nothing Then Return False
         If keyText.Length <> KeyLength Then Return False
@@ -535,7 +519,7 @@ Partial Public Class LicenseManager2
             End If
             ApplyKeyData(body)
             LicenseKey = String.Empty
-            Edition3 = Edition.Registered
+            Edition3 = Global.App.Edition.Registered
             Activation = ActivationState.Activated
             result = True
         Catch
@@ -644,7 +628,7 @@ Partial Public Class LicenseManager2
             End If
 #If Not jasDevTrace Then
         Catch ex As Exception
-            Exceptions(Edition.Online) = ex
+            Exceptions(Global.App.Edition.Online) = ex
         End Try
 #End If
 
