@@ -5,4 +5,42 @@ Friend Module AppHost
             Return My.Application
         End Get
     End Property
+
+    Public ReadOnly AppForms As New AppFormsHost
 End Module
+
+Friend Class AppFormsHost
+    Public ReadOnly WindowManager As New WindowManager
+End Class
+
+' The main window and its child windows.
+Friend Class WindowManager
+    Public ReadOnly Property MainForm As Form
+        Get
+            For Each f As Form In Application.OpenForms
+                If f.IsMdiContainer Then Return f
+            Next
+            Return Nothing
+        End Get
+    End Property
+
+    Public ReadOnly Property MainView As Form
+        Get
+            Dim main As Form = MainForm
+            If main IsNot Nothing AndAlso main.ActiveMdiChild IsNot Nothing Then Return main.ActiveMdiChild
+            Return main
+        End Get
+    End Property
+
+    Public Sub CloseChildForms(ByVal except As Form)
+        Dim main As Form = MainForm
+        If main Is Nothing Then Return
+        For Each f As Form In main.MdiChildren
+            If f IsNot except Then f.Close()
+        Next
+    End Sub
+
+    Public Sub RefreshRecentFiles()
+        DataFile.RaiseRecentFilesChanged()
+    End Sub
+End Class

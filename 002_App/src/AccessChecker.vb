@@ -1,0 +1,177 @@
+Imports Mono.Data.Sqlite
+
+' The rights a command asks of the user.
+Friend Enum AccessRight
+    Write
+    Admin
+End Enum
+
+Friend Interface IEditable(Of T)
+    ReadOnly Property IsNew As Boolean
+    Sub Update()
+End Interface
+
+' A user of a database file: login, password and rights. Permissions is the same class.
+Friend Class AccessChecker
+    Implements IEditable(Of AccessChecker)
+
+    <Flags()> Friend Enum AccessLevel
+        None = 0
+        ViewList = 1
+        ViewDetails = 2
+        Edit = 4
+        Modify = 8
+        Delete = 16
+        Manager = 32
+        Supervisor = 64
+        Full = 128
+    End Enum
+
+    <Flags()> Friend Enum AccessRight
+        Basic = 0
+        Read = 1
+        View = 2
+        Edit = 4
+        Some = 8
+        Export = 16
+        Finance = 32
+        ViewPayments = 64
+        ViewModifyFinance = 128
+        ViewModifyDailyFinancialData = 256
+        ModifySchoolStructure = 512
+        ModifySchedule = 1024
+        EditLessons = 2048
+        EditArrangements = 4096
+        TeacherManagement = 8192
+        PerformsManualTeacherEntry = 16384
+        ManagePaymentsBilling = 32768
+        Is_Access = 65536
+        Deleted = 131072
+    End Enum
+
+    Private Const AllRights As AccessRight = CType(131071, AccessRight)
+    Private Const DefaultUser As String = "Admin"
+
+    Public UserID As String = ""
+    Public Password As String = ""
+    Public DisplayName As String = ""
+    Public Level As AccessLevel
+    Public Rights As AccessRight
+    Private _isNew As Boolean = True
+
+    Public ReadOnly Property ProcessID As String
+        Get
+            Return UserID
+        End Get
+    End Property
+
+    Public ReadOnly Property IsNew As Boolean Implements IEditable(Of AccessChecker).IsNew
+        Get
+            Return _isNew
+        End Get
+    End Property
+
+    Public Sub Update() Implements IEditable(Of AccessChecker).Update
+        If DisplayName.Length = 0 Then DisplayName = UserID
+    End Sub
+
+    Private Shared Function Open(ByVal dbName As String) As SqliteConnection
+        Dim cn As New SqliteConnection("Data Source=" & dbName & ";FailIfMissing=True")
+        cn.Open()
+        Using cmd As New SqliteCommand("CREATE TABLE IF NOT EXISTS AppUsers (UserID TEXT PRIMARY KEY, Password TEXT, DisplayName TEXT, Level INT, Rights INT)", cn)
+            cmd.ExecuteNonQuery()
+        End Using
+        Return cn
+    End Function
+
+    Private Shared Function Find(ByVal cn As SqliteConnection, ByVal userId As String) As Permissions
+        Using cmd As New SqliteCommand("SELECT UserID, Password, DisplayName, Level, Rights FROM AppUsers WHERE UserID = @u OR @u = '' ORDER BY Level DESC", cn)
+            cmd.Parameters.AddWithValue("@u", userId)
+            Using r = cmd.ExecuteReader()
+                If Not r.Read() Then Return Nothing
+                Dim u As New Permissions
+                u.UserID = CStr(r(0)) : u.Password = CStr(r(1)) : u.DisplayName = CStr(r(2))
+                u.Level = CType(CInt(r(3)), AccessLevel) : u.Rights = CType(CInt(r(4)), AccessRight)
+                u._isNew = False
+                Return u
+            End Using
+        End Using
+    End Function
+
+    Public Shared Function Login(ByVal userId As String, ByVal password As String, ByVal dbName As String, ByVal asReadOnly As Boolean) As Permissions
+        Using cn = Open(dbName)
+            Dim u = Find(cn, userId)
+            If u Is Nothing OrElse u.Password <> password Then Return Nothing
+            Return u
+        End Using
+    End Function
+
+    ' The user of the file at path; a file without users gets its first user, with every right.
+    Public Shared Function Create(ByVal displayName As String, ByVal userId As String, ByVal path As String, ByVal asReadOnly As Boolean) As AccessChecker
+        Using cn = Open(path)
+            Dim u = Find(cn, userId)
+            If u IsNot Nothing Then Return u
+        End Using
+        Dim n As New Permissions
+        n.UserID = If(userId.Length > 0, userId, DefaultUser)
+        n.DisplayName = displayName
+        n.Level = AccessLevel.Full
+        n.Rights = AllRights
+        Return n
+    End Function
+
+    Public Sub Save(ByVal path As String)
+        Using cn = Open(path)
+            Using cmd As New SqliteCommand("INSERT OR REPLACE INTO AppUsers (UserID, Password, DisplayName, Level, Rights) VALUES (@u, @p, @d, @l, @r)", cn)
+                cmd.Parameters.AddWithValue("@u", UserID)
+                cmd.Parameters.AddWithValue("@p", Password)
+                cmd.Parameters.AddWithValue("@d", DisplayName)
+                cmd.Parameters.AddWithValue("@l", CInt(Level))
+                cmd.Parameters.AddWithValue("@r", CInt(Rights))
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        _isNew = False
+    End Sub
+
+    Public Sub ChangePassword(ByVal dbName As String)
+        Save(dbName)
+    End Sub
+
+    Public Shared Function CanNotChangePassword(ByVal user As AccessChecker) As String
+        If user Is Nothing Then Return ""
+        If Not SelectionChecker.HasMinLength(user.Password, 4) Then Return "The password must have at least 4 characters."
+        Return ""
+    End Function
+
+    Public Shared Function HasAccess(ByVal user As AccessChecker, ByVal level As AccessLevel) As Boolean
+        If user Is Nothing Then Return False
+        Return (user.Level And AccessLevel.Full) = AccessLevel.Full OrElse (user.Level And level) = level
+    End Function
+
+    Public Shared Function HasAccess(ByVal user As AccessChecker, ByVal right As AccessRight) As Boolean
+        Return HasRight(user, right)
+    End Function
+
+    Public Shared Function HasAccess(ByVal user As AccessChecker, ByVal right As Global.App.AccessRight) As Boolean
+        If right = Global.App.AccessRight.Admin Then Return HasAccess(user, AccessLevel.Full)
+        Return HasAccess(user, AccessLevel.Edit)
+    End Function
+
+    Public Shared Function HasRight(ByVal user As AccessChecker, ByVal right As AccessRight) As Boolean
+        If user Is Nothing OrElse (user.Rights And AccessRight.Deleted) = AccessRight.Deleted Then Return False
+        Return (user.Level And AccessLevel.Full) = AccessLevel.Full OrElse (user.Rights And right) = right
+    End Function
+
+    Public Shared Function cfdc1d1596d25f6db0d45de182bdeb3a1(ByVal user As AccessChecker, ByVal right As AccessRight) As Boolean
+        Return HasRight(user, right)
+    End Function
+
+    Public Shared Function CanLaunch(ByVal user As AccessChecker, ByVal right As AccessRight) As Boolean
+        Return HasRight(user, right)
+    End Function
+End Class
+
+Friend Class Permissions
+    Inherits AccessChecker
+End Class

@@ -1,0 +1,41 @@
+Imports System.IO
+
+' Opening and closing the database file of the session.
+Friend Module AppUtilities
+
+    Public Function LoadDataFile(ByVal fileName As String) As AppStartup
+        If Not File.Exists(fileName) Then Return Nothing
+        Return New AppStartup(fileName)
+    End Function
+
+    ' Opens the file and asks for a login. "" when both succeed, else the reason.
+    Public Function ImportFile(ByVal fileName As String) As String
+        Try
+            Dim db As AppStartup = LoadDataFile(fileName)
+            If db Is Nothing Then Return StringTable.GetString(82687)
+            If Not db.IsValid Then Return StringTable.GetString(82644)
+            Dim login As New LoginForm
+            login._account = db
+            If login.ShowDialog() <> DialogResult.OK Then Return StringTable.GetString(82948)
+            AppContext.AppDatabase = db
+            AppContext.CurrentUser3 = login._loadedUser
+            db.UserID = login._loadedUser.UserID
+            db.UserLogin = login._loadedUser.DisplayName
+            AppContext.IsConnected = True
+            AppContext.IsSessionOpen = True
+            AppContext.IsLoggedIn = True
+            Return ""
+        Catch ex As Exception
+            Return ex.Message
+        End Try
+    End Function
+
+    Public Sub ResetCurrentFile()
+        AppContext.AppDatabase = Nothing
+        AppContext.CurrentUser3 = Nothing
+        AppContext.IsConnected = False
+        AppContext.IsSessionOpen = False
+        AppContext.IsLoggedIn = False
+        AppContext.IsInitialized = False
+    End Sub
+End Module

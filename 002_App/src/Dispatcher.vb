@@ -1,0 +1,50 @@
+' A school term or year, and the notice sent to open windows when the selected one or its data change.
+Friend Class Dispatcher
+    Public Delegate Sub DataChangedHandler()
+    Private Shared _dataChanged As DataChangedHandler
+
+    Public Id As Integer
+    Public Name As String = ""
+    Public StartDate As Date
+    Public EndDate As Date
+    Public DateLastEffective As Date
+
+    Public Shared Sub AddDataChangedHandler(ByVal handler As DataChangedHandler)
+        _dataChanged = CType([Delegate].Combine(_dataChanged, handler), DataChangedHandler)
+    End Sub
+
+    Public Shared Sub RemoveDataChangedHandler(ByVal handler As DataChangedHandler)
+        _dataChanged = CType([Delegate].Remove(_dataChanged, handler), DataChangedHandler)
+    End Sub
+
+    Public Shared Sub Register(ByVal handler As DataChangedHandler)
+        AddDataChangedHandler(handler)
+    End Sub
+
+    Public Shared Sub Subscribe(ByVal handler As DataChangedHandler)
+        AddDataChangedHandler(handler)
+    End Sub
+
+    Public Shared Sub Unregister(ByVal handler As DataChangedHandler)
+        RemoveDataChangedHandler(handler)
+    End Sub
+
+    Public Shared Sub NotifyChanged()
+        If _dataChanged IsNot Nothing Then _dataChanged.Invoke()
+    End Sub
+
+    Public Shared Sub Refresh()
+        NotifyChanged()
+    End Sub
+
+    Public Shared Sub ApplySelection()
+        NotifyChanged()
+    End Sub
+
+    ' Remembers the selected term for the open file.
+    Public Shared Sub SaveSelection()
+        If AppContext.AppDatabase Is Nothing OrElse AppContext.Codes Is Nothing Then Return
+        WindowPersistence.SaveSetting(AppContext.AppDatabase.Name, "SchoolTermId", AppContext.Codes.Id)
+        NotifyChanged()
+    End Sub
+End Class

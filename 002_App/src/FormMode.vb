@@ -1,0 +1,7 @@
+Friend Enum FormMode
+    Edit
+    Lookup
+    Embedded
+    Room
+    Hall
+End Enum
