@@ -15,6 +15,7 @@ Friend Module Startup
         AppContext.ShowWarnings = False
         If AppHost.Application2.CommandLineArgs.Contains("/?") Then AppContext.ShowWarnings = True
         AddHandler Application.ThreadException, AddressOf jamThreadExceptionHandler
+        LanguageSettings.ApplyLanguage(LanguageSettings.LoadLanguage())
 
     End Sub
 
