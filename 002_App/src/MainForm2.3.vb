@@ -51,7 +51,7 @@ Partial Public Class MainForm2
         End If
     End Sub
 
-    Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click, ExitButton.Click, ExitToolButton.Click
+    Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyMenuItem2.Click, SaveButton.Click
         Dialogs.ShowEmptyPrompt()
     End Sub
 
@@ -85,7 +85,7 @@ Partial Public Class MainForm2
         End Select
     End Sub
 
-    Private Sub OnOptionsClicked(ByVal sender As Object, ByVal e As EventArgs) Handles PrintScheduleMenuItem.Click, PrintScheduleSplitButton.ButtonClick, PrintScheduleButton.Click, SmallIconsMenuItem.Click, LargeIconsMenuItem.Click
+    Private Sub OnOptionsClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ImportMenuItem.Click, SplitActionButton.ButtonClick, SettingsMenuItem.Click, SmallIconsMenuItem.Click, LargeIconsMenuItem.Click
         Dim f As New SchedulePrintForm
         ' Each piece of context is copied only when its source window is open; otherwise the print
         ' form keeps its own defaults.
@@ -101,12 +101,12 @@ Partial Public Class MainForm2
         f.ShowDialog()
     End Sub
 
-    Private Sub OnAboutClicked(ByVal sender As Object, ByVal e As EventArgs) Handles c6b3da4d4cfc377920aa6c2f10f9d504b.Click
+    Private Sub OnAboutClicked(ByVal sender As Object, ByVal e As EventArgs) Handles SearchToolButton.Click
         Dim f As New EmailDistributionForm
         f.ShowDialog(Me)
     End Sub
 
-    Private Sub OnShowDateClicked(ByVal sender As Object, ByVal e As EventArgs) Handles c6bf65c27805f8de305287e5428bbc580.Click, cd4cf00660463fe1820006796769ee963.Click
+    Private Sub OnShowDateClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ExportMenuItem.Click, NewMenuItem2.Click
         Dim f As New MonthlyReportForm
         f._defaultDate = Today
         ' MainForm's payload takes precedence; the attendance form's current student is used only
@@ -175,15 +175,15 @@ Partial Public Class MainForm2
         StatusBar.Refresh()
     End Sub
 
-    Private Sub OnOpenTextCommand(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles OpenTextCommand.Click, OpenTextLink.Click
+    Private Sub OnOpenTextCommand(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles OpenCommand.Click, BookmarkCommand.Click
         OpenTextWindow(False)
     End Sub
 
-    Private Sub OnOpenDocumentCommand(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles OpenDocumentCommand.Click, OpenDocumentLink.Click
+    Private Sub OnOpenDocumentCommand(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles SaveCommand.Click, LockCommand.Click
         OpenDocumentWindow()
     End Sub
 
-    Private Sub OnOpenMdiCommand(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles OpenMdiCommand.Click, OpenMdiLink.Click
+    Private Sub OnOpenMdiCommand(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles ExitCommand2.Click, ZoomInCommand.Click
         OpenMdiChild()
     End Sub
 
@@ -262,6 +262,7 @@ Partial Public Class MainForm2
                 f = New AttendanceForm3
                 f.MdiParent = Me
                 f.Show()
+                RegisterForm(f)
                 ' HideSidePanel runs between SuspendRedraw and SetRedraw, after the new child is
                 ' shown.
                 RedrawUtils.SuspendRedraw(Me)

@@ -3,57 +3,57 @@ Partial Public Class MainForm2
 
 #Region " menus "
 
-    Private Sub OnLoginMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdLogin.Click
+    Private Sub OnLoginMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles ReportCommand.Click
         ShowLoginDialog()
     End Sub
 
-    Private Sub OnUserAccountsMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdUserAccounts.Click
+    Private Sub OnUserAccountsMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles MirrorCommand.Click
         OpenUserAccounts()
     End Sub
 
-    Private Sub OnReportsMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdReports.Click
+    Private Sub OnReportsMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles EditCommand.Click
         OpenReportList()
     End Sub
 
-    Private Sub OnAboutMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdAbout.Click
+    Private Sub OnAboutMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles ToolsCommand.Click
         ShowAboutDialog()
     End Sub
 
-    Private Sub OnChangePasswordMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdChangePassword.Click
+    Private Sub OnChangePasswordMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles ViewCommand.Click
         ShowChangePasswordDialog()
     End Sub
 
-    Private Sub OnCategoryMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdCategories.Click
+    Private Sub OnCategoryMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles ExitCommand.Click
         OpenCategoryList()
     End Sub
 
-    Private Sub OnAuditLogMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdAuditLog.Click, cmdAuditLog2.Click
+    Private Sub OnAuditLogMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles PrintCommand2.Click, RotateCommand.Click
         OpenAuditLog()
     End Sub
 
-    Private Sub OnEditCompanyClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdEditCompany.Click
+    Private Sub OnEditCompanyClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles FileCommand.Click
         EditCompanySettings()
     End Sub
 
-    Private Sub OnInfoMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdInfo.Click
+    Private Sub OnInfoMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles CropCommand.Click
         Dim oFormLogEntry As New LogEntryForm()
         Dim ioRes As DialogResult
         ioRes = oFormLogEntry.ShowDialog()
     End Sub
 
-    Private Sub OnCheckLicenseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckLicense.Click
+    Private Sub OnCheckLicenseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutMenuItem2.Click
         CheckLicenseStatus()
     End Sub
 
-    Private Sub OnReadOnlyReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadOnlyReport.Click, mnuReadOnlyReport.Click
+    Private Sub OnReadOnlyReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click, HelpMenuItem.Click
         ShowReadOnlyReport()
     End Sub
 
-    Private Sub OnEditableReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditableReport.Click, mnuEditableReport.Click
+    Private Sub OnEditableReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click, CutMenuItem.Click
         ShowEditableReport()
     End Sub
 
-    Private Sub OnPrintReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintReport.Click
+    Private Sub OnPrintReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewMenuItem.Click
         ShowAboutBox()
     End Sub
 
@@ -61,7 +61,7 @@ Partial Public Class MainForm2
     ''' Closing forms while looping over OpenForms itself would fail if a close changes the list, so
     ''' the loop runs over a copy.
     ''' </summary>
-    Private Sub CloseAllAndExit(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmdExit.Click
+    Private Sub CloseAllAndExit(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles UndoCommand.Click
         Dim lForms As New ArrayList
         lForms = CType(OpenForms.Clone(), ArrayList)
 
@@ -103,6 +103,7 @@ Partial Public Class MainForm2
                 Dim oForm As New AttendanceForm4()
                 oForm.MdiParent = Me
                 oForm.Show()
+                RegisterForm(oForm)
             Else
                 ActivateForm(AttendanceForm4.Instance)
             End If
@@ -164,6 +165,7 @@ Partial Public Class MainForm2
                 Dim oForm As New AttendanceReportForm2()
                 oForm.MdiParent = Me
                 oForm.Show()
+                RegisterForm(oForm)
             Else
                 ActivateForm(AttendanceReportForm2.DefaultInstance)
             End If
@@ -354,6 +356,7 @@ Partial Public Class MainForm2
                 Dim oForm As New TeacherScheduleForm()
                 oForm.MdiParent = Me
                 oForm.Show()
+                RegisterForm(oForm)
             Else
                 ActivateForm(TeacherScheduleForm.Instance)
             End If
@@ -377,6 +380,8 @@ Partial Public Class MainForm2
         If oFormLogin._loadedUser IsNot Nothing Then
             AppContext.CurrentUser3 = oFormLogin._loadedUser
         End If
+        AppContext.HasUser = AppContext.CurrentUser3 IsNot Nothing
+        UpdateControlStates()
         ' This runs whatever the dialog result was, including after a cancel.
         ChangeBroadcaster.Initialize()
 

@@ -7,7 +7,7 @@ Partial Public Class MainForm2
 	End Sub
 
 #Region "Application Events"
-	Private Sub OnStatusBarPanelClick(ByVal sender As Object, ByVal e As System.Windows.Forms.StatusBarPanelClickEventArgs) Handles MainStatusBar.PanelClick
+	Private Sub OnStatusBarPanelClick(ByVal sender As Object, ByVal e As System.Windows.Forms.StatusBarPanelClickEventArgs) Handles StatusBar.PanelClick
 		' Clicks that arrive while the application does not have focus are ignored.
 		If Not AppContext.AppHasFocus Then
 			Return
@@ -27,7 +27,7 @@ Partial Public Class MainForm2
 		End If
 	End Sub
 
-	Private Sub DrawStatusBarPanel(ByVal sender As Object, ByVal e As System.Windows.Forms.StatusBarDrawItemEventArgs) Handles MainStatusBar.DrawItem
+	Private Sub DrawStatusBarPanel(ByVal sender As Object, ByVal e As System.Windows.Forms.StatusBarDrawItemEventArgs) Handles StatusBar.DrawItem
 
 		Dim G As Graphics
 		G = e.Graphics
@@ -165,38 +165,38 @@ Partial Public Class MainForm2
 		ToggleSidePanel()
 	End Sub
 
-	Private Sub OnOpenPanelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenPanelMenuItem.Click
+	Private Sub OnOpenPanelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintMenuItem.Click
 		ShowDocumentDialog()
 	End Sub
 
-	Private Sub OnRefreshPanelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshPanelMenuItem.Click, RefreshPanelButton.Click
+	Private Sub OnRefreshPanelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenMenuItem2.Click, CancelButton.Click
 		ShowAdminDialog()
 	End Sub
 
-	Private Sub OnClosePanelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClosePanelMenuItem.Click
+	Private Sub OnClosePanelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
 		EditCompanySettings()
 	End Sub
 
 #End Region
 
-	Private Sub OnToolStripItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles DatabaseDropDown.DropDownItemClicked
+	Private Sub OnToolStripItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolbarDropDownButton.DropDownItemClicked
 		' Items without text are skipped, so they never trigger a database switch.
 		If Not e.ClickedItem.Text Is Nothing AndAlso e.ClickedItem.Text.Length > 0 Then
 			Me.SwitchDatabase(e.ClickedItem.Text)
 		End If
 	End Sub
 
-	Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
+	Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles UndoMenuItem2.Click
 		Me.Close()
 	End Sub
 
-	Private Sub OnSpacerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpacerItem.Click
+	Private Sub OnSpacerClick(ByVal sender As Object, ByVal e As System.EventArgs)
 	End Sub
 
-	Private Sub OnSeparatorClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SeparatorItem.Click
+	Private Sub OnSeparatorClick(ByVal sender As Object, ByVal e As System.EventArgs)
 	End Sub
 
-	Private Sub OnPlaceholderClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlaceholderItem.Click
+	Private Sub OnPlaceholderClick(ByVal sender As Object, ByVal e As System.EventArgs)
 	End Sub
 
 	Private Sub OnViewToggleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles AboutMenuItem.Click
@@ -204,23 +204,23 @@ Partial Public Class MainForm2
 		Me.MainToolStrip.Visible = AboutMenuItem.Checked
 	End Sub
 
-	Private Sub OnCascadeWindowsClick(ByVal sender As Object, ByVal e As EventArgs) Handles CascadeMenuItem.Click
+	Private Sub OnCascadeWindowsClick(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshMenuItem.Click
 		LayoutMdi(MdiLayout.Cascade)
 	End Sub
 
-	Private Sub OnTileVerticalClick(ByVal sender As Object, ByVal e As EventArgs) Handles TileVerticalMenuItem.Click
+	Private Sub OnTileVerticalClick(ByVal sender As Object, ByVal e As EventArgs) Handles CloseMenuItem.Click
 		LayoutMdi(MdiLayout.TileVertical)
 	End Sub
 
-	Private Sub OnTileHorizontalClick(ByVal sender As Object, ByVal e As EventArgs) Handles TileHorizontalMenuItem.Click
+	Private Sub OnTileHorizontalClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewMenuItem.Click
 		LayoutMdi(MdiLayout.TileHorizontal)
 	End Sub
 
-	Private Sub OnArrangeIconsClick(ByVal sender As Object, ByVal e As EventArgs) Handles ArrangeIconsMenuItem.Click
+	Private Sub OnArrangeIconsClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsMenuItem.Click
 		LayoutMdi(MdiLayout.ArrangeIcons)
 	End Sub
 
-	Private Sub CloseAllChildren(ByVal sender As Object, ByVal e As EventArgs) Handles CloseAllMenuItem.Click
+	Private Sub CloseAllChildren(ByVal sender As Object, ByVal e As EventArgs) Handles WindowMenuItem2.Click
 		Dim MDIParentWindow As Form
 		' MdiChildren returns an array, so closing a child does not disturb the loop. A child that
 		' cancels its close stays open.
@@ -242,43 +242,43 @@ Partial Public Class MainForm2
 		End If
 	End Sub
 
-	Private Sub OnFirstActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles FirstActionMenuItem.Click
+	Private Sub OnFirstActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles EditMenuItem.Click
 		ShowReportForm()
 	End Sub
 
-	Private Sub OnSecondActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles SecondActionMenuItem.Click, SecondActionButton.Click
+	Private Sub OnSecondActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles FileMenuItem2.Click, NewToolButton.Click
 		LaunchExternalApp()
 	End Sub
 
-	Private Sub OnThirdActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles ThirdActionMenuItem.Click
+	Private Sub OnThirdActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsMenuItem2.Click
 		OpenHelpFile()
 	End Sub
 
-	Private Sub OnFourthActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles FourthActionMenuItem.Click
+	Private Sub OnFourthActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles ViewMenuItem2.Click
 		ShowAboutDialog2()
 	End Sub
 
-	Private Sub OnFifthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles FifthActionCommand.Click
+	Private Sub OnFifthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles HelpCommand.Click
 		OpenSupplierList()
 	End Sub
 
-	Private Sub OnSixthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles SixthActionCommand.Click
+	Private Sub OnSixthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles PrintCommand.Click
 		OpenStockLevels()
 	End Sub
 
-	Private Sub OnSeventhActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles SeventhActionCommand.Click
+	Private Sub OnSeventhActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles HelpCommand2.Click
 		OpenCustomerList()
 	End Sub
 
-	Private Sub OnEighthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles EighthActionCommand.Click
+	Private Sub OnEighthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles SearchCommand.Click
 		OpenOrderEntry()
 	End Sub
 
-	Private Sub OnNinthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles NinthActionCommand.Click
+	Private Sub OnNinthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles SearchCommand2.Click
 		OpenInvoiceEntry()
 	End Sub
 
-	Private Sub OnTenthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles TenthActionCommand.Click
+	Private Sub OnTenthActionClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles ActionCommand.Click
 		OpenProductList()
 	End Sub
 
@@ -329,7 +329,7 @@ Partial Public Class MainForm2
 		End If
 	End Sub
 
-	Private Sub OnReloadClick(ByVal sender As Object, ByVal e As EventArgs) Handles ReloadMenuItem.Click
+	Private Sub OnReloadClick(ByVal sender As Object, ByVal e As EventArgs) Handles OpenMenuItem.Click
 		ResetRememberOption()
 	End Sub
 

@@ -30,7 +30,7 @@ Partial Public Class MainForm2
         ShowLoginDialog()
     End Sub
 
-    Private Sub OnHidePanelClick(sender As System.Object, e As System.EventArgs) Handles HidePanelButton.Click
+    Private Sub OnHidePanelClick(sender As System.Object, e As System.EventArgs) Handles HelpButton.Click
         ContentPanel.Visible = False
     End Sub
 
@@ -108,13 +108,24 @@ Partial Public Class MainForm2
     End Sub
 
     Private Sub ShowReportForm()
-        ReportForm.AutoClose = False
-        ReportForm.Show()
+        LicenseSplashForm.IsInitialized = False
+        LicenseSplashForm.Show()
+    End Sub
+
+    Private Sub OnBackupDatabaseClick(sender As Object, e As EventArgs) Handles HelpTopicsMenuItem.Click
+        Dim dlg As New SaveFileDialog
+        If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+        AppContext.AppDatabase.BackupPath = dlg.FileName
+        Dim f As New LoaderForm
+        f.DatabaseLocation = AppContext.AppDatabase
+        f._selectedText = dlg.FileName
+        f.ShowDialog(Me)
+        If f._hasFailed Then MsgBox(f._lastError.Message, MsgBoxStyle.Critical)
     End Sub
 
     Private Sub ShowAboutDialog2()
 
-        Dim ff As New AboutForm
+        Dim ff As New LicenseSplashForm
         ff.Show(Me)
 
 
@@ -187,6 +198,7 @@ Partial Public Class MainForm2
         ' An empty result from ImportFile means the file opened; every other result restores the
         ' previous database and user.
         If result.Length = 0 Then
+            AppContext.IsConnected = True
             Me.Text = ""
             If AppContext.Environment2 IsNot Nothing Then
                 Me.Text = AppContext.Environment2.Owner.Name.ToString() & StringTable.GetString(46713) & AppContext.Environment2.Profile.Version.ToString()

@@ -10,6 +10,7 @@ Partial Public Class MainForm2
     ''' provider, so they can be disposed with the form.
     ''' </summary>
     Private _components As System.ComponentModel.IContainer
+#If False Then ' the designer partials' controls under other names; InitializeComponent builds those
     ''' <summary>
     ''' WithEvents lets Handles clauses in this class attach to these fields. If a field is given a
     ''' new object, the handlers move to that object. If a field is renamed, every Handles clause
@@ -256,6 +257,7 @@ Partial Public Class MainForm2
     ''' </summary>
     Friend WithEvents _printRegularScheduleMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _printRegularScheduleMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+#End If
 
 #Region "Declarations"
     ''' <summary>
