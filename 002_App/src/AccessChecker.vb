@@ -8,6 +8,7 @@ End Enum
 
 Friend Interface IEditable(Of T)
     ReadOnly Property IsNew As Boolean
+    ReadOnly Property IsModified As Boolean
     Sub Update()
 End Interface
 
@@ -52,12 +53,42 @@ Friend Class AccessChecker
     Private Const AllRights As AccessRight = CType(131071, AccessRight)
     Private Const DefaultUser As String = "Admin"
 
+    Private Const Columns As String = "UserID, Password, DisplayName, Level, Rights, FirstName, LastName, EmailAddress, Notation, IsActive, StaffId"
+
     Public UserID As String = ""
     Public Password As String = ""
     Public DisplayName As String = ""
     Public Level As AccessLevel
     Public Rights As AccessRight
+    Public FirstName As String = ""
+    Public LastName As String = ""
+    Public EmailAddress As String = ""
+    Public Notation As String = ""
+    Public IsActive As Boolean = True
+    Public StaffId As Integer
     Private _isNew As Boolean = True
+    Private _saved As String = ""
+
+    Public Property UserName As String
+        Get
+            Return UserID
+        End Get
+        Set(ByVal value As String)
+            UserID = value
+        End Set
+    End Property
+
+    Private ReadOnly Property State As String
+        Get
+            Return String.Join(vbTab, UserID, Password, DisplayName, Level, Rights, FirstName, LastName, EmailAddress, Notation, IsActive)
+        End Get
+    End Property
+
+    Public ReadOnly Property IsModified As Boolean Implements IEditable(Of AccessChecker).IsModified
+        Get
+            Return _isNew OrElse State <> _saved
+        End Get
+    End Property
 
     Public ReadOnly Property ProcessID As String
         Get
@@ -78,21 +109,24 @@ Friend Class AccessChecker
     Private Shared Function Open(ByVal dbName As String) As SqliteConnection
         Dim cn As New SqliteConnection("Data Source=" & dbName & ";FailIfMissing=True")
         cn.Open()
-        Using cmd As New SqliteCommand("CREATE TABLE IF NOT EXISTS AppUsers (UserID TEXT PRIMARY KEY, Password TEXT, DisplayName TEXT, Level INT, Rights INT)", cn)
+        Using cmd As New SqliteCommand("CREATE TABLE IF NOT EXISTS AppUsers (StaffId INTEGER PRIMARY KEY, UserID TEXT UNIQUE, Password TEXT, DisplayName TEXT, Level INT, Rights INT, FirstName TEXT, LastName TEXT, EmailAddress TEXT, Notation TEXT, IsActive BIT)", cn)
             cmd.ExecuteNonQuery()
         End Using
         Return cn
     End Function
 
     Private Shared Function Find(ByVal cn As SqliteConnection, ByVal userId As String) As Permissions
-        Using cmd As New SqliteCommand("SELECT UserID, Password, DisplayName, Level, Rights FROM AppUsers WHERE UserID = @u OR @u = '' ORDER BY Level DESC", cn)
+        Using cmd As New SqliteCommand("SELECT " & Columns & " FROM AppUsers WHERE UserID = @u OR @u = '' ORDER BY Level DESC", cn)
             cmd.Parameters.AddWithValue("@u", userId)
             Using r = cmd.ExecuteReader()
                 If Not r.Read() Then Return Nothing
                 Dim u As New Permissions
                 u.UserID = CStr(r(0)) : u.Password = CStr(r(1)) : u.DisplayName = CStr(r(2))
                 u.Level = CType(CInt(r(3)), AccessLevel) : u.Rights = CType(CInt(r(4)), AccessRight)
+                u.FirstName = CStr(r(5)) : u.LastName = CStr(r(6)) : u.EmailAddress = CStr(r(7))
+                u.Notation = CStr(r(8)) : u.IsActive = CBool(r(9)) : u.StaffId = CInt(r(10))
                 u._isNew = False
+                u._saved = u.State
                 Return u
             End Using
         End Using
@@ -122,17 +156,50 @@ Friend Class AccessChecker
 
     Public Sub Save(ByVal path As String)
         Using cn = Open(path)
-            Using cmd As New SqliteCommand("INSERT OR REPLACE INTO AppUsers (UserID, Password, DisplayName, Level, Rights) VALUES (@u, @p, @d, @l, @r)", cn)
+            Using cmd As New SqliteCommand("INSERT OR REPLACE INTO AppUsers (" & Columns & ") VALUES (@u, @p, @d, @l, @r, @f, @n, @e, @o, @a, @s)", cn)
                 cmd.Parameters.AddWithValue("@u", UserID)
                 cmd.Parameters.AddWithValue("@p", Password)
                 cmd.Parameters.AddWithValue("@d", DisplayName)
                 cmd.Parameters.AddWithValue("@l", CInt(Level))
                 cmd.Parameters.AddWithValue("@r", CInt(Rights))
+                cmd.Parameters.AddWithValue("@f", FirstName)
+                cmd.Parameters.AddWithValue("@n", LastName)
+                cmd.Parameters.AddWithValue("@e", EmailAddress)
+                cmd.Parameters.AddWithValue("@o", Notation)
+                cmd.Parameters.AddWithValue("@a", IsActive)
+                cmd.Parameters.AddWithValue("@s", If(_isNew, CObj(DBNull.Value), StaffId))
                 cmd.ExecuteNonQuery()
+                cmd.CommandText = "SELECT last_insert_rowid()"
+                If _isNew Then StaffId = CInt(cmd.ExecuteScalar())
             End Using
         End Using
         _isNew = False
+        _saved = State
     End Sub
+
+    ' The file of a connection string ("...;Data Source=file").
+    Private Shared Function FileOf(ByVal connection As String) As String
+        For Each part As String In connection.Split(";"c)
+            Dim kv As String() = part.Split(New Char() {"="c}, 2)
+            If kv.Length = 2 AndAlso kv(0).Trim().Equals("Data Source", StringComparison.OrdinalIgnoreCase) Then Return kv(1).Trim()
+        Next
+        Return connection
+    End Function
+
+    Public Sub SaveToStaffRS(ByVal connection As String)
+        Save(FileOf(connection))
+    End Sub
+
+    Public Shared Function IsNameAvailable(ByVal name As String, ByVal staffId As Integer, ByVal connection As String) As Boolean
+        Using cn = Open(FileOf(connection))
+            Dim u = Find(cn, name)
+            Return u Is Nothing OrElse u.StaffId = staffId
+        End Using
+    End Function
+
+    Public Shared Function IsComplete(ByVal user As AccessChecker) As Boolean
+        Return SelectionChecker.IsValid(user.UserID, 1)
+    End Function
 
     Public Sub ChangePassword(ByVal dbName As String)
         Save(dbName)

@@ -20,6 +20,13 @@ Friend MustInherit Class DataFile
     Public CurrentTermId As Integer
     Public CurrentPeriodId As Integer
     Public OrganizationID As Integer
+    Public ReadOnly DataCache As New SessionCache
+
+    Public ReadOnly Property ScheduleLists As SessionCache
+        Get
+            Return DataCache
+        End Get
+    End Property
 
     Protected Sub New(ByVal fileName As String)
         FilePath = Path.GetFullPath(fileName)

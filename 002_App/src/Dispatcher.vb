@@ -8,6 +8,20 @@ Friend Class Dispatcher
     Public StartDate As Date
     Public EndDate As Date
     Public DateLastEffective As Date
+    Public IsLoaded As Boolean
+    Public ItemCount As Integer
+
+    Public ReadOnly Property Count As Integer
+        Get
+            Return ItemCount
+        End Get
+    End Property
+
+    Public ReadOnly Property UserID As String
+        Get
+            Return Name
+        End Get
+    End Property
 
     Public Shared Sub AddDataChangedHandler(ByVal handler As DataChangedHandler)
         _dataChanged = CType([Delegate].Combine(_dataChanged, handler), DataChangedHandler)
