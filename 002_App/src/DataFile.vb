@@ -117,6 +117,30 @@ Friend MustInherit Class DataFile
         End Get
     End Property
 
+    Public ReadOnly Property CurrentLocation As String
+        Get
+            Return Connection
+        End Get
+    End Property
+
+    Public ReadOnly Property CALLED_PROGRAMM As String
+        Get
+            Return Connection
+        End Get
+    End Property
+
+    Public ReadOnly Property BaseSt As String
+        Get
+            Return Connection
+        End Get
+    End Property
+
+    Public ReadOnly Property Bookings As String
+        Get
+            Return Connection
+        End Get
+    End Property
+
     Public ReadOnly Property c08ec65860abcfe5b378ccf9b042552b1 As String
         Get
             Return Connection
