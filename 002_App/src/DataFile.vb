@@ -20,6 +20,13 @@ Friend MustInherit Class DataFile
     Public CurrentTermId As Integer
     Public CurrentPeriodId As Integer
     Public OrganizationID As Integer
+    Public ReadOnly DataCache As New SessionCache
+
+    Public ReadOnly Property ScheduleLists As SessionCache
+        Get
+            Return DataCache
+        End Get
+    End Property
 
     Protected Sub New(ByVal fileName As String)
         FilePath = Path.GetFullPath(fileName)
@@ -105,6 +112,30 @@ Friend MustInherit Class DataFile
     End Property
 
     Public ReadOnly Property Synchronize As String
+        Get
+            Return Connection
+        End Get
+    End Property
+
+    Public ReadOnly Property CurrentLocation As String
+        Get
+            Return Connection
+        End Get
+    End Property
+
+    Public ReadOnly Property CALLED_PROGRAMM As String
+        Get
+            Return Connection
+        End Get
+    End Property
+
+    Public ReadOnly Property BaseSt As String
+        Get
+            Return Connection
+        End Get
+    End Property
+
+    Public ReadOnly Property Bookings As String
         Get
             Return Connection
         End Get
