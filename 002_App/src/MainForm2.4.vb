@@ -425,7 +425,7 @@ Partial Public Class MainForm2
 
         ' Closing a form changes My.Application.OpenForms, so the windows are gathered first and
         ' closed in a second loop.
-        For Each oForm As Form In My.Application.OpenForms
+        For Each oForm As Form In Application.OpenForms
             ' The main window is never closed here. With ao_Except left as Nothing, every other
             ' open form is closed.
             If oForm Is Me Then
