@@ -7,13 +7,84 @@ Friend Class Dispatcher
     Public Name As String = ""
     Public StartDate As Date
     Public EndDate As Date
-    Public DateLastEffective As Date
     Public IsLoaded As Boolean
     Public ItemCount As Integer
 
     Public ReadOnly Property Count As Integer
         Get
             Return ItemCount
+        End Get
+    End Property
+
+    Public Property DateLastEffective As Date
+        Get
+            Return StartDate
+        End Get
+        Set(ByVal value As Date)
+            StartDate = value
+        End Set
+    End Property
+
+    Public Property DateNextEffective As Date
+        Get
+            Return EndDate
+        End Get
+        Set(ByVal value As Date)
+            EndDate = value
+        End Set
+    End Property
+
+    Public ReadOnly Property YearStart As Date
+        Get
+            Return StartDate
+        End Get
+    End Property
+
+    Public ReadOnly Property YearEnd As Date
+        Get
+            Return EndDate
+        End Get
+    End Property
+
+    Public ReadOnly Property PeriodStart As Date
+        Get
+            Return StartDate
+        End Get
+    End Property
+
+    Public ReadOnly Property PeriodEnd As Date
+        Get
+            Return EndDate
+        End Get
+    End Property
+
+    Public ReadOnly Property CalendarStart As Date
+        Get
+            Return StartDate
+        End Get
+    End Property
+
+    Public ReadOnly Property CalendarEnd As Date
+        Get
+            Return EndDate
+        End Get
+    End Property
+
+    Public ReadOnly Property TermStart As Date
+        Get
+            Return StartDate
+        End Get
+    End Property
+
+    Public ReadOnly Property TermEnd As Date
+        Get
+            Return EndDate
+        End Get
+    End Property
+
+    Public ReadOnly Property SchoolYear As Integer
+        Get
+            Return Id
         End Get
     End Property
 
