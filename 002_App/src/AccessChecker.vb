@@ -107,7 +107,10 @@ Friend Class AccessChecker
     End Sub
 
     Private Shared Function Open(ByVal dbName As String) As SqliteConnection
-        Dim cn As New SqliteConnection("Data Source=" & dbName & ";FailIfMissing=True")
+        Dim b As New SqliteConnectionStringBuilder()
+        b.DataSource = dbName
+        b.FailIfMissing = True
+        Dim cn As New SqliteConnection(b.ConnectionString)
         cn.Open()
         Using cmd As New SqliteCommand("CREATE TABLE IF NOT EXISTS AppUsers (StaffId INTEGER PRIMARY KEY, UserID TEXT UNIQUE, Password TEXT, DisplayName TEXT, Level INT, Rights INT, FirstName TEXT, LastName TEXT, EmailAddress TEXT, Notation TEXT, IsActive BIT)", cn)
             cmd.ExecuteNonQuery()
@@ -179,11 +182,9 @@ Friend Class AccessChecker
 
     ' The file of a connection string ("...;Data Source=file").
     Private Shared Function FileOf(ByVal connection As String) As String
-        For Each part As String In connection.Split(";"c)
-            Dim kv As String() = part.Split(New Char() {"="c}, 2)
-            If kv.Length = 2 AndAlso kv(0).Trim().Equals("Data Source", StringComparison.OrdinalIgnoreCase) Then Return kv(1).Trim()
-        Next
-        Return connection
+        Dim b As New Data.Common.DbConnectionStringBuilder()
+        b.ConnectionString = connection
+        Return CStr(b("Data Source"))
     End Function
 
     Public Sub SaveToStaffRS(ByVal connection As String)

@@ -83,7 +83,7 @@ Friend MustInherit Class DataFile
     ' The connection string the data classes open.
     Public ReadOnly Property Connection As String
         Get
-            Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & FilePath
+            Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=""" & FilePath & """"
         End Get
     End Property
 

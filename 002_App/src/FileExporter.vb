@@ -25,7 +25,9 @@ Friend Module FileExporter
         End Using
         If File.Exists(fileName) Then File.Delete(fileName)
         SqliteConnection.CreateFile(fileName)
-        Using cn As New SqliteConnection("Data Source=" & fileName)
+        Dim b As New SqliteConnectionStringBuilder()
+        b.DataSource = fileName
+        Using cn As New SqliteConnection(b.ConnectionString)
             cn.Open()
             Using cmd As New SqliteCommand(schema, cn)
                 cmd.ExecuteNonQuery()
