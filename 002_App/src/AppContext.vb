@@ -7,8 +7,6 @@ Partial Friend Class AppContext
     Public Shared IsStarted As Boolean
     Public Shared IsInitialized As Boolean
     Public Shared IsConnected As Boolean
-    Public Shared IsSessionOpen As Boolean
-    Public Shared IsLoggedIn As Boolean
     Public Shared HasDatabase As Boolean
     Public Shared HasUser As Boolean
     Public Shared HasCompanyPath As Boolean
@@ -54,6 +52,18 @@ Partial Friend Class AppContext
     End Property
 
     Public Shared CurrentUser3 As AccessChecker
+
+    Public Shared ReadOnly Property IsSessionOpen As Boolean
+        Get
+            Return AppDatabase IsNot Nothing
+        End Get
+    End Property
+
+    Public Shared ReadOnly Property IsLoggedIn As Boolean
+        Get
+            Return CurrentUser3 IsNot Nothing
+        End Get
+    End Property
 
     Public Shared ReadOnly Property CurrentUser As AccessChecker
         Get

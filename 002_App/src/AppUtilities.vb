@@ -8,22 +8,15 @@ Friend Module AppUtilities
         Return New AppStartup(fileName)
     End Function
 
-    ' Opens the file and asks for a login. "" when both succeed, else the reason.
+    ' Opens the file as the session, with no user logged in yet. "" when opened, else the reason.
     Public Function ImportFile(ByVal fileName As String) As String
         Try
             Dim db As AppStartup = LoadDataFile(fileName)
             If db Is Nothing Then Return StringTable.GetString(82687)
             If Not db.IsValid Then Return StringTable.GetString(82644)
-            Dim login As New LoginForm
-            login._account = db
-            If login.ShowDialog() <> DialogResult.OK Then Return StringTable.GetString(82948)
             AppContext.AppDatabase = db
-            AppContext.CurrentUser3 = login._loadedUser
-            db.UserID = login._loadedUser.UserID
-            db.UserLogin = login._loadedUser.DisplayName
+            AppContext.CurrentUser3 = Nothing
             AppContext.IsConnected = True
-            AppContext.IsSessionOpen = True
-            AppContext.IsLoggedIn = True
             Return ""
         Catch ex As Exception
             Return ex.Message
@@ -34,8 +27,6 @@ Friend Module AppUtilities
         AppContext.AppDatabase = Nothing
         AppContext.CurrentUser3 = Nothing
         AppContext.IsConnected = False
-        AppContext.IsSessionOpen = False
-        AppContext.IsLoggedIn = False
         AppContext.IsInitialized = False
     End Sub
 End Module

@@ -12,8 +12,6 @@ Friend MustInherit Class DataFile
     Public ReadOnly FilePath As String
     Public LocationName As String = ""
     Public BackupPath As String = ""
-    Public UserID As String = ""
-    Public UserLogin As String = ""
     Public FormColor As Color = SystemColors.Control
     Public SchoolId As Integer
     Public SchoolYearId As Integer
@@ -31,6 +29,19 @@ Friend MustInherit Class DataFile
     Protected Sub New(ByVal fileName As String)
         FilePath = Path.GetFullPath(fileName)
     End Sub
+
+    ' The user logged in to the file.
+    Public ReadOnly Property UserID As String
+        Get
+            Return If(AppContext.CurrentUser3 Is Nothing, "", AppContext.CurrentUser3.UserID)
+        End Get
+    End Property
+
+    Public ReadOnly Property UserLogin As String
+        Get
+            Return If(AppContext.CurrentUser3 Is Nothing, "", AppContext.CurrentUser3.DisplayName)
+        End Get
+    End Property
 
     Public ReadOnly Property FileSpec As String
         Get
