@@ -185,7 +185,7 @@ Partial Public Class AttendanceReportForm2
             With grid
                 For Each item As MailItem In _context.MailItems
                     If item.Recipient IsNot Nothing Then
-                        Dim row As Row = .FindRowByUserData(item.Recipient)
+                        Dim row As Row = GridRowHelpers.FindRowByUserData(grid, item.Recipient)
                         If row IsNot Nothing Then
                             row(StringTable.GetString(218580)) = item.StatusText
                             Dim cell As CellRange = grid.GetCellRange(row.Index, grid.Cols(StringTable.GetString(218580)).Index)

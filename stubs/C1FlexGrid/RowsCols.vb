@@ -253,13 +253,15 @@ Namespace C1.Win.C1FlexGrid
             Renumber()
             Return item
         End Function
-        Public Sub Remove(index As Integer)
+        Public Function Remove(index As Integer) As T
+            Dim item = _list(index)
             _list.RemoveAt(index)
             Renumber()
-        End Sub
-        Public Sub Remove(item As T)
-            Remove(item._index)
-        End Sub
+            Return item
+        End Function
+        Public Function Remove(item As T) As T
+            Return Remove(item._index)
+        End Function
         Friend Sub Renumber()
             For i = 0 To _list.Count - 1
                 _list(i)._index = i
