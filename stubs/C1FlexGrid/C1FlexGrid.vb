@@ -33,7 +33,6 @@ Namespace C1.Win.C1FlexGrid
         Public Event BeforeDeleteRow As RowColEventHandler
         Public Event OwnerDrawCell As OwnerDrawCellEventHandler
         Public Event BeforeMouseDown As BeforeMouseDownEventHandler
-        Public Event AfterDragColumn As DragRowColEventHandler
 
         Public Sub New()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
@@ -153,6 +152,7 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         Friend Function CellAt(r As Integer, c As Integer, create As Boolean) As Cell
+            If Not create AndAlso (r < 0 OrElse c < 0 OrElse r >= _rows.Count OrElse c >= _cols.Count) Then Return Nothing
             Dim row = _rows._list(r), col = _cols._list(c), cl As Cell = Nothing
             If Not row._cells.TryGetValue(col, cl) AndAlso create Then
                 cl = New Cell

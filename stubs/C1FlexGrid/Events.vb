@@ -5,7 +5,6 @@ Namespace C1.Win.C1FlexGrid
     Public Delegate Sub ValidateEditEventHandler(sender As Object, e As ValidateEditEventArgs)
     Public Delegate Sub OwnerDrawCellEventHandler(sender As Object, e As OwnerDrawCellEventArgs)
     Public Delegate Sub BeforeMouseDownEventHandler(sender As Object, e As BeforeMouseDownEventArgs)
-    Public Delegate Sub DragRowColEventHandler(sender As Object, e As DragRowColEventArgs)
 
     Public Class RowColEventArgs
         Inherits EventArgs
@@ -47,11 +46,6 @@ Namespace C1.Win.C1FlexGrid
 
     Public Class DragRowColEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Col As Integer
-        Public ReadOnly Property Position As Integer
-        Public Sub New(col As Integer, position As Integer)
-            Me.Col = col : Me.Position = position
-        End Sub
     End Class
 
     Public Class OwnerDrawCellEventArgs
