@@ -200,7 +200,7 @@ Namespace C1.Win.C1FlexGrid
             If row >= _rows.Fixed Then
                 Dim cl = _cols(col), map = cl.DataMap
                 If map IsNot Nothing AndAlso map.Contains(v) Then Return CStr(map(v))
-                Dim fmt = cl.Format, cell = CellAt(row, col, False)
+                Dim fmt As String = Nothing, cell = CellAt(row, col, False)
                 For Each s In {If(cell Is Nothing, Nothing, cell.Style), _rows(row)._style, cl._style}
                     If s IsNot Nothing AndAlso Not String.IsNullOrEmpty(s.Format) Then fmt = s.Format : Exit For
                 Next
@@ -419,7 +419,7 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         Private Function IsHighlighted(r As Integer, c As Integer) As Boolean
-            If HighLight = HighLightEnum.Never OrElse (HighLight = HighLightEnum.WithFocus AndAlso Not ContainsFocus) Then Return False
+            If HighLight = HighLightEnum.Never Then Return False
             Select Case SelectionMode
                 Case SelectionModeEnum.ListBox
                     Return _rows(r)._selected
@@ -530,7 +530,7 @@ Namespace C1.Win.C1FlexGrid
             Return New HitTestInfo(r, c, t)
         End Function
 
-        Public Sub ShowCell(row As Integer, col As Integer)
+        Private Sub ShowCell(row As Integer, col As Integer)
             EnsureLayout()
             If row >= _rows.Fixed AndAlso row < _rows.Count AndAlso _vs.Visible Then
                 Dim top = _rowY(row) - _rowY(_rows.Fixed), bottom = _rowY(row + 1) - _rowY(_rows.Fixed)
@@ -550,12 +550,7 @@ Namespace C1.Win.C1FlexGrid
             End If
         End Sub
 
-        Public Property TopRow As Integer
-            Get
-                EnsureLayout()
-                Dim r = IndexAt(_rowY(_rows.Fixed), _rowY, _rows.Count, _rows.Fixed, _vs.Value)
-                Return If(r < 0, _rows.Fixed, r)
-            End Get
+        Public WriteOnly Property TopRow As Integer
             Set(v As Integer)
                 EnsureLayout()
                 If v >= _rows.Fixed AndAlso v < _rows.Count Then _vs.Value = Math.Min(_rowY(v) - _rowY(_rows.Fixed), ScrollMax(_vs))

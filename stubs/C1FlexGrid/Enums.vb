@@ -2,29 +2,21 @@
 Namespace C1.Win.C1FlexGrid
     Public Enum AllowDraggingEnum
         None
-        Columns
         Rows
-        Both
     End Enum
     Public Enum AllowFreezingEnum
         None
         Columns
-        Rows
-        Both
     End Enum
     Public Enum AllowMergingEnum
         None
         Free
-        RestrictRows
         RestrictCols
-        RestrictAll
         FixedOnly
         Spill
     End Enum
     Public Enum AllowResizingEnum
         None
-        Columns
-        Rows
         Both
         ColumnsUniform
     End Enum
@@ -35,7 +27,6 @@ Namespace C1.Win.C1FlexGrid
     Public Enum BorderDirEnum
         Both
         Horizontal
-        Vertical
     End Enum
     Public Enum BorderStyleEnum
         None
@@ -89,7 +80,6 @@ Namespace C1.Win.C1FlexGrid
     Public Enum HighLightEnum
         Never
         Always
-        WithFocus
     End Enum
     Public Enum HitTestTypeEnum
         None
@@ -102,7 +92,6 @@ Namespace C1.Win.C1FlexGrid
     End Enum
     Public Enum ImageAlignEnum
         LeftCenter
-        LeftTop
         CenterCenter
         RightCenter
         RightTop
@@ -128,11 +117,9 @@ Namespace C1.Win.C1FlexGrid
     Public Enum TextAlignEnum
         GeneralCenter
         LeftCenter
-        LeftTop
         CenterCenter
         CenterTop
         RightCenter
-        RightTop
     End Enum
     <Flags> Public Enum TreeStyleFlags
         None = 0

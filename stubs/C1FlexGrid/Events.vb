@@ -35,12 +35,10 @@ Namespace C1.Win.C1FlexGrid
 
     Public Class BeforeMouseDownEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Button As MouseButtons
         Public ReadOnly Property X As Integer
         Public ReadOnly Property Y As Integer
-        Public Property Cancel As Boolean
-        Public Sub New(button As MouseButtons, x As Integer, y As Integer)
-            Me.Button = button : Me.X = x : Me.Y = y
+        Public Sub New(x As Integer, y As Integer)
+            Me.X = x : Me.Y = y
         End Sub
     End Class
 
@@ -56,8 +54,7 @@ Namespace C1.Win.C1FlexGrid
         Public ReadOnly Property Col As Integer
         Public ReadOnly Property Bounds As Rectangle
         Public Property Style As CellStyle
-        Public Property Text As String
-        Public Property Image As Image
+        Friend Text As String, Image As Image
         Public Property Handled As Boolean
         Friend Sub New(grid As C1FlexGridBase, g As Graphics, row As Integer, col As Integer, bounds As Rectangle, style As CellStyle, text As String, image As Image)
             _grid = grid : Graphics = g : Me.Row = row : Me.Col = col : Me.Bounds = bounds

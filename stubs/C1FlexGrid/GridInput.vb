@@ -2,9 +2,8 @@
 Namespace C1.Win.C1FlexGrid
     Partial Public Class C1FlexGridBase
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
-            Dim b As New BeforeMouseDownEventArgs(e.Button, e.X, e.Y)
-            RaiseEvent BeforeMouseDown(Me, b)
-            If Not b.Cancel Then GridMouseDown(e)
+            RaiseEvent BeforeMouseDown(Me, New BeforeMouseDownEventArgs(e.X, e.Y))
+            GridMouseDown(e)
             MyBase.OnMouseDown(e)
         End Sub
 

@@ -130,7 +130,7 @@ Namespace C1.Win.C1FlexGrid
             End If
             If (flags And DrawCellFlags.Border) <> 0 AndAlso d.Border.Style <> BorderStyleEnum.None Then
                 Using p As New Pen(d.Border.Color, d.Border.Width)
-                    If d.Border.Direction <> BorderDirEnum.Vertical Then g.DrawLine(p, rc.Left, rc.Bottom - 1, rc.Right - 1, rc.Bottom - 1)
+                    g.DrawLine(p, rc.Left, rc.Bottom - 1, rc.Right - 1, rc.Bottom - 1)
                     If d.Border.Direction <> BorderDirEnum.Horizontal Then g.DrawLine(p, rc.Right - 1, rc.Top, rc.Right - 1, rc.Bottom - 1)
                 End Using
             End If
@@ -162,9 +162,9 @@ Namespace C1.Win.C1FlexGrid
                 Dim ia = d.ImageAlign, x = inner.Left, y = inner.Top + (inner.Height - img.Height) \ 2
                 If ia = ImageAlignEnum.CenterCenter Then x = inner.Left + (inner.Width - img.Width) \ 2
                 If ia = ImageAlignEnum.RightCenter OrElse ia = ImageAlignEnum.RightTop Then x = inner.Right - img.Width
-                If ia = ImageAlignEnum.LeftTop OrElse ia = ImageAlignEnum.RightTop Then y = inner.Top
+                If ia = ImageAlignEnum.RightTop Then y = inner.Top
                 g.DrawImage(img, x, y, img.Width, img.Height)
-                If ia = ImageAlignEnum.LeftCenter OrElse ia = ImageAlignEnum.LeftTop Then inner = Rectangle.FromLTRB(inner.Left + img.Width + d.ImageSpacing, inner.Top, inner.Right, inner.Bottom)
+                If ia = ImageAlignEnum.LeftCenter Then inner = Rectangle.FromLTRB(inner.Left + img.Width + d.ImageSpacing, inner.Top, inner.Right, inner.Bottom)
                 If ia = ImageAlignEnum.RightCenter OrElse ia = ImageAlignEnum.RightTop Then inner = Rectangle.FromLTRB(inner.Left, inner.Top, inner.Right - img.Width - d.ImageSpacing, inner.Bottom)
             End If
             If String.IsNullOrEmpty(text) OrElse d.Display = DisplayEnum.ImageOnly Then Return
@@ -172,14 +172,14 @@ Namespace C1.Win.C1FlexGrid
                 sf.Trimming = StringTrimming.EllipsisCharacter
                 Dim a = d.TextAlign
                 Select Case a
-                    Case TextAlignEnum.LeftCenter, TextAlignEnum.LeftTop : sf.Alignment = StringAlignment.Near
+                    Case TextAlignEnum.LeftCenter : sf.Alignment = StringAlignment.Near
                     Case TextAlignEnum.CenterCenter, TextAlignEnum.CenterTop : sf.Alignment = StringAlignment.Center
-                    Case TextAlignEnum.RightCenter, TextAlignEnum.RightTop : sf.Alignment = StringAlignment.Far
+                    Case TextAlignEnum.RightCenter : sf.Alignment = StringAlignment.Far
                     Case Else
                         Dim v = GetData(r, c)
                         sf.Alignment = If(v IsNot Nothing AndAlso Not TypeOf v Is String AndAlso IsNumeric(v), StringAlignment.Far, StringAlignment.Near)
                 End Select
-                sf.LineAlignment = If(a = TextAlignEnum.LeftTop OrElse a = TextAlignEnum.CenterTop OrElse a = TextAlignEnum.RightTop, StringAlignment.Near, StringAlignment.Center)
+                sf.LineAlignment = If(a = TextAlignEnum.CenterTop, StringAlignment.Near, StringAlignment.Center)
                 g.DrawString(text, If(d.Font, Font), b, inner, sf)
             End Using
         End Sub

@@ -203,7 +203,6 @@ Namespace C1.Win.C1FlexGrid
         End Property
         Public Property ComboList As String
         Public Property DataMap As IDictionary
-        Public Property Format As String
     End Class
 
     Public MustInherit Class RowColCollection(Of T As RowCol)
@@ -343,12 +342,12 @@ Namespace C1.Win.C1FlexGrid
                 Return Math.Max(r1, r2)
             End Get
         End Property
-        Public ReadOnly Property LeftCol As Integer
+        Friend ReadOnly Property LeftCol As Integer
             Get
                 Return Math.Min(c1, c2)
             End Get
         End Property
-        Public ReadOnly Property RightCol As Integer
+        Friend ReadOnly Property RightCol As Integer
             Get
                 Return Math.Max(c1, c2)
             End Get

@@ -139,7 +139,7 @@ Namespace C1.Win.C1FlexGrid
 
         Public Sub Clear()
             _list.Clear()
-            For Each n In New String() {"Normal", "Alternate", "Fixed", "Highlight", "Focus", "EmptyArea"}
+            For Each n In New String() {"Normal", "Alternate", "Fixed", "Highlight", "EmptyArea"}
                 _list.Add(New CellStyle With {._name = n})
             Next
             Normal.BackColor = SystemColors.Window
@@ -175,19 +175,14 @@ Namespace C1.Win.C1FlexGrid
                 Return Item("Alternate")
             End Get
         End Property
-        Public ReadOnly Property Fixed As CellStyle
+        Friend ReadOnly Property Fixed As CellStyle
             Get
                 Return Item("Fixed")
             End Get
         End Property
-        Public ReadOnly Property Highlight As CellStyle
+        Friend ReadOnly Property Highlight As CellStyle
             Get
                 Return Item("Highlight")
-            End Get
-        End Property
-        Public ReadOnly Property Focus As CellStyle
-            Get
-                Return Item("Focus")
             End Get
         End Property
         Public ReadOnly Property EmptyArea As CellStyle
