@@ -15,7 +15,12 @@ Module ResourceStrings
         Threading.Thread.CurrentThread.CurrentUICulture = culture
     End Sub
     Public Function GetMessage(ByVal messageId As Integer, Optional ByVal defaultText As String = "") As String
-        Return GetResourceString(messageId)
+        ' The message resource is absent from this build: the caller's default text stands in.
+        Try
+            Return GetResourceString(messageId)
+        Catch ex As System.Resources.MissingManifestResourceException
+            Return defaultText
+        End Try
     End Function
     Public Function GetResourceString(ByVal messageId As Integer) As String
         ' Key is a fixed prefix plus the decimal id, resolved in the thread's UI culture; a
