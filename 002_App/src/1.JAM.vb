@@ -15,7 +15,11 @@ Friend Module Startup
         AppContext.ShowWarnings = False
         If AppHost.Application2.CommandLineArgs.Contains("/?") Then AppContext.ShowWarnings = True
         AddHandler Application.ThreadException, AddressOf jamThreadExceptionHandler
-        LanguageSettings.ApplyLanguage(LanguageSettings.LoadLanguage())
+        ' The culture names are hidden strings; a name this build cannot resolve keeps the current culture.
+        Try
+            LanguageSettings.ApplyLanguage(LanguageSettings.LoadLanguage())
+        Catch ex As Globalization.CultureNotFoundException
+        End Try
 
     End Sub
 
