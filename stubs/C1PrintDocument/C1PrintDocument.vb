@@ -1,5 +1,4 @@
 ' Plain stand-in for ComponentOne's C1PrintDocument (page settings, blocks, pages, printing, PDF export), written from the program's calls.
-Imports System.Drawing.Imaging
 Imports System.Drawing.Printing
 Imports System.Globalization
 
@@ -99,19 +98,15 @@ Namespace C1.C1PrintDocument
             End Get
         End Property
 
-        Public Function PageAsMetafile(page As Integer, b As Boolean) As Metafile
-            Dim s = PageSize, mf As Metafile
-            Dim hdc = s_g.GetHdc()
-            Try
-                mf = New Metafile(hdc, New RectangleF(0, 0, s.Width / 100, s.Height / 100), MetafileFrameUnit.Inch)
-            Finally
-                s_g.ReleaseHdc(hdc)
-            End Try
-            Using g = Graphics.FromImage(mf)
-                g.PageUnit = GraphicsUnit.Inch : g.PageScale = 0.01F
+        ' A page image at 100 dpi (libgdiplus under Mono records no metafiles).
+        Public Function PageAsMetafile(page As Integer, b As Boolean) As Image
+            Dim s = PageSize, bmp As New Bitmap(CInt(s.Width), CInt(s.Height))
+            bmp.SetResolution(100, 100)
+            Using g = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
                 DrawPage(g, page - 1)
             End Using
-            Return mf
+            Return bmp
         End Function
 
         ' A minimal PDF: one page per document page, the kept text in Helvetica and the table cell frames.
