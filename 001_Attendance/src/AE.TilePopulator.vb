@@ -2,6 +2,9 @@ Public Interface IActivatable
 	Inherits IRankedItem
 
 	ReadOnly Property IsActive As Boolean
+	Property SubRank As Integer
+	ReadOnly Property Priority As Byte
+	Property CallRecord As PhoneCallRecord
 
 End Interface
 
@@ -12,8 +15,25 @@ Public Interface IRecordBase
 	''' <summary>
 	''' When no Account is passed, oAI is Nothing.
 	''' </summary>
-	Property Score(Optional oAI As Account = Nothing) As Decimal
-	Property MaxScore(Optional oAI As Account = Nothing) As Decimal
+	Property Cost(Optional oAI As Account = Nothing) As Decimal
+	Property Fee(Optional oAI As Account = Nothing) As Decimal
+	Default Property Subject(oAI As Account) As Category
+	Property Period As Integer
+	Property Lane As Integer
+	Property Span As Integer
+	Property StartSlot As Byte
+	Property StartTime As DateTime
+	Property EndSlot As Byte
+	Property EndTime As DateTime
+	Property DurationMinutes As Byte
+	Property Teacher As Page3
+	Property Group As PhoneCallRecord
+	Property Student As Account
+	Property PlannedStart(Optional oAI As Account = Nothing) As Date
+	Property PlannedEnd(Optional oAI As Account = Nothing) As Date
+	ReadOnly Property IsLoaded As Boolean
+	ReadOnly Property Parent As Account
+	ReadOnly Property PhoneCall As PhoneCallRecord
 	Property Level As Priority
 	Property Urgency As Priority
 	Overloads Function ToString() As String
@@ -25,9 +45,11 @@ Public Interface IRankedItem
 
 	Property Rank As Byte
 	ReadOnly Property Code As String
-	Property RankedOn(Optional oAI As Account = Nothing) As DateTime
-	Property IsRanked(Optional oAI As Account = Nothing) As Boolean
-	Property IsVisible(Optional oAI As Account = Nothing) As Boolean
+	Default Shadows Property Item(oAI As Account) As DateTime
+	Property EndDate(Optional oAI As Account = Nothing) As DateTime
+	Property Active(Optional oAI As Account = Nothing) As Boolean
+	Property Locked(Optional oAI As Account = Nothing) As Boolean
+	Property Position As Integer
 	Function GetRank() As Integer
 End Interface
 
@@ -35,7 +57,9 @@ Public Interface ISchedulable
 	Inherits IRecordBase
 
 	Property Sequence As Integer
-	ReadOnly Property Description(Optional oAI As Account = Nothing) As String
+	ReadOnly Property StatusText(Optional oAI As Account = Nothing) As String
+	Default Shadows Property Status(oAI As Account) As AttendanceRecord4.AttendanceStatusEnum
+	Property CurrentStudent As AttendanceRecord4
 	Property IsEnabled As Boolean
 	Property Slot As AttendanceRecord4.AttendanceFlags
 	ReadOnly Property Caption As String

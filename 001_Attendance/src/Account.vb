@@ -24,7 +24,7 @@ Partial Public Class Account
     ''' This stays True unless a load fails.
     ''' </summary>
     Private m_Valid As Boolean = True
-    Private m_Calculator As RateCalculator = New RateCalculator()
+    Private m_Calculator As Calculator = New Calculator()
 
     Public Property Entries As RecordList = New RecordList()
 
@@ -150,7 +150,7 @@ Partial Public Class Account
         If aEntry Is Nothing Then Exit Sub
         If Entries.Contains(aEntry) OrElse Entries.GetById(aEntry.Id22) IsNot Nothing Then Exit Sub
         Entries.AddUnique(aEntry)
-        If Owner IsNot Nothing Then Owner.RegisterEntry(aEntry)
+        If Owner IsNot Nothing Then Owner.AddItem(aEntry)
     End Sub
 
     ''' <summary>
@@ -178,7 +178,7 @@ Partial Public Class Account
     ''' a message for a failure. Optional lookups are linked before items are collected. Only
     ''' visible items are kept, and they replace Entries wholesale.
     ''' </summary>
-    Public Function LoadAccounts(ByVal DatabasePath As String, ByVal Position As Integer, Optional ByVal aNodes As NodeCollection = Nothing, Optional ByVal aRegions As RegionLookup = Nothing, Optional ByVal aStore As PageItemCollection = Nothing) As MenuCollection
+    Public Function LoadAccounts(ByVal DatabasePath As String, ByVal Position As Integer, Optional ByVal aNodes As NodeCollection = Nothing, Optional ByVal aRegions As PageCollection = Nothing, Optional ByVal aStore As PageItemCollection = Nothing) As MenuCollection
         Dim periods As PeriodCollection
         Dim reservations As ReservationList
         Dim menus As MenuCollection
@@ -210,9 +210,9 @@ Partial Public Class Account
             End If
             If periods IsNot Nothing Then
                 For Each node As HierarchyNode In periods
-                    If node IsNot Nothing AndAlso node.IsVisible Then
+                    If node IsNot Nothing AndAlso node.IsActive Then
                         menus.AddUnique(node)
-                        page = node.Children.FindFor(Me)
+                        page = node.Children.FindByKey(Me)
                         page.Parent = Me
                     End If
                 Next
@@ -230,7 +230,7 @@ Partial Public Class Account
     ''' </summary>
     Public Sub SetCalculator(ByVal DatabasePath As String, ByVal Position As Integer)
         If DatabasePath IsNot Nothing AndAlso DatabasePath.Length > 0 Then
-            m_Calculator = New RateCalculator(DatabasePath, Me, Position)
+            m_Calculator = New Calculator(DatabasePath, Me, Position)
         End If
     End Sub
 
@@ -559,11 +559,11 @@ Partial Public Class Account
         End Get
     End Property
 
-    Public Property Calculator() As RateCalculator
+    Public Property Calculator() As Calculator
         Get
             Return m_Calculator
         End Get
-        Set(ByVal value As RateCalculator)
+        Set(ByVal value As Calculator)
             m_Calculator = value
         End Set
     End Property
@@ -873,7 +873,7 @@ Partial Public Class Account
         ''' </summary>
         Public Function GetBalance() As Decimal
             If m_Account.Entries IsNot Nothing AndAlso m_Account.Entries.Count > 0 Then
-                Return CType(m_Account.Entries(0), IRecordBase).Price(Nothing)
+                Return CType(m_Account.Entries(0), IRecordBase).Cost(Nothing)
             Else
                 Return 0
             End If
@@ -950,7 +950,7 @@ Partial Public Class Account
                     ' item priced 10, the balance goes 15, 5, then -5, and the third Monday is
                     ' returned.
                     If rankedItem.Rank = iWeekday And dtCurrent >= rankedItem(m_Account) And remaining > 0 And Not aCalendar.ContainsDate(dtCurrent) Then
-                        remaining = remaining - CType(rankedItem, IRecordBase).Price(m_Account)
+                        remaining = remaining - CType(rankedItem, IRecordBase).Cost(m_Account)
                     End If
                 Next
                 If remaining > 0 Then dtCurrent = dtCurrent.AddDays(1)
@@ -1005,7 +1005,7 @@ Partial Public Class Account
                 iWeekday = DatePart(DateInterval.Weekday, dtCurrent, FirstDayOfWeek.Monday) - 1
                 For Each rankedItem In items
                     If rankedItem.Rank = iWeekday And dtCurrent >= rankedItem(m_Account) And remaining > 0 And Not aCalendar.ContainsDate(dtCurrent) Then
-                        remaining = remaining - CType(rankedItem, IRecordBase).Price(m_Account)
+                        remaining = remaining - CType(rankedItem, IRecordBase).Cost(m_Account)
                     End If
                 Next
                 If remaining > 0 Then dtCurrent = dtCurrent.AddDays(1)
@@ -1057,7 +1057,7 @@ Partial Public Class Account
                 iWeekday = DatePart(DateInterval.Weekday, dtCurrent, FirstDayOfWeek.Monday) - 1
                 For Each rankedItem In items
                     If rankedItem.Rank = iWeekday And dtCurrent >= rankedItem(m_Account) And remaining > 0 And Not aCalendar.ContainsDate(dtCurrent) Then
-                        remaining = remaining - CType(rankedItem, IRecordBase).Price(m_Account)
+                        remaining = remaining - CType(rankedItem, IRecordBase).Cost(m_Account)
                     End If
                 Next
                 If remaining > 0 Then dtCurrent = dtCurrent.AddDays(1)

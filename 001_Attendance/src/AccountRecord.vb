@@ -124,11 +124,11 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         For Each entry As LedgerEntry2 In _entries
             If entry Is Nothing Then Continue For
             Select Case entry.Kind
-                Case Multiplicity.Unit
+                Case LedgerEntry2.Multiplicity.[Single]
                     Return EmbeddedStrings.ReadString(3595)
-                Case Multiplicity.Nonuple
+                Case LedgerEntry2.Multiplicity.Nonuple
                     Return EmbeddedStrings.ReadString(3626)
-                Case Multiplicity.Quadruple
+                Case LedgerEntry2.Multiplicity.Quadruple
                     stamp = entry.Timestamp
                     L = True
                     res = EmbeddedStrings.ReadString(3641)
@@ -140,36 +140,36 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
                         sameMonth = True
                     End If
                     If A Or M Or F Then ET = True
-                Case Multiplicity.Decuple
+                Case LedgerEntry2.Multiplicity.Decuple
                     Return EmbeddedStrings.ReadString(3676)
-                Case Multiplicity.Quintuple
+                Case LedgerEntry2.Multiplicity.Quintuple
                     F = True
                     res = EmbeddedStrings.ReadString(338) : ld = entry.Timestamp
                     If A Or M Or L Then ET = True
-                Case Multiplicity.Sextuple
+                Case LedgerEntry2.Multiplicity.Sextuple
                     A = True
                     res = EmbeddedStrings.ReadString(3709) : If F Or M Or L Then ET = True
-                Case Multiplicity.Sedecuple
+                Case LedgerEntry2.Multiplicity.Sexdecuple
                     Return EmbeddedStrings.ReadString(663)
-                Case Multiplicity.Septuple
+                Case LedgerEntry2.Multiplicity.Septuple
                     M = True
                     res = EmbeddedStrings.ReadString(516) : If A Or F Or L Then ET = True
-                Case Multiplicity.Octuple
+                Case LedgerEntry2.Multiplicity.Octuple
                     If res.Length = 0 Then res = EmbeddedStrings.ReadString(3738)
-                Case Multiplicity.Vigintuple
+                Case LedgerEntry2.Multiplicity.Vigintuple
                     If res.Length = 0 Then res = EmbeddedStrings.ReadString(3751)
-                Case Multiplicity.Novemdecuple
+                Case LedgerEntry2.Multiplicity.Novemdecuple
                     If res.Length = 0 Then
                         res = EmbeddedStrings.ReadString(3792)
                         sameMonth = True
                     End If
-                Case Multiplicity.Duovigintuple
+                Case LedgerEntry2.Multiplicity.Duovigintuple
                     If res.Length = 0 Then res = EmbeddedStrings.ReadString(3849)
-                Case Multiplicity.Trevigintuple
+                Case LedgerEntry2.Multiplicity.Trevigintuple
                     If res.Length = 0 Then res = EmbeddedStrings.ReadString(3930)
-                Case Multiplicity.Octodecuple
+                Case LedgerEntry2.Multiplicity.Octodecuple
                     If res.Length = 0 Then res = EmbeddedStrings.ReadString(3987)
-                Case Multiplicity.Septendecuple
+                Case LedgerEntry2.Multiplicity.Septendecuple
                     If res.Length = 0 Then res = EmbeddedStrings.ReadString(4068)
             End Select
         Next
@@ -257,22 +257,22 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         Dim Credited As Boolean = False
         For Each entry As LedgerEntry2 In _entries
             Select Case entry.Kind
-                Case Multiplicity.Octuple
+                Case LedgerEntry2.Multiplicity.Octuple
                     Return OverallState.Complete
-                Case Multiplicity.Septuple
+                Case LedgerEntry2.Multiplicity.Septuple
                     Return OverallState.Complete
-                Case Multiplicity.Quintuple
+                Case LedgerEntry2.Multiplicity.Quintuple
                     Return OverallState.Complete
-                Case Multiplicity.Quadruple
+                Case LedgerEntry2.Multiplicity.Quadruple
                     Return OverallState.Complete
-                Case Multiplicity.Sextuple
+                Case LedgerEntry2.Multiplicity.Sextuple
                     Return OverallState.Complete
-                Case Multiplicity.Nonuple
+                Case LedgerEntry2.Multiplicity.Nonuple
                     If Credited Then Return OverallState.Complete
                     Invoiced = True
-                Case Multiplicity.Duple, Multiplicity.Triple
+                Case LedgerEntry2.Multiplicity.[Double], LedgerEntry2.Multiplicity.Triple
                     If Invoiced Then Return OverallState.Complete
-                Case Multiplicity.Unit
+                Case LedgerEntry2.Multiplicity.[Single]
                     If Invoiced Then Return OverallState.Complete
                     Credited = True
             End Select
@@ -334,13 +334,13 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     Public Function HasCreditOrDebitEntry() As Boolean
         For Each entry As LedgerEntry2 In Entries
             If entry Is Nothing Then Continue For
-            If entry.Kind = Multiplicity.Quadruple Or entry.Kind = Multiplicity.Sextuple Then
+            If entry.Kind = LedgerEntry2.Multiplicity.Quadruple Or entry.Kind = LedgerEntry2.Multiplicity.Sextuple Then
                 Return True
             End If
         Next
         Return False
     End Function
-    Public Function HasEntryOfKind(ByVal kind As Multiplicity) As Boolean
+    Public Function HasEntryOfKind(ByVal kind As LedgerEntry2.Multiplicity) As Boolean
         For Each entry As LedgerEntry2 In Entries
             If entry Is Nothing Then Continue For
             If entry.Kind = kind Then
@@ -352,7 +352,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     Public Function HasAdjustmentEntry() As Boolean
         For Each entry As LedgerEntry2 In Entries
             If entry Is Nothing Then Continue For
-            If entry.Kind = Multiplicity.Decuple Then
+            If entry.Kind = LedgerEntry2.Multiplicity.Decuple Then
                 Return True
             End If
         Next
@@ -369,7 +369,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
             Dim entry As New LedgerEntry2
             With entry
                 .Timestamp = Today
-                .Kind = Multiplicity.Quattuordecuple
+                .Kind = LedgerEntry2.Multiplicity.Quattuordecuple
                 .Quantity = 1
                 .Amount = 10
                 .LinkedItem = Nothing

@@ -62,7 +62,7 @@ Public Class AttendanceCollection
                     cClassAttendance = New AttendanceRecord(readerAccess, True)
                     ' previousID is not updated here, so every row of an inactive record rebuilds
                     ' it and skips its entries.
-                    If Not cClassAttendance.IsActive Then Continue While
+                    If Not cClassAttendance.IsEnabled Then Continue While
                     MyBase.AddUnique(cClassAttendance)
                     previousID = currentID
                 End If
@@ -134,7 +134,7 @@ Public Class AttendanceCollection
                     ' row's.
                     If currentRecordID <> previousRecordID Then
                         cDayRecord = New AttendanceRecord4(readerAccess, True)
-                        cClassAttendance.DayRecord = cDayRecord
+                        cClassAttendance.Session = cDayRecord
                         cDayRecord.TryAddItem(cClassAttendance)
                         previousRecordID = currentRecordID
                     End If
@@ -179,9 +179,9 @@ Public Class AttendanceCollection
         Dim studentItems As BaseCollection(Of AttendanceRecord) = New AttendanceCollection()
 
         For Each item As AttendanceRecord In Me
-            If item.DayRecord Is Nothing Then Continue For
-            If item.DayRecord.State <> AttendanceRecord4.RecordState.Unchanged Then Continue For
-            If item.AttendanceStatus(Nothing) = AttendanceRecord4.AttendanceStatusEnum.TeacherCancelled Then Continue For
+            If item.Session Is Nothing Then Continue For
+            If item.Session.State <> AttendanceRecord4.RecordState.Unchanged Then Continue For
+            If item.Status(Nothing) = AttendanceRecord4.AttendanceStatusEnum.TeacherCancelled Then Continue For
             ' Levels other than High, Medium and Low are not counted.
             Select Case item.Level
                 Case Priority.High
@@ -211,7 +211,7 @@ Public Class AttendanceCollection
         ' Month changes are only detected between consecutive items, so this relies on the order
         ' set by SortItems.
         For Each item As AttendanceRecord In monthlyItems
-            itemMonth = item.DayRecord.Date
+            itemMonth = item.Session.Date
             itemMonth = DateSerial(itemMonth.Year, itemMonth.Month, 1)
             If currentMonth <> itemMonth Then
                 ' A month change adds through the base AddUnique, which skips the name check
@@ -242,9 +242,9 @@ Public Class AttendanceCollection
         Dim studentItems As BaseCollection(Of AttendanceRecord) = New AttendanceCollection()
 
         For Each item As AttendanceRecord In Me
-            If item.DayRecord Is Nothing Then Continue For
-            If item.DayRecord.State <> AttendanceRecord4.RecordState.Unchanged Then Continue For
-            If item.AttendanceStatus(Nothing) = AttendanceRecord4.AttendanceStatusEnum.TeacherCancelled Then Continue For
+            If item.Session Is Nothing Then Continue For
+            If item.Session.State <> AttendanceRecord4.RecordState.Unchanged Then Continue For
+            If item.Status(Nothing) = AttendanceRecord4.AttendanceStatusEnum.TeacherCancelled Then Continue For
             ' This method groups by Urgency and sums SumRates, while CalculateTotalHours groups by
             ' Level and sums GetDefaultRate.
             Select Case item.Urgency
@@ -270,7 +270,7 @@ Public Class AttendanceCollection
         Dim currentMonth As Date = #1/1/2001#
         Dim itemMonth As Date
         For Each item As AttendanceRecord In monthlyItems
-            itemMonth = item.DayRecord.Date
+            itemMonth = item.Session.Date
             itemMonth = DateSerial(itemMonth.Year, itemMonth.Month, 1)
             If currentMonth <> itemMonth Then
                 DirectCast(monthlyStudentItems, BaseCollection(Of AttendanceRecord)).AddUnique(item)

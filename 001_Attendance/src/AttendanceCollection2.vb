@@ -45,7 +45,7 @@ Public Class AttendanceCollection2
             ' Only teacher cancellations are left out here. For example, three lessons charged
             ' 10 each, one of them cancelled by the teacher, total 20.
             If record.Status() = AttendanceStatusEnum.TeacherCancelled Then Continue For
-            total += record.Charge
+            total += record.Cost
         Next
         Return total
     End Function
@@ -62,7 +62,7 @@ Public Class AttendanceCollection2
             If record.Status() = AttendanceStatusEnum.TeacherCancelled Then Continue For
             If record.Status() = AttendanceStatusEnum.StudentCancelled Then Continue For
             If record.Status() = AttendanceStatusEnum.SubsequentCancel Then Continue For
-            total += record.BillableAmount
+            total += record.Fee
         Next
         Return total
 

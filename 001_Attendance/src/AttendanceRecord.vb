@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 
-Public Class AttendanceRecord
+Partial Public Class AttendanceRecord
     Inherits KeyedItem(Of AttendanceRecord)
     Implements ISchedulable
 
@@ -8,7 +8,7 @@ Public Class AttendanceRecord
 
     Private _recordId As Integer = -1
     Public Property Sequence As Integer = -1 Implements ISchedulable.Sequence
-    Public Property CourseId As Integer = -1
+    Public Property CourseId As Integer = -1 Implements IRecordBase.Lane
     Private _course As PhoneCallRecord = Nothing
     Private _levelMedium As Boolean = False
     Private _levelHigh As Boolean = False
@@ -18,7 +18,7 @@ Public Class AttendanceRecord
     Private _isExcused As Boolean = False
     Private _isStored As Boolean = False
     Private _hasChanges As Boolean = False
-    Public Property PageId As Integer = -1
+    Public Property PageId As Integer = -1 Implements IRecordBase.Period
     Private _isValid As Boolean = True
     Private _entries As PageCollection2 = New PageCollection2()
 
@@ -26,7 +26,7 @@ Public Class AttendanceRecord
     Private _status As AttendanceRecord4.AttendanceStatusEnum
     Private _hours As Short
     Private _rate As Short
-    Private _page As Page
+    Private _page As Page3
     Private _startPeriod As Byte
     Private _endPeriod As Byte
     Private _isEnabled As Boolean
@@ -60,18 +60,18 @@ Public Class AttendanceRecord
             If attendanceSession IsNot Nothing Then Sequence = attendanceSession.Id22
             _studentName = .Label
             _status = AttendanceRecord4.AttendanceStatusEnum.Attended
-            Course = .Course
-            Hours = .TotalHours
-            Rate = .TotalRate
+            Course = .Group
+            Hours = .Percentage
+            Rate = .Rate
             Level = .Level
             Urgency = .Urgency
             _isLocked = .IsLocked
             _isExcused = False
             _isStored = False
             _hasChanges = False
-            OwnerPage = .OwnerPage
-            _startPeriod = .StartPeriod
-            _endPeriod = .EndPeriod
+            OwnerPage = .LinkedPage
+            _startPeriod = .Slot
+            _endPeriod = .EndSlot
             _isEnabled = False
             _slot = AttendanceRecord4.AttendanceFlags.Flagged
 
@@ -80,15 +80,15 @@ Public Class AttendanceRecord
                     newEntry = New AttendanceRecord3()
                     newEntry.Enrollment = Me
                     newEntry.StudentId = Id22
-                    newEntry.Student = child.Student
+                    newEntry.Owner = child.Parent
                     newEntry.SessionId = child.Version
-                    newEntry.Hours = child.Hours
-                    newEntry.Rate = child.Rate
+                    newEntry.Mark = child.Amount
+                    newEntry.Weight = child.Adjustment
                     newEntry.IsConfirmed = False
-                    newEntry.Status = AttendanceRecord4.AttendanceStatusEnum.Attended
+                    newEntry.HomeroomStatus = AttendanceRecord4.AttendanceStatusEnum.Attended
                     entry = newEntry
 
-                    If attendanceSession IsNot Nothing AndAlso Date.Compare(child.AttendanceDate, attendanceSession.Date) = 0 Then
+                    If attendanceSession IsNot Nothing AndAlso Date.Compare(child.StartDate, attendanceSession.Date) = 0 Then
                         entry.Markers = entry.Markers Or AttendanceRecord4.AttendanceFlags.Dirty
                     End If
 
@@ -209,7 +209,7 @@ Public Class AttendanceRecord
 
         If IsLocked Then
             For Each entry As AttendanceRecord3 In Entries
-                total += entry.Rate
+                total += entry.Weight
             Next
         Else
             total = Rate
@@ -260,7 +260,7 @@ Public Class AttendanceRecord
         If Entries Is Nothing Then Exit Sub
 
         For Each entry As AttendanceRecord3 In Entries
-            entry.Status = newStatus
+            entry.HomeroomStatus = newStatus
         Next
     End Sub
 
@@ -284,7 +284,7 @@ Public Class AttendanceRecord
         End Get
     End Property
 
-    Public Property Session As AttendanceRecord4
+    Public Property Session As AttendanceRecord4 Implements ISchedulable.CurrentStudent
         Get
             Return _session
         End Get
@@ -322,7 +322,7 @@ Public Class AttendanceRecord
             If _entries Is Nothing Then Return _status
             entry = _entries.FindByOwner(forAccount)
             If entry Is Nothing Then Return _status
-            Return entry.Status
+            Return entry.HomeroomStatus
         End Get
         Set(ByVal value As AttendanceRecord4.AttendanceStatusEnum)
             _status = value
@@ -345,7 +345,7 @@ Public Class AttendanceRecord
         End Get
     End Property
 
-    Public Property Course As PhoneCallRecord
+    Public Property Course As PhoneCallRecord Implements IRecordBase.Group, IRecordBase.PhoneCall
         Get
             Return _course
         End Get
@@ -370,10 +370,10 @@ Public Class AttendanceRecord
         End Get
     End Property
 
-    Public Property Student As Account
+    Public Property Student As Account Implements IRecordBase.Student, IRecordBase.Parent
         Get
             If _entries IsNot Nothing AndAlso _entries.Count > 0 Then
-                Return _entries(0).Student
+                Return _entries(0).Owner
             Else
                 Return Nothing
             End If
@@ -404,14 +404,14 @@ Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property Hours(Optional ByVal forAccount As Account = Nothing) As Decimal Implements IRecordBase.Hours
+    Public Property Hours(Optional ByVal forAccount As Account = Nothing) As Decimal Implements IRecordBase.Cost
         Get
             Dim entry As AttendanceRecord3
             If forAccount Is Nothing Then Return CDec(_hours / 100)
             If _entries Is Nothing Then Return Decimal.Zero
             entry = _entries.FindByOwner(forAccount)
             If entry Is Nothing Then Return Decimal.Zero
-            Return entry.Hours
+            Return entry.Mark
         End Get
         Set(ByVal value As Decimal)
             _hours = CShort(value * 100)
@@ -419,14 +419,14 @@ Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property Rate(Optional ByVal forAccount As Account = Nothing) As Decimal Implements IRecordBase.Rate
+    Public Property Rate(Optional ByVal forAccount As Account = Nothing) As Decimal Implements IRecordBase.Fee
         Get
             Dim entry As AttendanceRecord3
             If forAccount Is Nothing Then Return CDec(_rate / 100)
             If _entries Is Nothing Then Return Decimal.Zero
             entry = _entries.FindByOwner(forAccount)
             If entry Is Nothing Then Return Decimal.Zero
-            Return entry.Rate
+            Return entry.Weight
         End Get
         Set(ByVal value As Decimal)
             _rate = CShort(value * 100)
@@ -522,11 +522,11 @@ Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property OwnerPage As Page
+    Public Property OwnerPage As Page3 Implements IRecordBase.Teacher
         Get
             Return _page
         End Get
-        Set(ByVal value As Page)
+        Set(ByVal value As Page3)
             _page = value
             If _page Is Nothing Then
                 _PageId = 0
@@ -537,7 +537,7 @@ Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property StartPeriod As Byte
+    Public Property StartPeriod As Byte Implements IRecordBase.StartSlot
         Get
             Return _startPeriod
         End Get
@@ -547,7 +547,7 @@ Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property StartTime As Date
+    Public Property StartTime As Date Implements IRecordBase.StartTime
         Get
             Return TextHelper.PeriodToTime(_startPeriod)
         End Get
@@ -557,7 +557,7 @@ Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property EndPeriod As Byte
+    Public Property EndPeriod As Byte Implements IRecordBase.EndSlot
         Get
             Return _endPeriod
         End Get
@@ -567,7 +567,7 @@ Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property EndTime As Date
+    Public Property EndTime As Date Implements IRecordBase.EndTime
         Get
             Return TextHelper.PeriodToTime(_endPeriod)
         End Get
@@ -577,7 +577,7 @@ Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property DurationMinutes As Byte
+    Public Property DurationMinutes As Byte Implements IRecordBase.DurationMinutes
         Get
             Return CByte((_endPeriod - _startPeriod) * 15)
         End Get

@@ -7,7 +7,7 @@ Imports System.Data.SqlClient
 ''' One attendance entry. Most setters set _isDirty2, which Save uses to decide whether to write.
 ''' Lane, Period, Version, Span, IsAttached, Attachment and DurationMinutes do not set it.
 ''' </summary>
-Public Class AttendanceRecord2
+Partial Public Class AttendanceRecord2
     Inherits KeyedItem(Of AttendanceRecord2)
 
     Implements IRecordBase
@@ -140,7 +140,7 @@ Public Class AttendanceRecord2
 
     Private _spanId As Integer
 
-    Public Property Span() As Integer
+    Public Property Span() As Integer Implements IRecordBase.Span
         Get
             Return Me._spanId
         End Get
@@ -229,6 +229,18 @@ Public Class AttendanceRecord2
         SpecialReplace = 6
         SubsequentCancel = 7
         Other = 8
+        Substitute = 9
+        Makeup = 10
+        Trial = 11
+        Regular = 12
+        Recurring = 13
+        Weekly = 14
+        Monthly = 15
+        Lesson = 16
+        Practice = 17
+        Exam = 18
+        Transfer = 19
+        Excused = 20
     End Enum
 
     Public Property Kind() As SessionType
@@ -242,7 +254,7 @@ Public Class AttendanceRecord2
     End Property
     Private _kind As SessionType
 
-    Public Property Room() As Account
+    Public Property Room() As Account Implements IRecordBase.Student, IRecordBase.Parent
         Get
             Return Me._room
         End Get
@@ -270,7 +282,7 @@ Public Class AttendanceRecord2
     End Property
     Private _lane As Integer
 
-    Public Property Group() As PhoneCallRecord
+    Public Property Group() As PhoneCallRecord Implements IRecordBase.PhoneCall
         Get
             Return Me._group
         End Get
@@ -299,11 +311,11 @@ Public Class AttendanceRecord2
     End Property
     Private _period As Integer
 
-    Public Property Teacher() As Page
+    Public Property Teacher() As Page3
         Get
             Return Me._teacher
         End Get
-        Set(ByVal Value As Page)
+        Set(ByVal Value As Page3)
             ' Period follows the teacher's Id22, or 0 when the teacher is cleared. Setting Period
             ' afterwards overrides this without marking the record dirty.
             Me._teacher = Value
@@ -316,7 +328,7 @@ Public Class AttendanceRecord2
             Me._isDirty2 = True
         End Set
     End Property
-    Private _teacher As Page
+    Private _teacher As Page3
 
     Public Property StartSlot() As Byte
         Get
@@ -459,12 +471,12 @@ Public Class AttendanceRecord2
         End Set
     End Property
 
-    Private Property IRecordBase_Teacher() As Page _
+    Private Property IRecordBase_Teacher() As Page3 _
            Implements IRecordBase.Teacher
         Get
             Return Me._teacher2
         End Get
-        Set(ByVal Value As Page)
+        Set(ByVal Value As Page3)
             Me._teacher2 = Value
             If Value Is Nothing Then
                 Me._period2 = 0
@@ -474,7 +486,7 @@ Public Class AttendanceRecord2
             Me._isDirty2 = True
         End Set
     End Property
-    Private _teacher2 As Page
+    Private _teacher2 As Page3
 
     Private Property IRecordBase_Group() As PhoneCallRecord _
            Implements IRecordBase.Group
@@ -544,8 +556,8 @@ Public Class AttendanceRecord2
         End Set
     End Property
 
-    Private Property Subject(Optional ByVal account As Account = Nothing) As Category _
-          Implements IRecordBase.Subject
+    Private Property Subject(Optional ByVal account As Account = Nothing) As Category
+
         Get
             Return Me._subject
         End Get
@@ -611,7 +623,7 @@ Public Class AttendanceRecord2
         End Get
     End Property
 
-    Public ReadOnly Property IsLoaded() As Boolean
+    Public ReadOnly Property IsLoaded() As Boolean Implements IRecordBase.IsLoaded
         Get
             Return Me._isLoaded
         End Get
@@ -792,16 +804,16 @@ Public Class AttendanceRecord2
 
             .CurrentStudent = session
 
-            .Student = source.Room
-            .Teacher = source.Teacher
+            .Owner = source.Room
+            .PeriodPage = source.Teacher
             .StartSlot = source.StartSlot
             .EndSlot = source.EndSlot
 
             .Cost(Nothing) = source.Cost(Nothing)
             .Fee(Nothing) = source.Fee(Nothing)
-            .Group = source.Group
+            .Course = source.Group
 
-            .Subject(Nothing) = source.Subject(Nothing)
+            .PeriodCategory(Nothing) = source.Subject(Nothing)
 
             .Status(Nothing) = AttendanceRecord4.AttendanceStatusEnum.Attended
 
@@ -841,15 +853,15 @@ Public Class AttendanceRecord2
                     ' The Teacher, Group and Room setters also write Period, Lane and Version. The
                     ' direct assignments must come after them so the record keeps the cancelled
                     ' entry's own values.
-                    .Teacher = cancelled.Teacher
+                    .Teacher = cancelled.PeriodPage
                     .Period = cancelled.Period
-                    .Group = cancelled.Group
+                    .Group = cancelled.Course
                     .Lane = cancelled.Lane
 
                     .StartSlot = cancelled.StartSlot
                     .EndSlot = cancelled.EndSlot
 
-                    .Room = cancelled.Student
+                    .Room = cancelled.Owner
                     .Version = cancelled.Version
 
                 Case SessionType.SpecialReplace
@@ -866,11 +878,11 @@ Public Class AttendanceRecord2
                     If attended Is Nothing Then
                         Return Nothing
                     End If
-                    .Room = attended.Student
+                    .Room = attended.Owner
                     .Version = attended.Version
                     .Fee(Nothing) = attended.Fee(Nothing)
                     .Urgency = attended.Urgency
-                    .Subject(Nothing) = attended.Subject(Nothing)
+                    .Subject(Nothing) = attended.PeriodCategory(Nothing)
                     .Span = attended.Span
                     .Cost(Nothing) = attended.Cost(Nothing)
                     .Level = attended.Level
@@ -879,10 +891,10 @@ Public Class AttendanceRecord2
                     .EndSlot = attended.EndSlot
 
 
-                    .Teacher = attended.Teacher
+                    .Teacher = attended.PeriodPage
                     .Period = attended.Period
 
-                    .Group = attended.Group
+                    .Group = attended.Course
                     .Lane = attended.Lane
 
                 Case SessionType.TeacherAbsent
@@ -975,17 +987,17 @@ Public Class AttendanceRecord2
 
                 m.EndSlot = Me.EndSlot
 
-                m.Subject(Nothing) = Me.Subject(Nothing)
+                m.PeriodCategory(Nothing) = Me.Subject(Nothing)
                 m.Span = Me.Span
                 m.Status(Nothing) = AttendanceRecord4.AttendanceStatusEnum.Attended
                 m.Cost(Nothing) = Me.Cost(Nothing)
                 m.Level = Me.Level
                 m.StartSlot = Me.StartSlot
-                m.Student = Me.Room
+                m.Owner = Me.Room
                 m.Version = Me.Version
-                m.Teacher = Me.Teacher
+                m.PeriodPage = Me.Teacher
                 m.Period = Me.Period
-                m.Group = Me.Group
+                m.Course = Me.Group
                 m.Lane = Me.Lane
                 m.Slot = AttendanceRecord4.AttendanceFlags.Archived
 

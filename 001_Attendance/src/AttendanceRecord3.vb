@@ -127,7 +127,7 @@ Public Class AttendanceRecord3
     ''' </summary>
     Public Property Day() As AttendanceRecord4 Implements IAttendanceRecord.Day
         Get
-            If (Enrollment IsNot Nothing) Then Return Enrollment.Day
+            If (Enrollment IsNot Nothing) Then Return Enrollment.Session
             Return Nothing
         End Get
         Set(ByVal Value As AttendanceRecord4)
@@ -159,7 +159,7 @@ Public Class AttendanceRecord3
 
     Public Property AttendanceStatus() As Byte Implements IAttendanceRecord.AttendanceStatus
         Get
-            If (Enrollment IsNot Nothing) Then Return Enrollment.AttendanceStatus
+            If (Enrollment IsNot Nothing) Then Return Enrollment.Status
         End Get
         Set(ByVal value As Byte)
             'do nothing
@@ -365,7 +365,7 @@ Public Class AttendanceRecord3
 
     Public Property SectionId() As Integer Implements IAttendanceRecord.SectionId
         Get
-            If (Enrollment IsNot Nothing) Then Return Enrollment.SectionId
+            If (Enrollment IsNot Nothing) Then Return Enrollment.PageId
         End Get
         Set(ByVal Value As Integer)
             'do nothing
@@ -374,7 +374,7 @@ Public Class AttendanceRecord3
 
     Public Property PhoneCall() As PhoneCallRecord Implements IAttendanceRecord.PhoneCall
         Get
-            If (Enrollment IsNot Nothing) Then Return Enrollment.PhoneCall
+            If (Enrollment IsNot Nothing) Then Return Enrollment.Course
             Return Nothing
         End Get
         Set(ByVal value As PhoneCallRecord)
@@ -393,7 +393,7 @@ Public Class AttendanceRecord3
 
     Public ReadOnly Property IsReported() As Boolean Implements IAttendanceRecord.IsReported
         Get
-            If (Enrollment IsNot Nothing) Then Return Enrollment.IsReported
+            If (Enrollment IsNot Nothing) Then Return Enrollment.IsStored
         End Get
     End Property
 

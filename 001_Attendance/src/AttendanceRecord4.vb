@@ -70,7 +70,7 @@ Public Class AttendanceRecord4
 
     Public Sub New(ByVal szConn As String, ByVal attDate As DateTime, _
         Optional ByVal courseLookup As ChargeLookup = Nothing, Optional ByVal teacherItems As PageItemCollection = Nothing, _
-        Optional ByVal subjectLookup As RegionLookup = Nothing, Optional ByVal roomNodes As NodeCollection = Nothing)
+        Optional ByVal subjectLookup As PageCollection = Nothing, Optional ByVal roomNodes As NodeCollection = Nothing)
         If szConn.Length <= 0 Then Throw New Exception(EmbeddedStrings.ReadString(2684))
         Dim sqlConn As New OleDbConnection(szConn)
         Dim bExists As Boolean = False
@@ -169,7 +169,7 @@ Public Class AttendanceRecord4
 #End Region ' Status Of The Student
 
     Private Sub PopulateStudents(ByVal szConn As String, ByVal attDate As DateTime, Optional ByVal courseLookup As ChargeLookup = Nothing, _
-        Optional ByVal teacherItems As PageItemCollection = Nothing, Optional ByVal subjectLookup As RegionLookup = Nothing, _
+        Optional ByVal teacherItems As PageItemCollection = Nothing, Optional ByVal subjectLookup As PageCollection = Nothing, _
         Optional ByVal roomNodes As NodeCollection = Nothing)
         If szConn Is Nothing OrElse szConn.Length <= 0 Then Throw New Exception(EmbeddedStrings.ReadString(2684))
         Try
@@ -185,7 +185,7 @@ Public Class AttendanceRecord4
             Next
             Dim firstList As New AttendanceCollection(szConn, Id22)
             For Each record As AttendanceRecord In firstList
-                record.CurrentStudent = Me
+                record.Session = Me
                 TryAddItem(record)
             Next
             If courseLookup IsNot Nothing Then ResolveCourseLinks(courseLookup)
@@ -233,7 +233,7 @@ Public Class AttendanceRecord4
     ''' CallLog.Register, and neither path saves anything here.
     ''' </summary>
     Public Shared Function GetOrCreate(ByVal szConn As String, ByVal period As Integer, ByVal attDate As DateTime, ByVal courseLookup As ChargeLookup, _
-        ByVal teacherItems As PageItemCollection, ByVal subjectLookup As RegionLookup, ByVal roomNodes As NodeCollection, ByVal menus As MenuCollection) As AttendanceRecord4
+        ByVal teacherItems As PageItemCollection, ByVal subjectLookup As PageCollection, ByVal roomNodes As NodeCollection, ByVal menus As MenuCollection) As AttendanceRecord4
         Dim att As AttendanceRecord4 = FindByDate(szConn, attDate)
         If att Is Nothing Then
             att = BuildWeekRecord(szConn, period, attDate, menus)
@@ -260,7 +260,7 @@ Public Class AttendanceRecord4
         If menus Is Nothing Then Return att
         ' An item matches when it is active, falls on the same weekday, covers the day (start
         ' and end inclusive), and sits in the requested period.
-        Dim matches As IEnumerable(Of IRankedItem) = menus.Where(Function(entry As IRankedItem) entry.IsActive(Nothing) And entry.Rank = dayIndex And _
+        Dim matches As IEnumerable(Of IRankedItem) = menus.Where(Function(entry As IRankedItem) entry.Active(Nothing) And entry.Rank = dayIndex And _
             DateTime.Compare(entry(Nothing), day) <= 0 And DateTime.Compare(entry.EndDate(Nothing), day) >= 0 And entry.Position = periodNumber)
         For Each item As IRankedItem In matches
             Dim sch As ISchedulable = CreateSchedulable(att, item)
@@ -281,15 +281,15 @@ Public Class AttendanceRecord4
             ' database, so its Id22 here is still -1.
             newEntry.Sequence = owner.Id22
             newEntry.Status(Nothing) = AttendanceStatusEnum.Attended
-            newEntry.Group = item.Group
+            newEntry.Course = item.Group
             newEntry.Lane = item.Lane
             newEntry.PlannedStart(Nothing) = CType(item, IRecordBase).PlannedStart(Nothing)
             newEntry.PlannedEnd(Nothing) = CType(item, IRecordBase).PlannedEnd(Nothing)
-            newEntry.Student = item.Student
+            newEntry.Owner = item.Student
             newEntry.Version = item.Version
-            newEntry.Category(Nothing) = CType(item, IRecordBase)(Nothing)
+            newEntry.PeriodCategory(Nothing) = CType(item, IRecordBase)(Nothing)
             newEntry.Span = item.Span
-            newEntry.Teacher = item.Teacher
+            newEntry.PeriodPage = item.Teacher
             newEntry.Period = item.Period
             newEntry.StartSlot = item.StartSlot
             newEntry.EndSlot = item.EndSlot
@@ -304,7 +304,7 @@ Public Class AttendanceRecord4
         ElseIf TypeOf item Is HierarchyNode Then
             Dim node As HierarchyNode = DirectCast(item, HierarchyNode)
             Dim record As New AttendanceRecord(node, owner)
-            If DateTime.Compare(node.EntryDate(Nothing), owner.[Date]) = 0 Then record.Slot = record.Slot Or AttendanceFlags.Dirty
+            If DateTime.Compare(node.ValidFrom(Nothing), owner.[Date]) = 0 Then record.Slot = record.Slot Or AttendanceFlags.Dirty
             Return record
         Else
             Return Nothing
@@ -351,12 +351,12 @@ Public Class AttendanceRecord4
                 ' Only Attended entries take the default status. Entries that already carry
                 ' another absence status keep it.
                 If entry.Status(Nothing) <> AttendanceStatusEnum.Attended Then Continue For
-                entry.Status(Nothing) = settings.Default.Status
+                entry.Status(Nothing) = settings.Default.Value
                 entry.MarkDirty()
             ElseIf TypeOf item Is AttendanceRecord Then
                 Dim record As AttendanceRecord = DirectCast(item, AttendanceRecord)
                 If record.Status(Nothing) <> AttendanceStatusEnum.Attended Then Continue For
-                record.SetStatusForAll(settings.Default.Status)
+                record.SetStatusForAll(settings.Default.Value)
                 record.MarkDirty()
             End If
         Next
@@ -375,12 +375,12 @@ Public Class AttendanceRecord4
                 ' The reverse of ApplyOutcome matches on the current status only. An entry
                 ' that already had the default status before ApplyOutcome is also turned back
                 ' to Attended.
-                If entry.Status(Nothing) <> settings.Default.Status Then Continue For
+                If entry.Status(Nothing) <> settings.Default.Value Then Continue For
                 entry.Status(Nothing) = AttendanceStatusEnum.Attended
                 entry.MarkDirty()
             ElseIf TypeOf item Is AttendanceRecord Then
                 Dim record As AttendanceRecord = DirectCast(item, AttendanceRecord)
-                If record.Status(Nothing) <> settings.Default.Status Then Continue For
+                If record.Status(Nothing) <> settings.Default.Value Then Continue For
                 record.SetStatusForAll(AttendanceStatusEnum.Attended)
                 record.MarkDirty()
             End If
@@ -570,14 +570,14 @@ Public Class AttendanceRecord4
             Dim record As AttendanceRecord = DirectCast(second, AttendanceRecord)
             If record.Entries Is Nothing Then Return False
             For Each entry As AttendanceRecord3 In record.Entries
-                If first.ContainsEntry(entry.Student) Then Return True
+                If first.ContainsEntry(entry.Owner) Then Return True
             Next
             Return False
         ElseIf TypeOf second Is HierarchyNode Then
             Dim node As HierarchyNode = DirectCast(second, HierarchyNode)
             If node.Children Is Nothing Then Return False
             For Each child As CachedPage In node.Children
-                If first.ContainsEntry(child.Student) Then Return True
+                If first.ContainsEntry(child.Parent) Then Return True
             Next
             Return False
         End If
@@ -591,14 +591,14 @@ Public Class AttendanceRecord4
             Dim record As AttendanceRecord = DirectCast(second, AttendanceRecord)
             If record.Entries Is Nothing Then Return False
             For Each entry As AttendanceRecord3 In record.Entries
-                If first.HasChild(entry.Student) Then Return True
+                If first.HasChild(entry.Owner) Then Return True
             Next
             Return False
         ElseIf TypeOf second Is HierarchyNode Then
             Dim node As HierarchyNode = DirectCast(second, HierarchyNode)
             If node.Children Is Nothing Then Return False
             For Each child As CachedPage In node.Children
-                If first.HasChild(child.Student) Then Return True
+                If first.HasChild(child.Parent) Then Return True
             Next
             Return False
         End If
@@ -657,12 +657,12 @@ Public Class AttendanceRecord4
                 With newEntry
                     .CurrentStudent = Me
                     .Status(Nothing) = AttendanceStatusEnum.Attended
-                    .Group = item.Group
+                    .Course = item.Group
                     .PlannedStart(Nothing) = item.PlannedStart(Nothing)
                     .PlannedEnd(Nothing) = item.PlannedEnd(Nothing)
-                    .Student = item.Student
-                    .Category(Nothing) = item(Nothing)
-                    .Teacher = item.Teacher
+                    .Owner = item.Student
+                    .PeriodCategory(Nothing) = item(Nothing)
+                    .PeriodPage = item.Teacher
                     .StartSlot = item.StartSlot
                     .EndSlot = item.EndSlot
                     .IsEnabled = False
@@ -673,7 +673,7 @@ Public Class AttendanceRecord4
             ElseIf TypeOf item Is HierarchyNode Then
                 Dim node As HierarchyNode = DirectCast(item, HierarchyNode)
                 Dim record As New AttendanceRecord(node, Me)
-                If DateTime.Compare(node.EntryDate(Nothing), m_Date) = 0 Then record.Slot = record.Slot Or AttendanceFlags.Dirty
+                If DateTime.Compare(node.ValidFrom(Nothing), m_Date) = 0 Then record.Slot = record.Slot Or AttendanceFlags.Dirty
                 record.RefreshEntries(szConn)
             End If
         Next
@@ -743,13 +743,13 @@ Public Class AttendanceRecord4
                 For Each entry As AttendanceRecord3 In record.Entries
                     ' Students are filled only where missing and only from a positive key.
                     ' AttendanceRecord entries use SessionId, and node children use Version.
-                    If entry.Student Is Nothing And entry.SessionId > 0 Then entry.Student = courseLookup.GetById(entry.SessionId)
+                    If entry.Owner Is Nothing And entry.SessionId > 0 Then entry.Owner = courseLookup.GetById(entry.SessionId)
                 Next
             ElseIf TypeOf item Is HierarchyNode Then
                 Dim node As HierarchyNode = DirectCast(item, HierarchyNode)
                 If node.Children Is Nothing Then Continue For
                 For Each child As CachedPage In node.Children
-                    If child.Student Is Nothing And child.Version > 0 Then child.Student = courseLookup.GetById(child.Version)
+                    If child.Parent Is Nothing And child.Version > 0 Then child.Parent = courseLookup.GetById(child.Version)
                 Next
             Else
                 If item.Student IsNot Nothing Then Continue For
@@ -773,13 +773,13 @@ Public Class AttendanceRecord4
         Next
     End Sub
 
-    Public Sub ResolveSubjects(ByVal subjectLookup As RegionLookup)
+    Public Sub ResolveSubjects(ByVal subjectLookup As PageCollection)
         If Entries Is Nothing Then Return
         For Each item As IRecordBase In Entries
             ' The Page found by item.Period is stored in item.Teacher, replacing any earlier
             ' value when found.
             If item.Period > 0 And item.IsLoaded Then
-                Dim foundPage As Page = subjectLookup.GetById(item.Period)
+                Dim foundPage As Page3 = subjectLookup.GetById(item.Period)
                 If foundPage IsNot Nothing Then item.Teacher = foundPage
             End If
         Next

@@ -2,7 +2,7 @@
 ''' One attendance entry. SaveToDatabase uses the new, dirty and deleted state to choose between
 ''' insert, update and delete.
 ''' </summary>
-Public Class AttendanceRecord5
+Partial Public Class AttendanceRecord5
     Inherits KeyedItem(Of AttendanceRecord5)
     Implements ISchedulable
     Implements BatchRecord
@@ -20,15 +20,15 @@ Public Class AttendanceRecord5
     ''' link setters keep them in step.
     ''' </summary>
     Public Property Sequence() As Integer = -1 Implements ISchedulable.Sequence
-    Public Property Lane() As Integer = -1
+    Public Property Lane() As Integer = -1 Implements IRecordBase.Lane
     Private _course As PhoneCallRecord = Nothing
     Private _levelMedium As Boolean = False
     Private _levelHigh As Boolean = False
     Private _urgencyMedium As Boolean = False
     Private _urgencyHigh As Boolean = False
     Public Property Version() As Integer = -1 Implements IRecordBase.Version
-    Public Property Span() As Integer = -1
-    Public Property Period() As Integer = -1
+    Public Property Span() As Integer = -1 Implements IRecordBase.Span
+    Public Property Period() As Integer = -1 Implements IRecordBase.Period
     Private _isValid As Boolean = True
     Public Property CurrentEnrollment() As AttendanceRecord2 = Nothing
 
@@ -41,7 +41,7 @@ Public Class AttendanceRecord5
     Private _flags As AttendanceRecord4.AttendanceFlags
     Private _owner As Account
     Private _periodCategory As Category
-    Private _page As Page
+    Private _page As Page3
     Private _student As AttendanceRecord4
 
 #End Region ' Fields
@@ -243,7 +243,7 @@ Public Class AttendanceRecord5
         End Get
     End Property
 
-    Public Property CurrentStudent() As AttendanceRecord4
+    Public Property CurrentStudent() As AttendanceRecord4 Implements ISchedulable.CurrentStudent
         Get
             Return Me._student
         End Get
@@ -285,7 +285,7 @@ Public Class AttendanceRecord5
         End Get
     End Property
 
-    Public Property Course() As PhoneCallRecord
+    Public Property Course() As PhoneCallRecord Implements IRecordBase.Group, IRecordBase.PhoneCall, BatchRecord.Group
         Get
             Return Me._course
         End Get
@@ -314,7 +314,7 @@ Public Class AttendanceRecord5
     ''' Gets or sets the adjustment, stored as a short integer multiplied by a factor of 100.
     ''' </summary>
     ''' <remarks>When setting the value, it automatically multiplies the value by 100. When reading, it automatically multiplies the value by 1/100.</remarks>
-    Private Property Adjustment(Optional ByVal user As Account = Nothing) As Decimal Implements IRecordBase.Adjustment
+    Public Property Cost(Optional ByVal user As Account = Nothing) As Decimal Implements IRecordBase.Cost
         Get
             ' The value is kept in hundredths in an Int16. For example, 1.25 is stored as 125. The
             ' setter accepts only -327.68 to 327.67; outside that range Convert.ToInt16 throws
@@ -331,7 +331,7 @@ Public Class AttendanceRecord5
     ''' Gets or sets the cost adjustment, stored as a short integer multiplied by a factor of 100.
     ''' </summary>
     ''' <remarks>When setting the value, it automatically multiplies the value by 100. When reading, it automatically multiplies the value by 1/100.</remarks>
-    Private Property CostAdjustment(Optional ByVal user As Account = Nothing) As Decimal Implements IRecordBase.CostAdjustment
+    Public Property Fee(Optional ByVal user As Account = Nothing) As Decimal Implements IRecordBase.Fee
         Get
             ' Hundredths in an Int16, with the same range and rounding as Adjustment: -327.68 to
             ' 327.67, and 2.5 stored as 250.
@@ -400,7 +400,7 @@ Public Class AttendanceRecord5
         End Set
     End Property
 
-    Public Property Owner() As Account
+    Public Property Owner() As Account Implements IRecordBase.Student, IRecordBase.Parent, BatchRecord.Student
         Get
             Return Me._owner
         End Get
@@ -450,11 +450,11 @@ Public Class AttendanceRecord5
         End Get
     End Property
 
-    Public Property PeriodPage() As Page
+    Public Property PeriodPage() As Page3 Implements IRecordBase.Teacher
         Get
             Return Me._page
         End Get
-        Set(ByVal value As Page)
+        Set(ByVal value As Page3)
             Me._page = value
             ' Clearing the page sets the key to 0, not -1.
             If Me._page Is Nothing Then
@@ -466,7 +466,7 @@ Public Class AttendanceRecord5
         End Set
     End Property
 
-    Public Property StartSlot() As Byte
+    Public Property StartSlot() As Byte Implements IRecordBase.StartSlot
         Get
             Return Me._startSlot
         End Get
@@ -476,7 +476,7 @@ Public Class AttendanceRecord5
         End Set
     End Property
 
-    Public Property StartTime() As DateTime
+    Public Property StartTime() As DateTime Implements IRecordBase.StartTime, BatchRecord.StartTime
         Get
             Return TextHelper.SlotToTime(Me._startSlot)
         End Get
@@ -486,7 +486,7 @@ Public Class AttendanceRecord5
         End Set
     End Property
 
-    Public Property EndSlot() As Byte
+    Public Property EndSlot() As Byte Implements IRecordBase.EndSlot
         Get
             Return Me._endSlot
         End Get
@@ -496,7 +496,7 @@ Public Class AttendanceRecord5
         End Set
     End Property
 
-    Public Property EndTime() As DateTime
+    Public Property EndTime() As DateTime Implements IRecordBase.EndTime
         Get
             Return TextHelper.SlotToTime(Me._endSlot)
         End Get
@@ -506,7 +506,7 @@ Public Class AttendanceRecord5
         End Set
     End Property
 
-    Public Property Duration() As Byte
+    Public Property Duration() As Byte Implements IRecordBase.DurationMinutes
         Get
             ' The stored span is in whole 15-minute slots. For example, slots 36 to 40 give 60
             ' minutes. CByte only accepts results up to 255, so a span of more than 17 slots

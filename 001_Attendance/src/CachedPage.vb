@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 
-Public Class CachedPage
+Partial Public Class CachedPage
     Inherits KeyedItem(Of CachedPage)
     Implements IActivatable
 
@@ -13,7 +13,7 @@ Public Class CachedPage
     ''' Setting this property does not mark the record dirty. ItemCategory does, and keeps this ID
     ''' in step with the object.
     ''' </summary>
-    Public Property CategoryID As Integer = -1
+    Public Property CategoryID As Integer = -1 Implements IRecordBase.Span
     Private mAmount As Short = -1
     Private mAdjustment As Short = -1
     Private mIncluded As Boolean = True
@@ -83,7 +83,7 @@ Public Class CachedPage
         End Get
     End Property
 
-    Public Property Rank2() As Integer
+    Public Property Rank2() As Integer Implements IActivatable.SubRank
         Get
             Return mOwnerID
         End Get
@@ -149,7 +149,7 @@ Public Class CachedPage
         End Set
     End Property
 
-    Public Property Parent() As Account
+    Public Property Parent() As Account Implements IRecordBase.Student, IRecordBase.Parent
         Get
             Return mParent
         End Get
@@ -172,7 +172,7 @@ Public Class CachedPage
         End Get
     End Property
 
-    Public Property Amount(Optional ByVal acct As Account = Nothing) As Decimal Implements IRecordBase.Amount
+    Public Property Amount(Optional ByVal acct As Account = Nothing) As Decimal Implements IRecordBase.Cost
         Get
             ' Dividing the hundredths back gives 1234 → 12.34. The initial -1 reads as -0.01 until
             ' a value is loaded or set.
@@ -187,7 +187,7 @@ Public Class CachedPage
         End Set
     End Property
 
-    Public Property Adjustment(Optional ByVal acct As Account = Nothing) As Decimal Implements IRecordBase.Adjustment
+    Public Property Adjustment(Optional ByVal acct As Account = Nothing) As Decimal Implements IRecordBase.Fee
         Get
             Return CDec(mAdjustment / 100)
         End Get
@@ -221,7 +221,7 @@ Public Class CachedPage
         End Get
     End Property
 
-    Public Property Included(Optional ByVal acct As Account = Nothing) As Boolean Implements IRankedItem.Included
+    Public Property Included(Optional ByVal acct As Account = Nothing) As Boolean Implements IRankedItem.Active
         Get
             Return mIncluded
         End Get
@@ -239,7 +239,7 @@ Public Class CachedPage
     ''' setters do nothing. These setters never mark this record dirty, and Save does not write
     ''' these values.
     ''' </summary>
-    Public Property Position() As Integer
+    Public Property Position() As Integer Implements IRankedItem.Position
         Get
             If mOwner Is Nothing Then Return 0
             Return mOwner.Position
@@ -262,10 +262,10 @@ Public Class CachedPage
     Public Property DueDate() As Date
         Get
             If mOwner Is Nothing Then Return TextHelper.ToDate(0)
-            Return mOwner.DueDate
+            Return mOwner.ValidTo
         End Get
         Set(ByVal value As Date)
-            If mOwner IsNot Nothing Then mOwner.DueDate = value
+            If mOwner IsNot Nothing Then mOwner.ValidTo = value
         End Set
     End Property
 
@@ -303,29 +303,29 @@ Public Class CachedPage
         Get
             ' With no owner this returns the default Date, because the function name is never
             ' assigned.
-            If mOwner IsNot Nothing Then CreatedDate = mOwner.CreatedDate
+            If mOwner IsNot Nothing Then CreatedDate = mOwner.ValidFrom
         End Get
         Set(ByVal value As Date)
-            If mOwner IsNot Nothing Then mOwner.CreatedDate = value
+            If mOwner IsNot Nothing Then mOwner.ValidFrom = value
         End Set
     End Property
 
     Public Property Flags() As Byte
         Get
             If mOwner Is Nothing Then Return 0
-            Return mOwner.Flags
+            Return mOwner.Weight
         End Get
         Set(ByVal value As Byte)
-            If mOwner IsNot Nothing Then mOwner.Flags = value
+            If mOwner IsNot Nothing Then mOwner.Weight = value
         End Set
     End Property
 
-    Public Property LinkedPage() As Page
+    Public Property LinkedPage() As Page3 Implements IRecordBase.Teacher
         Get
             If mOwner Is Nothing Then Return Nothing
             Return mOwner.LinkedPage
         End Get
-        Set(ByVal value As Page)
+        Set(ByVal value As Page3)
             If mOwner IsNot Nothing Then mOwner.LinkedPage = value
         End Set
     End Property
@@ -339,13 +339,13 @@ Public Class CachedPage
         End Set
     End Property
 
-    Public Property CallRecord() As PhoneCallRecord
+    Public Property CallRecord() As PhoneCallRecord Implements IActivatable.CallRecord, IRecordBase.Group, IRecordBase.PhoneCall
         Get
             If mOwner Is Nothing Then Return Nothing
-            Return mOwner.CallRecord
+            Return mOwner.Group
         End Get
         Set(ByVal value As PhoneCallRecord)
-            If mOwner IsNot Nothing Then mOwner.CallRecord = value
+            If mOwner IsNot Nothing Then mOwner.Group = value
         End Set
     End Property
 
@@ -387,14 +387,14 @@ Public Class CachedPage
     Public ReadOnly Property Title() As String
         Get
             If mOwner Is Nothing Then Return ""
-            Return mOwner.Title
+            Return mOwner.Label
         End Get
     End Property
 
     Public Property Locked(Optional ByVal acct As Account = Nothing) As Boolean Implements IRankedItem.Locked
         Get
             If mOwner Is Nothing Then Return False
-            Return mOwner.Locked(Nothing)
+            Return mOwner.IsExcluded(Nothing)
         End Get
         Set(ByVal value As Boolean)
         End Set

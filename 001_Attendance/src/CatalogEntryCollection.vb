@@ -13,7 +13,7 @@ Public Class CatalogEntryCollection
    Public Function HasConflictingItem(ByVal account As Account) As Boolean
       For Each item As CachedPage In Me
          ' Matches on the same account reference or on Version equal to Id22.
-         If item.Account Is account OrElse item.Version = account.Id22 Then Return True
+         If item.Parent Is account OrElse item.Version = account.Id22 Then Return True
       Next
       Return False
    End Function

@@ -196,7 +196,7 @@ Partial Public Class ContactRecord2
         Return FullAddress
     End Function
 
-    Public Overrides ReadOnly Property ID() As Integer Implements IContact.ID
+    Public Overrides ReadOnly Property Id22() As Integer Implements IContact.Id22
         Get
             Return _id
         End Get

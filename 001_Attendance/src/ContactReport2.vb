@@ -60,7 +60,7 @@ Public Class ContactReport2
 	Public Property Status As ResultStatusEnum = ResultStatusEnum.None
 	Public Property StatusNote As String = ""
 	Public Property IsReminded As Boolean = False
-	Public Property CallStatus As CallLog2.CallStatusEnum = CallLog2.CallStatusEnum.NotCalled
+	Public Property CallStatus As Platform.CallStatusEnum = Platform.CallStatusEnum.NotCalled
 
 	Public Property StartDate As DateTime = Today
 	Public Property ReminderDate As DateTime = Today
@@ -238,7 +238,7 @@ Public Class ContactReport2
 
 				Dim mPerson As ContactRecord2 = CType(Subject, ContactRecord2)
 
-				Dim Salutation As String = mPerson.Salutation
+				Dim Salutation As String = mPerson.Title
 
 				If TextSearch.HasMinimumLength(Salutation, 1) Then
 
@@ -481,7 +481,7 @@ Public Class ContactReport2
 
 				If Not Appointment.Student Is Nothing Then
 
-					StudentName = Appointment.Student.FirstName2
+					StudentName = Appointment.Student.FirstName
 
 				End If
 
@@ -489,7 +489,7 @@ Public Class ContactReport2
 
 				If Not DirectCast(Appointment, IRecordBase)(Nothing) Is Nothing Then
 
-					GroupDescription = DirectCast(Appointment, IRecordBase)(Nothing).Description
+					GroupDescription = DirectCast(Appointment, IRecordBase)(Nothing).Name
 
 				End If
 
@@ -515,9 +515,9 @@ Public Class ContactReport2
 
 				Dim SessionDate As String = ""
 
-				If Not Appointment.Session Is Nothing Then
+				If Not Appointment.CurrentStudent Is Nothing Then
 
-					SessionDate = Appointment.Session.Date.ToString("dd/MM/yyyy")
+					SessionDate = Appointment.CurrentStudent.Date.ToString("dd/MM/yyyy")
 
 				End If
 
@@ -569,9 +569,9 @@ Public Class ContactReport2
 
 				Dim StudentName As String = ""
 
-				If Not Entry.Student Is Nothing Then
+				If Not Entry.Room Is Nothing Then
 
-					StudentName = Entry.Student.Name
+					StudentName = Entry.Room.FullName
 
 				End If
 
@@ -631,9 +631,9 @@ Public Class ContactReport2
 
 						Dim Description As String = ""
 
-						If Not Entry(Nothing) Is Nothing Then
+						If Not CType(Entry, IRecordBase)(Nothing) Is Nothing Then
 
-							Description = ": " & Entry(Nothing).Description
+							Description = ": " & CType(Entry, IRecordBase)(Nothing).Name
 
 						End If
 
@@ -683,7 +683,7 @@ Public Class ContactReport2
 
 				If Not NoteItem.Student Is Nothing Then
 
-					StudentName = NoteItem.Student.FirstName2
+					StudentName = NoteItem.Student.FirstName
 
 				End If
 
@@ -699,7 +699,7 @@ Public Class ContactReport2
 
 				If Not DirectCast(NoteItem, IRecordBase)(Nothing) Is Nothing Then
 
-					Description = DirectCast(NoteItem, IRecordBase)(Nothing).Description
+					Description = DirectCast(NoteItem, IRecordBase)(Nothing).Name
 
 				End If
 
@@ -741,7 +741,7 @@ Public Class ContactReport2
 
 				If Not ReminderItem.Student Is Nothing Then
 
-					StudentName = ReminderItem.Student.FirstName2
+					StudentName = ReminderItem.Student.FirstName
 
 				End If
 
@@ -757,7 +757,7 @@ Public Class ContactReport2
 
 				If Not DirectCast(ReminderItem, IRecordBase)(Nothing) Is Nothing Then
 
-					Description = DirectCast(ReminderItem, IRecordBase)(Nothing).Description
+					Description = DirectCast(ReminderItem, IRecordBase)(Nothing).Name
 
 				End If
 

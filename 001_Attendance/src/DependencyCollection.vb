@@ -18,7 +18,7 @@ Public Class DependencyCollection
         If items Is Nothing Then
             'Do nothing
         Else
-            For Each item In items
+            For Each item As IRecordBase In items
                 'Make sure we don't add a duplicate
                 If Not Me.Contains(item) Then
                     ' The Contains check comes first, so an item already held, or repeated in the
@@ -42,7 +42,7 @@ Public Class DependencyCollection
         If items Is Nothing Then
             'Do nothing
         Else
-            For Each item In items
+            For Each item As IRecordBase In items
                 'Make sure we don't add a duplicate
                 If Not Me.Contains(item) Then
                     Me.AddUnique(item)
@@ -102,8 +102,8 @@ Public Class DependencyCollection
             'Query all items we need
             Dim entryPages =
             From entry In record.Entries
-                           Where Not entry.Parent Is Nothing
-                Select entry.Parent.Cache
+                           Where Not entry.Owner Is Nothing
+                Select entry.Owner.Cache
 
             'Iterate over all items
             For Each page In entryPages

@@ -60,9 +60,9 @@ Public Class DocumentCollection
         ' call's details are added in that order.
         Dim sortedRecords = From rec In Me Order By rec.Date
 
-        For Each attendance In sortedRecords
-            Dim sortedEntries = From entry In attendance.Entries Order By entry.SortGroup, _
-                        entry.SortIndex
+        For Each attendance As AttendanceRecord4 In sortedRecords
+            Dim sortedEntries = From entry In attendance.Entries Order By entry.Period, _
+                        entry.StartSlot
             For Each item As IRecordBase In sortedEntries
                 ' Ranked items and entries without a call record add nothing to the tree.
                 If TypeOf item Is IRankedItem Then

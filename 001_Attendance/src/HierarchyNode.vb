@@ -115,7 +115,7 @@ Partial Public Class HierarchyNode
 
 
 #Region "Keys"
-    Public Property Sequence() As Integer
+    Public Property Sequence() As Integer Implements IRecordBase.Period
         Get
             Return _sequence
         End Get
@@ -123,7 +123,7 @@ Partial Public Class HierarchyNode
             _sequence = newValue
         End Set
     End Property
-    Public Property Depth() As Integer
+    Public Property Depth() As Integer Implements IRecordBase.Lane
         Get
             Return _depth
         End Get
@@ -301,7 +301,7 @@ Partial Public Class HierarchyNode
             Return _label
         End Get
     End Property
-    Public Property Position() As Integer
+    Public Property Position() As Integer Implements IRankedItem.Position
         Get
             Return _position
         End Get
@@ -309,11 +309,11 @@ Partial Public Class HierarchyNode
             _position = newValue
         End Set
     End Property
-    Public Property LinkedPage() As Page
+    Public Property LinkedPage() As Page3 Implements IRecordBase.Teacher
         Get
             Return _page
         End Get
-        Set(ByVal newValue As Page)
+        Set(ByVal newValue As Page3)
             _page = newValue
             If _page Is Nothing Then _
                 _sequence = 0 Else _
@@ -336,7 +336,7 @@ Partial Public Class HierarchyNode
             Return TextHelper.GetCode(_rank)
         End Get
     End Property
-    Public Property Slot() As Byte
+    Public Property Slot() As Byte Implements IRecordBase.StartSlot
         Get
             Return _startSlot
         End Get
@@ -345,7 +345,7 @@ Partial Public Class HierarchyNode
             _isDirty2 = True
         End Set
     End Property
-    Public Property StartDate() As Date
+    Public Property StartDate() As Date Implements IRecordBase.StartTime
         Get
             Return TextHelper.SlotToTime(_startSlot)
         End Get
@@ -360,7 +360,7 @@ Partial Public Class HierarchyNode
                 EmbeddedStrings.ReadString(33258))
         End Get
     End Property
-    Public Property EndSlot() As Byte
+    Public Property EndSlot() As Byte Implements IRecordBase.EndSlot
         Get
             Return _endSlot
         End Get
@@ -369,7 +369,7 @@ Partial Public Class HierarchyNode
             _isDirty2 = True
         End Set
     End Property
-    Public Property EndDate() As Date
+    Public Property EndDate() As Date Implements IRecordBase.EndTime
         Get
             Return TextHelper.SlotToTime(_endSlot)
         End Get
@@ -393,7 +393,7 @@ Partial Public Class HierarchyNode
             Dim entry As CachedPage = _
                 Me._children.FindByKey(forAccount)
             If entry Is Nothing Then Return DateSerial(2005, 1, 1)
-            Return entry.ValidFrom(Nothing)
+            Return entry.StartDate(Nothing)
         End Get
         Set(ByVal newValue As Date)
             _validFrom = newValue
@@ -402,21 +402,21 @@ Partial Public Class HierarchyNode
     End Property
     Public Property ValidTo( _
             Optional ByVal forAccount As Account = Nothing) _
-            As Date Implements IRankedItem.ValidTo
+            As Date Implements IRankedItem.EndDate
         Get
             If forAccount Is Nothing Then Return _validTo
 
             Dim entry As CachedPage = _
                 Me._children.FindByKey(forAccount)
             If entry Is Nothing Then Return DateSerial(2005, 1, 1)
-            Return entry.ValidTo(Nothing)
+            Return entry.EndDate(Nothing)
         End Get
         Set(ByVal newValue As Date)
             _validTo = newValue
             _isDirty2 = True
         End Set
     End Property
-    Public Property Group() As PhoneCallRecord
+    Public Property Group() As PhoneCallRecord Implements IRecordBase.Group
         Get
             Return _group
         End Get
@@ -434,9 +434,9 @@ Partial Public Class HierarchyNode
         End Get
     End Property
 
-    Private Property Percentage( _
+    Public Property Percentage( _
             Optional ByVal forAccount As Account = Nothing) _
-            As Decimal Implements IRecordBase.Percentage
+            As Decimal Implements IRecordBase.Cost
         Get
             If forAccount Is Nothing Then Return _percentage / 100
             If Me._children Is Nothing Then _
@@ -444,7 +444,7 @@ Partial Public Class HierarchyNode
             Dim entry As CachedPage = _
                 Me._children.FindByKey(forAccount)
             If entry Is Nothing Then Return 0
-            Return entry.Percentage(Nothing)
+            Return entry.Amount(Nothing)
         End Get
         Set(ByVal newValue As Decimal)
             _percentage = Convert.ToInt16(newValue * 100)
@@ -452,9 +452,9 @@ Partial Public Class HierarchyNode
         End Set
     End Property
 
-    Private Property Rate( _
+    Public Property Rate( _
             Optional ByVal forAccount As Account = Nothing) _
-            As Decimal Implements IRecordBase.Rate
+            As Decimal Implements IRecordBase.Fee
         Get
             If forAccount Is Nothing Then Return _rate / 100
             If Me._children Is Nothing Then _
@@ -462,7 +462,7 @@ Partial Public Class HierarchyNode
             Dim entry As CachedPage = _
                 Me._children.FindByKey(forAccount)
             If entry Is Nothing Then Return 0
-            Return entry.Rate(Nothing)
+            Return entry.Adjustment(Nothing)
         End Get
         Set(ByVal newValue As Decimal)
             _rate = Convert.ToInt16(newValue * 100)
@@ -580,13 +580,13 @@ Partial Public Class HierarchyNode
     End Property
     Public Property IsActive( _
             Optional ByVal forAccount As Account = Nothing) _
-            As Boolean Implements IRankedItem.IsActive
+            As Boolean Implements IRankedItem.Active
         Get
             If forAccount Is Nothing Then Return _isActive
             Dim entry As CachedPage = _
                 Me._children.FindByKey(forAccount)
             If entry Is Nothing Then Return False
-            Return entry.IsActive(Nothing)
+            Return entry.Included(Nothing)
 
         End Get
         Set(ByVal newValue As Boolean)
@@ -596,14 +596,14 @@ Partial Public Class HierarchyNode
     End Property
     Public Property IsExcluded( _
             Optional ByVal forAccount As Account = Nothing) _
-            As Boolean Implements IRankedItem.IsExcluded
+            As Boolean Implements IRankedItem.Locked
         Get
             Return False
         End Get
         Set(ByVal newValue As Boolean)
         End Set
     End Property
-    Public Property Parent() As Account
+    Public Property Parent() As Account Implements IRecordBase.Student, IRecordBase.Parent
         Get
             Return If(Me._children IsNot Nothing AndAlso Me._children.Count > 0, Me._children(0).Parent, Nothing)
         End Get
@@ -637,7 +637,7 @@ Partial Public Class HierarchyNode
             Return _isValid
         End Get
     End Property
-    Public Property Duration() As Byte
+    Public Property Duration() As Byte Implements IRecordBase.DurationMinutes
         Get
             Return CType(_endSlot - _startSlot, Byte) * 15
         End Get
@@ -661,7 +661,7 @@ Partial Public Class HierarchyNode
             _isDirty = newValue
         End Set
     End Property
-    Public Property Owner() As PhoneCallRecord
+    Public Property Owner() As PhoneCallRecord Implements IRecordBase.PhoneCall
         Get
             Return _owner
         End Get

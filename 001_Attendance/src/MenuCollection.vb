@@ -64,8 +64,8 @@ Inherits JasperDataLayer.BaseCollection(Of IRankedItem)
         For Each details As Attachment In GetPages()
             ' Only active pages with a Version above zero are linked. Ids with no matching account
             ' are left unlinked.
-            If details.Version > 0 And details.IsActive Then
-                Dim cgt As Account = connections.GetById(details.Version)
+            If details.InventoryItemID > 0 And details.IsActive Then
+                Dim cgt As Account = connections.GetById(details.InventoryItemID)
                 If Not cgt Is Nothing Then
                     cgt.AddEntry(details)
                     details.Parent = cgt
@@ -109,7 +109,7 @@ Inherits JasperDataLayer.BaseCollection(Of IRankedItem)
 					If cdt.CategoryId > 0 Then
 						Dim cat As Category = customers.GetById(cdt.CategoryId)
 						If Not cat Is Nothing Then
-							cdt.CategoryItem(Nothing) = cat
+							cdt.ItemCategory(Nothing) = cat
 						End If
 					End If
 				Next
@@ -118,23 +118,23 @@ Inherits JasperDataLayer.BaseCollection(Of IRankedItem)
 	End Sub
 
 
-	Public Sub AssignPageParents(ByVal accounts As RegionLookup)
+	Public Sub AssignPageParents(ByVal accounts As PageCollection)
 		If accounts Is Nothing Then Exit Sub
 
 		For Each d As Attachment In GetPages()
 			' An id with no matching page leaves ParentPage unchanged.
 			If d.PageId > 0 And d.IsActive Then
-				Dim pg As Page = accounts.GetById(d.PageId)
+				Dim pg As Page3 = accounts.GetById(d.PageId)
 				If Not pg Is Nothing Then
 					d.ParentPage = pg
 				End If
 			End If
 		Next
 		For Each d As HierarchyNode In GetSections()
-			If d.PageId > 0 And d.IsActive Then
-				Dim pg As Page = accounts.GetById(d.PageId)
+			If d.Sequence > 0 And d.IsActive Then
+				Dim pg As Page3 = accounts.GetById(d.Sequence)
 				If Not pg Is Nothing Then
-					d.ParentPage = pg
+					d.LinkedPage = pg
 				End If
 			End If
 		Next
@@ -154,10 +154,10 @@ Inherits JasperDataLayer.BaseCollection(Of IRankedItem)
 			End If
 		Next
 		For Each d As HierarchyNode In GetSections()
-			If d.CallRecordId > 0 And d.IsActive Then
-				Dim cbb As PhoneCallRecord = batches.GetById(d.CallRecordId)
+			If d.Depth > 0 And d.IsActive Then
+				Dim cbb As PhoneCallRecord = batches.GetById(d.Depth)
 				If Not cbb Is Nothing Then
-					d.CallRecord = cbb
+					d.Group = cbb
 				End If
 			End If
 		Next
@@ -219,8 +219,8 @@ Inherits JasperDataLayer.BaseCollection(Of IRankedItem)
 		Dim o As DateTime = DateSerial(1900, 1, 1)
 		For Each cls As IRankedItem In Me
 			If cls Is Nothing Then Continue For
-			If cls.ColumnDate(column) > o Then
-				o = cls.ColumnDate(column)
+			If cls.EndDate(column) > o Then
+				o = cls.EndDate(column)
 			End If
 		Next
 		Return o
@@ -242,8 +242,8 @@ Inherits JasperDataLayer.BaseCollection(Of IRankedItem)
             ' An entry is kept only when both its general flag and its flag for the column equal
             ' the value. With value True, an entry whose general flag is False is dropped even if
             ' the column flag is True.
-            If dr.FlagValue(Nothing) <> value Then Continue For
-            If dr.FlagValue(column) = value Then
+            If dr.Active(Nothing) <> value Then Continue For
+            If dr.Active(column) = value Then
                 o.AddUnique(dr)
             End If
         Next

@@ -733,7 +733,7 @@ Partial Public Class PageCache
     ''' With no linked accounts this returns Nothing and leaves Entries as it was. Otherwise Entries
     ''' is replaced by the items loaded from every account.
     ''' </summary>
-    Public Function Search(ByVal strConnection As String, ByVal intSequence As Integer, Optional ByVal nodes As NodeCollection = Nothing, Optional ByVal regions As RegionLookup = Nothing, Optional ByVal items As PageItemCollection = Nothing) As RecordList
+    Public Function Search(ByVal strConnection As String, ByVal intSequence As Integer, Optional ByVal nodes As NodeCollection = Nothing, Optional ByVal regions As PageCollection = Nothing, Optional ByVal items As PageItemCollection = Nothing) As RecordList
         Dim menus As MenuCollection
 
         If EntryList Is Nothing OrElse EntryList.Count = 0 Then Return Nothing
@@ -1309,8 +1309,8 @@ Partial Public Class PageCache
 
             For Each acct As Account In _owner.EntryList
                 If acct Is Nothing Then Continue For
-                If acct.Queries.IsWaived() Then Continue For
-                If acct.Queries.IsOnHold() Then Continue For
+                If acct.Queries.HasPaymentEntry() Then Continue For
+                If acct.Queries.HasPendingEntry() Then Continue For
                 flagged = acct.Entries.WhereFirstFlagged().Count
                 If flagged <= 0 Then Continue For
                 resolved = _owner.ResolverList.CountFor(acct)
@@ -1378,7 +1378,7 @@ Partial Public Class PageCache
                         Case 1, 9
                             found = False
                             For Each item As IActivatable In _owner.Entries
-                                If entry.Timestamp <= CType(item, IRankedItem)(entry.LinkedItem) And entry.Amount = CType(item, IRecordBase).AmountFor(entry.LinkedItem) And entry.LinkId = item.Version Then
+                                If entry.Timestamp <= CType(item, IRankedItem)(entry.LinkedItem) And entry.Amount = CType(item, IRecordBase).Cost(entry.LinkedItem) And entry.LinkId = item.Version Then
                                     found = True
                                     Exit For
                                 End If
@@ -1466,9 +1466,9 @@ Partial Public Class PageCache
             Dim openCount As Integer
 
             For Each acct As Account In _owner.EntryList
-                openCount = acct.Statistics.CountOpen(True)
+                openCount = acct.Statistics.CountMatching(True)
                 If openCount <= 0 Then Continue For
-                If Not acct.Queries.IsComplete() Then Return False
+                If Not acct.Queries.IsCurrent() Then Return False
                 reconciled = True
             Next
             Return reconciled
@@ -1483,7 +1483,7 @@ Partial Public Class PageCache
 
         Public Function HasOverdueAccount() As Boolean
             For Each acct As Account In _owner.EntryList
-                If acct.Queries.IsOverdue() Then Return True
+                If acct.Queries.HasOverdueEntry() Then Return True
             Next
             Return False
         End Function
@@ -1558,7 +1558,7 @@ Partial Public Class PageCache
 
             For Each acct As Account In _owner.EntryList
                 If acct.Entries Is Nothing OrElse acct.Entries.Count <= 0 Then Continue For
-                matches = From item In acct.Entries Where CType(item, IRankedItem).IsActiveFor(Nothing) And item.Rank = rank
+                matches = From item In acct.Entries Where CType(item, IRankedItem).Active(Nothing) And item.Rank = rank
                 If matches.Count() > 0 Then Return True
             Next
             Return False
@@ -1569,14 +1569,14 @@ Partial Public Class PageCache
         ''' </summary>
         Public Function AllSettled() As Boolean
             For Each acct As Account In _owner.EntryList
-                If Not acct.Statistics.IsSettled() Then Return False
+                If Not acct.Statistics.AllEntriesSettled() Then Return False
             Next
             Return True
         End Function
 
         Public Function NoneOverLimit() As Boolean
             For Each acct As Account In _owner.EntryList
-                If acct.Statistics.IsOverLimit() Then Return False
+                If Not acct.Statistics.AllEntriesPaid() Then Return False
             Next
             Return True
         End Function
@@ -1596,17 +1596,17 @@ Partial Public Class PageCache
             Dim intWeeks As Integer
 
             For Each acct As Account In _owner.EntryList
-                activeItems = From item In acct.Entries Where CType(item, IRankedItem).IsActiveFor(Nothing) And CType(item, IRankedItem).IsCurrentFor(Nothing)
+                activeItems = From item In acct.Entries Where CType(item, IRankedItem).Active(Nothing) And CType(item, IRankedItem).Locked(Nothing)
                 For Each item As IActivatable In activeItems
                     If CType(item, IRankedItem)(Nothing) < dtmStart Then dtmStart = CType(item, IRankedItem)(acct)
-                    If CType(item, IRankedItem).EndDateFor(Nothing) > dtmEnd Then dtmEnd = CType(item, IRankedItem).EndDateFor(acct)
+                    If CType(item, IRankedItem).EndDate(Nothing) > dtmEnd Then dtmEnd = CType(item, IRankedItem).EndDate(acct)
                 Next
                 ' Counts weeks from dtmStart through the current week, with weeks starting on
                 ' Sunday. Example: a Wednesday start, with today the Wednesday two weeks later,
                 ' crosses two Sundays, giving 2 + 1 = 3 weeks before the paid weeks are
                 ' subtracted.
                 intWeeks = CInt(DateDiff(DateInterval.WeekOfYear, dtmStart, Today, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)) + 1
-                intPaid = acct.Statistics.CountPaidWeeks(dtmStart, dtmEnd, strConnection)
+                intPaid = acct.Statistics.SumOverdueCount(dtmStart, dtmEnd, strConnection)
                 intWeeks = intWeeks - intPaid
                 ' While dtmStart is still the 2100 sentinel the difference is negative, so intMax
                 ' is not raised.

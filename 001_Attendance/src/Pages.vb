@@ -318,6 +318,12 @@ Public Class Page3
         End Get
     End Property
 
+    Public ReadOnly Property Total() As Integer
+        Get
+            Return mItems.Count
+        End Get
+    End Property
+
     Public ReadOnly Property Exists() As Boolean
         Get
             Return mExists

@@ -104,7 +104,7 @@ Public Class PayPeriod
         Return Me.StartDate.ToString(EmbeddedStrings.ReadString(9123))
     End Function
 
-    Public Sub Generate(ByVal sConnectionstring As String, ByVal prSchedule As ScheduleEntry, ByVal rcDays As DocumentCollection, ByVal charges As ChargeLookup, ByVal rcItems As NodeCollection, ByVal pages As PageItemCollection, ByVal regions As RegionLookup, ByVal menus As MenuCollection)
+    Public Sub Generate(ByVal sConnectionstring As String, ByVal prSchedule As ScheduleEntry, ByVal rcDays As DocumentCollection, ByVal charges As ChargeLookup, ByVal rcItems As NodeCollection, ByVal pages As PageItemCollection, ByVal regions As PageCollection, ByVal menus As MenuCollection)
 
         Dim r As AttendanceRecord4
 

@@ -77,42 +77,42 @@ Public Class PayPeriodCollection
         If rval Is Nothing Then
             ' A frequency matching no case leaves both dates at the default Date value.
             Select Case PayFrequency
-                Case PayPeriod.PayPeriodFrequencyEnum.Monthly
+                Case PayPeriod.PayPeriodFrequencyEnum.CalendarMonth
                     nsd = DateHelpers.GetFirstDayOfMonth(scheduleEntry.StartDate)
                     ned = DateHelpers.GetLastDayOfMonth(nsd)
-                Case PayPeriod.PayPeriodFrequencyEnum.BiWeekly
+                Case PayPeriod.PayPeriodFrequencyEnum.TwoWeeks
                     nsd = scheduleEntry.StartDate
                     ' AddDays(13) makes 14 inclusive days. Weekly adds 6 for 7 days, and
                     ' Quadrant adds 20 for 21 days.
                     ned = nsd.AddDays(13)
-                Case PayPeriod.PayPeriodFrequencyEnum.Weekly
+                Case PayPeriod.PayPeriodFrequencyEnum.OnceWeek
                     nsd = scheduleEntry.StartDate
                     ned = nsd.AddDays(6)
-                Case PayPeriod.PayPeriodFrequencyEnum.Quadrant
+                Case PayPeriod.PayPeriodFrequencyEnum.Custom
                     nsd = scheduleEntry.StartDate
                     ned = nsd.AddDays(20)
             End Select
         Else
             Dim lastDate As Date
             Select Case PayFrequency
-                Case PayPeriod.PayPeriodFrequencyEnum.Monthly
+                Case PayPeriod.PayPeriodFrequencyEnum.CalendarMonth
                     ' Monthly steps from the first of the last period's start month, so a
                     ' mid-month start still moves to the whole next month. A start of 15 Mar
                     ' gives 1 Apr to 30 Apr.
                     lastDate = DateHelpers.GetFirstDayOfMonth(rval.StartDate)
                     nsd = lastDate.AddMonths(1)
                     ned = DateHelpers.GetLastDayOfMonth(nsd)
-                Case PayPeriod.PayPeriodFrequencyEnum.BiWeekly
+                Case PayPeriod.PayPeriodFrequencyEnum.TwoWeeks
                     ' The next period starts the day after the last one ends. For example, an
                     ' end of 14 Jan gives 15 Jan to 28 Jan.
                     lastDate = rval.EndDate
                     nsd = lastDate.AddDays(1)
                     ned = nsd.AddDays(13)
-                Case PayPeriod.PayPeriodFrequencyEnum.Weekly
+                Case PayPeriod.PayPeriodFrequencyEnum.OnceWeek
                     lastDate = rval.EndDate
                     nsd = lastDate.AddDays(1)
                     ned = nsd.AddDays(6)
-                Case PayPeriod.PayPeriodFrequencyEnum.Quadrant
+                Case PayPeriod.PayPeriodFrequencyEnum.Custom
                     lastDate = rval.EndDate
                     nsd = lastDate.AddDays(1)
                     ned = nsd.AddDays(20)

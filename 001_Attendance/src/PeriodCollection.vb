@@ -36,7 +36,7 @@ Public Class PeriodCollection
             End If
         Next
     End Sub
-    Public Sub Hydrate(ByVal connectionString As String, ByVal entry As ScheduleEntry, Optional ByVal charges As ChargeLookup = Nothing, Optional ByVal nodes As NodeCollection = Nothing, Optional ByVal regions As RegionLookup = Nothing, Optional ByVal store As PageItemCollection = Nothing)
+    Public Sub Hydrate(ByVal connectionString As String, ByVal entry As ScheduleEntry, Optional ByVal charges As ChargeLookup = Nothing, Optional ByVal nodes As NodeCollection = Nothing, Optional ByVal regions As PageCollection = Nothing, Optional ByVal store As PageItemCollection = Nothing)
         If entry Is Nothing Then Throw New Exception(EmbeddedStrings.ReadString(9649))
         Dim target As PeriodCollection
         ' If the entry's owner is already loaded, links are applied in place. Otherwise that
@@ -108,7 +108,7 @@ Public Class PeriodCollection
             For Each child In node.Children
                 If child.CategoryId > 0 Then
                     Dim foundCategory As Category = items.GetById(child.CategoryId)
-                    If Not foundCategory Is Nothing Then child.Category = foundCategory
+                    If Not foundCategory Is Nothing Then child.ItemCategory = foundCategory
                 End If
             Next
         Next
@@ -118,9 +118,9 @@ Public Class PeriodCollection
         If _recordsLinked Then Exit Sub
         Dim node As HierarchyNode
         For Each node In Me
-            If node.RecordId > 0 And node.IsActive Then
-                Dim foundRecord As PhoneCallRecord = nodes.GetById(node.RecordId)
-                If Not foundRecord Is Nothing Then node.Record = foundRecord
+            If node.Depth > 0 And node.IsActive Then
+                Dim foundRecord As PhoneCallRecord = nodes.GetById(node.Depth)
+                If Not foundRecord Is Nothing Then node.Group = foundRecord
             End If
         Next
         _recordsLinked = True
@@ -142,13 +142,13 @@ Public Class PeriodCollection
             Next
         Next
     End Sub
-    Public Sub ApplyRegionLinks(ByVal regions As RegionLookup)
+    Public Sub ApplyRegionLinks(ByVal regions As PageCollection)
         If _pagesLinked Then Exit Sub
         Dim node As HierarchyNode
         For Each node In Me
-            If node.PageId > 0 And node.IsActive Then
-                Dim foundPage As Page = regions.GetById(node.PageId)
-                If Not foundPage Is Nothing Then node.Page = foundPage
+            If node.Sequence > 0 And node.IsActive Then
+                Dim foundPage As Page3 = regions.GetById(node.Sequence)
+                If Not foundPage Is Nothing Then node.LinkedPage = foundPage
             End If
         Next
         _pagesLinked = True
@@ -170,7 +170,7 @@ Public Class PeriodCollection
         If callRecord Is Nothing Then Return result
         Dim node As HierarchyNode
         For Each node In Me
-            If node.RecordId = callRecord.Id22 Then result.AddUnique(node)
+            If node.Depth = callRecord.Id22 Then result.AddUnique(node)
         Next
         Return result
     End Function
@@ -201,7 +201,7 @@ Public Class PeriodCollection
         Dim result As New PeriodCollection
         Dim node As HierarchyNode
         For Each node In Me
-            If node.Flag = flag Then result.AddUnique(node)
+            If node.IsLocked = flag Then result.AddUnique(node)
         Next
         Return result
     End Function

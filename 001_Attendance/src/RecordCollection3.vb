@@ -3,7 +3,7 @@ Option Strict On
 
 
 Public Class RecordCollection3
-    Inherits MellerelDataLayer.BaseCollection(Of ContactRecord2)
+    Inherits JasperDataLayer.BaseCollection(Of ContactRecord2)
 
     Private m_Loaded As Boolean = False
 

@@ -172,7 +172,7 @@ Public Class RecordList
     Public Function WhereFirstFlagged() As RecordList
         Dim result As New RecordList
         For Each item As IActivatable In Me
-            If CType(item, IRankedItem).FirstFlag(Nothing) Then
+            If CType(item, IRankedItem).Active(Nothing) Then
                 result.AddUnique(item)
             End If
         Next
@@ -182,7 +182,7 @@ Public Class RecordList
     Public Function WhereSecondFlagged() As RecordList
         Dim result As New RecordList
         For Each item As IActivatable In Me
-            If CType(item, IRankedItem).SecondFlag(Nothing) Then
+            If CType(item, IRankedItem).Locked(Nothing) Then
                 result.AddUnique(item)
             End If
         Next

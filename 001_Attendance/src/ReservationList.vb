@@ -45,7 +45,7 @@ Public Class ReservationList
     End Sub
 
     Sub LoadRelated(ConStr As String, Entry As ScheduleEntry, Optional Charges As ChargeLookup = Nothing, Optional Tags As NodeCollection = Nothing,
-                    Optional Services As RegionLookup = Nothing, Optional Rooms As PageItemCollection = Nothing)
+                    Optional Services As PageCollection = Nothing, Optional Rooms As PageItemCollection = Nothing)
         Dim Source As ReservationList
         If Entry Is Nothing Then
             Throw New Exception(EmbeddedStrings.ReadString(9649))
@@ -129,8 +129,8 @@ Public Class ReservationList
             IsMatlCostCalled = True
         End If
     End Sub
-    Sub LinkServices(ByVal Vendors As RegionLookup)
-        Dim V As Page
+    Sub LinkServices(ByVal Vendors As PageCollection)
+        Dim V As Page3
         If Not IsLabelQtyCalled Then
             For Each JM In (Me)
                 If JM.VendorID > 0 And JM.Sold Then

@@ -207,9 +207,9 @@ Public Class ScheduleEntry
                 Dim NewNode As New HierarchyNode
                 HierarchyNode.CopyFrom(NewNode, srcNode)
                 NewNode.Position = TargetDB.Id22
-                NewNode.ScheduledStart(Nothing) = AdvanceToWeekday(NewNode.Rank, TargetDB.StartDate, False)
-                NewNode.ScheduledEnd(Nothing) = AdvanceToWeekday(NewNode.Rank, TargetDB.EndDate, True)
-                NewNode.IsDone(Nothing) = False
+                NewNode.ValidFrom(Nothing) = AdvanceToWeekday(NewNode.Rank, TargetDB.StartDate, False)
+                NewNode.ValidTo(Nothing) = AdvanceToWeekday(NewNode.Rank, TargetDB.EndDate, True)
+                NewNode.IsExcluded(Nothing) = False
                 NewNode.SaveTree(strPath)
                 intCount = intCount + 1
             Next

@@ -1,10 +1,10 @@
 Public Class Summary
-    Private mSource As Page
+    Private mSource As Page3
     Private mShowExtrasInName As Boolean = False
     Private mPrimaryCount As Integer
     Private mSecondaryCount As Integer
 
-    Sub New(ByVal aSchedule As Page, ByVal aShowExtraRewardsInName As Boolean)
+    Sub New(ByVal aSchedule As Page3, ByVal aShowExtraRewardsInName As Boolean)
         ' Rejecting Nothing here means mSource is always set afterwards, so Total can read it
         ' directly.
         If aSchedule Is Nothing Then Throw New Exception(EmbeddedStrings.ReadString(47841))
@@ -15,7 +15,7 @@ Public Class Summary
         SecondaryCount = 0
 
     End Sub
-    Public ReadOnly Property Source() As Page
+    Public ReadOnly Property Source() As Page3
         Get
             If mSource IsNot Nothing Then Return mSource Else Return Nothing
         End Get

@@ -1,0 +1,121 @@
+Imports System.Data.OleDb
+
+Public Class CallSchedule
+    Inherits KeyedItem(Of CallSchedule)
+
+    Private _id As Integer = -1
+    Private _callRecord As PhoneCallRecord
+    Private _payPeriod As PayPeriod
+    Public Property TypeID As Integer
+    Public Property PayPeriodID As Integer
+    Public Property Started As Date
+    Public Property Earned As Decimal
+    Public Property Tax As Decimal
+    Public Property Deduction As Decimal
+    Public Property Benefit As Decimal
+    Public Property Active As Integer
+    Public Property Inactive As Integer
+    Public Property Included As Boolean = True
+    Public Property IsActive As Boolean = True
+    Public Property Schedule As ScheduleEntry
+    Public Property PeriodAmount As Decimal
+
+    Public Sub New()
+        _isNew2 = True
+        _isDirty2 = True
+    End Sub
+
+    Public Sub New(ByVal reader As IDataReader, Optional ByVal flag As Boolean = False)
+        If TypeOf reader("ID") Is Integer Then _id = CInt(reader("ID"))
+        If TypeOf reader("TypeID") Is Integer Then TypeID = CInt(reader("TypeID"))
+        If TypeOf reader("PayPeriodID") Is Integer Then PayPeriodID = CInt(reader("PayPeriodID"))
+        If TypeOf reader("Started") Is Date Then Started = CDate(reader("Started"))
+        If TypeOf reader("Earned") Is Integer Then Earned = CInt(reader("Earned")) / 100D
+        If TypeOf reader("Tax") Is Integer Then Tax = CInt(reader("Tax")) / 100D
+        If TypeOf reader("Deduction") Is Integer Then Deduction = CInt(reader("Deduction")) / 100D
+        If TypeOf reader("Benefit") Is Integer Then Benefit = CInt(reader("Benefit")) / 100D
+        If TypeOf reader("Active") Is Integer Then Active = CInt(reader("Active"))
+        If TypeOf reader("Inactive") Is Integer Then Inactive = CInt(reader("Inactive"))
+        If TypeOf reader("Included") Is Boolean Then Included = CBool(reader("Included"))
+        If TypeOf reader("IsActive") Is Boolean Then IsActive = CBool(reader("IsActive"))
+        Calculate()
+    End Sub
+
+    Public Overrides ReadOnly Property Id22 As Integer
+        Get
+            Return _id
+        End Get
+    End Property
+
+    Public Property CallRecord As PhoneCallRecord
+        Get
+            Return _callRecord
+        End Get
+        Set(ByVal value As PhoneCallRecord)
+            _callRecord = value
+            If value IsNot Nothing Then TypeID = value.Id22
+        End Set
+    End Property
+
+    Public ReadOnly Property Node As PhoneCallRecord
+        Get
+            Return _callRecord
+        End Get
+    End Property
+
+    Public Property PayPeriod As PayPeriod
+        Get
+            Return _payPeriod
+        End Get
+        Set(ByVal value As PayPeriod)
+            _payPeriod = value
+            RefreshPayPeriod()
+        End Set
+    End Property
+
+    Public Sub RefreshPayPeriod()
+        If _payPeriod IsNot Nothing Then PayPeriodID = _payPeriod.Id22
+    End Sub
+
+    Public Sub Calculate()
+        PeriodAmount = Earned + Benefit - Tax - Deduction
+    End Sub
+
+    Public Sub Save(ByVal connectionString As String)
+        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        Dim conn As New OleDbConnection(connectionString)
+        Dim cmd As New OleDbCommand()
+        Try
+            conn.Open()
+            cmd.Connection = conn
+            Dim pId As New OleDbParameter("ID", OleDbType.Integer)
+            pId.Value = _id
+            If _isDeleted Then
+                cmd.CommandText = "DELETE FROM CallSchedule WHERE ID=?"
+                cmd.Parameters.Add(pId)
+            Else
+                Dim cols As String() = {"TypeID", "PayPeriodID", "Started", "Earned", "Tax", "Deduction", "Benefit", "Active", "Inactive", "Included", "IsActive"}
+                Dim types As OleDbType() = {OleDbType.Integer, OleDbType.Integer, OleDbType.Date, OleDbType.Integer, OleDbType.Integer, OleDbType.Integer, OleDbType.Integer, OleDbType.Integer, OleDbType.Integer, OleDbType.Boolean, OleDbType.Boolean}
+                Dim vals As Object() = {TypeID, PayPeriodID, Started, CInt(Earned * 100), CInt(Tax * 100), CInt(Deduction * 100), CInt(Benefit * 100), Active, Inactive, Included, IsActive}
+                For i As Integer = 0 To cols.Length - 1
+                    Dim p As New OleDbParameter(cols(i), types(i))
+                    p.Value = vals(i)
+                    cmd.Parameters.Add(p)
+                Next
+                If _isNew2 Then
+                    cmd.CommandText = "INSERT INTO CallSchedule (" & String.Join(", ", cols) & ") VALUES (" & String.Join(", ", Enumerable.Repeat("?", cols.Length)) & ")"
+                Else
+                    cmd.CommandText = "UPDATE CallSchedule SET " & String.Join("=?, ", cols) & "=? WHERE ID=?"
+                    cmd.Parameters.Add(pId)
+                End If
+            End If
+            If cmd.ExecuteNonQuery() <> 1 Then Throw New Exception("CallSchedule was not saved.")
+            cmd.CommandText = "SELECT @@IDENTITY"
+            If _isNew2 Then _id = CInt(cmd.ExecuteScalar())
+            _isNew2 = False
+            _isDirty2 = False
+        Finally
+            If conn.State = ConnectionState.Open Then conn.Close()
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,2 @@
+Public Class GradeBook
+End Class
