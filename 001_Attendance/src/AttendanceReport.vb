@@ -21,7 +21,7 @@ Public Class AttendanceReport
         Dim classes = classDef.ExtractKindAAndB()
         If classes Is Nothing OrElse classes.Count = 0 Then Exit Sub
         ' Only students with Absent status are collected.
-        Dim studentsFromAbsent = classes.GetAllDependencies(AttendanceRecord4.AttendanceStatusEnum.Absent)
+        Dim studentsFromAbsent = classes.GetAllDependencies(AttendanceRecord4.AttendanceStatusEnum.NoShow)
         If studentsFromAbsent Is Nothing Then Exit Sub
 
         Dim students As New ArchiveCollection
@@ -52,7 +52,7 @@ Public Class AttendanceReport
             m.Title = da.FirstName
             m.CallStatus = Me.Items.Details
             ' Reminders here come from the person's Metadata, not from Entries.
-            DirectCast(m, ContactReport2).Reminders.AddItems(da.Metadata)
+            DirectCast(m, ContactReport2).Reminders.AddUniqueRange(da.Metadata)
             Me.Items.AddUnique(m)
         Next
     End Sub

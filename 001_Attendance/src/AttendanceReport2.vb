@@ -22,15 +22,15 @@ Public Class AttendanceReport2
 
     Public Sub New()
         MyBase.New()
-        Me.DateSelectField = CallLog2.ReportSettings.AttendanceDate
+        Me.DateSelectField = Platform.ReportSettings.AttendanceDate
         Me.Heading = EmbeddedStrings.ReadString(76923)
-        Me(CallLog2.ReportField.AttendanceDate) = EmbeddedStrings.ReadString(76966)
-        Me.EventType = CallLog2.CallStatusEnum.Attendance
+        Me(Platform.ReportField.AttendanceDate) = EmbeddedStrings.ReadString(76966)
+        Me.EventType = Platform.Attributes.Attendance
         ' Teachers are shown on screen but left out of ExportedFields.
-        Me.ShownFields = CallLog2.ReportFlags.Students Or CallLog2.ReportFlags.Items Or CallLog2.ReportFlags.Teachers Or CallLog2.ReportFlags.Units Or CallLog2.ReportFlags.Dates Or CallLog2.ReportFlags.Notes
+        Me.ShownFields = Platform.ReportFlags.Students Or Platform.ReportFlags.Items Or Platform.ReportFlags.Teachers Or Platform.ReportFlags.Units Or Platform.ReportFlags.Dates Or Platform.ReportFlags.Notes
         Me.PrintTitle = EmbeddedStrings.ReadString(76923)
-        Me.ExportedFields = CallLog2.ReportFlags.Students Or CallLog2.ReportFlags.Items Or CallLog2.ReportFlags.Units Or CallLog2.ReportFlags.Dates Or CallLog2.ReportFlags.Notes
-        Me.PrintOptions = CallLog2.ReportOptions.ShowHeader Or CallLog2.ReportOptions.ShowFooter Or CallLog2.ReportOptions.ShowTotals
+        Me.ExportedFields = Platform.ReportFlags.Students Or Platform.ReportFlags.Items Or Platform.ReportFlags.Units Or Platform.ReportFlags.Dates Or Platform.ReportFlags.Notes
+        Me.PrintOptions = Platform.ReportOptions.ShowHeader Or Platform.ReportOptions.ShowFooter Or Platform.ReportOptions.ShowTotals
     End Sub
 
 #End Region
@@ -42,7 +42,7 @@ Public Class AttendanceReport2
     ''' </summary>
     Public Overrides Sub BuildEntryList()
         Dim cl As New ArchiveCollection
-        For Each eday As ContactRecord In PersonProvider
+        For Each eday As PhoneCallRecord In PersonProvider
             cl.AddUnique(eday)
         Next
         Me.Entries = cl
@@ -56,16 +56,16 @@ Public Class AttendanceReport2
         End If
 
         ' CDate throws if the stored attendance date cannot be converted.
-        Dim cd As Date = CDate(Me.QueryValue(CallLog2.ReportField.AttendanceDate))
+        Dim cd As Date = CDate(Me.QueryValue(Platform.ReportField.AttendanceDate))
 
         Me.Notifications = New ItemCollection
-        Me.Notifications.Details = CallLog2.CallStatusEnum.Attendance
+        Me.Notifications.Details = Platform.Attributes.Attendance
         Me.Notifications.Description = EmbeddedStrings.ReadString(76438) & cd.ToLongDateString
 
         For Each entry As IContact In Me.Entries
-            ' Entries that are not a ContactRecord get no notification.
-            If TypeOf entry Is ContactRecord Then
-                Dim crt As ContactRecord = TryCast(entry, ContactRecord)
+            ' Entries that are not a PhoneCallRecord get no notification.
+            If TypeOf entry Is PhoneCallRecord Then
+                Dim crt As PhoneCallRecord = TryCast(entry, PhoneCallRecord)
                 If crt Is Nothing Then
                     Continue For
                 End If
@@ -99,7 +99,7 @@ Public Class AttendanceReport2
             Return
         End If
 
-        Dim cd As Date = CDate(Me.QueryValue(CallLog2.ReportField.AttendanceDate))
+        Dim cd As Date = CDate(Me.QueryValue(Platform.ReportField.AttendanceDate))
 
         Dim spathnamepdf As String = ""
         Try
@@ -114,10 +114,10 @@ Public Class AttendanceReport2
             Throw New Exception(EmbeddedStrings.ReadString(76553) & spathnamepdf)
         End Try
 
-        ' Every ContactRecord shares the same document and file path.
+        ' Every PhoneCallRecord shares the same document and file path.
         For Each entry As IContact In Me.Entries
-            If TypeOf entry Is ContactRecord Then
-                Dim crt As ContactRecord = CType(entry, ContactRecord)
+            If TypeOf entry Is PhoneCallRecord Then
+                Dim crt As PhoneCallRecord = CType(entry, PhoneCallRecord)
                 crt.Tag = doc
                 crt.Comment = spathnamepdf
             End If
@@ -129,13 +129,13 @@ Public Class AttendanceReport2
     End Sub
 
     ''' <summary>
-    ''' Non-ContactRecord contacts have no exported file and get an empty string.
+    ''' Non-PhoneCallRecord contacts have no exported file and get an empty string.
     ''' </summary>
     Public Overrides Function GetEntryPath(contact As IContact) As String
-        If Not TypeOf contact Is ContactRecord Then
+        If Not TypeOf contact Is PhoneCallRecord Then
             Return ""
         Else
-            Dim crt As ContactRecord = CType(contact, ContactRecord)
+            Dim crt As PhoneCallRecord = CType(contact, PhoneCallRecord)
             Return crt.Comment
         End If
     End Function

@@ -1,5 +1,5 @@
 Public Class AttendanceReport3
-    Inherits ExtendedModelBase
+    Inherits Platform
 
     Dim dayTables(6) As C1.C1PrintDocument.RenderTable
 
@@ -183,7 +183,7 @@ Public Class AttendanceReport3
         cell = headerTable.Body.Cell(1, 0)
         cell.RenderText.Text = EmbeddedStrings.ReadString(76648)
         cell = headerTable.Body.Cell(1, 1)
-        cell.RenderText.Text = record.DisplayName
+        cell.RenderText.Text = record.DisplayText
         cell = headerTable.Body.Cell(1, 2)
         cell.RenderText.Text = Format(schedulePeriod.StartDate, EmbeddedStrings.ReadString(26148))
         headerTable.Body.StyleTableCell.Font = New System.Drawing.Font(EmbeddedStrings.ReadString(76683), 11, System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline)

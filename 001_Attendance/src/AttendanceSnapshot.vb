@@ -28,8 +28,8 @@ Public Class AttendanceSnapshot
             If isFiltered AndAlso Not accIdList.Contains(crw.Rank) Then Continue For
             ' Classes with no account are skipped. Each owner is kept once, even when several
             ' classes share that owner.
-            If crw Is Nothing OrElse crw.Account Is Nothing Then Continue For
-            Dim accRow = crw.Account.Owner
+            If crw Is Nothing OrElse crw.Parent Is Nothing Then Continue For
+            Dim accRow = crw.Parent.Owner
             If accRow IsNot Nothing AndAlso Not classRes.Contains(accRow) Then classRes.AddUnique(accRow)
         Next
         Me.Persons = classRes

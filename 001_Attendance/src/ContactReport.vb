@@ -52,7 +52,7 @@ Public Class ContactReport
                         ' The file goes to the temp folder and is named from the display name
                         ' and report date, so exporting the same person for the same date
                         ' reuses one path.
-                        fileName = Path.GetTempPath() & record.DisplayName & EmbeddedStrings.ReadString(77161) & reportDate.ToString(EmbeddedStrings.ReadString(26148)) & EmbeddedStrings.ReadString(76544)
+                        fileName = Path.GetTempPath() & record.DisplayText & EmbeddedStrings.ReadString(77161) & reportDate.ToString(EmbeddedStrings.ReadString(26148)) & EmbeddedStrings.ReadString(76544)
                         ' Any earlier export at that path is removed first; File.Delete does
                         ' not fail when the file is absent.
                         File.Delete(fileName)

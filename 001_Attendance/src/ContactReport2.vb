@@ -60,7 +60,7 @@ Public Class ContactReport2
 	Public Property Status As ResultStatusEnum = ResultStatusEnum.None
 	Public Property StatusNote As String = ""
 	Public Property IsReminded As Boolean = False
-	Public Property CallStatus As Platform.CallStatusEnum = Platform.CallStatusEnum.NotCalled
+	Public Property CallStatus As Platform.Attributes = Platform.Attributes.NotCalled
 
 	Public Property StartDate As DateTime = Today
 	Public Property ReminderDate As DateTime = Today

@@ -7,7 +7,7 @@ Public Class ItemCollection
     Public Property Subject() As String
     Public Property Keywords() As String
     Public Property Description() As String = ""
-    Public Property Details() As Platform.CallStatusEnum
+    Public Property Details() As Platform.Attributes
 
 
     Public Function HasTag(ByVal account As Account) As Boolean

@@ -160,8 +160,8 @@ Public Class ItemReport
 
         Dim row As DataRow = Tbl.NewRow()
         row(EmbeddedStrings.ReadString(75966)) = LineNumber
-        row(EmbeddedStrings.ReadString(11488)) = dtl.Product_Code
-        row(EmbeddedStrings.ReadString(11499)) = dtl.Brand_Code
+        row(EmbeddedStrings.ReadString(11488)) = dtl.Reference
+        row(EmbeddedStrings.ReadString(11499)) = dtl.Prefix
         row(EmbeddedStrings.ReadString(11561)) = dtl.Name
         row(EmbeddedStrings.ReadString(11578)) = dtl.Title
         row(EmbeddedStrings.ReadString(11595)) = dtl.Company

@@ -1,5 +1,5 @@
 Public MustInherit Class PersonReportSerializer
-    Inherits CallLog2
+    Inherits Platform
 
     Public Overrides Function GetReportTitle() As String
         Return ReportTitle
@@ -20,19 +20,19 @@ Public MustInherit Class PersonReportSerializer
         End If
 
         ' Each build replaces any earlier report.
-        Report = New CallLog2.SerializedReport With {.Owner = Me}
+        Report = New Platform.SerializedReport With {.Owner = Me}
 
         For Each objItem As IContact In Persons
-            Dim postjob As ContactRecord = TryCast(objItem, ContactRecord)
+            Dim postjob As PhoneCallRecord = TryCast(objItem, PhoneCallRecord)
 
-            ' Only a ContactRecord carries Id22, so other contacts are left out of the report.
+            ' Only a PhoneCallRecord carries Id22, so other contacts are left out of the report.
             If postjob Is Nothing Then
                 Continue For
             End If
 
             ' Contact is saved as the e-mail status and ContactedStatus as the telephone status;
             ' RestorePersons maps them back the same way.
-            Report.S_PersonList.AddUnique(New CallLog2.SerializedReport.Serialize_PersonEntry With {.PersonID = postjob.Id22, .EmailSentStatus = objItem.Contact, .TelephoneContactStatus = objItem.ContactedStatus})
+            Report.S_PersonList.AddUnique(New Platform.SerializedReport.Serialize_PersonEntry With {.PersonID = postjob.Id22, .EmailSentStatus = objItem.Contact, .TelephoneContactStatus = objItem.ContactedStatus})
         Next
     End Sub
 
@@ -52,9 +52,9 @@ Public MustInherit Class PersonReportSerializer
 
         ' Without a report or a provider, Persons is left unchanged.
         Persons = New ArchiveCollection
-        For Each objItem As CallLog2.SerializedReport.Serialize_PersonEntry In Report.S_PersonList
+        For Each objItem As Platform.SerializedReport.Serialize_PersonEntry In Report.S_PersonList
 
-            Dim postjobs As ContactRecord = PersonProvider.GetById(objItem.PersonID)
+            Dim postjobs As PhoneCallRecord = PersonProvider.GetById(objItem.PersonID)
 
             postjobs.ContactedStatus = objItem.TelephoneContactStatus
             postjobs.Contact = objItem.EmailSentStatus

@@ -8,4 +8,5 @@ Partial Public Class PhoneCallRecord
             Return Name
         End Get
     End Property
+    Public Property Comment As String
 End Class

@@ -114,7 +114,7 @@ Public Class SummaryTableBuilder
                 ' Category then Label order decides the row order, since a row is appended when
                 ' its entry is first met.
                 For Each deltaFila In (From dl In ofe.Items
-                                       Order By dl.Category, dl.Label)
+                                       Order By dl.Prefix, dl.Reference)
                     ' The same entry seen in several periods keeps one row, and each period adds
                     ' onto it.
                     If sumas.ContainsKey(deltaFila) Then
@@ -224,8 +224,8 @@ Public Class SummaryTableBuilder
     Private Function FillRow(ByVal filaApoyo As DataRow, ByVal DP As PhoneCallRecord) As DataRow
         If filaApoyo Is Nothing OrElse DP Is Nothing Then Return Nothing
 
-        filaApoyo(EmbeddedStrings.ReadString(11488)) = DP.Label
-        filaApoyo(EmbeddedStrings.ReadString(11499)) = DP.Category
+        filaApoyo(EmbeddedStrings.ReadString(11488)) = DP.Reference
+        filaApoyo(EmbeddedStrings.ReadString(11499)) = DP.Prefix
         filaApoyo(EmbeddedStrings.ReadString(11561)) = DP.Name
         filaApoyo(EmbeddedStrings.ReadString(11578)) = DP.Title
         filaApoyo(EmbeddedStrings.ReadString(11595)) = DP.Company
