@@ -19,6 +19,15 @@ Public Class CallSchedule
     Public Property IsActive As Boolean = True
     Public Property Schedule As ScheduleEntry
     Public Property PeriodAmount As Decimal
+    Public Property OriginalCount As Integer
+    Public Property OriginalTotal As Decimal
+    Public Property NewCount As Integer
+    Public Property NewTotal As Decimal
+    Public Property ModifiedCount As Integer
+    Public Property ModifiedTotal As Decimal
+    Public Property Offered As Decimal
+    Public Property OfferedTotal As Decimal
+    Public Property HasComment As Boolean
 
     Public Sub New()
         _isNew2 = True
@@ -55,6 +64,12 @@ Public Class CallSchedule
             _callRecord = value
             If value IsNot Nothing Then TypeID = value.Id22
         End Set
+    End Property
+
+    Public ReadOnly Property Record As PhoneCallRecord
+        Get
+            Return _callRecord
+        End Get
     End Property
 
     Public ReadOnly Property Node As PhoneCallRecord

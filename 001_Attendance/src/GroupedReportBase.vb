@@ -12,7 +12,7 @@ Public MustInherit Class GroupedReportBase
 
         For Each me0 In (From md In AttendanceRecords Order By md.Date)
 
-            For Each md In From mf In me0.Entries Order By mf.Priority, mf.Sequence
+            For Each md In From mf In me0.Entries Order By mf.Level, mf.StartSlot
 
                 ' Ranked items are not tied to a person and are skipped.
                 If TypeOf md Is IRankedItem Then
@@ -20,7 +20,7 @@ Public MustInherit Class GroupedReportBase
 
                     Dim mcPerson As PhoneCallRecord
 
-                    mcPerson = md.Person
+                    mcPerson = md.PhoneCall
 
                     If mcPerson Is Nothing Then
                         Continue For

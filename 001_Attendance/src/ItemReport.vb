@@ -50,13 +50,13 @@ Public Class ItemReport
         Dim DTbl As DataTable = Create_DataTable()
 
         'Check we have in the parent source document and details
-        If _Parent_Source Is Nothing OrElse _Parent_Source.Details Is Nothing Then Return Nothing
+        If _Parent_Source Is Nothing OrElse _Parent_Source.Items Is Nothing Then Return Nothing
 
         ' Starts at 1 and grows only when a row is added, so skipped records leave no gaps in the
         ' numbering.
         Dim LineNumber As Integer = 1
         'Loop through all the records we want to export (ordered)
-        For Each fd As PhoneCallRecord In (From SD In _Parent_Source.Details Order By SD.Product_Code, SD.Brand_Code)
+        For Each fd As PhoneCallRecord In (From SD In _Parent_Source.Items Order By SD.Reference, SD.Prefix)
             ' A record with a schedule is reported from the schedule's batch, not from the
             ' record's own fields. If that batch is missing, the record is skipped rather than
             ' reported as unscheduled.
@@ -113,35 +113,35 @@ Public Class ItemReport
 
     Private Function Create_Row(ByVal Tbl As System.Data.DataTable, ByVal fd As CallSchedule, ByVal LineNumber As Integer) As System.Data.DataRow
         ' All three checks must pass. If any fails the row is dropped and takes no line number.
-        If fd Is Nothing OrElse Tbl Is Nothing OrElse fd.Source_Document_Batch Is Nothing Then Return Nothing
+        If fd Is Nothing OrElse Tbl Is Nothing OrElse fd.Record Is Nothing Then Return Nothing
 
         Dim row As DataRow = Tbl.NewRow()
         row(EmbeddedStrings.ReadString(75966)) = LineNumber
-        row(EmbeddedStrings.ReadString(11488)) = fd.Source_Document_Batch.Product_Code
-        row(EmbeddedStrings.ReadString(11499)) = fd.Source_Document_Batch.Brand_Code
-        row(EmbeddedStrings.ReadString(11561)) = fd.Source_Document_Batch.Name
-        row(EmbeddedStrings.ReadString(11578)) = fd.Source_Document_Batch.Title
-        row(EmbeddedStrings.ReadString(11595)) = fd.Source_Document_Batch.Company
+        row(EmbeddedStrings.ReadString(11488)) = fd.Record.Reference
+        row(EmbeddedStrings.ReadString(11499)) = fd.Record.Prefix
+        row(EmbeddedStrings.ReadString(11561)) = fd.Record.Name
+        row(EmbeddedStrings.ReadString(11578)) = fd.Record.Title
+        row(EmbeddedStrings.ReadString(11595)) = fd.Record.Company
         Dim addressText As String = ""
         ' The address gets a fixed prefix only when it has at least one character. Otherwise the
         ' cell holds an empty string.
-        If TextSearch.HasMinimumLength(fd.Source_Document_Batch.Address, 1) Then
-            addressText = String.Concat(EmbeddedStrings.ReadString(5130), fd.Source_Document_Batch.Address)
+        If TextSearch.HasMinimumLength(fd.Record.Address, 1) Then
+            addressText = String.Concat(EmbeddedStrings.ReadString(5130), fd.Record.Address)
         End If
         row(EmbeddedStrings.ReadString(11604)) = addressText
-        row(EmbeddedStrings.ReadString(11621)) = fd.Source_Document_Batch.Postcode
-        row(EmbeddedStrings.ReadString(75991)) = fd.Pack_Size
-        row(EmbeddedStrings.ReadString(76028)) = fd.Line_Price_Valuation
-        row(EmbeddedStrings.ReadString(76067)) = fd.EDN_Discount_Total
-        row(EmbeddedStrings.ReadString(76100)) = fd.EDN_Invoice_Quantity
+        row(EmbeddedStrings.ReadString(11621)) = fd.Record.Postcode
+        row(EmbeddedStrings.ReadString(75991)) = fd.OriginalCount
+        row(EmbeddedStrings.ReadString(76028)) = fd.OriginalTotal
+        row(EmbeddedStrings.ReadString(76067)) = fd.NewCount
+        row(EmbeddedStrings.ReadString(76100)) = fd.NewTotal
 
-        row(EmbeddedStrings.ReadString(76135)) = fd.Effective_Order_Discount_total
-        row(EmbeddedStrings.ReadString(76158)) = fd.Invoice_Discount_Amount
-        row(EmbeddedStrings.ReadString(76189)) = fd.Line_Final_Valuation
-        row(EmbeddedStrings.ReadString(76236)) = fd.Invoice_Quantity_Balance
+        row(EmbeddedStrings.ReadString(76135)) = fd.ModifiedCount
+        row(EmbeddedStrings.ReadString(76158)) = fd.ModifiedTotal
+        row(EmbeddedStrings.ReadString(76189)) = fd.Offered
+        row(EmbeddedStrings.ReadString(76236)) = fd.OfferedTotal
         ' The default comment is shown only when the batch status has not changed. A changed
         ' status leaves the comment blank.
-        If fd.Has_Batch_Status_Change = False Then
+        If fd.HasComment = False Then
             row(EmbeddedStrings.ReadString(76261)) = EmbeddedStrings.ReadString(76292)
 
         Else

@@ -4,6 +4,7 @@ Public Class PayPeriodCollection
     Inherits JasperDataLayer.BaseCollection(Of PayPeriod)
 
     Public Property IsLoaded As Boolean = True
+    Public Property IsApproved As Boolean
 
     '' ''Constructors
 

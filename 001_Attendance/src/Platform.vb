@@ -206,15 +206,15 @@ Public MustInherit Class Platform
     Public Property Document As Object
     Public Property PersonProvider As Object
     Public Property Institution As Object
-    Public Property Contacts As Object
-    Public Property Clients As Object
-    Public Property Courses As Object
-    Public Property Rates As Object
-    Public Property ofertas As Object
-    Public Property planModificado As Object
+    Public Property Contacts As ChargeLookup
+    Public Property Clients As PageItemCollection
+    Public Property Courses As PageCollection
+    Public Property Rates As DocumentCollection
+    Public Property ofertas As PayPeriodCollection
+    Public Property planModificado As PayPeriod
     Public Property propiedades As Object
     Public Property _Cached_Data As Object
-    Public Property _Parent_Source As Object
+    Public Property _Parent_Source As PayPeriod
 
     Public Overridable Sub ApplyFilter(celda As String)
     End Sub
