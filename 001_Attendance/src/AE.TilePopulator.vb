@@ -60,6 +60,8 @@ Public Interface ISchedulable
 	ReadOnly Property StatusText(Optional oAI As Account = Nothing) As String
 	Default Shadows Property Status(oAI As Account) As AttendanceRecord4.AttendanceStatusEnum
 	Property CurrentStudent As AttendanceRecord4
+	ReadOnly Property ItemName As String
+	ReadOnly Property PeriodName As String
 	Property IsEnabled As Boolean
 	Property Slot As AttendanceRecord4.AttendanceFlags
 	ReadOnly Property Caption As String

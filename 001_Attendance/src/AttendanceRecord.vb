@@ -309,7 +309,7 @@ Partial Public Class AttendanceRecord
         End Set
     End Property
 
-    Public ReadOnly Property DisplayName As String
+    Public ReadOnly Property DisplayName As String Implements ISchedulable.ItemName
         Get
             Return _studentName
         End Get
@@ -360,7 +360,7 @@ Partial Public Class AttendanceRecord
         End Set
     End Property
 
-    Public ReadOnly Property CourseName As String
+    Public ReadOnly Property CourseName As String Implements ISchedulable.PeriodName
         Get
             If _course IsNot Nothing Then
                 Return _course.FullName

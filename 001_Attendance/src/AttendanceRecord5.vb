@@ -415,7 +415,7 @@ Partial Public Class AttendanceRecord5
         End Set
     End Property
 
-    Public ReadOnly Property ItemName() As String
+    Public ReadOnly Property ItemName() As String Implements ISchedulable.ItemName
         Get
             If Me._owner IsNot Nothing Then
                 Return Me._owner.FullName
@@ -440,7 +440,7 @@ Partial Public Class AttendanceRecord5
         End Set
     End Property
 
-    Public ReadOnly Property PeriodName() As String
+    Public ReadOnly Property PeriodName() As String Implements ISchedulable.PeriodName
         Get
             If Me._periodCategory IsNot Nothing Then
                 Return Me._periodCategory.Name

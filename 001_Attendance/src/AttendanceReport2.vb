@@ -151,15 +151,15 @@ Public Class AttendanceReport2
         If ca Is Nothing Then
             Return crt
         End If
-        If ca.TableHead Is Nothing Then
+        If ca.CallRecord Is Nothing Then
             Return crt
         End If
-        If ca.TableBody Is Nothing Then
+        If ca.PayPeriod Is Nothing Then
             Return crt
         End If
 
-        Dim chead As PhoneCallRecord = ca.TableHead
-        Dim cbody As PayPeriod = ca.TableBody
+        Dim chead As PhoneCallRecord = ca.CallRecord
+        Dim cbody As PayPeriod = ca.PayPeriod
         Dim rd = crt
         rd.StartDoc()
         rd.DefaultUnit = UnitTypeEnum.Pixel
@@ -224,7 +224,7 @@ Public Class AttendanceReport2
         If ca Is Nothing Then
             Return
         End If
-        Dim cbody As PayPeriod = ca.TableBody
+        Dim cbody As PayPeriod = ca.PayPeriod
         Me.CreateDayTables(rd, cbody.StartDate, cbody.EndDate)
 
         Dim lists As ArrayList() = ca.MainTableLists
@@ -385,8 +385,8 @@ Public Class AttendanceReport2
         rowtofill.StyleTableCell.Font = New Font(EmbeddedStrings.ReadString(76683), 10, FontStyle.Regular)
         rowtofill.StyleTableCell.TextAlignHorz = AlignHorzEnum.Center
         rowtofill.Cell(0).RenderText.Text = cbc.StartTime.ToShortTimeString
-        rowtofill.Cell(1).RenderText.Text = cbc.UnitName
-        rowtofill.Cell(2).RenderText.Text = cbc.Location
+        rowtofill.Cell(1).RenderText.Text = cbc.ItemName
+        rowtofill.Cell(2).RenderText.Text = cbc.PeriodName
         rowtofill.Cell(0).StyleTableCell.TextAlignHorz = AlignHorzEnum.Far
         rowtofill.Cell(1).StyleTableCell.TextAlignHorz = AlignHorzEnum.Near
         rowtofill.Cell(0).StyleTableCell.Font = New System.Drawing.Font(EmbeddedStrings.ReadString(76683), 8, FontStyle.Bold)
@@ -396,14 +396,14 @@ Public Class AttendanceReport2
         Dim cstaffcolumnstart As Integer = 3
         For Each entry As ISchedulable In row.Items
             'for each staffmember
-            If entry.Record Is Nothing Then
+            If entry.CurrentStudent Is Nothing Then
                 Continue For
             End If
-            Dim dtstaff As Date = entry.Record.Date
+            Dim dtstaff As Date = entry.CurrentStudent.Date
             ' An item whose date is not among the first six dates of firstRow gets -1 and is left
             ' out of the row.
             Dim icolumn As Integer = Me.FindDateIndex(dtstaff, firstRow)
-            Dim btnotpresent As Boolean = entry.Record.State = AttendanceRecord4.RecordState.Changed
+            Dim btnotpresent As Boolean = entry.CurrentStudent.State = AttendanceRecord4.RecordState.Changed
             If icolumn >= 0 Then
                 icolumn = icolumn + cstaffcolumnstart
 

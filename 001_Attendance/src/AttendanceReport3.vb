@@ -97,7 +97,7 @@ Public Class AttendanceReport3
             If (Me.SelectedItems IsNot Nothing AndAlso _
                 Not Me.SelectedItems.Contains(item)) Then Continue For
             Dim callRecord As PhoneCallRecord = item
-            Dim schedule As ClassGroup = callRecord.Schedule
+            Dim schedule As CallSchedule = callRecord.Schedule
             ' Participants filled by CollectLessons always have a Schedule, so Refresh updates the
             ' day rows before the sheet is built from them.
             schedule.Refresh()
@@ -119,16 +119,16 @@ Public Class AttendanceReport3
         Return Nothing
     End Function
 
-    Private Function CreateDocument(ByVal schedule As ClassGroup) As C1.C1PrintDocument.C1PrintDocument
+    Private Function CreateDocument(ByVal schedule As CallSchedule) As C1.C1PrintDocument.C1PrintDocument
         Dim firstDayColumn As Byte = 3
         Dim document As New C1.C1PrintDocument.C1PrintDocument
         ' A missing schedule, record or period yields an empty, unstarted document, so callers
         ' always get a document back.
         If schedule Is Nothing Then Return document
         If schedule.Record Is Nothing Then Return document
-        If schedule.Period Is Nothing Then Return document
+        If schedule.PayPeriod Is Nothing Then Return document
         Dim record As PhoneCallRecord = schedule.Record
-        Dim schedulePeriod As PayPeriod = schedule.Period
+        Dim schedulePeriod As PayPeriod = schedule.PayPeriod
 
         With document
             .StartDoc()
@@ -205,9 +205,9 @@ Public Class AttendanceReport3
         Return document
     End Function
 
-    Private Sub RenderLessons(ByVal schedule As ClassGroup, ByVal document As C1.C1PrintDocument.C1PrintDocument)
+    Private Sub RenderLessons(ByVal schedule As CallSchedule, ByVal document As C1.C1PrintDocument.C1PrintDocument)
         If schedule Is Nothing Then Return
-        Dim schedulePeriod As PayPeriod = schedule.Period
+        Dim schedulePeriod As PayPeriod = schedule.PayPeriod
         Dim record As PhoneCallRecord = schedule.Record
         ' The seven day tables are rebuilt for every document, so rows from one student never
         ' carry into the next sheet.
@@ -215,7 +215,7 @@ Public Class AttendanceReport3
         Dim lastColumn As Integer = -1
         Dim columnOffset As Integer = 3
         Dim isFirst As Boolean = True
-        Dim dayRows As ArrayList() = schedule.DayRows
+        Dim dayRows As ArrayList() = schedule.MainTableLists
         If dayRows Is Nothing Then Return
         For dayIndex As Integer = 0 To dayRows.GetUpperBound(0)
             Dim rows As ArrayList = dayRows(dayIndex)
@@ -223,11 +223,11 @@ Public Class AttendanceReport3
             ' The first row of each day supplies the week dates used to place every row's marks. A
             ' day list that is present must therefore hold at least one entry, because rows(0)
             ' throws on an empty list.
-            Dim headerRow As ClassGroup.ReportRow = rows(0)
+            Dim headerRow As CallSchedule.ReportRow = rows(0)
 
             For Each item As Object In rows
-                If Not TypeOf item Is ClassGroup.ReportRow Then Continue For
-                Dim row As ClassGroup.ReportRow = item
+                If Not TypeOf item Is CallSchedule.ReportRow Then Continue For
+                Dim row As CallSchedule.ReportRow = item
                 ' dayIndex selects the day table, so it must stay within 0 to 6 to match
                 ' dayTables.
                 Me.AddLessonRow(row, CByte(dayIndex), headerRow)
@@ -255,7 +255,7 @@ Public Class AttendanceReport3
             Me.dayTables(dayIndex).Columns.AddSome(12)
             Me.dayTables(dayIndex).Header.Rows.AddSome(2)
 
-            Me.dayTables(dayIndex).Header.Cell(1, 0).RenderText.Text = Space(2) + DateCodec.DayName(dayIndex)
+            Me.dayTables(dayIndex).Header.Cell(1, 0).RenderText.Text = Space(2) + TextHelper.DayName(dayIndex)
             ' Columns 9 and 10 carry their own labels in the second header row. In columns 3 to 8,
             ' row 0 holds the month text and row 1 the day of the month.
             Me.dayTables(dayIndex).Header.Cell(1, 9).RenderText.Text = EmbeddedStrings.ReadString(17027)
@@ -345,13 +345,13 @@ Public Class AttendanceReport3
         End While
     End Sub
 
-    Private Sub AddLessonRow(ByVal row As ClassGroup.ReportRow, ByVal dayIndex As Byte, ByVal headerRow As ClassGroup.ReportRow)
+    Private Sub AddLessonRow(ByVal row As CallSchedule.ReportRow, ByVal dayIndex As Byte, ByVal headerRow As CallSchedule.ReportRow)
         Dim table As C1.C1PrintDocument.RenderTable = Me.dayTables(dayIndex)
         If table Is Nothing Then Return
         ' A row without lessons adds nothing, since its first lesson supplies the time, name and
         ' location cells.
-        If row.Lessons Is Nothing OrElse row.Lessons.Count <= 0 Then Return
-        Dim firstLesson As ISchedulable = row.Lessons(0)
+        If row.Items Is Nothing OrElse row.Items.Count <= 0 Then Return
+        Dim firstLesson As ISchedulable = row.Items(0)
 
         table.Body.Rows.AddSome(1)
 
@@ -363,8 +363,8 @@ Public Class AttendanceReport3
         tableRow.StyleTableCell.TextAlignHorz = C1.C1PrintDocument.AlignHorzEnum.Center
         tableRow.Cell(0).RenderText.Text = firstLesson.StartTime.ToShortTimeString
 
-        tableRow.Cell(1).RenderText.Text = firstLesson.Name
-        tableRow.Cell(2).RenderText.Text = firstLesson.Location
+        tableRow.Cell(1).RenderText.Text = firstLesson.ItemName
+        tableRow.Cell(2).RenderText.Text = firstLesson.PeriodName
 
         tableRow.Cell(0).StyleTableCell.TextAlignHorz = C1.C1PrintDocument.AlignHorzEnum.Far
         tableRow.Cell(1).StyleTableCell.TextAlignHorz = C1.C1PrintDocument.AlignHorzEnum.Near
@@ -376,14 +376,14 @@ Public Class AttendanceReport3
 
         Dim firstWeekColumn As Integer = 3
 
-        For Each lesson As ISchedulable In row.Lessons
-            If lesson.AttendanceInfo Is Nothing Then Continue For
+        For Each lesson As ISchedulable In row.Items
+            If lesson.CurrentStudent Is Nothing Then Continue For
 
-            Dim lessonDate As DateTime = lesson.AttendanceInfo.Date
+            Dim lessonDate As DateTime = lesson.CurrentStudent.Date
             ' FindDateColumn gives the week index 0 to 5, or -1 when no header date matches.
             ' Adding firstWeekColumn moves the index onto the table, so index 2 goes to column 5.
             Dim column As Integer = Me.FindDateColumn(lessonDate, headerRow)
-            Dim isChanged As Boolean = lesson.AttendanceInfo.State = AttendanceRecord4.RecordState.Changed
+            Dim isChanged As Boolean = lesson.CurrentStudent.State = AttendanceRecord4.RecordState.Changed
 
             If column > 0 Then
                 column += firstWeekColumn
@@ -404,17 +404,17 @@ Public Class AttendanceReport3
 
         ' A summary text takes the place of the total. Only the total is right-aligned, with 5
         ' units of padding.
-        If String.IsNullOrWhiteSpace(row.Summary) Then
+        If String.IsNullOrWhiteSpace(row.TotalText) Then
             tableRow.Cell(10).RenderText.Text = row.Total.ToString(EmbeddedStrings.ReadString(3544))
             tableRow.Cell(10).StyleTableCell.TextAlignHorz = C1.C1PrintDocument.AlignHorzEnum.Far
             tableRow.Cell(10).StyleTableCell.Padding.Right = 5
         Else
-            tableRow.Cell(10).RenderText.Text = row.Summary
+            tableRow.Cell(10).RenderText.Text = row.TotalText
         End If
 
-        If Not String.IsNullOrWhiteSpace(row.Remarks) Then
+        If Not String.IsNullOrWhiteSpace(row.Notes) Then
             tableRow.Cell(11).StyleTableCell.Font = New Font(EmbeddedStrings.ReadString(76683), 7, System.Drawing.FontStyle.Regular)
-            tableRow.Cell(11).RenderText.Text = row.Remarks
+            tableRow.Cell(11).RenderText.Text = row.Notes
             ' FittedAllCharacters is read after the remarks text is set. A row that doesn't fit
             ' grows by half once, with no further check.
             If Not tableRow.Cell(11).RenderText.FittedAllCharacters Then
@@ -426,7 +426,7 @@ Public Class AttendanceReport3
         tableRow.StyleTableCell.TextAlignVert = C1.C1PrintDocument.AlignVertEnum.Near
     End Sub
 
-    Public Function FindDateColumn(ByVal lessonDate As DateTime, ByVal row As ClassGroup.ReportRow) As Integer
+    Public Function FindDateColumn(ByVal lessonDate As DateTime, ByVal row As CallSchedule.ReportRow) As Integer
         For index As Integer = 0 To 5
             ' DateTime equality also compares the time of day, so a lesson date only matches a
             ' header date with the same time. row.Dates needs at least six entries.

@@ -28,6 +28,15 @@ Public Class CallSchedule
     Public Property Offered As Decimal
     Public Property OfferedTotal As Decimal
     Public Property HasComment As Boolean
+    Public Property MainTableLists As ArrayList()
+
+    Public Class ReportRow
+        Public Property Items As New ArrayList
+        Public Property TotalText As String = ""
+        Public Property Total As Decimal
+        Public Property Notes As String = ""
+        Public Property Dates As Date() = New Date(5) {}
+    End Class
 
     Public Sub New()
         _isNew2 = True
@@ -90,6 +99,39 @@ Public Class CallSchedule
 
     Public Sub RefreshPayPeriod()
         If _payPeriod IsNot Nothing Then PayPeriodID = _payPeriod.Id22
+    End Sub
+
+    Public Sub Refresh()
+        MainTableLists = New ArrayList(6) {}
+        If _callRecord Is Nothing OrElse _callRecord.Details Is Nothing OrElse _payPeriod Is Nothing Then Return
+        For day As Integer = 0 To 6
+            Dim first As Date = _payPeriod.StartDate.Date
+            While (CInt(first.DayOfWeek) + 6) Mod 7 <> day
+                first = first.AddDays(1)
+            End While
+            Dim rows As New ArrayList
+            For Each item As ISchedulable In _callRecord.Details
+                If item.CurrentStudent Is Nothing Then Continue For
+                Dim itemDate As Date = item.CurrentStudent.Date.Date
+                If itemDate < _payPeriod.StartDate.Date OrElse itemDate > _payPeriod.EndDate.Date Then Continue For
+                If (CInt(itemDate.DayOfWeek) + 6) Mod 7 <> day Then Continue For
+                Dim row As ReportRow = Nothing
+                For Each existing As ReportRow In rows
+                    Dim sample As ISchedulable = DirectCast(existing.Items(0), ISchedulable)
+                    If sample.StartTime.TimeOfDay = item.StartTime.TimeOfDay AndAlso sample.ItemName = item.ItemName Then row = existing
+                Next
+                If row Is Nothing Then
+                    row = New ReportRow
+                    For week As Integer = 0 To 5
+                        row.Dates(week) = first.AddDays(7 * week)
+                    Next
+                    rows.Add(row)
+                End If
+                row.Items.Add(item)
+                If item(Nothing) = AttendanceRecord4.AttendanceStatusEnum.Attended Then row.Total += 1
+            Next
+            If rows.Count > 0 Then MainTableLists(day) = rows
+        Next
     End Sub
 
     Public Sub Calculate()

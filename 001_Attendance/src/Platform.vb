@@ -73,6 +73,7 @@ Public MustInherit Class Platform
         List = 6
         Normal = 7
         Student_OPS = 8
+        Standard = 9
     End Enum
 
     Public Enum ReportSettings

@@ -30,7 +30,7 @@ Public Class WeeklyAttendanceReport
         ReportType = ReportSettings.Period
         ReportID = EmbeddedStrings.ReadString(77979)
         Me(ReportField.Subtitle) = EmbeddedStrings.ReadString(78050)
-        DefaultStatus = CallStatusEnum.Standard
+        DefaultStatus = Attributes.Standard
         ' Email is allowed but is not part of the default output.
         AllowedMediasOfOutput = ReportFlags.Display Or ReportFlags.Export Or ReportFlags.Email Or ReportFlags.Print Or ReportFlags.Preview Or ReportFlags.Archive
         ReportData = EmbeddedStrings.ReadString(77979)
@@ -52,7 +52,7 @@ Public Class WeeklyAttendanceReport
 
         If archive IsNot Nothing Then
             ReportItems = New ItemCollection()
-            ReportItems.Details = CallStatusEnum.Standard
+            ReportItems.Details = Attributes.Standard
             ReportItems.Description = EmbeddedStrings.ReadString(77570)
             periodStart = CDate(SelectionValue(ReportField.Period))
             ' Last day of the selected month, for example the 29th for a February in a leap
@@ -466,10 +466,10 @@ Public Class WeeklyAttendanceReport
                 If oLine.Source IsNot Nothing Then
                     If Not TypeOf oLine.Source Is AttendanceRecord5 Then Continue For
                     oOther = CType(oLine.Source, AttendanceRecord5)
-                    If oOther.Student IsNot oRecord.Student Then Continue For
-                    If oOther.TeacherId <> oRecord.TeacherId Then Continue For
-                    If oOther.LessonId <> oRecord.LessonId Then Continue For
-                    If oOther.SectionId <> oRecord.SectionId Then Continue For
+                    If oOther.Owner IsNot oRecord.Owner Then Continue For
+                    If oOther.Period <> oRecord.Period Then Continue For
+                    If oOther.Lane <> oRecord.Lane Then Continue For
+                    If oOther.Span <> oRecord.Span Then Continue For
                     If oOther.Fee(Nothing) <> oRecord.Fee(Nothing) Then Continue For
                     ' Trackers sit one index behind body rows because index 0 of each weekday
                     ' list is the calendar template, which has no row. Tracker i therefore
