@@ -18,7 +18,7 @@ Friend Module CommandHelper
     Public Sub DumpParameterInfo(ByVal parameters As OleDbParameterCollection)
         PrepareParameters(parameters)
         For Each p As OleDbParameter In parameters
-            Debug.WriteLine(p.ParameterName & "=" & CStr(If(p.Value Is DBNull.Value, "", p.Value)))
+            Debug.WriteLine(CStr(If(p.Value Is DBNull.Value, "", p.Value)))
         Next
     End Sub
 End Module
