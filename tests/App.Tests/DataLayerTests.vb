@@ -1,0 +1,132 @@
+Imports Attendance
+Imports Mono.Data.Sqlite
+
+' The data layer's jobs on a database made from the shipped schema (where their SQL is visible) or on objects in memory.
+Public Class DataLayerTests
+    Friend Shared Function NewDatabase() As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        DatabaseSchema.CreateDatabase(path)
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=""" & path & """"
+    End Function
+
+    ' Rows whose writing SQL is behind hidden strings are put in directly.
+    Friend Shared Sub Insert(ByVal cs As String, ByVal sql As String)
+        Using c As New SqliteConnection("Data Source=" & cs.Split(""""c)(1))
+            c.Open()
+            Using cmd As New SqliteCommand(sql, c)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeIsSavedLoadedByIdAndCounted()
+        Dim cs = NewDatabase()
+        Dim staff As New Page2 With {.Name = "Piano", .ModifiedDate = #3/1/2027#, .Status = Page2.Status2.Review}
+        staff.Save(cs)
+        Assert.True(staff.Id22 > 0)
+        Dim loaded As New Page2(cs, staff.Id22)
+        Assert.True(loaded.IsValid)
+        Assert.Equal("Piano", loaded.Name)
+        Assert.Equal(#3/1/2027#, loaded.ModifiedDate)
+        Assert.Equal("PPI", loaded.StatusLabel)
+        ' A new employee has sort order -1, the id of a household not yet stored.
+        Assert.True(Page2.HasChildren(cs, New PageCache()))
+    End Sub
+
+    <Fact>
+    Public Sub PayGroupsAreSavedLoadedByIdAndListed()
+        Dim cs = NewDatabase()
+        Dim weekly As New CacheEntry With {.PageNumber = 40, .Timestamp = #3/17/2027#, .Kind = CacheEntry.EntryKind.Alternate, .Enabled = True}
+        weekly.Save(cs)
+        Call New CacheEntry With {.PageNumber = 20, .Timestamp = #9/1/2027#}.Save(cs)
+        Dim loaded As New CacheEntry(cs, weekly.Id22)
+        Assert.True(loaded.IsValid)
+        Assert.Equal(40, loaded.PageNumber)
+        Assert.Equal(CacheEntry.EntryKind.Alternate, loaded.Kind)
+        Assert.True(loaded.Enabled)
+        Assert.Equal(weekly.ToString(), loaded.ToString())
+        Assert.Equal(2, New CacheEntryCollection(cs).Count)
+    End Sub
+
+    <Fact>
+    Public Sub AMissingTableReachesTheCallerAsALoadError()
+        Dim path As String = IO.Path.GetTempFileName()
+        Dim ex = Assert.Throws(Of Exception)(Function() New CacheEntryCollection("Data Source=""" & path & """"))
+        Assert.StartsWith("Unable to Save: ", ex.Message)
+        Assert.Contains("tblPayGroups", ex.Message)
+    End Sub
+
+    <Fact>
+    Public Sub HouseholdLoadsItsBillingRecordsBesideItsAccounts()
+        Dim cs = NewDatabase()
+        Dim household As New PageCache()
+        household.AddEntry(New Account With {.FirstName = "Ann", .LastName = "Lee"})
+        Insert(cs, "INSERT INTO AccountRecord (E6095, E6131, E6296) VALUES (3, -1, 0), (3, -1, 1), (4, -1, 0), (3, 9, 0)")
+        household.SetResolver(cs, 3)
+        Assert.Equal(2, household.ResolverList.Count)
+        Assert.All(household.ResolverList, Sub(r) Assert.Same(household, r.Branch))
+        Assert.Equal(1, household.Queries.ActiveResolverCount())
+        Assert.Same(household.FirstEntry(), household.EntryList(0))
+    End Sub
+
+    <Fact>
+    Public Sub HolidayIsSavedAndFoundByDate()
+        Dim cs = NewDatabase()
+        Dim holiday As New Entry With {.Date = #12/25/2027 10:30:00 AM#, .PageNumber = 12}
+        holiday.Save(cs)
+        Dim loaded As New Entry(cs, holiday.Id22)
+        Assert.True(loaded.IsLoaded)
+        Assert.Equal(#12/25/2027#, loaded.Date)
+        Assert.True(EntryCollection.HasEntryOn(cs, #12/25/2027 6:00:00 PM#))
+        Assert.False(EntryCollection.HasEntryOn(cs, #12/26/2027#))
+    End Sub
+
+    <Fact>
+    Public Sub WeekSheetIsBuiltFromTheTimetableAndItsMarksCounted()
+        Dim cs = NewDatabase()
+        Dim monday As Date = #3/15/2027#
+        Dim menus As New MenuCollection()
+        For Each lesson In {New Attachment With {.JobID = 1, .Rank = 0, .StartSlot = 36, .EndSlot = 38},
+                            New Attachment With {.JobID = 1, .Rank = 1, .StartSlot = 36, .EndSlot = 38},
+                            New Attachment With {.JobID = 2, .Rank = 0, .StartSlot = 40, .EndSlot = 42},
+                            New Attachment With {.JobID = 1, .Rank = 0, .StartSlot = 44, .EndSlot = 46}}
+            lesson.Active = True
+            lesson.ScheduledStart = #3/1/2027#
+            lesson.ScheduledEnd = #6/30/2027#
+            lesson.Save(cs)
+            menus.AddUnique(lesson)
+        Next
+        Dim sheet = AttendanceRecord4.BuildWeekRecord(cs, 1, monday, menus)
+        Dim marks = sheet.Entries.ExtractKindA()
+        Assert.Equal(2, marks.Count)
+        Assert.All(marks, Sub(m) Assert.Equal(AttendanceRecord4.AttendanceStatusEnum.Attended, m.Status))
+        Assert.Equal(AttendanceRecord4.RecordState.Unchanged, sheet.State)
+        Call New Entry With {.Date = monday}.Save(cs)
+        Assert.Equal(AttendanceRecord4.RecordState.Changed, AttendanceRecord4.BuildWeekRecord(cs, 1, monday, menus).State)
+    End Sub
+
+    <Fact>
+    Public Sub NextPayPeriodFollowsTheNewestLoaded()
+        Dim cs = NewDatabase()
+        Insert(cs, "INSERT INTO PayPeriod (StartDate, E27190, E27209, E6095) VALUES ('2027-01-01 00:00:00', '2027-01-01 00:00:00', '2027-01-14 00:00:00', 1), ('2027-01-15 00:00:00', '2027-01-15 00:00:00', '2027-01-28 00:00:00', 1)")
+        Dim periods As New PayPeriodCollection(cs, 1)
+        Assert.Equal(1, periods.Count)
+        Dim nextPeriod = PayPeriodCollection.CreateNextPeriod(periods, New ScheduleEntry(), PayPeriod.PayPeriodFrequencyEnum.TwoWeeks)
+        Assert.Equal(#1/29/2027#, nextPeriod.StartDate)
+        Assert.Equal(#2/11/2027#, nextPeriod.EndDate)
+        Assert.True(nextPeriod.IsNew)
+    End Sub
+
+    <Fact>
+    Public Sub LedgerTotalsAddTaxAndDiscount()
+        Dim ledger As New AccountRecord With {.Amount = 0.1D, .Balance = -0.05D}
+        Dim lesson As New LedgerEntry2 With {.Amount = 20D, .Quantity = 2, .Taxable = True, .Discounted = True, .Group = ledger}
+        Dim book As New LedgerEntry2 With {.Rate = 2.5F, .Quantity = 4, .Group = ledger}
+        ledger.AddEntry(lesson)
+        ledger.AddEntry(book)
+        Assert.Equal(4D, lesson.TaxAmount)
+        Assert.Equal(-2D, lesson.DiscountAmount)
+        Assert.Equal(52D, ledger.SumBalances())
+    End Sub
+End Class
