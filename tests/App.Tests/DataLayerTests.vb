@@ -107,6 +107,21 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub DaysCancellationsAreRegisteredOnItsSheet()
+        Dim cs = NewDatabase()
+        Dim monday As Date = #3/15/2027#
+        Dim lesson As New Attachment With {.JobID = 1, .Rank = 0, .StartSlot = 36, .EndSlot = 38, .VendorID = 7, .InventoryItemID = 5}
+        lesson.Active = True
+        lesson.ScheduledStart = #3/1/2027#
+        lesson.ScheduledEnd = #6/30/2027#
+        Dim sheet = AttendanceRecord4.BuildWeekRecord(cs, 1, monday, New MenuCollection From {lesson})
+        Insert(cs, "INSERT INTO AttendanceRecord2 (E23806, E23825, E1559, E17370, E17387, E23844) VALUES ('2027-03-15 00:00:00', 1, 5, 7, 36, 0), ('2027-03-16 00:00:00', 2, 5, 7, 36, 0)")
+        CallLog.Register(cs, sheet, monday, Nothing, Nothing, Nothing, Nothing)
+        Assert.Equal(1, sheet.Lookups.Count)
+        Assert.Equal(AttendanceRecord4.AttendanceStatusEnum.StudentCancelled, sheet.Entries.ExtractKindA()(0).Status)
+    End Sub
+
+    <Fact>
     Public Sub NextPayPeriodFollowsTheNewestLoaded()
         Dim cs = NewDatabase()
         Insert(cs, "INSERT INTO PayPeriod (StartDate, E27190, E27209, E6095) VALUES ('2027-01-01 00:00:00', '2027-01-01 00:00:00', '2027-01-14 00:00:00', 1), ('2027-01-15 00:00:00', '2027-01-15 00:00:00', '2027-01-28 00:00:00', 1)")
