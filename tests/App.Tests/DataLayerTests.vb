@@ -144,4 +144,86 @@ Public Class DataLayerTests
         Assert.Equal(-2D, lesson.DiscountAmount)
         Assert.Equal(52D, ledger.SumBalances())
     End Sub
+
+    <Fact>
+    Public Sub PayPeriodStatementIsTotalledAndSaved()
+        Dim cs = NewDatabase()
+        Dim teacher As New PhoneCallRecord(), other As New PhoneCallRecord()
+        Dim period As New PayPeriod With {.Statement = New RecordCollection2 From {
+            New CallSchedule With {.CallRecord = teacher, .Earned = 100D, .Tax = 10D, .Deduction = 5D, .Benefit = 2D, .Active = 3, .Inactive = 1},
+            New CallSchedule With {.CallRecord = teacher, .Earned = 40D},
+            New CallSchedule With {.CallRecord = other, .Earned = 50D, .Included = False}}}
+        period.UpdatePaidTotal()
+        Assert.Equal(127D, period.PaidTotal)
+        ' Each teacher counts once in the totals, whether included in the pay or not.
+        Assert.Equal(137D, period.CalculateTotals())
+        Assert.Equal(4, period.TotalCount)
+        period.Statement.LoadNested(cs)
+        Assert.Equal(3, period.Statement.Select(Function(r) r.Id22).Where(Function(id) id > 0).Distinct().Count())
+    End Sub
+
+    <Fact>
+    Public Sub TermOrClosureIsFoundByDate()
+        Dim cs = NewDatabase()
+        Insert(cs, "INSERT INTO CounterBalance_C (E38911, E27190, E38930, E38951) VALUES ('Spring', '2027-01-04 00:00:00', '2027-03-26 00:00:00', 1), ('Easter', '2027-03-29 00:00:00', '2027-04-09 00:00:00', 1)")
+        Dim terms As New RecordCollection4(cs)
+        Assert.Equal(2, terms.Count)
+        Assert.Equal("Easter", terms.FindByDate(#4/1/2027#).Title)
+        Assert.Null(terms.FindByDate(#3/27/2027#))
+    End Sub
+
+    <Fact>
+    Public Sub SavesFollowTheRecordFlags()
+        Dim cs = NewDatabase()
+        Dim staff As New Page2 With {.Name = "Piano"}
+        staff.Save(cs)
+        staff.Name = "Violin"
+        staff.Save(cs)
+        Assert.Equal("Violin", New Page2(cs, staff.Id22).Name)
+        Dim group As New CacheEntry With {.PageNumber = 10}
+        group.Save(cs)
+        group.MarkDeleted()
+        group.Save(cs)
+        Assert.False(New CacheEntry(cs, group.Id22).IsValid)
+        Assert.False(New Page2(cs, 999).IsValid)
+    End Sub
+
+    <Fact>
+    Public Sub SavingAHolidayRemovedElsewhereIsAConcurrencyError()
+        Dim cs = NewDatabase()
+        Dim holiday As New Entry With {.Date = #7/1/2027#}
+        holiday.Save(cs)
+        Dim elsewhere As New Entry(cs, holiday.Id22)
+        elsewhere.MarkDeleted()
+        elsewhere.Save(cs)
+        holiday.Date = #7/2/2027#
+        Dim ex = Assert.Throws(Of Exception)(Sub() holiday.Save(cs))
+        Assert.Equal("Exception saving to DB:Concurrent Access Violation, please refresh and try again", ex.Message)
+        Assert.True(holiday.IsDirty4)
+    End Sub
+
+    <Fact>
+    Public Sub HolidaysOnALessonsWeekdayAreCountedFromItsStart()
+        Dim lesson As New Attachment With {.Rank = 0}
+        lesson.ScheduledStart = #3/10/2027#
+        lesson.ScheduledEnd = #3/31/2027#
+        Dim holidays As New EntryCollection()
+        For Each d In {#3/8/2027#, #3/15/2027#, #3/16/2027#, #3/22/2027#}
+            holidays.AddUnique(New Entry With {.Date = d})
+        Next
+        Assert.Equal(2, holidays.CountMatchingDays(lesson, #3/1/2027#))
+        Assert.Equal(0, holidays.CountMatchingDays(lesson, #4/1/2027#))
+    End Sub
+
+    <Fact>
+    Public Sub NextPayPeriodRules()
+        Dim schedule As New ScheduleEntry With {.StartDate = #3/15/2027#}
+        Dim first = PayPeriodCollection.CreateNextPeriod(New PayPeriodCollection(), schedule, PayPeriod.PayPeriodFrequencyEnum.CalendarMonth)
+        Assert.Equal(#3/1/2027#, first.StartDate)
+        Assert.Equal(#3/31/2027#, first.EndDate)
+        Dim periods As New PayPeriodCollection From {New PayPeriod With {.StartDate = #3/15/2027#, .EndDate = #3/21/2027#}}
+        Dim monthly = PayPeriodCollection.CreateNextPeriod(periods, schedule, PayPeriod.PayPeriodFrequencyEnum.CalendarMonth)
+        Assert.Equal(#4/1/2027#, monthly.StartDate)
+        Assert.Equal(#4/30/2027#, monthly.EndDate)
+    End Sub
 End Class
