@@ -127,6 +127,7 @@ Public Class DataLayerTests
         Insert(cs, "INSERT INTO PayPeriod (StartDate, E27190, E27209, E6095) VALUES ('2027-01-01 00:00:00', '2027-01-01 00:00:00', '2027-01-14 00:00:00', 1), ('2027-01-15 00:00:00', '2027-01-15 00:00:00', '2027-01-28 00:00:00', 1)")
         Dim periods As New PayPeriodCollection(cs, 1)
         Assert.Equal(1, periods.Count)
+        Assert.False(periods(0).IsNew)
         Dim nextPeriod = PayPeriodCollection.CreateNextPeriod(periods, New ScheduleEntry(), PayPeriod.PayPeriodFrequencyEnum.TwoWeeks)
         Assert.Equal(#1/29/2027#, nextPeriod.StartDate)
         Assert.Equal(#2/11/2027#, nextPeriod.EndDate)
@@ -170,6 +171,16 @@ Public Class DataLayerTests
         Assert.Equal(2, terms.Count)
         Assert.Equal("Easter", terms.FindByDate(#4/1/2027#).Title)
         Assert.Null(terms.FindByDate(#3/27/2027#))
+    End Sub
+
+    <Fact>
+    Public Sub ClassTypesAreListedWithTheirTerm()
+        Dim cs = NewDatabase()
+        Insert(cs, "INSERT INTO tlkpLITSTerm (IDLITSTerm, IDYear) VALUES (1, 2027)")
+        Insert(cs, "INSERT INTO tblClassTypes (IDLITSTerm, E11510, E11687) VALUES (1, 'Piano', 2), (5, 'Choir', 0)")
+        Dim types As New RecordCollection3(cs)
+        Assert.Equal({"Piano", "Choir"}, types.Select(Function(t) t.Title))
+        Assert.Equal(2, CInt(types(0).State))
     End Sub
 
     <Fact>
