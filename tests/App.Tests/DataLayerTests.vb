@@ -164,6 +164,24 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub TeachersPayPeriodReportCountsAttendedLessonsByWeekday()
+        Dim teacher As New PhoneCallRecord()
+        For Each day In {#3/1/2027#, #3/8/2027#, #3/2/2027#, #3/15/2027#}
+            Dim lesson As New AttendanceRecord5 With {.CurrentStudent = New AttendanceRecord4 With {.Date = day}, .StartSlot = 36}
+            If day = #3/8/2027# Then lesson.Status = AttendanceRecord4.AttendanceStatusEnum.StudentCancelled
+            teacher.Details.AddUnique(lesson)
+        Next
+        Dim report As New CallSchedule With {.CallRecord = teacher, .PayPeriod = New PayPeriod With {.StartDate = #3/1/2027#, .EndDate = #3/14/2027#}}
+        report.Refresh()
+        Dim mondays As CallSchedule.ReportRow = Assert.Single(report.MainTableLists(0))
+        Assert.Equal(2, mondays.Items.Count)
+        Assert.Equal(1D, mondays.Total)
+        Assert.Equal(#3/8/2027#, mondays.Dates(1))
+        Assert.Single(report.MainTableLists(1))
+        Assert.Null(report.MainTableLists(2))
+    End Sub
+
+    <Fact>
     Public Sub TermOrClosureIsFoundByDate()
         Dim cs = NewDatabase()
         Insert(cs, "INSERT INTO CounterBalance_C (E38911, E27190, E38930, E38951) VALUES ('Spring', '2027-01-04 00:00:00', '2027-03-26 00:00:00', 1), ('Easter', '2027-03-29 00:00:00', '2027-04-09 00:00:00', 1)")
@@ -174,7 +192,7 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
-    Public Sub ClassTypesAreListedWithTheirTerm()
+    Public Sub ClassTypesAreListed()
         Dim cs = NewDatabase()
         Insert(cs, "INSERT INTO tlkpLITSTerm (IDLITSTerm, IDYear) VALUES (1, 2027)")
         Insert(cs, "INSERT INTO tblClassTypes (IDLITSTerm, E11510, E11687) VALUES (1, 'Piano', 2), (5, 'Choir', 0)")
