@@ -42,7 +42,7 @@ Public Class AttendanceRecord3
             Else
                 If (TypeOf (reader.Item(EmbeddedStrings.ReadString(17210))) Is Byte) Then _homeroomStatus = CType(reader.Item(EmbeddedStrings.ReadString(17210)), AttendanceRecord4.AttendanceStatusEnum)
                 If (TypeOf (reader.Item(EmbeddedStrings.ReadString(14974))) Is Byte) Then _markers = CType(reader.Item(EmbeddedStrings.ReadString(14974)), AttendanceRecord4.AttendanceFlags)
-                If (TypeOf (reader.Item(EmbeddedStrings.ReadString(17427))) Is DateTime) Then _isConfirmed = CType(reader.Item(EmbeddedStrings.ReadString(17427)), Boolean)
+                If (TypeOf (reader.Item(EmbeddedStrings.ReadString(17427))) Is Boolean) Then _isConfirmed = CType(reader.Item(EmbeddedStrings.ReadString(17427)), Boolean)
             End If
         Catch ex As Exception
         End Try

@@ -202,6 +202,24 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub StudentsMarkIsReadFromItsRow()
+        Dim row As New DataTable()
+        For Each c In {"E23563", "E22014", "E1559"} : row.Columns.Add(c, GetType(Integer)) : Next
+        For Each c In {"E23572", "E23583"} : row.Columns.Add(c, GetType(Short)) : Next
+        For Each c In {"E17210", "E14974"} : row.Columns.Add(c, GetType(Byte)) : Next
+        row.Columns.Add("E17427", GetType(Boolean))
+        row.Rows.Add(4, 9, 2, 375S, 1S, CByte(3), CByte(0), True)
+        Using r = row.CreateDataReader()
+            r.Read()
+            Dim mark As New AttendanceRecord3(r)
+            Assert.Equal(9, mark.StudentId)
+            Assert.Equal(3.75D, mark.Mark)
+            Assert.Equal(AttendanceRecord4.AttendanceStatusEnum.StudentCancelled, mark.HomeroomStatus)
+            Assert.True(mark.IsConfirmed)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SavesFollowTheRecordFlags()
         Dim cs = NewDatabase()
         Dim staff As New Page2 With {.Name = "Piano"}
