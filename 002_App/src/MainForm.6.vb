@@ -48,7 +48,7 @@ Partial Public Class MainForm
             ' Exclusions are painted before entries are drawn, so entry text and flags land on top
             ' of the exclusion colours.
             Call LoadEntries()
-            For Each entry As GridCell In _entries
+            For Each entry As AttendanceMark In _entries
                 DrawEntry(entry)
             Next
         Catch ex As Exception
@@ -128,7 +128,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Friend Sub DrawEntry(ByVal calItem As GridCell)
+    Friend Sub DrawEntry(ByVal calItem As AttendanceMark)
         If calItem Is Nothing Then
             Exit Sub
         End If
@@ -207,7 +207,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Function FindEntryColumn(ByVal cevent As GridCell, ByVal row As Integer) As Integer
+    Private Function FindEntryColumn(ByVal cevent As AttendanceMark, ByVal row As Integer) As Integer
         Dim wkofMth As Byte
         Dim r As C1.Win.C1FlexGrid.CellRange
 
@@ -217,8 +217,8 @@ Partial Public Class MainForm
         ' means no match or no entry.
         For i = 1 To _grids(wkofMth).Cols.Count - 1
             r = _grids(wkofMth).GetCellRange(row, i)
-            Dim thisitem As GridCell
-            thisitem = TryCast(r.Data, GridCell)
+            Dim thisitem As AttendanceMark
+            thisitem = TryCast(r.Data, AttendanceMark)
 
             If Not thisitem Is Nothing AndAlso thisitem.obs_guid = cevent.obs_guid Then
                 Return i

@@ -5,7 +5,7 @@ Partial Public Class MainForm
 #Region " modifier keys"
 #End Region
 
-    Friend Function TryApplyChange(ByVal changed As GridCell, ByVal original As GridCell) As Boolean
+    Friend Function TryApplyChange(ByVal changed As AttendanceMark, ByVal original As AttendanceMark) As Boolean
         Dim failed As Boolean = False
         Dim cellIsDeleted As Boolean
         Dim cellIsNew As Boolean

@@ -167,8 +167,8 @@ Partial Public Class MainForm
     'switching lessons:
     Dim _isPreviewing As Boolean = False       'true when moving lessons
     Dim _isPrinting As Boolean = False       'true when switching lessons
-    Dim _previewNode As GridCell
-    Dim _draggedLesson As GridCell
+    Dim _previewNode As AttendanceMark
+    Dim _draggedLesson As AttendanceMark
 
     'flags for insert lesson formula dialog
     Private _previewGrid As Integer
@@ -186,7 +186,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Like _grids, this has an upper bound of 6, giving one slot for each weekday, 0 to 6.
     ''' </summary>
-    Private _lessonsByDay(6) As GridCell   'used for getting new lesson for clipboard
+    Private _lessonsByDay(6) As AttendanceMark   'used for getting new lesson for clipboard
 
     ''' <summary>
     ''' A Byte holds 0 to 255, which covers the 0 to 6 weekday range used by _grids.

@@ -1,0 +1,3 @@
+Public Class Assignment2
+    Inherits AttendanceMark
+End Class

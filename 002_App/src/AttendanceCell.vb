@@ -1,0 +1,3 @@
+Public Class AttendanceCell
+    Inherits AttendanceMark
+End Class

@@ -1,0 +1,3 @@
+Public Class AttendanceMark
+    Inherits LessonRecord
+End Class

@@ -1,0 +1,3 @@
+Public Class BookCopy
+
+End Class

@@ -1,0 +1,3 @@
+Public Class ClassRoster
+    Inherits AttendanceMark
+End Class

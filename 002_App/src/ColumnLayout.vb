@@ -1,0 +1,3 @@
+Public Class ColumnLayout
+
+End Class

@@ -1,0 +1,3 @@
+Public Class ContainerItem
+    Inherits LessonRecord
+End Class

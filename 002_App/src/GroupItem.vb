@@ -1,0 +1,3 @@
+Public Class GroupItem
+    Inherits LessonRecord
+End Class

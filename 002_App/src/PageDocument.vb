@@ -1,0 +1,56 @@
+Public Class PageDocument
+    Public Property ActiveBook As Object
+    Public Property Adjustment As Object
+    Public Property Amount As Decimal
+    Public Property DayLists As Object
+    Public Property Discount As Decimal
+    Public Sub Fill(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
+    End Sub
+    Public Function GetFinalizedStatus() As Object
+    End Function
+    Public Sub Initialize(ByVal a0 As Object)
+    End Sub
+    Public Property IsClosed As Boolean
+    Public Property IsFinalized As Boolean
+    Public Property IsLocked As Boolean
+    Public Property Items As Object
+    Public Property Lessons As Object
+    Public Sub Load(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
+    End Sub
+    Public Property MarkDirty As Object
+    Public Property ModifiedCount As Integer
+    Public Property ModifiedValue As Object
+    Public Property Notes As String
+    Public Property Period As Object
+    Public Property Quantity As Object
+    Public Property Recalculate As Object
+    Public Property RecordDate As Date
+    Public Sub Reload()
+    End Sub
+    Public Property STD_HOUR As Object
+    Public Sub Save(ByVal a0 As Object)
+    End Sub
+    Public Property Status As Object
+    Public Property Tax As Decimal
+    Public Property Teacher As Object
+    Public Property TotalCount As Integer
+    Public Property TotalValue As Object
+    Public Sub UpdateTotals()
+    End Sub
+
+    Public Class DayEntry
+        Public Property DayNumber As Integer
+        Public Property Discount As Decimal
+        Public Property Label As String
+        Private _lessons As Object
+        Public Property Lessons(Optional ByVal a0 As Object = Nothing) As Object
+            Get
+                Return _lessons
+            End Get
+            Set(ByVal value As Object)
+                _lessons = value
+            End Set
+        End Property
+        Public Property Remark As String
+    End Class
+End Class

@@ -1,0 +1,3 @@
+Public Class Period
+
+End Class

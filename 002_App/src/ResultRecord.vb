@@ -1,0 +1,3 @@
+Public Class ResultRecord
+    Inherits AttendanceMark
+End Class

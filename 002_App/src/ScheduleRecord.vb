@@ -1,0 +1,3 @@
+Public Class ScheduleRecord
+
+End Class

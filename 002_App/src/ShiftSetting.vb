@@ -1,0 +1,4 @@
+Public Class ShiftSetting
+    Public Sub AddItem(ByVal a0 As Object)
+    End Sub
+End Class
