@@ -165,7 +165,7 @@ Partial Public Class AttendanceForm
         ' form saves through the SaveItem handler, so only the refresh below is needed here.
         If TypeOf item Is GroupItem Then
             Dim group As GroupItem = DirectCast(item, GroupItem)
-            Dim dialog As New CellEditDialog()
+            Dim dialog As New LessonEditForm2()
             dialog.Period = group.GroupPeriod
             dialog.IsEditMode = True
             dialog.Entry = group

@@ -160,7 +160,7 @@ Partial Public Class AttendanceForm2
         ' The dialog opens only on an empty cell. An occupied cell is left to the other
         ' editors.
         If LC IsNot Nothing Then Exit Sub
-        Dim d As New CellEditDialog
+        Dim d As New LessonEditForm2
         d.Attendance = Attendance
         d.DoPayOff = True
         ' Row r maps back to day r + 27, the reverse of the offset used when placing entries.

@@ -6,7 +6,7 @@ Partial Public Class AttendanceForm2
     Private Sub EditEntry(ByVal item As ScheduleItem)
         ' Only these three entry types open the cell dialog. Any other type does nothing.
         If Not (TypeOf item Is AttendanceRecord Or TypeOf item Is ResultRecord Or TypeOf item Is GroupItem) Then Return
-        Dim trnsfrstudclass As New CellEditDialog
+        Dim trnsfrstudclass As New LessonEditForm2
         trnsfrstudclass.Schedule = Me.Attendance
         trnsfrstudclass.blnTrnsfr = False
         If TypeOf item Is GroupItem Then

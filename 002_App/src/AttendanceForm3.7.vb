@@ -69,7 +69,7 @@ Partial Public Class AttendanceForm3
     Dim existing As ScheduleItem = GetItemAt(Row, Col)
     ' This path only fills empty cells. An occupied cell does nothing here.
     If existing IsNot Nothing Then Exit Sub
-    Dim SelectContent As New CellEditDialog()
+    Dim SelectContent As New LessonEditForm2()
     SelectContent.Context = Context
     SelectContent.IsNew = True
     ' Grid row maps to period as row + 27, so row 1 is period 28. CByte throws an
@@ -117,7 +117,7 @@ Partial Public Class AttendanceForm3
     ' A copy of the lesson is taken before the dialog can change it. SaveItem gets it as the
     ' previous state.
     so1 = CType(so.Clone(), GroupItem)
-    Dim SelectContent As New CellEditDialog()
+    Dim SelectContent As New LessonEditForm2()
     SelectContent.Context = Context
     SelectContent.IsNew = False
     SelectContent.Item = CType(cell, GroupItem)

@@ -232,7 +232,7 @@ Partial Public Class AttendanceForm4
 
     Private Sub OpenItemEditor(ByVal item As ScheduleItem)
         Dim groupEntry As GroupItem
-        Dim cellDialog As CellEditDialog
+        Dim cellDialog As LessonEditForm2
         Dim containerEntry As ContainerItem
         Dim lessonForm As LessonEditForm2
         ' Items that are neither GroupItem nor ContainerItem open no editor.
@@ -240,7 +240,7 @@ Partial Public Class AttendanceForm4
         Else
             If TypeOf item Is GroupItem Then
                 groupEntry = CType(item, GroupItem)
-                cellDialog = New CellEditDialog()
+                cellDialog = New LessonEditForm2()
                 cellDialog.Tracker = groupEntry.Schedule
                 cellDialog.IsEditable = True
                 cellDialog.CurrentItem = groupEntry

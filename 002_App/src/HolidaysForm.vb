@@ -38,11 +38,11 @@ Public Class HolidaysForm
         End With
     End Sub
 
-    Private Function AddRow(item As Holiday) As C1.Win.C1FlexGrid.Row
+    Private Function AddRow(item As Entry) As C1.Win.C1FlexGrid.Row
         If item Is Nothing Then Return Nothing
         With Me.GridHolidays
             Dim _row = .AddItem("    " + item.HolidayDate.ToString)
-            ' UserData ties the row to its Holiday; SaveRow and DeleteRow rely on it.
+            ' UserData ties the row to its Entry; SaveRow and DeleteRow rely on it.
             _row.UserData = item
             Return _row
         End With
@@ -53,7 +53,7 @@ Public Class HolidaysForm
             Return False
         End If
 
-        Dim _holiday As Holiday = TryCast(row.UserData, Holiday)
+        Dim _holiday As Entry = TryCast(row.UserData, Entry)
         Dim temp_HolidayDate As DateTime = CDate(StringValue)
 
         If temp_HolidayDate.Year < 2005 Or temp_HolidayDate.Year > 2200 Then
@@ -78,7 +78,7 @@ Public Class HolidaysForm
         If row Is Nothing OrElse row.UserData Is Nothing Then
             Exit Sub
         End If
-        Dim _holiday As Holiday = TryCast(row.UserData, Holiday)
+        Dim _holiday As Entry = TryCast(row.UserData, Entry)
 
         If _holiday Is Nothing Then
             Exit Sub
@@ -112,14 +112,14 @@ Public Class HolidaysForm
         If row Is Nothing OrElse row.UserData Is Nothing Then
             Return False
         End If
-        Dim _holiday As Holiday = TryCast(row.UserData, Holiday)
+        Dim _holiday As Entry = TryCast(row.UserData, Entry)
 
         If _holiday Is Nothing Then
             Return False
         End If
 
         ' The mark is set before SaveMe so the save carries the deletion.
-        CType(_holiday, IEditable(Of Holiday)).MarkDeleted()
+        CType(_holiday, IEditable(Of Entry)).MarkDeleted()
 
         Try
             _holiday.SaveMe(AppContext.AppDatabase.Connection)
@@ -140,7 +140,7 @@ Public Class HolidaysForm
 
     Private Sub C1FlexGridHolidays_AfterAddRow(sender As Object, e As RowColEventArgs) Handles GridHolidays.AfterAddRow
         Dim _Row = Me.GridHolidays.Rows(e.Row)
-        _Row.UserData = New Holiday()
+        _Row.UserData = New Entry()
         If Me._HolidayDateEdited IsNot Nothing Then
             _Row(1) = Me._HolidayDateEdited.Value
         End If
