@@ -180,7 +180,7 @@ Partial Public Class AttendanceForm
             editForm.Period = container.Period
             editForm.Record = container
             editForm.IsEditMode = True
-            editForm.SetSaveHandlers(Nothing, New LessonEditForm2.LessonOverlapCheck(AddressOf Me.SaveItem))
+            editForm.SetSiblingActions(Nothing, New LessonEditForm2.LessonOverlapCheck(AddressOf Me.SaveItem))
             editForm.SelectedDate = container.Period.StartDate
             If editForm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 saved = True

@@ -69,7 +69,6 @@ Partial Public Class AttendanceForm
     Friend WithEvents _toolStripButtonCreatePayEntry As System.Windows.Forms.ToolStripButton
     Friend WithEvents _toolStripSeparatorOne As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents _toolStripButtonEnterLessons As System.Windows.Forms.ToolStripButton
-    Friend WithEvents _commandHolder As C1.Win.C1Command.C1CommandHolder
     Friend WithEvents _commandCalledLate As C1.Win.C1Command.C1Command
     Friend WithEvents _commandNoShow As C1.Win.C1Command.C1Command
     Friend WithEvents _commandStudentCancelled As C1.Win.C1Command.C1Command

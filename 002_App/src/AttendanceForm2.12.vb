@@ -189,7 +189,7 @@ Partial Public Class AttendanceForm2
         d.Period = CurrentDate
         ' The dialog gets this form's conflict check and save routine, so entries made there
         ' follow the same rules as AddAttendanceRecord.
-        d.SetHandlers(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
+        d.SetSiblingActions(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
         dr = d.ShowDialog
     End Sub
 

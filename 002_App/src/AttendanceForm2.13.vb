@@ -38,7 +38,7 @@ Partial Public Class AttendanceForm2
         trnsfrstudclass.Lesson = prprt
         trnsfrstudclass.blnTrnsfr = False
         ' The dialog calls back into this form to resolve and save lessons.
-        trnsfrstudclass.SetHandlers(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
+        trnsfrstudclass.SetSiblingActions(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
         trnsfrstudclass.IsNew = False
         trnsfrstudclass.Category = prprt.Category
         trnsfrstudclass.Dt = Me.CurrentDate

@@ -148,7 +148,7 @@ Partial Public Class AttendanceForm3
 		SelectContent.TimeSlot = ConflictCheck.GetTimeSlot(CByte(Row + 27))
 		SelectContent.Group = GetColumnItem(Col)
 		SelectContent.SelectedDate = CurrentDate
-		SelectContent.SetHandlers(AddressOf ValidateItem, AddressOf SaveItem)
+		SelectContent.SetSiblingActions(AddressOf ValidateItem, AddressOf SaveItem)
 		SelectContent.ShowDialog()
 	End Sub
 
@@ -193,7 +193,7 @@ Partial Public Class AttendanceForm3
 		SelectContent.Context = Context
 		SelectContent.Container = container
 		SelectContent.IsNew = False
-		SelectContent.SetHandlers(AddressOf ValidateItem, AddressOf SaveItem)
+		SelectContent.SetSiblingActions(AddressOf ValidateItem, AddressOf SaveItem)
 		SelectContent.IsLocked = False
 		SelectContent.Group = container.Group
 		SelectContent.SelectedDate = CurrentDate

@@ -253,7 +253,7 @@ Partial Public Class AttendanceForm4
                 lessonForm.Lesson = containerEntry
                 lessonForm.IsEditable = True
                 ' TrySaveItem serves as the overlap check that persists the lesson.
-                lessonForm.SetHandlers(Nothing, New LessonEditForm2.LessonOverlapCheck(AddressOf TrySaveItem))
+                lessonForm.SetSiblingActions(Nothing, New LessonEditForm2.LessonOverlapCheck(AddressOf TrySaveItem))
                 lessonForm.Heading = containerEntry.Course.Name
                 lessonForm.ShowDialog()
             End If

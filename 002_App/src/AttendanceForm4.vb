@@ -33,7 +33,6 @@ Partial Public Class AttendanceForm4
     ''' silently stops its handlers from firing.
     ''' </summary>
     Friend WithEvents _calledLateCommandLink As C1.Win.C1Command.C1CommandLink
-    Friend WithEvents _commandHolder As C1.Win.C1Command.C1CommandHolder
     Friend WithEvents _studentCancelledCommand As C1.Win.C1Command.C1Command
     Friend WithEvents _subsequentCancelCommand As C1.Win.C1Command.C1Command
     Friend WithEvents _attendedCommand As C1.Win.C1Command.C1Command
@@ -63,10 +62,8 @@ Partial Public Class AttendanceForm4
     Friend WithEvents _eraseLessonButton As System.Windows.Forms.Button
     Friend WithEvents _viewEditLessonButton As System.Windows.Forms.Button
     Friend WithEvents _label6 As System.Windows.Forms.Label
-    Friend WithEvents _statusLabel As System.Windows.Forms.Label
     Friend WithEvents _label5 As System.Windows.Forms.Label
     Friend WithEvents _viewStudentButton As System.Windows.Forms.Button
-    Friend WithEvents _dateLabel As System.Windows.Forms.Label
     Friend WithEvents _lessonTitleLabel As System.Windows.Forms.Label
     Friend WithEvents _priceLabel As System.Windows.Forms.Label
     Friend WithEvents _instrumentLabel As System.Windows.Forms.Label
@@ -85,12 +82,8 @@ Partial Public Class AttendanceForm4
     Friend WithEvents _decrementMonthButton As System.Windows.Forms.Button
     Friend WithEvents _incrementMonthButton As System.Windows.Forms.Button
     Friend WithEvents _label4 As System.Windows.Forms.Label
-    Friend WithEvents _commandDock As C1.Win.C1Command.C1CommandDock
-    Friend WithEvents _dockingTab As C1.Win.C1Command.C1DockingTab
-    Friend WithEvents _dockingTabPage As C1.Win.C1Command.C1DockingTabPage
     Friend WithEvents _teacherSelectControl As TeacherListControl
     Friend WithEvents _currentMonthPicker As System.Windows.Forms.DateTimePicker
-    Friend WithEvents _helpProvider As System.Windows.Forms.HelpProvider
     Friend WithEvents _paySheetGrid As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents _monthlyMenu As C1.Win.C1Command.C1ContextMenu
     Friend WithEvents _lessonsListCommandLink As C1.Win.C1Command.C1CommandLink
@@ -110,7 +103,6 @@ Partial Public Class AttendanceForm4
     Friend WithEvents _totalCountLabel As System.Windows.Forms.Label
     Friend WithEvents _payAdjustmentLabel As System.Windows.Forms.Label
     Friend WithEvents _label11 As System.Windows.Forms.Label
-    Friend WithEvents _totalLabel As System.Windows.Forms.Label
     Friend WithEvents _payAdjustmentEdit As C1.Win.C1Input.C1NumericEdit
     Friend WithEvents _errorProvider As System.Windows.Forms.ErrorProvider
     Friend WithEvents _payFlatRateCommandLink As C1.Win.C1Command.C1CommandLink

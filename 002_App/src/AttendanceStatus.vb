@@ -25,6 +25,14 @@ Public Class AttendanceStatus
         P = 22
         D = 23
         V = 24
+        AttendanceDate = 25
+        FullDayAbsent = 26
+        Atostogos = 27
+        Komandiruotes = 28
+        Liga = 29
+        Nedarbingumo = 30
+        NeisPlaneris = 31
+        X = 32
     End Enum
     <Flags()> Public Enum AttendanceFlag
         None = 0
@@ -48,17 +56,16 @@ Public Class AttendanceStatus
         Detailed = 4
         Approved = 5
         Drop = 6
+        Hall = 7
+        Room = 8
     End Enum
 
-    Public Sub AddRecord(ByVal a0 As Object)
-    End Sub
+
     Public Sub Cancel(ByVal a0 As Object)
     End Sub
-    Public Property Changes As Object
-    Public Shared Function CheckConflict(ByVal a0 As Object, Optional ByVal a1 As Object = Nothing) As Boolean
-    End Function
-    Public Function CheckMove(ByVal a0 As Object) As Boolean
-    End Function
+
+
+
     Private _deny As Object
     Public Property Deny(Optional ByVal a0 As Object = Nothing) As Object
         Get
@@ -78,8 +85,8 @@ Public Class AttendanceStatus
         End Set
     End Property
     Public Property IsCurrent As Boolean
-    Public Property IsEmpty As Boolean
-    Public Property IsLocked As Boolean
+
+
     Private Shared _isPeriodClosed As Boolean
     Public Shared Property IsPeriodClosed(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Boolean
         Get
@@ -89,28 +96,17 @@ Public Class AttendanceStatus
             _isPeriodClosed = value
         End Set
     End Property
-    Public Property Items As Object
-    Public Shared Function Load(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, Optional ByVal a5 As Object = Nothing, Optional ByVal a6 As Object = Nothing, Optional ByVal a7 As Object = Nothing) As Object
-    End Function
+
+
     Public Property Name As String
-    Public Shared Function ParseStatus(ByVal a0 As Object) As Object
-    End Function
-    Public Property Records As Object
-    Public Sub Save(ByVal a0 As Object, Optional ByVal a1 As Object = Nothing, Optional ByVal a2 As Object = Nothing, Optional ByVal a3 As Object = Nothing)
-    End Sub
-    Public Property ScheduleDate As Date
+
+
+
+
     Public Property ScheduleItems As Object
     Public Property SelectedDate As Date
     Public Property State As Global.App.AttendanceStatus.LoadState
-    Private Shared _statusText As String
-    Public Shared Property StatusText(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As String
-        Get
-            Return _statusText
-        End Get
-        Set(ByVal value As String)
-            _statusText = value
-        End Set
-    End Property
+
     Public Property Venue As Object
     Private _c1388308f356895463a3911e61c39e4d8 As Object
     Public Property c1388308f356895463a3911e61c39e4d8(Optional ByVal a0 As Object = Nothing) As Object
@@ -150,4 +146,64 @@ Public Class AttendanceStatus
             _cecf767685d9f1dec9f065b271be1b658 = value
         End Set
     End Property
+    Private _connection As String
+    Public Property IsLocked As Boolean
+    Public Property ScheduleDate As Date
+    Public ReadOnly Property Items As New List(Of ScheduleItem)
+    Public ReadOnly Property Records As New List(Of Object)
+    Public ReadOnly Property Changes As New SlotCollection
+
+    Public Sub New()
+    End Sub
+
+    ' A day's schedule: the lessons and attendance records of scheduleDate.
+    Public Sub New(ByVal connection As String, ByVal scheduleDate As Date, ParamArray ByVal sources() As Object)
+        _connection = connection
+        Me.ScheduleDate = scheduleDate.Date
+        State = LoadState.Normal
+    End Sub
+
+    Public Shared Function Load(ByVal connection As String, ByVal codes As Object, ByVal scheduleDate As Date, ParamArray ByVal sources() As Object) As AttendanceStatus
+        Return New AttendanceStatus(connection, scheduleDate, sources)
+    End Function
+
+    Public ReadOnly Property IsEmpty As Boolean
+        Get
+            Return Items.Count = 0 AndAlso Records.Count = 0
+        End Get
+    End Property
+
+    Public Sub AddRecord(ByVal record As Object)
+        If Not Records.Contains(record) Then Records.Add(record)
+    End Sub
+
+    Public Function CheckConflict(ByVal item As ScheduleItem) As ConflictCheck.ConflictResult
+        If IsLocked Then Return ConflictCheck.ConflictResult.DateLocked
+        Return ConflictCheck.Find(item, Items)
+    End Function
+
+    Public Function CheckMove(ByVal item As ScheduleItem) As ConflictCheck.ConflictResult
+        Return CheckConflict(item)
+    End Function
+
+    ' Writes the changed lessons and the day's attendance records through the data layer.
+    Public Sub Save(ByVal connection As String, ParamArray ByVal sources() As Object)
+        For Each item As Object In Changes
+            item.Save(connection)
+        Next
+        Changes.Clear()
+        For Each record As Object In Records
+            record.SaveToDatabase(connection)
+        Next
+    End Sub
+
+    Public Shared Function StatusText(ByVal status As AttendanceStatusEnum, Optional ByVal isForEdit As Boolean = False) As String
+        Return [Enum].GetName(GetType(AttendanceStatusEnum), status)
+    End Function
+
+    Public Shared Function ParseStatus(ByVal text As Object) As AttendanceStatusEnum
+        Dim result As AttendanceStatusEnum
+        If [Enum].TryParse(CStr(text), True, result) Then Return result
+        Return AttendanceStatusEnum.Unknown
+    End Function
 End Class

@@ -39,39 +39,47 @@ Public Class ConflictCheck
         Could_Not_Create_AutoInvoicedLesson_For_Cherry_Picked_Lesson = 36
     End Enum
 
-    Private Shared _dayToDate As Date
-    Public Shared Property DayToDate(Optional ByVal a0 As Object = Nothing) As Date
-        Get
-            Return _dayToDate
-        End Get
-        Set(ByVal value As Date)
-            _dayToDate = value
-        End Set
-    End Property
-    Public Shared Function GetPeriod(ByVal a0 As Object) As Object
+    ' Slots are quarter hours from midnight (CommonHelpers); grid rows start at slot 27.
+    Public Shared Function DayToDate(ByVal slot As Object) As Date
+        Return CommonHelpers.SlotToDateTime(CByte(slot))
     End Function
-    Public Shared Function GetSlot(ByVal a0 As Object) As Integer
+    Public Shared Function GetPeriod(ByVal slot As Object) As Object
+        Return CommonHelpers.SlotToDateTime(CByte(slot))
     End Function
-    Public Shared Function GetSlotTime(ByVal a0 As Object) As Date
+    Public Shared Function GetSlot(ByVal time As Object) As Integer
+        Return CommonHelpers.TimeToSlot(CDate(time))
     End Function
-    Public Shared Function GetTimeSlot(Optional ByVal a0 As Object = Nothing) As Integer
+    Public Shared Function GetSlotTime(ByVal slot As Object) As Date
+        Return CommonHelpers.SlotToDateTime(CByte(slot))
     End Function
-    Private Shared _isEmpty As Boolean
-    Public Shared Property IsEmpty(Optional ByVal a0 As Object = Nothing) As Boolean
-        Get
-            Return _isEmpty
-        End Get
-        Set(ByVal value As Boolean)
-            _isEmpty = value
-        End Set
-    End Property
-    Private Shared _slotToTime As Date
-    Public Shared Property SlotToTime(Optional ByVal a0 As Object = Nothing) As Date
-        Get
-            Return _slotToTime
-        End Get
-        Set(ByVal value As Date)
-            _slotToTime = value
-        End Set
-    End Property
+    Public Shared Function GetTimeSlot(ByVal slot As Object) As Integer
+        If TypeOf slot Is Date Then Return CommonHelpers.TimeToSlot(CDate(slot))
+        Return CInt(slot)
+    End Function
+    Public Shared Function IsEmpty(ByVal items As Object) As Boolean
+        Return items Is Nothing OrElse items.Count = 0
+    End Function
+    Public Shared Function SlotToTime(ByVal slot As Object) As Date
+        Return CommonHelpers.SlotToDateTime(CByte(slot))
+    End Function
+
+    ' The first clash of item with another item of the list: same slot span overlapping and the
+    ' same teacher, student or room.
+    Public Shared Function Find(ByVal item As ScheduleItem, ByVal items As IEnumerable) As ConflictResult
+        If item Is Nothing OrElse items Is Nothing Then Return ConflictResult.None
+        For Each other As Object In items
+            Dim o As ScheduleItem = TryCast(other, ScheduleItem)
+            If o Is Nothing OrElse o Is item Then Continue For
+            If o.Id <> 0 AndAlso o.Id = item.Id Then Continue For
+            If o.StartSlot >= item.EndSlot OrElse item.StartSlot >= o.EndSlot Then Continue For
+            If Same(o.Teacher, item.Teacher) Then Return ConflictResult.TeacherBusy
+            If Same(o.Student, item.Student) Then Return ConflictResult.StudentBusy
+            If Same(o.Room, item.Room) Then Return ConflictResult.RoomBusy
+        Next
+        Return ConflictResult.None
+    End Function
+
+    Private Shared Function Same(ByVal a As Object, ByVal b As Object) As Boolean
+        Return a IsNot Nothing AndAlso b IsNot Nothing AndAlso (a Is b OrElse a.Equals(b))
+    End Function
 End Class

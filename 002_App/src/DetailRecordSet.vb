@@ -1,5 +1,8 @@
 Public Class DetailRecordSet
-    Public Sub AddItem(ByVal a0 As Object)
+    Inherits List(Of Object)
+
+    Public Sub AddItem(ByVal item As Object)
+        Add(item)
     End Sub
     Private _cellValueCollection As Object
     Public Property CellValueCollection(Optional ByVal a0 As Object = Nothing) As Object
@@ -10,7 +13,6 @@ Public Class DetailRecordSet
             _cellValueCollection = value
         End Set
     End Property
-    Public Property Count As Integer
     Public Sub Fill(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
     End Sub
     Public Sub GetEntries(ByVal a0 As Object)
@@ -22,5 +24,6 @@ Public Class DetailRecordSet
     Public Function SelectFor(ByVal a0 As Object) As Object
     End Function
     Public Sub SortByTimeLessonStarts()
+        Sort(Function(a, b) Date.Compare(a.StartTime, b.StartTime))
     End Sub
 End Class

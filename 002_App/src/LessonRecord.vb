@@ -1,6 +1,15 @@
 Public Class LessonRecord
     Implements ScheduleItem
 
+    Private _amount As Decimal
+    Public Property Amount(Optional ByVal a0 As Object = Nothing) As Decimal Implements ScheduleItem.Amount
+        Get
+            Return _amount
+        End Get
+        Set(ByVal value As Decimal)
+            _amount = value
+        End Set
+    End Property
     Private _assignedInstrument As Object
     Public Property AssignedInstrument(Optional ByVal a0 As Object = Nothing) As Object
         Get
@@ -24,6 +33,16 @@ Public Class LessonRecord
             _attendanceStatus = value
         End Set
     End Property
+    Private _balance As Decimal
+    Public Property Balance(Optional ByVal a0 As Object = Nothing) As Decimal Implements ScheduleItem.Balance
+        Get
+            Return _balance
+        End Get
+        Set(ByVal value As Decimal)
+            _balance = value
+        End Set
+    End Property
+    Public Property BillingGroup As Object Implements ScheduleItem.BillingGroup
     Public Property Capacity As Object
     Public Property Caption As String
     Public Property Category As Object Implements ScheduleItem.Category
@@ -69,7 +88,7 @@ Public Class LessonRecord
             _confirmed = value
         End Set
     End Property
-    Public Property Context As Date
+    Public Property Context As Object
     Public Shared Sub CopyDetails(ByVal a0 As Object, ByVal a1 As Object)
     End Sub
     Public Shared Sub CopyValues(ByVal a0 As Object, ByVal a1 As Object)
@@ -97,7 +116,9 @@ Public Class LessonRecord
     End Property
     Public Shared Function CreateLessonModel(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
     End Function
+    Public Property Customer As Object Implements ScheduleItem.Customer
     Public Property Day As Integer
+    Public Property DayCode As Integer Implements ScheduleItem.DayCode
     Public Property DayIndex As Integer
     Public Property DayName As String
     Public Property DayOfWeek As Integer
@@ -120,6 +141,7 @@ Public Class LessonRecord
         End Set
     End Property
     Public Property Detail As Object
+    Public Property Details As Object Implements ScheduleItem.Details
     Private _displayName As String
     Public Property DisplayName(Optional ByVal a0 As Object = Nothing) As String
         Get
@@ -129,6 +151,9 @@ Public Class LessonRecord
             _displayName = value
         End Set
     End Property
+    Public Property Document As Object Implements ScheduleItem.Document
+    Public Property Duration As Integer Implements ScheduleItem.Duration
+    Public Property DurationHours As Decimal Implements ScheduleItem.DurationHours
     Public Property DurationMinutes As Integer Implements ScheduleItem.DurationMinutes
     Public Property Employee As Object
     Public Property EndCol As Integer
@@ -172,6 +197,15 @@ Public Class LessonRecord
     Public Property Format As Object Implements ScheduleItem.Format
     Public Function GetAssignment(ByVal a0 As Object) As Object
     End Function
+    Private _getCurrentComment As String
+    Public Property GetCurrentComment(Optional ByVal a0 As Object = Nothing) As String Implements ScheduleItem.GetCurrentComment
+        Get
+            Return _getCurrentComment
+        End Get
+        Set(ByVal value As String)
+            _getCurrentComment = value
+        End Set
+    End Property
     Public Property GridIndex As Integer
     Public Property Group As Object Implements ScheduleItem.Group
     Private _groupCost As Decimal
@@ -197,6 +231,15 @@ Public Class LessonRecord
     Public Property HasPromotion As Boolean
     Public Property HasSubstitute As Boolean
     Public Property HourIsPaid As Object
+    Private _hours As Decimal
+    Public Property Hours(Optional ByVal a0 As Object = Nothing) As Decimal Implements ScheduleItem.Hours
+        Get
+            Return _hours
+        End Get
+        Set(ByVal value As Decimal)
+            _hours = value
+        End Set
+    End Property
     Public Property Id As Integer Implements ScheduleItem.Id
     Private _imageIndex As Integer
     Public Property ImageIndex(Optional ByVal a0 As Object = Nothing) As Integer
@@ -218,6 +261,7 @@ Public Class LessonRecord
             _instrument = value
         End Set
     End Property
+    Public Property InstrumentID As Integer Implements ScheduleItem.InstrumentID
     Public Property InstrumentName As String
     Public Property Instruments As Object
     Public Property IsAssignOwner As Boolean
@@ -315,6 +359,15 @@ Public Class LessonRecord
     Public Property Note As String
     Public Property Options As Object
     Public Property Outcome As Boolean
+    Private _overtime As Decimal
+    Public Property Overtime(Optional ByVal a0 As Object = Nothing) As Decimal Implements ScheduleItem.Overtime
+        Get
+            Return _overtime
+        End Get
+        Set(ByVal value As Decimal)
+            _overtime = value
+        End Set
+    End Property
     Public Property Owner As Object
     Public Property OwnerId As Integer
     Public Property PaidPerLesson As Boolean
@@ -443,7 +496,7 @@ Public Class LessonRecord
     Public Property StatusFlags As Integer
     Public Property StatusText As String
     Public Property Student As Object Implements ScheduleItem.Student
-    Public Property StudentId As Integer Implements ScheduleItem.StudentId
+    Public Property StudentID As Integer Implements ScheduleItem.StudentID
     Public Property StudentList As Object
     Public Property StudentName As String
     Public Property Studio As Object
@@ -495,6 +548,7 @@ Public Class LessonRecord
             _writeOffPrice = value
         End Set
     End Property
+    Public Property c2c90fc0fcd2692b5219f87ba61ce11da As Date Implements ScheduleItem.c2c90fc0fcd2692b5219f87ba61ce11da
     Private _c392b50e57355c40f1dfab33b5bcdc858 As Object
     Public Property c392b50e57355c40f1dfab33b5bcdc858(Optional ByVal a0 As Object = Nothing) As Object
         Get
@@ -519,6 +573,7 @@ Public Class LessonRecord
     Public Property c6193248ce8c869a92e62f5c34b408094 As Object Implements ScheduleItem.c6193248ce8c869a92e62f5c34b408094
     Public Property c7c1781401f8e3706b62eaa37e8a9fcd5 As Object
     Public Property c7fded243f4e0ad759c97c1b62cd65ec4 As Object
+    Public Property c8c2adee3d4b09f60b828e0628a26fe94 As Object Implements ScheduleItem.c8c2adee3d4b09f60b828e0628a26fe94
     Public Property cbbf456de273e74abaa3769159f1e2fbb As Object
     Private _cbc58cae263bd3d899df831291303dbe0 As Object
     Public Property cbc58cae263bd3d899df831291303dbe0(Optional ByVal a0 As Object = Nothing) As Object

@@ -1,5 +1,8 @@
+' A list of schedule entries the forms fill with AddItem.
 Public Class LessonSessionList
-    Public Sub AddItem(ByVal a0 As Object)
+    Inherits List(Of Object)
+
+    Public Sub AddItem(ByVal item As Object)
+        Add(item)
     End Sub
-    Public Property Count As Integer
 End Class

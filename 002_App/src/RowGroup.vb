@@ -1,15 +1,28 @@
+' The lessons of one grid row group.
 Public Class RowGroup
-    Public Sub AddItem(ByVal a0 As Object)
+    Inherits List(Of Object)
+
+    Public Sub AddItem(ByVal item As Object)
+        Add(item)
     End Sub
-    Public Function Contains(ByVal a0 As Object) As Boolean
+
+    Public Function GetItems() As List(Of Object)
+        Return Me
     End Function
-    Public Property Count As Integer
-    Public Sub Fill(ByVal a0 As Object)
-    End Sub
-    Public Function GetItems() As Object
-    End Function
+
     Public Function GetTotal() As Decimal
+        Dim total As Decimal
+        For Each item As Object In Me
+            If TypeOf item Is LessonRecord Then total += DirectCast(item, LessonRecord).Price(Nothing)
+        Next
+        Return total
     End Function
-    Public Sub Remove(ByVal a0 As Object)
+
+    Public Sub Fill(ByVal source As Object)
+        Clear()
+        If source Is Nothing Then Return
+        For Each item As Object In source
+            Add(item)
+        Next
     End Sub
 End Class

@@ -1,4 +1,8 @@
+' A list of schedule entries the forms fill with AddItem.
 Public Class ShiftSetting
-    Public Sub AddItem(ByVal a0 As Object)
+    Inherits List(Of Object)
+
+    Public Sub AddItem(ByVal item As Object)
+        Add(item)
     End Sub
 End Class

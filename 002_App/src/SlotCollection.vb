@@ -1,6 +1,8 @@
+' A list of schedule entries the forms fill with AddItem.
 Public Class SlotCollection
-    Public Function Add(ByVal a0 As Object) As Object
-    End Function
-    Public Function AddItem(ByVal a0 As Object) As Object
-    End Function
+    Inherits List(Of Object)
+
+    Public Sub AddItem(ByVal item As Object)
+        Add(item)
+    End Sub
 End Class
