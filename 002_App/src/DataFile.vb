@@ -63,7 +63,7 @@ Friend MustInherit Class DataFile
 
     Public ReadOnly Property CurrentFolder As String
         Get
-            Return Path.GetDirectoryName(FilePath)
+            Return Connection
         End Get
     End Property
 
