@@ -69,7 +69,7 @@ Partial Public Class AttendanceForm3
     Dim existing As ScheduleItem = GetItemAt(Row, Col)
     ' This path only fills empty cells. An occupied cell does nothing here.
     If existing IsNot Nothing Then Exit Sub
-    Dim SelectContent As New CellEditDialog()
+    Dim SelectContent As New LessonEditForm2()
     SelectContent.Context = Context
     SelectContent.IsNew = True
     ' Grid row maps to period as row + 27, so row 1 is period 28. CByte throws an
@@ -117,7 +117,7 @@ Partial Public Class AttendanceForm3
     ' A copy of the lesson is taken before the dialog can change it. SaveItem gets it as the
     ' previous state.
     so1 = CType(so.Clone(), GroupItem)
-    Dim SelectContent As New CellEditDialog()
+    Dim SelectContent As New LessonEditForm2()
     SelectContent.Context = Context
     SelectContent.IsNew = False
     SelectContent.Item = CType(cell, GroupItem)
@@ -148,7 +148,7 @@ Partial Public Class AttendanceForm3
 		SelectContent.TimeSlot = ConflictCheck.GetTimeSlot(CByte(Row + 27))
 		SelectContent.Group = GetColumnItem(Col)
 		SelectContent.SelectedDate = CurrentDate
-		SelectContent.SetHandlers(AddressOf ValidateItem, AddressOf SaveItem)
+		SelectContent.SetSiblingActions(AddressOf ValidateItem, AddressOf SaveItem)
 		SelectContent.ShowDialog()
 	End Sub
 
@@ -193,7 +193,7 @@ Partial Public Class AttendanceForm3
 		SelectContent.Context = Context
 		SelectContent.Container = container
 		SelectContent.IsNew = False
-		SelectContent.SetHandlers(AddressOf ValidateItem, AddressOf SaveItem)
+		SelectContent.SetSiblingActions(AddressOf ValidateItem, AddressOf SaveItem)
 		SelectContent.IsLocked = False
 		SelectContent.Group = container.Group
 		SelectContent.SelectedDate = CurrentDate
