@@ -1,0 +1,3 @@
+Partial Friend Class PathEncoder
+    Friend Const Separator As String = ","
+End Class
