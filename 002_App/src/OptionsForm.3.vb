@@ -5,25 +5,25 @@ Partial Class OptionsForm
     ''' Modal: setting Owner keeps the dialog above this form, and ShowDialog blocks until it
     ''' closes.
     ''' </summary>
-    Private Sub ShowSettingsDialog(sender As Object, e As EventArgs) Handles ItemGridButton.Click
+    Private Sub ShowSettingsDialog(sender As Object, e As EventArgs) Handles BrowseButton2.Click
         Dim form As ItemGridForm = New ItemGridForm()
         form.Owner = Me
         form.ShowDialog()
     End Sub
 
-    Private Sub ShowReportDialog(sender As Object, e As EventArgs) Handles TeacherSelectButton.Click
+    Private Sub ShowReportDialog(sender As Object, e As EventArgs) Handles CloseButton.Click
         Dim form As TeacherSelectForm2 = New TeacherSelectForm2()
         form.Owner = Me
         form.ShowDialog()
     End Sub
 
-    Private Sub ShowConfirmDialog(sender As Object, e As EventArgs) Handles StaffListButton.Click
+    Private Sub ShowConfirmDialog(sender As Object, e As EventArgs) Handles ApplyButton2.Click
         Dim form As StaffListForm = New StaffListForm()
         form.Owner = Me
         Dim result As DialogResult = form.ShowDialog()
     End Sub
 
-    Private Sub ShowSearchDialog(sender As Object, e As EventArgs) Handles SchoolTermButton.Click
+    Private Sub ShowSearchDialog(sender As Object, e As EventArgs) Handles ResetButton.Click
         Dim form As SchoolTermForm = New SchoolTermForm()
         form.Owner = Me
         Dim result As DialogResult = form.ShowDialog()
@@ -33,13 +33,13 @@ Partial Class OptionsForm
     ''' Modeless, unlike the other list windows. Code after Show runs at once, and the schedule
     ''' window stays open beside this form as an owned window.
     ''' </summary>
-    Private Sub ShowPreviewWindow(sender As Object, e As EventArgs) Handles TeacherScheduleButton.Click
+    Private Sub ShowPreviewWindow(sender As Object, e As EventArgs) Handles HelpButton.Click
         Dim form As TeacherScheduleForm = New TeacherScheduleForm()
         form.Owner = Me
         form.Show()
     End Sub
 
-    Private Sub ShowAboutDialog(sender As Object, e As EventArgs) Handles SchoolYearButton.Click
+    Private Sub ShowAboutDialog(sender As Object, e As EventArgs) Handles CancelButton.Click
         Dim form As SchoolYearSelectForm = New SchoolYearSelectForm()
         form.Owner = Me
         Dim result As DialogResult = form.ShowDialog()
@@ -59,7 +59,7 @@ Partial Class OptionsForm
     ''' drives OptionsGroupBox. The DirectCast throws if any other control type is wired to this
     ''' handler.
     ''' </summary>
-    Private Sub ToggleEnabledState(sender As Object, e As EventArgs) Handles ScheduleCheckBox.CheckedChanged, ReadOnlyCheckBox.CheckedChanged
+    Private Sub ToggleEnabledState(sender As Object, e As EventArgs) Handles OptionCheckBox5.CheckedChanged, ReadOnlyCheckBox.CheckedChanged
         Dim checkBox As CheckBox = DirectCast(sender, CheckBox)
         Dim groupBox As GroupBox = ScheduleGroupBox
         Dim ctrl As Control
@@ -75,15 +75,15 @@ Partial Class OptionsForm
         Next
     End Sub
 
-    Private Sub ResetForm(sender As Object, e As EventArgs) Handles ResetFormButton.Click
-        ResetFields()
+    Private Sub ResetForm(sender As Object, e As EventArgs) Handles SaveButton.Click
+        RevalueTitle()
     End Sub
 
-    Private Sub ApplyLockState(sender As Object, e As EventArgs) Handles ApplyLockButton.Click
+    Private Sub ApplyLockState(sender As Object, e As EventArgs) Handles Button1.Click
         ValidateAndSave(False)
     End Sub
 
-    Private Sub RefreshLayout(sender As Object, e As EventArgs) Handles RefreshLayoutButton.Click
+    Private Sub RefreshLayout(sender As Object, e As EventArgs) Handles SelectButton.Click
         OpenSettingsDialog()
     End Sub
 
@@ -101,7 +101,7 @@ Partial Class OptionsForm
         NotesTextBox.Text = ""
     End Sub
 
-    Private Sub ReloadData(sender As Object, e As EventArgs) Handles ReloadButton.Click
+    Private Sub ReloadData(sender As Object, e As EventArgs) Handles Button4.Click
         SaveSettings()
     End Sub
 
@@ -109,7 +109,7 @@ Partial Class OptionsForm
     ''' Refills the combo items on every selection change of ItemSelector, including changes made in
     ''' code.
     ''' </summary>
-    Private Sub CommitChanges(sender As Object, e As EventArgs) Handles ItemSelector.SelectedIndexChanged
+    Private Sub CommitChanges(sender As Object, e As EventArgs) Handles ThemeComboBox.SelectedIndexChanged
         FillComboItems()
     End Sub
 End Class

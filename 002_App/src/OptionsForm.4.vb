@@ -124,7 +124,7 @@ Partial Public Class OptionsForm
 
 #Region " Click "
 
-    Private Sub OnSaveClick2(ByVal sender As Object, ByVal e As EventArgs) Handles SaveButton2.Click
+    Private Sub OnSaveClick2(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click
         SaveValues()
     End Sub
 #End Region
@@ -218,21 +218,21 @@ Partial Public Class OptionsForm
 
 #Region " Click "
 
-    Private Sub OnDisableClick(ByVal sender As Object, ByVal e As EventArgs) Handles DisableButton.Click
+    Private Sub OnDisableClick(ByVal sender As Object, ByVal e As EventArgs) Handles PrintButton.Click
         OpenEntryDialog(False)
     End Sub
 #End Region
 
 #Region " Click "
 
-    Private Sub OnEnableClick(ByVal sender As Object, ByVal e As EventArgs) Handles EnableButton.Click
+    Private Sub OnEnableClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExitButton.Click
         OpenEntryDialog(True)
     End Sub
 #End Region
 
 #Region " Click "
 
-    Private Sub OnResetClick(ByVal sender As Object, ByVal e As EventArgs) Handles ResetButton.Click
+    Private Sub OnResetClick(ByVal sender As Object, ByVal e As EventArgs) Handles HelpButton2.Click
         ValidateAndSave()
     End Sub
 #End Region

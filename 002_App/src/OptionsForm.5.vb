@@ -34,7 +34,7 @@ Partial Public Class OptionsForm
         dialog.ShowDialog()
     End Sub
 
-    Private Sub OnRadioChanged(sender As Object, e As EventArgs) Handles CmdOK.Click
+    Private Sub OnRadioChanged(sender As Object, e As EventArgs) Handles SaveButton2.Click
         SaveAttendanceStatus()
     End Sub
 
@@ -75,7 +75,7 @@ Partial Public Class OptionsForm
         End If
 
         ' The status is set, then committed through IEditable, then saved. Keep this order.
-        CType(AppContext.Environment2.Attendance.Status, IEditable(Of ValueHolder(Of AttendanceStatus.AttendanceStatusEnum))).Commit()
+        CType(AppContext.Environment2.Attendance.Status, IEditable(Of ValueHolder(Of AttendanceStatus.AttendanceStatusEnum))).AcceptChanges()
 
         Dim isSuccess As Boolean = AppContext.Environment2.SaveAttendance(AppContext.AppDatabase.Connection)
         If Not isSuccess Then
@@ -86,7 +86,7 @@ Partial Public Class OptionsForm
 
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles CmdSave.Click
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles Button6.Click
         SaveSettingsValues()
     End Sub
 

@@ -102,7 +102,7 @@ Partial Public Class OptionsForm
         Me.RefreshProfiles()
     End Sub
 
-    Private Sub OnOpenFileClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenFolderButton.Click
+    Private Sub OnOpenFileClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton3.Click
         Me.OpenContainingFolder()
     End Sub
 
@@ -197,7 +197,7 @@ Partial Public Class OptionsForm
         End Try
     End Sub
 
-    Private Sub OnSaveClicked2(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveSettingsButton.Click
+    Private Sub OnSaveClicked2(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         Me.SaveControlsToSettings()
     End Sub
 
@@ -240,29 +240,29 @@ Partial Public Class OptionsForm
         Select Case True
             Case RadioButton2.Checked
                 AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.Weekly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).Commit()
+                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).AcceptChanges()
             Case BiWeeklyRadio.Checked
                 AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.BiWeekly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).Commit()
+                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).AcceptChanges()
             Case RadioButton1.Checked
                 AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.SemiMonthly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).Commit()
+                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).AcceptChanges()
             Case ModeRadio.Checked
                 AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.Monthly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).Commit()
+                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).AcceptChanges()
         End Select
 
         AppContext.Environment2.PayrollSettings.Option6.Value = CheckBox6.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).Commit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).AcceptChanges()
 
         AppContext.Environment2.PayrollSettings.Option4.Value = CheckBox4.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).Commit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).AcceptChanges()
 
         AppContext.Environment2.PayrollSettings.AllowOvertime.Value = AllowOvertimeCheckBox.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).Commit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).AcceptChanges()
 
         AppContext.Environment2.PayrollSettings.Option2.Value = CheckBox2.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).Commit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).AcceptChanges()
 
         ' An empty or non-numeric value is stored as 0.
         If IsNumeric(DirectCast(PercentageNumericEdit, C1.Win.C1Input.C1TextBox).Value) Then
@@ -274,7 +274,7 @@ Partial Public Class OptionsForm
             AppContext.Environment2.PayrollSettings.Percentage.Value = 0
         End If
 
-        DirectCast(AppContext.Environment2.PayrollSettings.Percentage, IEditable(Of ValueHolder(Of Integer))).Commit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Percentage, IEditable(Of ValueHolder(Of Integer))).AcceptChanges()
 
         Dim saved As Boolean = AppContext.Environment2.SavePayrollSettings(AppContext.AppDatabase.Connection)
 
