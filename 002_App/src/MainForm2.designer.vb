@@ -1474,6 +1474,7 @@ Partial Class MainForm2
         'SmallImages
         '
         Me.SmallImages.ImageStream = CType(resources.GetObject(StringTable.GetString(140357)), System.Windows.Forms.ImageListStreamer)
+        BlankImages.Fill(Me.SmallImages, 3)
         Me.SmallImages.TransparentColor = System.Drawing.Color.White
         Me.SmallImages.Images.SetKeyName(0, StringTable.GetString(41600))
         Me.SmallImages.Images.SetKeyName(1, "")
@@ -1482,6 +1483,7 @@ Partial Class MainForm2
         'LargeImages
         '
         Me.LargeImages.ImageStream = CType(resources.GetObject(StringTable.GetString(140402)), System.Windows.Forms.ImageListStreamer)
+        BlankImages.Fill(Me.LargeImages, 17)
         Me.LargeImages.TransparentColor = System.Drawing.Color.Magenta
         Me.LargeImages.Images.SetKeyName(0, StringTable.GetString(140499))
         Me.LargeImages.Images.SetKeyName(1, StringTable.GetString(140532))
@@ -1504,6 +1506,7 @@ Partial Class MainForm2
         'MenuImages
         '
         Me.MenuImages.ImageStream = CType(resources.GetObject(StringTable.GetString(140930)), System.Windows.Forms.ImageListStreamer)
+        BlankImages.Fill(Me.MenuImages, 6)
         Me.MenuImages.TransparentColor = System.Drawing.Color.Transparent
         Me.MenuImages.Images.SetKeyName(0, "")
         Me.MenuImages.Images.SetKeyName(1, "")
@@ -1515,12 +1518,14 @@ Partial Class MainForm2
         'ToolImages
         '
         Me.ToolImages.ImageStream = CType(resources.GetObject(StringTable.GetString(141037)), System.Windows.Forms.ImageListStreamer)
+        BlankImages.Fill(Me.ToolImages, 1)
         Me.ToolImages.TransparentColor = System.Drawing.Color.White
         Me.ToolImages.Images.SetKeyName(0, StringTable.GetString(49616))
         '
         'OutBarImages
         '
         Me.OutBarImages.ImageStream = CType(resources.GetObject(StringTable.GetString(141094)), System.Windows.Forms.ImageListStreamer)
+        BlankImages.Fill(Me.OutBarImages, 1)
         Me.OutBarImages.TransparentColor = System.Drawing.Color.Transparent
         Me.OutBarImages.Images.SetKeyName(0, StringTable.GetString(141157))
         '

@@ -79,6 +79,7 @@ Partial Class SchoolYearSelectForm
         'ImageList1
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("c6324b7da357635cabd294a564cff89e7.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        BlankImages.Fill(Me.ImageList1, 1)
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "")
         '
@@ -109,6 +110,7 @@ Partial Class SchoolYearSelectForm
         'ImageList2
         '
         Me.ImageList2.ImageStream = CType(resources.GetObject("c5d255e99d9a21c565d9f8c416aad8729.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        BlankImages.Fill(Me.ImageList2, 1)
         Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList2.Images.SetKeyName(0, "")
         '
