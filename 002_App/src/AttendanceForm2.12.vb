@@ -160,7 +160,7 @@ Partial Public Class AttendanceForm2
         ' The dialog opens only on an empty cell. An occupied cell is left to the other
         ' editors.
         If LC IsNot Nothing Then Exit Sub
-        Dim d As New CellEditDialog
+        Dim d As New LessonEditForm2
         d.Attendance = Attendance
         d.DoPayOff = True
         ' Row r maps back to day r + 27, the reverse of the offset used when placing entries.
@@ -189,7 +189,7 @@ Partial Public Class AttendanceForm2
         d.Period = CurrentDate
         ' The dialog gets this form's conflict check and save routine, so entries made there
         ' follow the same rules as AddAttendanceRecord.
-        d.SetHandlers(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
+        d.SetSiblingActions(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
         dr = d.ShowDialog
     End Sub
 
