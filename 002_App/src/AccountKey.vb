@@ -1,0 +1,2 @@
+Friend Class AccountKey
+End Class

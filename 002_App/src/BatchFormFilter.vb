@@ -1,0 +1,2 @@
+Friend Class BatchFormFilter
+End Class

@@ -1,0 +1,2 @@
+Friend Class Catalog2
+End Class

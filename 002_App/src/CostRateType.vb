@@ -1,0 +1,3 @@
+Friend Enum CostRateType
+    None
+End Enum

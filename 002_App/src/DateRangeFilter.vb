@@ -1,0 +1,2 @@
+Friend Class DateRangeFilter
+End Class

@@ -1,0 +1,2 @@
+Friend Class EntryList3
+End Class

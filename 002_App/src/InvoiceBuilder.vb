@@ -1,0 +1,2 @@
+Friend Class InvoiceBuilder
+End Class

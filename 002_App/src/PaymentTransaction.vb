@@ -1,0 +1,2 @@
+Friend Class PaymentTransaction
+End Class

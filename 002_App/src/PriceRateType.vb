@@ -1,0 +1,3 @@
+Friend Enum PriceRateType
+    None
+End Enum

@@ -1,0 +1,3 @@
+Friend Enum PrintBillCol
+    None
+End Enum

@@ -1,0 +1,2 @@
+Friend Module PrintDispatcher
+End Module

@@ -1,0 +1,2 @@
+Friend Class ReportBuilder
+End Class

@@ -1,0 +1,2 @@
+Friend Class ReportFilter
+End Class

@@ -1,0 +1,2 @@
+Friend Class ReportRange
+End Class
