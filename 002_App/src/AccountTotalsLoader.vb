@@ -1,5 +1,5 @@
 ' Bookings taken out of a deposit, or an account's open charges, with their total.
-Friend Class AccountTotalsLoader
+Public Class AccountTotalsLoader
     Inherits BalanceStatement
 
     Public Function GetTotal(ByVal paidOnly As Boolean, ByVal withCancelled As Boolean) As Decimal

@@ -1,5 +1,5 @@
 ' A list of payments, charges and deposit lines: an account's statement or a batch's lines.
-Friend Class BalanceStatement
+Public Class BalanceStatement
     Inherits List(Of Contact)
 
     Private _connection As String

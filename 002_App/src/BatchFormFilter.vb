@@ -1,2 +1,2 @@
-Friend Class BatchFormFilter
+Public Class BatchFormFilter
 End Class

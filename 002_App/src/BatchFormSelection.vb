@@ -1,5 +1,5 @@
 ' A cheque or deposit batch of the deposit screen: its lines, its bookings and its state.
-Friend Class BatchFormSelection
+Public Class BatchFormSelection
     Inherits DepositItem
     Implements IEditable(Of BatchFormSelection)
 

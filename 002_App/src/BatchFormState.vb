@@ -1,8 +1,8 @@
 ' The deposit batches of one batch type kept in the open file.
-Friend Class BatchFormState
+Public Class BatchFormState
     Inherits List(Of BatchFormSelection)
 
-    Friend Class ItemList
+    Public Class ItemList
         Inherits List(Of BatchFormSelection)
 
         Public Function ByYear(ByVal year As Integer) As ItemList

@@ -1,8 +1,8 @@
 ' What every billing document has: its period, issue date, notes and lines.
-Friend MustInherit Class BillingState
+Public MustInherit Class BillingState
     Inherits BillingRecord(Of Invoice)
 
-    Friend Enum BillingMode
+    Public Enum BillingMode
         ShowAll = -1
     End Enum
 

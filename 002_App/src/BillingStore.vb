@@ -75,7 +75,7 @@ Friend Module BillingStore
 End Module
 
 ' The IEditable state shared by the billing records.
-Friend MustInherit Class BillingRecord(Of T)
+Public MustInherit Class BillingRecord(Of T)
     Implements IEditable(Of T)
     Protected _id As Integer
     Protected _isNew As Boolean = True

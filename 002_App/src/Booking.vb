@@ -1,8 +1,8 @@
 ' A booked charge, deposit or debt of an account over a period, paid like any other payment.
-Friend Class Booking
+Public Class Booking
     Inherits Contact
 
-    Friend Enum ReportKind
+    Public Enum ReportKind
         Billed = 1
         Debt = 2
         Deposit = 3

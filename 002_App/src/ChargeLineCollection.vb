@@ -1,5 +1,5 @@
 ' The lines of an invoice.
-Friend Class ChargeLineCollection
+Public Class ChargeLineCollection
     Inherits List(Of LedgerEntry)
 
     Public Sub AddItem(ByVal entry As LedgerEntry)

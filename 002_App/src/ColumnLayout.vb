@@ -1,5 +1,5 @@
 ' A family's invoices (its transactions).
-Friend Class ColumnLayout
+Public Class ColumnLayout
     Inherits List(Of Invoice)
 
     Private _connection As String

@@ -1,8 +1,8 @@
 ' A payment, a scheduled charge or a deposit line of a family's account.
-Friend Class Contact
+Public Class Contact
     Inherits BillingRecord(Of Contact)
 
-    Friend Enum DepositMonthScope
+    Public Enum DepositMonthScope
         None
         NotApplicable
         Current

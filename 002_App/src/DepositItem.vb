@@ -1,5 +1,5 @@
 ' A deposit batch: the bookings (cheques, debts, interest) deposited together.
-Friend Class DepositItem
+Public Class DepositItem
     Inherits BillingRecord(Of DepositItem)
 
     Public Kind As Booking.ReportKind

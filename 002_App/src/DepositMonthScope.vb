@@ -1,5 +1,5 @@
 ' How a payment was made.
-Friend Enum DepositMonthScope
+Public Enum DepositMonthScope
     Cash
     Cheque
     CreditCard

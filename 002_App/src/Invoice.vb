@@ -1,8 +1,8 @@
 ' A family's invoice: its lines, the payments made on it, its totals and balance.
-Partial Friend Class Invoice
+Partial Public Class Invoice
     Inherits BillingState
 
-    Friend Enum CollectionStatus
+    Public Enum CollectionStatus
         Open = 0
         Closed = 1
         Collected = 2
@@ -13,7 +13,7 @@ Partial Friend Class Invoice
         KHQuy = Overdue
     End Enum
 
-    Friend Enum FilterMode
+    Public Enum FilterMode
         All
         Month
         Monthly

@@ -1,8 +1,8 @@
 ' One line of an invoice: a charge for a student, its quantity, its two taxes and its total.
-Friend Class LedgerEntry
+Public Class LedgerEntry
     Inherits BillingRecord(Of LedgerEntry)
 
-    Friend Enum ChargeType
+    Public Enum ChargeType
         Account
         Adjustment
         Book

@@ -1,3 +1,19 @@
-Friend Enum PrintBillCol
-    None
+' Column indexes of the prepaid billing grids.
+Public Enum PrintBillCol
+    StudentName = 1
+    DisplayAmount
+    Period
+    Day
+    Time
+    AppointmentDate
+    TeacherLastName
+    RateCharged
+    ChargeStartDate
+    ChargeEndDate
+    PeriodCharged
+    PeriodMultiplier
+    Misc
+    ChargeKind
+    BillAmount
+    ItemSelected
 End Enum

@@ -1,0 +1,45 @@
+' Controls InitializeComponent creates that no part declared.
+Partial Class AttendanceReportForm2
+    Friend WithEvents SecondaryButton As System.Windows.Forms.Button
+    Friend WithEvents SaveDialog As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents FormHelpProvider As System.Windows.Forms.HelpProvider
+    Friend WithEvents ReportProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents AbortButton As System.Windows.Forms.Button
+    Friend WithEvents ProgressLabel As System.Windows.Forms.Label
+    Friend WithEvents LayoutTabs As System.Windows.Forms.TabControl
+    Friend WithEvents LayoutPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents LayoutGroup1 As System.Windows.Forms.GroupBox
+    Friend WithEvents LayoutOption1 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption2 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutGroup2 As System.Windows.Forms.GroupBox
+    Friend WithEvents LayoutOption3 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption4 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption5 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption6 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutGroup3 As System.Windows.Forms.GroupBox
+    Friend WithEvents LayoutOption7 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption8 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption9 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutGroup4 As System.Windows.Forms.GroupBox
+    Friend WithEvents LayoutOption10 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents LayoutGroup5 As System.Windows.Forms.GroupBox
+    Friend WithEvents LayoutOption11 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption12 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutGroup6 As System.Windows.Forms.GroupBox
+    Friend WithEvents LayoutOption13 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption14 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption15 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents LayoutGroup7 As System.Windows.Forms.GroupBox
+    Friend WithEvents LayoutOption16 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption17 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutGroup8 As System.Windows.Forms.GroupBox
+    Friend WithEvents LayoutOption18 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption19 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOption20 As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents BuildButton As System.Windows.Forms.Button
+    Friend WithEvents LayoutTab As System.Windows.Forms.TabPage
+    Friend WithEvents CriteriaTab As System.Windows.Forms.TabPage
+End Class
