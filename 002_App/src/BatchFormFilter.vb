@@ -1,0 +1,2 @@
+Public Class BatchFormFilter
+End Class
