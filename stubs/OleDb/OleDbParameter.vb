@@ -13,7 +13,7 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly _type As OleDbType
         Private ReadOnly _size As Integer
         Public Property Value As Object
-        Public Property ParameterName As String
+        Public ReadOnly Property ParameterName As String
 
         Public Sub New(ByVal name As String, ByVal dataType As OleDbType, Optional ByVal size As Integer = 0)
             ParameterName = name
