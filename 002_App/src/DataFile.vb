@@ -13,7 +13,11 @@ Friend MustInherit Class DataFile
     Public LocationName As String = ""
     Public BackupPath As String = ""
     Public FormColor As Color = SystemColors.Control
-    Public SchoolId As Integer
+    Public ReadOnly Property SchoolId As String
+        Get
+            Return Connection
+        End Get
+    End Property
     Public SchoolYearId As Integer
     Public CurrentTermId As Integer
     Public CurrentPeriodId As Integer

@@ -1,5 +1,5 @@
 ' A school term or year, and the notice sent to open windows when the selected one or its data change.
-Friend Class Dispatcher
+Partial Friend Class Dispatcher
     Public Delegate Sub DataChangedHandler()
     Private Shared _dataChanged As DataChangedHandler
 

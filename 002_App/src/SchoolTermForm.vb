@@ -74,7 +74,7 @@ Public Class SchoolTermForm
     ''' so with two fixed rows the first data row shows 1. UserData holds the term, which the other
     ''' handlers read back with TryCast.
     ''' </summary>
-    Public Function AddTermRow(ByVal SchoolTerm As Dispatcher,
+    Friend Function AddTermRow(ByVal SchoolTerm As Dispatcher,
         Optional ByVal Blank As Boolean = False) As C1.Win.C1FlexGrid.Row
 
         Dim ScheduledCount As Integer

@@ -1,0 +1,65 @@
+' A term's rows in the database go through the data layer's ScheduleEntry (same record, other name).
+Partial Friend Class Dispatcher
+    Public Property DateEmpty As Boolean
+    Private _isDeleted As Boolean
+
+    Public ReadOnly Property Title As String
+        Get
+            Return Name
+        End Get
+    End Property
+
+    Public ReadOnly Property IsCurrent As Boolean
+        Get
+            Return Date.Today >= StartDate AndAlso Date.Today <= EndDate
+        End Get
+    End Property
+
+    Private Function Stored(ByVal connection As String) As ScheduleEntry
+        If Id > 0 Then Return New ScheduleEntry(connection, Id)
+        Return New ScheduleEntry()
+    End Function
+
+    Public Function CountAppointments(ByVal connection As String, ByVal filter As Boolean, ByVal value As Boolean) As Integer
+        If Id <= 0 Then Return 0
+        Return Stored(connection).CountEntries(connection, filter, value)
+    End Function
+
+    Public Function CountBlocks(ByVal connection As String, ByVal filter As Boolean, ByVal value As Boolean) As Integer
+        If Id <= 0 Then Return 0
+        Return Stored(connection).CountEntriesOrdered(connection, filter, value)
+    End Function
+
+    Public Function GetFirstScheduledDate(ByVal connection As String) As Date?
+        If Id <= 0 Then Return Nothing
+        Return Stored(connection).GetEarliestDate(connection)
+    End Function
+
+    Public Function GetLastScheduledDate(ByVal connection As String) As Date?
+        If Id <= 0 Then Return Nothing
+        Return Stored(connection).GetLatestDate(connection)
+    End Function
+
+    Public Sub MarkDeleted()
+        _isDeleted = True
+    End Sub
+
+    ' Inserts, changes or deletes the term's row.
+    Public Sub Update(ByVal connection As String)
+        Dim entry As ScheduleEntry = Stored(connection)
+        entry.Title = Name
+        entry.StartDate = StartDate
+        entry.EndDate = EndDate
+        If _isDeleted Then entry.MarkDeleted()
+        entry.Save(connection)
+        Id = entry.Id22
+    End Sub
+
+    Public Shared Function CopyAppointmentsFromTo(ByVal connection As String, ByVal source As Dispatcher, ByVal target As Dispatcher) As Integer
+        Return ScheduleEntry.SyncEntries(connection, New ScheduleEntry(connection, source.Id), New ScheduleEntry(connection, target.Id))
+    End Function
+
+    Public Shared Function DeleteAllTermAppointments(ByVal connection As String, ByVal termId As Integer) As Integer
+        Return ScheduleEntry.DeleteEntry(connection, termId)
+    End Function
+End Class

@@ -1,0 +1,13 @@
+' The school terms (years) of the file: the data layer's RecordCollection4 rows as Dispatcher terms.
+Friend Class Selector
+    Inherits List(Of Dispatcher)
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal connection As String, Optional ByVal limit As Integer = -1)
+        For Each entry As ScheduleEntry In New RecordCollection4(connection, limit)
+            Add(New Dispatcher With {.Id = entry.Id22, .Name = entry.Title, .StartDate = entry.StartDate, .EndDate = entry.EndDate, .IsLoaded = True})
+        Next
+    End Sub
+End Class
