@@ -19,9 +19,15 @@ Partial Public Class KeyedItem(Of cCloneableType)
         End Get
     End Property
 
-    Private Sub EditMarkDeleted() Implements IEditable(Of cCloneableType).MarkDeleted
+    Private Sub EditMarkDeleted() Implements IEditable(Of cCloneableType).MarkDeleted, IEditable(Of cCloneableType).Delete
         MarkDeleted()
     End Sub
+
+    Private ReadOnly Property EditIsCommitted As Boolean Implements IEditable(Of cCloneableType).IsCommitted
+        Get
+            Return Not _isDirty2 AndAlso Not _isNew2
+        End Get
+    End Property
 
     Private Sub EditMarkModified() Implements IEditable(Of cCloneableType).MarkModified, IEditable(Of cCloneableType).EndEdit, IEditable(Of cCloneableType).Update
         MarkDirty()

@@ -96,6 +96,10 @@ Public Class BatchFormSelection
         MarkDeleted()
     End Sub
 
+    Private Sub AcceptSelection() Implements IEditable(Of BatchFormSelection).AcceptChanges
+        AcceptChanges()
+    End Sub
+
     Private Sub ModifySelection() Implements IEditable(Of BatchFormSelection).MarkModified, IEditable(Of BatchFormSelection).EndEdit, IEditable(Of BatchFormSelection).Update
         MarkModified()
     End Sub

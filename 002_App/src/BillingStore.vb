@@ -94,6 +94,11 @@ Public MustInherit Class BillingRecord(Of T)
         _isDirty = True
     End Sub
 
+    Public Sub AcceptChanges() Implements IEditable(Of T).AcceptChanges
+        _isNew = False
+        _isDirty = False
+    End Sub
+
     Public Sub EndEdit() Implements IEditable(Of T).EndEdit, IEditable(Of T).Update
         _isDirty = True
     End Sub

@@ -19,13 +19,19 @@ Friend Class ValueHolder(Of T)
         End Get
     End Property
 
+    Public ReadOnly Property IsCommitted As Boolean Implements IEditable(Of ValueHolder(Of T)).IsCommitted
+        Get
+            Return Not IsModified
+        End Get
+    End Property
+
     Public ReadOnly Property IsDeleted As Boolean Implements IEditable(Of ValueHolder(Of T)).IsDeleted
         Get
             Return _isDeleted
         End Get
     End Property
 
-    Public Sub MarkDeleted() Implements IEditable(Of ValueHolder(Of T)).MarkDeleted
+    Public Sub MarkDeleted() Implements IEditable(Of ValueHolder(Of T)).MarkDeleted, IEditable(Of ValueHolder(Of T)).Delete
         _isDeleted = True
     End Sub
 
