@@ -50,15 +50,15 @@ Partial Public Class DateRangeForm
 
     End Sub
 
-    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
+    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportButton.Click
         DeleteCurrentLine()
     End Sub
 
-    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelEditButton.Click
+    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
         Save(False)
     End Sub
 
-    Private Sub ConfirmExit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
+    Private Sub ConfirmExit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunButton.Click
         ' The window closes only when a line was deleted and the user answers Yes.
         If _hasDeletedLine Then
             If MsgBox("Data has changed. Do you want to save changes?", MsgBoxStyle.YesNo, "NOT SAVED") = MsgBoxResult.Yes Then

@@ -115,7 +115,7 @@ Partial Public Class DateRangeForm
         End If
     End Sub
 
-    Private Sub OpenNewEntryDialog(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles NewEntryCommand.Click
+    Private Sub OpenNewEntryDialog(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles DeleteCommand.Click
         Dim frmAdd As New PrepaidBillingForm
         ' Opens the prepaid dialog in billing mode; the dialog result is not used here.
         frmAdd._promptOnSave = IsAdmin
@@ -157,7 +157,7 @@ Partial Public Class DateRangeForm
 
     End Sub
 
-    Private Sub EditSelectedEntry(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles EditEntryCommand.Click
+    Private Sub EditSelectedEntry(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles CloseCommand2.Click
         Dim Seq As Integer = DetailGrid.Row
         If Seq <= 0 Then Exit Sub
         Dim entry As LedgerEntry = TryCast(DetailGrid.Rows(Seq).UserData, LedgerEntry)
@@ -184,7 +184,7 @@ Partial Public Class DateRangeForm
 
     End Sub
 
-    Private Sub OpenNewCategoryDialog(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles NewCategoryCommand.Click
+    Private Sub OpenNewCategoryDialog(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles ExitCommand.Click
         Dim frmAdd As New LessonForm
         frmAdd._contactInfo = Connection
         frmAdd._isUpdate = True
@@ -192,7 +192,7 @@ Partial Public Class DateRangeForm
         Dim res As DialogResult = frmAdd.ShowDialog(Me)
     End Sub
 
-    Private Sub HandleContactAddClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles ContactAddCommand.Click
+    Private Sub HandleContactAddClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles RefreshCommand2.Click
         AddSchedule()
     End Sub
 

@@ -26,8 +26,8 @@ Partial Public Class DateRangeForm
             .Quantity = 1
             .Amount = 0
             ' The flag defaults on only when the setting is both enabled and set to default on.
-            If Globals.Current.Settings.PrimaryFlag.Enabled.Value And Globals.Current.Settings.PrimaryFlag.DefaultOn.Value Then .PrimaryFlag = True
-            If Globals.Current.Settings.SecondaryFlag.Enabled.Value And Globals.Current.Settings.SecondaryFlag.DefaultOn.Value Then .SecondaryFlag = True
+            If AppContext.Current.Settings.PrimaryFlag.Enabled.Value And AppContext.Current.Settings.PrimaryFlag.DefaultOn.Value Then .PrimaryFlag = True
+            If AppContext.Current.Settings.SecondaryFlag.Enabled.Value And AppContext.Current.Settings.SecondaryFlag.DefaultOn.Value Then .SecondaryFlag = True
             .Student = _selectedAccount
             .SetInvoice(_boundTransaction)
 

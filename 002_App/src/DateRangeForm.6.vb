@@ -81,7 +81,7 @@ Partial Public Class DateRangeForm
   Private Sub OnDeleteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewButton.Click
     If _boundTransaction Is Nothing Then Exit Sub
     If MsgBox(StringTable.GetString(24334), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-      OwnerWindow.RemoveTransaction(CurrentTransaction)
+      OwnerWindow.Process(CurrentTransaction)
     End If
   End Sub
 
@@ -137,9 +137,9 @@ Partial Public Class DateRangeForm
       ' In IsReadOnly mode the load step created a new transaction, so the owner receives it as an
       ' addition.
       If IsReadOnly Then
-        If OwnerWindow IsNot Nothing Then OwnerWindow.AddTransaction(CurrentTransaction)
+        If OwnerWindow IsNot Nothing Then OwnerWindow.Handle(CurrentTransaction)
       Else
-        If OwnerWindow IsNot Nothing Then OwnerWindow.UpdateTransaction(CurrentTransaction)
+        If OwnerWindow IsNot Nothing Then OwnerWindow.Dispatch(CurrentTransaction)
       End If
 
       ' The first schedule that fails to commit stops the loop. Later schedules and the grid rows

@@ -75,7 +75,6 @@ Partial Public Class DateRangeForm
     Friend WithEvents _tax2TotalLabel As System.Windows.Forms.Label
     Friend WithEvents _tax1TotalLabel As System.Windows.Forms.Label
     Friend WithEvents _taxRate1Label As System.Windows.Forms.Label
-    Friend WithEvents _statusLabel As System.Windows.Forms.Label
     Friend WithEvents _sectionGroup6 As System.Windows.Forms.GroupBox
     Friend WithEvents _toolBar2 As C1.Win.C1Command.C1ToolBar
     Friend WithEvents _addPaymentLink As C1.Win.C1Command.C1CommandLink
@@ -93,7 +92,6 @@ Partial Public Class DateRangeForm
     Friend WithEvents _credit2Label As System.Windows.Forms.Label
     Friend WithEvents _label8Caption As System.Windows.Forms.Label
     Friend WithEvents _balanceLabel As System.Windows.Forms.Label
-    Friend WithEvents _paidLabel As System.Windows.Forms.Label
     Friend WithEvents _label11Caption As System.Windows.Forms.Label
     Friend WithEvents _label13Caption As System.Windows.Forms.Label
     Friend WithEvents _label2Caption As System.Windows.Forms.Label

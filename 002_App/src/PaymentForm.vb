@@ -76,7 +76,7 @@ Public Class PaymentForm
     Private Sub CreatePayment()
         _currentPayment = New Contact()
         _currentPayment.paymentDate = Today
-        _currentPayment.creator = Codes.CurrentUser
+        _currentPayment.creator = AppContext.CurrentUser
         _currentPayment.invoice = Nothing
         _currentPayment.customer = _customer
         _currentPayment.paymentMethod = DepositMonthScope.Cash
@@ -189,7 +189,7 @@ Public Class PaymentForm
                 Try
                     ' If this throws, the dialog stays open without DialogResult.OK and the
                     ' payment keeps its previous values.
-                    _customer.Save(AppDatabase.Connection)
+                    _customer.Save(AppContext.AppDatabase.Connection)
                 Catch ex As Exception
                     MsgBox(StringTable.GetString(54226), MsgBoxStyle.Critical, StringTable.GetString(54406))
                     Exit Sub

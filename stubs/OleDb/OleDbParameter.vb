@@ -13,8 +13,10 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly _type As OleDbType
         Private ReadOnly _size As Integer
         Public Property Value As Object
+        Public ReadOnly Property ParameterName As String
 
         Public Sub New(ByVal name As String, ByVal dataType As OleDbType, Optional ByVal size As Integer = 0)
+            ParameterName = name
             _type = dataType
             _size = size
         End Sub

@@ -1,0 +1,5 @@
+' The members of IEditable the billing screens call besides the others.
+Partial Public Interface IEditable(Of T)
+    Sub Delete()
+    ReadOnly Property IsCommitted As Boolean
+End Interface
