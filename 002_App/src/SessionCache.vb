@@ -65,7 +65,7 @@ Friend Class SessionCache
     Public Periods As Object
     Public Renderer As Object
     Public RentalRecord As Object
-    Public Repository As Object
+    Public Repository As AttendanceService
     Public SchoolTerms As Object
     Public SchoolYears As Object
     Public SecondaryPages As Object
