@@ -26,6 +26,17 @@ Partial Public Class AttendanceRecord
         Session = 22
         SwapTeacher = 23
         page_details_type = 24
+        Approved = 25
+        Meeting = 26
+        Modified = 27
+        Other = 28
+        PartlyApproved = 29
+        Pending = 30
+        consignor_type = 31
+        level1_type = 32
+        level2_type = 33
+        level3_type = 34
+        page_type = 35
     End Enum
 
     Public Property Action As Object
@@ -133,4 +144,12 @@ Partial Public Class AttendanceRecord
     End Function
     Public Property ValidationResult As Integer
     Public Property update_by As Object
+    Public Property FromTeacherId As Integer
+    Public Property ToTeacherId As Integer
+    Public Property SecondTeacherId As Integer
+    Public Property GroupCategoryId As Integer
+    Public Property GroupSlot As Integer
+    Public Property TargetCategoryId As Integer
+    Public Property TargetSlot As Integer
+
 End Class

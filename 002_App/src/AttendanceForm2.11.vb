@@ -215,7 +215,7 @@ Partial Public Class AttendanceForm2
                         x.IsChanged = True
                     End If
                 Else
-                    Val = AttendanceRecord.CreateGroupItem(x, Attendance)
+                    Val = GroupItem.CreateGroupItem(x, Attendance)
                     x.IsChanged = True
                     x.IsEditing = True
                     Attendance.Add(Val)

@@ -33,6 +33,9 @@ Public Class AttendanceStatus
         Nedarbingumo = 30
         NeisPlaneris = 31
         X = 32
+        Day = 33
+        LeftEarly = 34
+        Year = 35
     End Enum
     <Flags()> Public Enum AttendanceFlag
         None = 0
@@ -150,7 +153,7 @@ Public Class AttendanceStatus
     Public Property IsLocked As Boolean
     Public Property ScheduleDate As Date
     Public ReadOnly Property Items As New List(Of ScheduleItem)
-    Public ReadOnly Property Records As New List(Of Object)
+    Public Property Records As Object = New SlotCollection
     Public ReadOnly Property Changes As New SlotCollection
 
     Public Sub New()
@@ -193,7 +196,7 @@ Public Class AttendanceStatus
         Next
         Changes.Clear()
         For Each record As Object In Records
-            record.SaveToDatabase(connection)
+            If TypeOf record Is AttendanceRecord Then DirectCast(record, AttendanceRecord).SaveToDatabase(connection)
         Next
     End Sub
 

@@ -1,3 +1,6 @@
 Friend Enum CostRateType
     None
+    PerLesson
+    PerMonth
+    PerTerm
 End Enum

@@ -62,4 +62,52 @@ Partial Friend Class Dispatcher
     Public Shared Function DeleteAllTermAppointments(ByVal connection As String, ByVal termId As Integer) As Integer
         Return ScheduleEntry.DeleteEntry(connection, termId)
     End Function
+
+    Public Property Location As String = ""
+    Public Property ModifiedBy As String = ""
+    Public Property AttendanceCode As Integer
+
+    Public Function ContainsDate(ByVal day As Date) As Boolean
+        Return day.Date >= StartDate.Date AndAlso day.Date <= EndDate.Date
+    End Function
+
+    ' Closed: outside the term, or a holiday of the open file.
+    Public Function IsClosed(ByVal day As Date) As Boolean
+        If Not ContainsDate(day) Then Return True
+        Dim holidays As EntryCollection = Nothing
+        If AppContext.AppDatabase IsNot Nothing Then holidays = TryCast(AppContext.AppDatabase.DataCache.Holidays, EntryCollection)
+        Return holidays IsNot Nothing AndAlso holidays.FindByDate(day.Date) IsNot Nothing
+    End Function
+
+    Public Function cbf152754fad383c6c6cb0ef523a79d1f(ByVal day As Date) As Boolean
+        Return IsClosed(day)
+    End Function
+
+    Public Function IsSchoolDay(ByVal day As Date) As Boolean
+        Return day.DayOfWeek <> DayOfWeek.Saturday AndAlso day.DayOfWeek <> DayOfWeek.Sunday AndAlso Not IsClosed(day)
+    End Function
+
+    Public Function NextSchoolDay(ByVal day As Date) As Date
+        Dim d As Date = day.Date.AddDays(1)
+        Do While d <= EndDate.Date
+            If IsSchoolDay(d) Then Return d
+            d = d.AddDays(1)
+        Loop
+        Return day
+    End Function
+
+    ' The day itself inside the term, else the nearer end of the term.
+    Public Function GetSessionDate(ByVal day As Date) As Date
+        If day.Date < StartDate.Date Then Return StartDate.Date
+        If day.Date > EndDate.Date Then Return EndDate.Date
+        Return day.Date
+    End Function
+
+    Public Function GetStartDate(ByVal day As Date) As Date
+        Return GetSessionDate(day)
+    End Function
+
+    Public Shared Function LoadForDate(ByVal connection As String, ByVal day As Date) As Dispatcher
+        Return New Selector(connection).Find(Function(t) t.ContainsDate(day))
+    End Function
 End Class

@@ -197,12 +197,12 @@ Public Class LessonRecord
     Public Property Format As Object Implements ScheduleItem.Format
     Public Function GetAssignment(ByVal a0 As Object) As Object
     End Function
-    Private _getCurrentComment As String
-    Public Property GetCurrentComment(Optional ByVal a0 As Object = Nothing) As String Implements ScheduleItem.GetCurrentComment
+    Private _getCurrentComment As Object
+    Public Property GetCurrentComment(Optional ByVal a0 As Object = Nothing) As Object Implements ScheduleItem.GetCurrentComment
         Get
             Return _getCurrentComment
         End Get
-        Set(ByVal value As String)
+        Set(ByVal value As Object)
             _getCurrentComment = value
         End Set
     End Property

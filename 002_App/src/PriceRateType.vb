@@ -1,3 +1,6 @@
 Friend Enum PriceRateType
     None
+    PerLesson
+    PerMonth
+    PerTerm
 End Enum

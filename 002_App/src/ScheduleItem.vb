@@ -16,7 +16,7 @@ Public Interface ScheduleItem
     Property EndPeriod As Integer
     Property EndSlot As Integer
     Property Format As Object
-    Property GetCurrentComment(Optional ByVal a0 As Object = Nothing) As String
+    Property GetCurrentComment(Optional ByVal a0 As Object = Nothing) As Object
     Property Group As Object
     Property Hours(Optional ByVal a0 As Object = Nothing) As Decimal
     Property Id As Integer
