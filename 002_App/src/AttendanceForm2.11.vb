@@ -331,7 +331,7 @@ Partial Public Class AttendanceForm2
             irow2 = CByte(Value.Slot - 27)
         End If
 
-        ICol = FindCategoryColumn(Day)
+        ICol = GetCategoryColumn(Day)
         ' A column index of zero or less means the category has no column.
         If ICol <= 0 Then Return Nothing
         ICol = ICol + kk

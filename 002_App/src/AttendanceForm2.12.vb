@@ -13,7 +13,7 @@ Partial Public Class AttendanceForm2
             Dim ColumIntex As Integer = LC.StartDay
             Dim RowIntex As Integer = LC.LastDay
             Dim Emp As Category = LC.Employee
-            Dim LastRowIndex As Integer = GetLastRowIndex(Emp)
+            Dim LastRowIndex As Integer = GetCategoryColumn(Emp)
             ' An employee with no column is skipped and counted as success, not failure.
             If LastRowIndex <= 0 Then Return True
             LastRowIndex += InsertRows
@@ -70,7 +70,7 @@ Partial Public Class AttendanceForm2
             Dim ColumIntex As Byte = lc.StartDay
             Dim RowIntex As Byte = lc.LastDay
             Dim Emp As Category = lc.Employee
-            Dim LastRowIndex As Integer = GetLastRowIndex(Emp)
+            Dim LastRowIndex As Integer = GetCategoryColumn(Emp)
             ' An entry with a status goes one column further right than one without.
             If lc.AttendanceStatus(Nothing) <> AttendanceStatus.AttendanceStatusEnum.None Then LastRowIndex += 1
             If LastRowIndex <= 0 Then Return True
@@ -134,7 +134,7 @@ Partial Public Class AttendanceForm2
             If CE.LeaveType Is Nothing Then Return False
             Dim Emp As Category = CE.Employee
             If CE.LeaveCategory Is Nothing Then Return False
-            Dim LastRowIndex As Integer = GetLastRowIndex(Emp)
+            Dim LastRowIndex As Integer = GetCategoryColumn(Emp)
             If LastRowIndex <= 0 Then Return True
             Dim CR As CellRange = Grid.GetCellRange(ColumIntex - 27, LastRowIndex, RowIntex - 28, LastRowIndex)
             ' The link is set before the record is stored as cell data.
@@ -232,7 +232,7 @@ Partial Public Class AttendanceForm2
         ' These are separate If statements, not ElseIf, so each type test is checked on its
         ' own.
         If TypeOf Item Is GroupItem Or TypeOf Item Is ResultRecord Then EditEntry(Item)
-        If TypeOf Item Is ContainerItem Or TypeOf Item Is Assignment2 Then EditAssignment(Item)
+        If TypeOf Item Is ContainerItem Or TypeOf Item Is Assignment2 Then EditLesson(Item)
         If TypeOf Item Is AttendanceRecord Then EditEntry(Item)
     End Sub
 End Class

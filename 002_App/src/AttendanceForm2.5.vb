@@ -7,10 +7,10 @@ Partial Public Class AttendanceForm2
     Private Sub ApplyDate(curDate As DateTime)
         ' The list is checked again after InitializeSettings, because it may still be empty. In
         ' that case the date is left unchanged.
-        If AttendanceUtil.IsEmptyList(AppContext.Session.ScheduleLists.AttendanceSessions) Then
+        If ConflictCheck.IsEmpty(AppContext.Session.ScheduleLists.AttendanceSessions) Then
             InitializeSettings()
         End If
-        If Not AttendanceUtil.IsEmptyList(AppContext.Session.ScheduleLists.AttendanceSessions) Then
+        If Not ConflictCheck.IsEmpty(AppContext.Session.ScheduleLists.AttendanceSessions) Then
             Dim newAttendanceSession As Dispatcher = AppContext.Session.ScheduleLists.AttendanceSessions.FindByDate(curDate)
             ' If no session matches the date, nothing changes, and _pendingDate keeps any earlier
             ' value.

@@ -88,8 +88,8 @@ Partial Public Class AttendanceForm2
             End If
             ' The old status must be read for the totals before the next lines overwrite it.
             ' Swapping these steps would pass the new status to both calls.
-            AdjustTotals(groupEntry.Section, groupEntry.Status(Nothing), True)
-            AdjustTotals(groupEntry.Section, status, False)
+            UpdateCategoryCount(groupEntry.Section, groupEntry.Status(Nothing), True)
+            UpdateCategoryCount(groupEntry.Section, status, False)
             groupEntry.Status(Nothing) = status
             ClearEntryCells(groupEntry)
             Dim processed As Boolean = ProcessEntry(groupEntry, Nothing)
@@ -98,8 +98,8 @@ Partial Public Class AttendanceForm2
             Return True
         ElseIf TypeOf item Is ContainerItem Then
             Dim container As ContainerItem = item
-            Me.AdjustTotals(container.Section, container.Status(Nothing), True)
-            Me.AdjustTotals(container.Section, status, False)
+            Me.UpdateCategoryCount(container.Section, container.Status(Nothing), True)
+            Me.UpdateCategoryCount(container.Section, status, False)
             container.SetStatus(status)
             ClearEntryCells(container)
             ProcessEntry(container, Nothing)
@@ -116,9 +116,9 @@ Partial Public Class AttendanceForm2
             ' Result records take only a two-valued mark. Any status of 1 or more becomes 1, and
             ' anything lower becomes 0.
             If status >= 1 Then
-                ApplyMark(result, 1)
+                ApplyMarkStyle(result, 1)
             Else
-                Dim applied As Boolean = ApplyMark(result, 0)
+                Dim applied As Boolean = ApplyMarkStyle(result, 0)
             End If
             Me.Grid.Refresh()
             Return True
@@ -140,7 +140,7 @@ Partial Public Class AttendanceForm2
             ClearEntryCells(record)
             Select Case record.Detail.State
                 Case AttendanceRecord.CellStateValue.Approved, AttendanceRecord.CellStateValue.PartlyApproved, AttendanceRecord.CellStateValue.Pending, AttendanceRecord.CellStateValue.Modified
-                    ApplyMark(record, 1)
+                    ApplyMarkStyle(record, 1)
             End Select
             RecountGroups()
             Me.Grid.Refresh()
@@ -206,7 +206,7 @@ Partial Public Class AttendanceForm2
     ''' because Deny runs only after Yes.
     ''' </summary>
     Private Sub SaveChanges()
-        If AppState.IsLocked Then
+        If Attendance.IsLocked Then
             MsgBox(StringTable.GetString(72561), MsgBoxStyle.Critical)
         Else
             Dim msgBoxResult_1 As MsgBoxResult = MsgBox(StringTable.GetString(72775), MsgBoxStyle.YesNo, StringTable.GetString(72884))
@@ -225,7 +225,7 @@ Partial Public Class AttendanceForm2
     ''' Proceeds only when unlocked, with attendance loaded and in the Approved state.
     ''' </summary>
     Private Sub ConfirmAndSubmit()
-        If AppState.IsLocked Then Return
+        If Attendance.IsLocked Then Return
         If Me.Attendance Is Nothing Then
             Return
         ElseIf Me.Attendance.State <> AttendanceStatus.LoadState.Approved Then

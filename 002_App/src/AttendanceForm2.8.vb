@@ -9,7 +9,7 @@ Partial Public Class AttendanceForm2
 
         ' Locked mode works on GridContextMenu and unlocked mode on EmptyContextMenu. A sender
         ' that is Nothing or not a ScheduleItem falls to the final Else of either block.
-        If AppState.IsLocked Then
+        If Attendance.IsLocked Then
             ' Everything is shown first, so the ResultRecord branch only has to hide or relabel
             ' entries. This loop skips separators, which keep whatever visibility they already
             ' had.
@@ -145,8 +145,8 @@ Partial Public Class AttendanceForm2
         Dim tsmi As ToolStripMenuItem
         Dim eStatus As AttendanceStatus.AttendanceStatusEnum
 
-        ' Attendance marks are applied only while AppState.IsLocked.
-        If AppState.IsLocked Then
+        ' Attendance marks are applied only while Attendance.IsLocked.
+        If Attendance.IsLocked Then
             iRow = Grid.Row
             iCol = Grid.Col
 
@@ -211,7 +211,7 @@ Partial Public Class AttendanceForm2
         Dim iRow As Integer
 
         ' Adding a lesson is possible only while the schedule is unlocked.
-        If Not AppState.IsLocked Then
+        If Not Attendance.IsLocked Then
             oDetails = New LessonDetailsForm()
             iRow = Grid.Row
             iCol = Grid.Col

@@ -375,7 +375,7 @@ Partial Public Class AttendanceForm2
             If slot.StartDate > CurrentDate Then Continue For
             If slot.EndDate < CurrentDate Then Continue For
 
-            ApplyWeekdayMark(slot, 0)
+            ApplyMarkStyle(slot, 0)
         Next
 
     End Sub

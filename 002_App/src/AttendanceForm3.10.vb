@@ -229,7 +229,7 @@ Partial Public Class AttendanceForm3
 
         If record Is Nothing Then Return False
         ' A record that conflicts is never placed.
-        If CheckConflict(record) <> ConflictCheck.ConflictResult.None Then Return False
+        If CheckItemConflict(record) <> ConflictCheck.ConflictResult.None Then Return False
 
         Try
 
@@ -305,7 +305,7 @@ Partial Public Class AttendanceForm3
         OpenCommand.Checked = HelpMenuItem.Checked
         _isActive = True
 
-        ApplyLevel(_currentLevel)
+        SetColumnVisibility(_currentLevel)
     End Sub
 
     Private Sub UpdateCount(ByVal targetCategory As Category, ByVal status As Byte, Optional ByVal undo As Boolean = False)

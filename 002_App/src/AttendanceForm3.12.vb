@@ -46,7 +46,7 @@ Partial Public Class AttendanceForm3
     End Sub
 
     Private Sub EnsureDefaultView()
-        If AppContext.Session.ScheduleLists.SchoolYears Is Nothing Then AppContext.Session.ScheduleLists.SchoolYears = New SchoolYearList(AppContext.Session.Connection, -1)
+        If AppContext.Session.ScheduleLists.SchoolYears Is Nothing Then AppContext.Session.ScheduleLists.SchoolYears = New Selector(AppContext.Session.Connection, -1)
     End Sub
 
     Private Sub SetHelpStringsRecursive(ByVal ctrl As Control)
@@ -195,15 +195,15 @@ Partial Public Class AttendanceForm3
             Select Case e.KeyCode
                 Case Keys.Left
                     If e.Control Then
-                        ShiftDate(-7)
+                        NavigateToDate(-7)
                     Else
-                        ShiftDate(-1)
+                        NavigateToDate(-1)
                     End If
                 Case Keys.Right
                     If e.Control Then
-                        ShiftDate(7)
+                        NavigateToDate(7)
                     Else
-                        ShiftDate(1)
+                        NavigateToDate(1)
                     End If
             End Select
         End If

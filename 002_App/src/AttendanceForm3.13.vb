@@ -82,7 +82,7 @@ Partial Public Class AttendanceForm3
         DateEdit.Value = CurrentDate
         setDefaultValues()
         RedrawGrid()
-        setGridDefaultValues()
+        BuildCategoryColumns()
         initializeTabGroups()
         RebuildCellFlags()
         PageRegistry.RegisterForm(Me)
@@ -91,7 +91,7 @@ Partial Public Class AttendanceForm3
         ChangeBroadcaster.Subscribe(Me)
         TeacherEditForm.RegisterOpenForm(Me)
         Dispatcher.AddDataChangedHandler(AddressOf ApplyPendingDate)
-        changeVerticalAlignment(_currentLevel)
+        SetColumnVisibility(_currentLevel)
         _isActive = True
     End Sub
 

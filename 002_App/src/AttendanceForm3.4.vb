@@ -44,7 +44,7 @@ Partial Public Class AttendanceForm3
     Public Sub ApplyPendingDate()
         Me.LoadGridData()
         Dim day = If(Me._overrideDate.HasValue, Me._overrideDate.Value, AppContext.Codes.GetStartDate(Me.CurrentDate))
-        Me.GoToDate(day)
+        Me.NavigateToDate(day)
         Me._overrideDate = Nothing
     End Sub
 
@@ -205,7 +205,7 @@ Partial Public Class AttendanceForm3
             End If
         End If
         ' Clicks outside the body cells update the context menu with Nothing.
-        Me.UpdateContextMenu(cellData)
+        Me.UpdateContextMenus(cellData)
     End Sub
     Private Sub OnResetRequested(sender As System.Object, e As EventArgs) Handles ResetButton.Click
         Me.ConfirmAndSubmit()
@@ -233,13 +233,13 @@ Partial Public Class AttendanceForm3
     End Sub
 
     Private Sub OnPreviousDateClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles PreviousDateCommand.Click
-        Me.GoToDate(-1)
+        Me.NavigateToDate(-1)
     End Sub
     Private Sub OnNextDateClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles NextDateCommand.Click
-        Me.GoToDate(1)
+        Me.NavigateToDate(1)
     End Sub
     Private Sub OnPreviousWeekCommandClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles CommandBar2.Click
-        If Me._isActive Then Me.GoToDate(-7)
+        If Me._isActive Then Me.NavigateToDate(-7)
     End Sub
     Private Sub OnShiftCommandClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles NextWeekCommand.Click
         If Not Me._isActive Then Return
@@ -247,17 +247,17 @@ Partial Public Class AttendanceForm3
         If sender Is Me.CommandBar2 Then
             days = days * -1
         End If
-        Me.GoToDate(days)
+        Me.NavigateToDate(days)
 
     End Sub
     Private Sub OnPreviousWeekRequested(sender As System.Object, e As EventArgs) Handles PreviousWeekButton.Click
-        If Me._isActive Then Me.GoToDate(-7)
+        If Me._isActive Then Me.NavigateToDate(-7)
     End Sub
     Private Sub OnPreviousDayRequested(sender As System.Object, e As EventArgs) Handles PreviousDayButton.Click
-        If Me._isActive Then Me.GoToDate(-1)
+        If Me._isActive Then Me.NavigateToDate(-1)
     End Sub
     Private Sub OnNextDayRequested(sender As System.Object, e As EventArgs) Handles NextDayButton.Click
-        If Me._isActive Then Me.GoToDate(1)
+        If Me._isActive Then Me.NavigateToDate(1)
     End Sub
     Private Sub OnShiftRequested(sender As System.Object, e As EventArgs) Handles NextWeekButton.Click
         If Not Me._isActive Then Return
@@ -266,7 +266,7 @@ Partial Public Class AttendanceForm3
             days = days * -1
 
         End If
-        Me.GoToDate(days)
+        Me.NavigateToDate(days)
     End Sub
     Private Sub OnStatusMenuClick(sender As System.Object, e As EventArgs) Handles MenuItemTwo.Click, AbsentMenuItem.Click, LateMenuItem.Click, ExcusedMenuItem.Click, HolidayMenuItem.Click, MenuItemSeven.Click
         Dim count As Integer = 0

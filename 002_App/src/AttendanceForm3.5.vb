@@ -78,14 +78,14 @@ Partial Public Class AttendanceForm3
                 End If
                 ' The count is updated with the old status first, so this must run before that
                 ' status is overwritten below.
-                UpdateCount(groupRow.c3da0b2c8eae9c17f0a5faac7d50bcdcd, groupRow.c5e067fceb82ba105eb24c2973cbbea19(Nothing), True)
-                UpdateCount(groupRow.c3da0b2c8eae9c17f0a5faac7d50bcdcd, status, False)
+                UpdateCount(groupRow.Section, groupRow.Status(Nothing), True)
+                UpdateCount(groupRow.Section, status, False)
                 ' The prompt result, not the clicked value, is what gets stored and counted.
-                groupRow.c5e067fceb82ba105eb24c2973cbbea19(Nothing) = status
+                groupRow.Status(Nothing) = status
                 ClearItemCells(groupRow)
 
                 Dim styled As Boolean = ApplyStyle(groupRow, Nothing)
-                groupRow.c392b50e57355c40f1dfab33b5bcdc858(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+                groupRow.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
 
                 Grid.Refresh()
 
@@ -93,15 +93,15 @@ Partial Public Class AttendanceForm3
                 Return True
             Case TypeOf item Is ContainerItem 'click on one of the scholar term sub items
                 Dim containerRow As ContainerItem = DirectCast(item, ContainerItem)
-                UpdateCount(containerRow.c3da0b2c8eae9c17f0a5faac7d50bcdcd, containerRow.c5e067fceb82ba105eb24c2973cbbea19(Nothing), True)
-                UpdateCount(containerRow.c3da0b2c8eae9c17f0a5faac7d50bcdcd, status, False)
+                UpdateCount(containerRow.Section, containerRow.Status(Nothing), True)
+                UpdateCount(containerRow.Section, status, False)
                 ' A term sub item stores its status through its own method rather than the indexed
                 ' property the group row uses.
-                containerRow.cbc58cae263bd3d899df831291303dbe0(status)
+                containerRow.SetStatus(status)
                 ClearItemCells(containerRow)
 
                 Dim styled As Boolean = ApplyStyle(containerRow, Nothing)
-                containerRow.c392b50e57355c40f1dfab33b5bcdc858(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+                containerRow.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
 
                 ' The parent collection is saved too when there is one, so it matches the changed
                 ' sub item.
@@ -199,13 +199,13 @@ Partial Public Class AttendanceForm3
 
         If answer = MsgBoxResult.No Then Exit Sub
 
-        Context.cecf767685d9f1dec9f065b271be1b658(AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c)
+        Context.Deny(AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c)
 
         Try
             ' The form data is reloaded only after the database write succeeds. On failure an
             ' error is shown and the current data stays as it is.
-            Context.c1388308f356895463a3911e61c39e4d8(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
-            Dim reloaded As AttendanceStatus = c8a0bd9e958da8f98a16ded56e8feb7af() 're-instantiate
+            Context.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+            Dim reloaded As AttendanceStatus = LoadContext() 're-instantiate
         Catch ex As Exception
             Dim errorResult As MsgBoxResult = MsgBox(StringTable.GetString(1583), MsgBoxStyle.Critical, StringTable.GetString(1743))
         End Try
@@ -231,18 +231,18 @@ Partial Public Class AttendanceForm3
             Dim infoResult As MsgBoxResult = MsgBox(StringTable.GetString(73108) & text & StringTable.GetString(73248), MsgBoxStyle.Information, StringTable.GetString(73482))
         End If
 
-        Context.c2baa716ac28fc784fada069747dcc678(AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c)
+        Context.Cancel(AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c)
 
         Try
-            Context.c1388308f356895463a3911e61c39e4d8(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+            Context.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
         Catch ex As Exception
             ' On a failed write the method stops, so neither the step below nor the reload runs.
             MsgBox(StringTable.GetString(41210), MsgBoxStyle.Critical, StringTable.GetString(1743))
             Exit Sub
         End Try
 
-        cc433465d436c3208aa41eb623905b31f(1)
-        Dim reloaded As AttendanceStatus = c8a0bd9e958da8f98a16ded56e8feb7af()
+        SetColumnVisibility(1)
+        Dim reloaded As AttendanceStatus = LoadContext()
 
     End Sub
 

@@ -148,7 +148,7 @@ Partial Public Class AttendanceForm3
 		SelectContent.TimeSlot = ConflictCheck.GetTimeSlot(CByte(Row + 27))
 		SelectContent.Group = GetColumnItem(Col)
 		SelectContent.SelectedDate = CurrentDate
-		SelectContent.SetSiblingActions(AddressOf ValidateItem, AddressOf SaveItem)
+		SelectContent.SetSiblingActions(AddressOf CheckItemConflict, AddressOf SaveItem)
 		SelectContent.ShowDialog()
 	End Sub
 
@@ -166,7 +166,7 @@ Partial Public Class AttendanceForm3
     Dim sit As Integer = item.EndPeriod
     item.StartPeriod = CByte(Grid.Row + 27)
     item.EndPeriod = CByte(sit)
-    Dim e As ConflictCheck.ConflictResult = ValidateItem(item)
+    Dim e As ConflictCheck.ConflictResult = CheckItemConflict(item)
     Select Case e
       Case ConflictCheck.ConflictResult.TeacherBusy
         Dim it As MsgBoxResult = MsgBox(StringTable.GetString(74571), MsgBoxStyle.Critical, StringTable.GetString(74759))
@@ -193,7 +193,7 @@ Partial Public Class AttendanceForm3
 		SelectContent.Context = Context
 		SelectContent.Container = container
 		SelectContent.IsNew = False
-		SelectContent.SetSiblingActions(AddressOf ValidateItem, AddressOf SaveItem)
+		SelectContent.SetSiblingActions(AddressOf CheckItemConflict, AddressOf SaveItem)
 		SelectContent.IsLocked = False
 		SelectContent.Group = container.Group
 		SelectContent.SelectedDate = CurrentDate

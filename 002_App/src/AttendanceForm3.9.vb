@@ -151,7 +151,7 @@ Partial Public Class AttendanceForm3
             End If
             Dim mark As AttendanceMark = TryCast(item, AttendanceMark)
             Dim result As ConflictCheck.ConflictResult
-            result = CheckConflict(DirectCast(mark, ScheduleItem))
+            result = CheckItemConflict(DirectCast(mark, ScheduleItem))
 
             ' Only a hard conflict blocks the action; every other result goes on to set the status
             ' to Present.
@@ -175,7 +175,7 @@ Partial Public Class AttendanceForm3
             If TypeOf item Is GroupItem Or TypeOf item Is ResultRecord Then
                 found = True
             Else
-                If CheckConflict(TryCast(item, ResultRecord)) <> ConflictCheck.ConflictResult.None Then
+                If CheckItemConflict(TryCast(item, ResultRecord)) <> ConflictCheck.ConflictResult.None Then
                     found = True
                 End If
             End If
@@ -250,7 +250,7 @@ Partial Public Class AttendanceForm3
                 entry.Record = newRecord
                 ClearItemCells(entry)
                 ApplyStyle(entry, Nothing)
-                RefreshContext(Context)
+                RefreshStatus(Context)
                 UpdateSelection(entry)
                 RecountColumns()
             End If

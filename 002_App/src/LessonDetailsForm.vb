@@ -141,7 +141,7 @@ Friend Class LessonDetailsForm
 
             ' The conflict check runs on whichever lesson was built; a conflict still shows the
             ' details but blocks Save.
-            Dim myConflict As ConflictCheck.ConflictResult = SelectKey.CheckConflict(CType(vToStudent, ScheduleItem))
+            Dim myConflict As ConflictCheck.ConflictResult = SelectKey.CheckItemConflict(CType(vToStudent, ScheduleItem))
 
             If myConflict <> ConflictCheck.ConflictResult.None Then
                 LabelConflict.Visible = True

@@ -110,7 +110,7 @@ Public Class LessonInfoControl
                 ' --- set Editable control properties to value in Group Lesson; ---
                 Me.LabelStatus.Text = loclessonobj.ccc520ba2e46c02f2b9da2fd1f971f7c9(Nothing)
                 ' We use Light colors to dark colors to indicate active to inactive and back. 
-                If loclessonobj.c5e067fceb82ba105eb24c2973cbbea19(Nothing) = AttendanceStatus.AttendanceStatusEnum.Unknown Then
+                If loclessonobj.Status(Nothing) = AttendanceStatus.AttendanceStatusEnum.Unknown Then
                     ' Set back color of control pieces.
                     Me.LabelStatus.BackColor = Color.LimeGreen
                     ' Both colors are set on each branch because ClearFields does not restore
@@ -154,7 +154,7 @@ Public Class LessonInfoControl
                 Me.ButtonViewStudent.Text = My.Resources.c26f82c07bda9285b8e4ed67be72cb182
                 ' --- set Editable control properties to value in private lesson; ---
                 Me.LabelStatus.Text = loclessonobj.ccc520ba2e46c02f2b9da2fd1f971f7c9(Nothing)
-                If loclessonobj.c5e067fceb82ba105eb24c2973cbbea19(Nothing) = AttendanceStatus.AttendanceStatusEnum.Unknown Then
+                If loclessonobj.Status(Nothing) = AttendanceStatus.AttendanceStatusEnum.Unknown Then
                     ' Set back color of control pieces.
                     Me.LabelStatus.BackColor = Color.LimeGreen
                     Me.LabelStatus.ForeColor = Color.Black

@@ -388,7 +388,7 @@ Friend Class LessonMoveForm
             .NewCategory = Me.TargetCategory
         End With
         ' Group moves are checked by the owner form rather than by LessonStatus.
-        Dim L_Result As ConflictCheck.ConflictResult = Me.ownerForm.CheckGroupMove(L_AttendanceRecord)
+        Dim L_Result As ConflictCheck.ConflictResult = Me.ownerForm.CheckItemConflict(L_AttendanceRecord)
 
 
 
@@ -462,7 +462,7 @@ Friend Class LessonMoveForm
         End With
 
 
-        Dim L_Result As ConflictCheck.ConflictResult = Me.ownerForm.CheckGroupMove(L_AttendanceRecord)
+        Dim L_Result As ConflictCheck.ConflictResult = Me.ownerForm.CheckItemConflict(L_AttendanceRecord)
 
         'Query on result
         If L_Result <> ConflictCheck.ConflictResult.None Then

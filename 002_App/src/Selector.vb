@@ -10,4 +10,12 @@ Friend Class Selector
             Add(New Dispatcher With {.Id = entry.Id22, .Name = entry.Title, .StartDate = entry.StartDate, .EndDate = entry.EndDate, .IsLoaded = True})
         Next
     End Sub
+
+    Public Function FindByDate(ByVal day As Date) As Dispatcher
+        Return Find(Function(t) t.ContainsDate(day))
+    End Function
+
+    Public Function FindNotWorkingDayByDate(ByVal day As Date) As Dispatcher
+        Return FindByDate(day)
+    End Function
 End Class

@@ -5,7 +5,6 @@ Friend Class SessionCache
     Public AllBillList As Object
     Public AllLessonList As Object
     Public Attendance As Object
-    Public AttendanceSessions As Object
     Public Binder As Object
     Public BindingHelper As Object
     Public Branch As Object
@@ -62,7 +61,6 @@ Friend Class SessionCache
     Public PageView As Object
     Public Payment As Object
     Public PaymentRecord As Object
-    Public Periods As Object
     Public Renderer As Object
     Public RentalRecord As Object
     Public Repository As AttendanceService
@@ -73,7 +71,34 @@ Friend Class SessionCache
     Public StudentCache As Object
     Public Teachers As Object
     Public TypeLoader As Object
-    Public YearSelector As Object
+
+    ' The term lists the windows read under other names are the school years.
+    Public Property Periods As Object
+        Get
+            Return SchoolYears
+        End Get
+        Set(ByVal value As Object)
+            SchoolYears = value
+        End Set
+    End Property
+
+    Public Property AttendanceSessions As Object
+        Get
+            Return SchoolYears
+        End Get
+        Set(ByVal value As Object)
+            SchoolYears = value
+        End Set
+    End Property
+
+    Public Property YearSelector As Object
+        Get
+            Return SchoolYears
+        End Get
+        Set(ByVal value As Object)
+            SchoolYears = value
+        End Set
+    End Property
 
     ' Drops the cached terms so they are loaded again.
     Public Sub SeparateSchoolTerms()
