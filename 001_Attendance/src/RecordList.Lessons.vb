@@ -1,5 +1,10 @@
 ' The checks the booking forms make against the stored bookings (AttendanceRecord4's conflict query).
 Partial Public Class RecordList
+    ' The bookings of the file for a schedule day (the other arguments are the day's lookups).
+    Public Sub New(ByVal connectionString As String, ByVal day As Date, ParamArray ByVal sources() As Object)
+        Me.New(connectionString, -1)
+    End Sub
+
     Public Sub AddItem(ByVal item As Object)
         If TypeOf item Is IActivatable Then Add(DirectCast(item, IActivatable))
     End Sub

@@ -63,21 +63,16 @@ Public Class AttendanceStatus
         Room = 8
     End Enum
 
-
-    Public Sub Cancel(ByVal a0 As Object)
+    Public Sub Cancel(ByVal user As Object)
+        ModifiedBy = user
+        State = LoadState.Approved
     End Sub
-
-
-
-    Private _deny As Object
-    Public Property Deny(Optional ByVal a0 As Object = Nothing) As Object
-        Get
-            Return _deny
-        End Get
-        Set(ByVal value As Object)
-            _deny = value
-        End Set
-    End Property
+    ' The user who handled the day; Deny keeps the sheet open, Cancel (submit) approves it.
+    Public Property ModifiedBy As Object
+    Public Sub Deny(ByVal user As Object)
+        ModifiedBy = user
+        State = LoadState.Normal
+    End Sub
     Private Shared _describeAction As Object
     Public Shared Property DescribeAction(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Object
         Get
@@ -89,7 +84,6 @@ Public Class AttendanceStatus
     End Property
     Public Property IsCurrent As Boolean
 
-
     Private Shared _isPeriodClosed As Boolean
     Public Shared Property IsPeriodClosed(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Boolean
         Get
@@ -100,35 +94,14 @@ Public Class AttendanceStatus
         End Set
     End Property
 
-
     Public Property Name As String
-
-
-
 
     Public Property ScheduleItems As Object
     Public Property SelectedDate As Date
     Public Property State As Global.App.AttendanceStatus.LoadState
 
     Public Property Venue As Object
-    Private _c1388308f356895463a3911e61c39e4d8 As Object
-    Public Property c1388308f356895463a3911e61c39e4d8(Optional ByVal a0 As Object = Nothing) As Object
-        Get
-            Return _c1388308f356895463a3911e61c39e4d8
-        End Get
-        Set(ByVal value As Object)
-            _c1388308f356895463a3911e61c39e4d8 = value
-        End Set
-    End Property
-    Private _c2baa716ac28fc784fada069747dcc678 As Object
-    Public Property c2baa716ac28fc784fada069747dcc678(Optional ByVal a0 As Object = Nothing) As Object
-        Get
-            Return _c2baa716ac28fc784fada069747dcc678
-        End Get
-        Set(ByVal value As Object)
-            _c2baa716ac28fc784fada069747dcc678 = value
-        End Set
-    End Property
+
     Public Property cbac8088029beecce6226dc14c376b322 As Object
     Private Shared _ccc520ba2e46c02f2b9da2fd1f971f7c9 As Object
     Public Shared Property ccc520ba2e46c02f2b9da2fd1f971f7c9(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Object
@@ -140,15 +113,7 @@ Public Class AttendanceStatus
         End Set
     End Property
     Public Property cd1c2dfb16b2e7d83fed57002de707d81 As Global.App.AttendanceStatus.LoadState
-    Private _cecf767685d9f1dec9f065b271be1b658 As Object
-    Public Property cecf767685d9f1dec9f065b271be1b658(Optional ByVal a0 As Object = Nothing) As Object
-        Get
-            Return _cecf767685d9f1dec9f065b271be1b658
-        End Get
-        Set(ByVal value As Object)
-            _cecf767685d9f1dec9f065b271be1b658 = value
-        End Set
-    End Property
+
     Private _connection As String
     Public Property IsLocked As Boolean
     Public Property ScheduleDate As Date

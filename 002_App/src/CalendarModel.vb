@@ -1,23 +1,34 @@
+' The day sheets (AttendanceStatus) already opened, by date.
 Public Class CalendarModel
-    Public Sub Add(ByVal a0 As Object)
+    Inherits List(Of AttendanceStatus)
+
+    Public Sub AddItem(ByVal status As AttendanceStatus)
+        If status IsNot Nothing AndAlso Not Contains(status) Then Add(status)
     End Sub
-    Public Sub AddItem(ByVal a0 As Object)
+
+    Public Function FindByDate(ByVal day As Date) As AttendanceStatus
+        Return Find(Function(s) s.ScheduleDate = day.Date)
+    End Function
+
+    Public Function GetStatus(ByVal day As Date) As AttendanceStatus
+        Return FindByDate(day)
+    End Function
+
+    ' Deletes the day's lessons and records through the data layer and forgets the sheet.
+    Public Sub DeleteEntries(ByVal status As AttendanceStatus, ByVal connection As String)
+        For Each item As ScheduleItem In status.Items
+            If TypeOf item Is LessonRecord Then DirectCast(item, LessonRecord).Delete(connection)
+        Next
+        status.Items.Clear()
+        Remove(status)
     End Sub
-    Public Function DeleteEntries() As Object
-    End Function
-    Public Function FindByDate(ByVal a0 As Object) As Date
-    End Function
-    Public Function GetStatus(ByVal a0 As Object) As Object
-    End Function
-    Private Shared _isNewDate As Boolean
-    Public Shared Property IsNewDate(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Boolean
-        Get
-            Return _isNewDate
-        End Get
-        Set(ByVal value As Boolean)
-            _isNewDate = value
-        End Set
-    End Property
-    Public Sub Save(ByVal a0 As Object, ByVal a1 As Object)
+
+    Public Sub Save(ByVal status As AttendanceStatus, ByVal connection As String)
+        status.Save(connection)
     End Sub
+
+    ' True when the data layer holds no attendance sheet for the day.
+    Public Shared Function IsNewDate(ByVal connection As String, ByVal day As Date) As Boolean
+        Return AttendanceRecord4.FindByDate(connection, day) Is Nothing
+    End Function
 End Class

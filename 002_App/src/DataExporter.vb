@@ -1,4 +1,7 @@
+' A pay period of the teachers' pay (the data layer's PayPeriod).
 Public Class DataExporter
+    Inherits PayPeriod
+
     Public Enum PayPeriodFrequencyEnum
         Weekly = 0
         Biweekly = 1
@@ -8,16 +11,17 @@ Public Class DataExporter
     End Enum
 
     Public Property Assignments As Object
-    Public Property EndDate As Date
+
     Public Property IsVerified As Boolean
-    Public Property MarkDeleted As Object
+
     Public Sub Reload()
+        CalculateTotals()
     End Sub
-    Public Sub Save(ByVal a0 As Object)
-    End Sub
-    Public Function SortDate() As Date
-    End Function
-    Public Property StartDate As Date
+    Public ReadOnly Property SortDate As Date
+        Get
+            Return StartDate
+        End Get
+    End Property
     Public Property Teachers As Object
     Public Property TotalHours As Decimal
 End Class

@@ -47,13 +47,15 @@ Public Class LessonRecord
     Public Property Caption As String
     Public Property Category As Object Implements ScheduleItem.Category
     Public Property CategoryId As Integer
-    Public Function CheckPayments(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object) As Boolean
+    Public Function CheckPayments(ByVal connection As Object, ByVal code As Object, ByVal fromDate As Object, ByVal toDate As Object) As Boolean
+        Return IsPaid
     End Function
     Public Property Children As Object
     Public Property ClassDay As Integer Implements ScheduleItem.ClassDay
     Public Property ClassGroup As Object
     Public Property ClassName As String
     Public Function Clone() As Object
+        Return MemberwiseClone()
     End Function
     Public Property Code As String
     Public Property CodeId As Integer
@@ -76,7 +78,8 @@ Public Class LessonRecord
             _commission = value
         End Set
     End Property
-    Public Sub Commit(ByVal a0 As Object)
+    Public Sub Commit(ByVal connection As Object)
+        Save(connection)
     End Sub
     Public Property Concession As Decimal
     Private _confirmed As Boolean
@@ -89,9 +92,19 @@ Public Class LessonRecord
         End Set
     End Property
     Public Property Context As Object
-    Public Shared Sub CopyDetails(ByVal a0 As Object, ByVal a1 As Object)
+    Public Shared Sub CopyDetails(ByVal target As Object, ByVal source As Object)
+        CopyValues(target, source)
     End Sub
-    Public Shared Sub CopyValues(ByVal a0 As Object, ByVal a1 As Object)
+    ' Copies every field of source into target (both lesson items).
+    Public Shared Sub CopyValues(ByVal target As Object, ByVal source As Object)
+        If target Is Nothing OrElse source Is Nothing Then Return
+        Dim t As Type = source.GetType()
+        Do While t IsNot Nothing AndAlso t IsNot GetType(Object)
+            For Each f As Reflection.FieldInfo In t.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.DeclaredOnly)
+                If f.DeclaringType.IsInstanceOfType(target) Then f.SetValue(target, f.GetValue(source))
+            Next
+            t = t.BaseType
+        Loop
     End Sub
     Private _cost As Decimal
     Public Property Cost(Optional ByVal a0 As Object = Nothing) As Decimal Implements ScheduleItem.Cost
@@ -114,7 +127,14 @@ Public Class LessonRecord
             _courseStatus = value
         End Set
     End Property
-    Public Shared Function CreateLessonModel(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object) As Object
+    ' A new lesson of the given studio, length and day.
+    Public Shared Function CreateLessonModel(ByVal connection As Object, ByVal codeId As Object, ByVal studioId As Object, ByVal lengthMinutes As Object, ByVal lessonDate As Object) As ResultRecord
+        Dim lesson As New ResultRecord()
+        lesson.StudioID = CInt(studioId)
+        lesson.DurationMinutes = CInt(lengthMinutes)
+        lesson.StartDate = CDate(lessonDate)
+        lesson.StartTime = CDate(lessonDate)
+        Return lesson
     End Function
     Public Property Customer As Object Implements ScheduleItem.Customer
     Public Property Day As Integer
@@ -126,9 +146,12 @@ Public Class LessonRecord
     Public Property DayOfWeekName As String
     Public Property DefaultCost As Decimal
     Public Property DefaultPrice As Decimal
-    Public Sub Delete(ByVal a0 As Object)
+    Public Sub Delete(ByVal connection As Object)
+        Dim rec As AttendanceRecord = TryCast(Record, AttendanceRecord)
+        If rec IsNot Nothing Then rec.Delete(connection)
     End Sub
-    Public Sub DeleteGroup(ByVal a0 As Object)
+    Public Sub DeleteGroup(ByVal connection As Object)
+        Delete(connection)
     End Sub
     Public Property Department As Object
     Private _description As String
@@ -195,7 +218,12 @@ Public Class LessonRecord
     Public Property FinishTime As Date
     Public Property Flags As Global.App.AttendanceStatus.AttendanceFlag
     Public Property Format As Object Implements ScheduleItem.Format
-    Public Function GetAssignment(ByVal a0 As Object) As Object
+    Public Function GetAssignment(ByVal student As Object) As Assignment
+        If Assignments Is Nothing Then Return Nothing
+        For Each a As Object In Assignments
+            If TypeOf a Is Assignment AndAlso a.Student Is student Then Return DirectCast(a, Assignment)
+        Next
+        Return Nothing
     End Function
     Private _getCurrentComment As Object
     Public Property GetCurrentComment(Optional ByVal a0 As Object = Nothing) As Object Implements ScheduleItem.GetCurrentComment
@@ -409,9 +437,11 @@ Public Class LessonRecord
     Public Property Remarks As Object
     Public Property Resource As Object
     Public Property ResourceId As Integer
-    Public Shared Sub Restore(ByVal a0 As Object, ByVal a1 As Object)
+    Public Shared Sub Restore(ByVal target As Object, ByVal source As Object)
+        CopyValues(target, source)
     End Sub
-    Public Shared Sub RestoreValues(ByVal a0 As Object, ByVal a1 As Object)
+    Public Shared Sub RestoreValues(ByVal target As Object, ByVal source As Object)
+        CopyValues(target, source)
     End Sub
     Private _result As Object
     Public Property Result(Optional ByVal a0 As Object = Nothing) As Object
@@ -432,12 +462,20 @@ Public Class LessonRecord
         End Set
     End Property
     Public Property RowKey As String
-    Public Sub Save(ByVal a0 As Object)
+    ' The lesson's attendance is kept in its record, written by the data layer.
+    Public Sub Save(ByVal connection As Object)
+        Dim rec As AttendanceRecord = TryCast(Record, AttendanceRecord)
+        If rec Is Nothing Then Return
+        rec.StartSlot = StartSlot
+        rec.CategoryId = CategoryId
+        rec.IsLocked = IsLocked
+        rec.SaveToDatabase(CStr(connection))
     End Sub
     Public Property Schedule As Object
-    Public Property Section As Integer
+    Public Property Section As Object
     Public Property Sessions As Object
-    Public Sub SetStatus(ByVal a0 As Object)
+    Public Sub SetStatus(ByVal value As Object)
+        Status(Nothing) = CType(value, Global.App.AttendanceStatus.AttendanceStatusEnum)
     End Sub
     Private _setupExists As Boolean
     Public Property SetupExists(Optional ByVal a0 As Object = Nothing) As Boolean
@@ -521,14 +559,19 @@ Public Class LessonRecord
     Public Property TimeSlot As Integer
     Public Property TimeStart As Date Implements ScheduleItem.TimeStart
     Public Property Title As String
-    Public Sub Update(ByVal a0 As Object)
+    Public Sub Update(ByVal connection As Object)
+        Save(connection)
     End Sub
-    Public Sub UpdateAll(ByVal a0 As Object)
+    Public Sub UpdateAll(ByVal connection As Object)
+        Save(connection)
     End Sub
     Public Property UserName As String
-    Public Function Validate(ByVal a0 As Object) As Boolean
+    ' A lesson must end after it starts.
+    Public Function Validate(ByVal context As Object) As Boolean
+        Return EndSlot = 0 OrElse EndSlot > StartSlot
     End Function
-    Public Function Verify(ByVal a0 As Object) As Boolean
+    Public Function Verify(ByVal connection As Object) As Boolean
+        Return Validate(connection)
     End Function
     Private _writeOffCost As Decimal
     Public Property WriteOffCost(Optional ByVal a0 As Object = Nothing) As Decimal
@@ -549,41 +592,16 @@ Public Class LessonRecord
         End Set
     End Property
     Public Property c2c90fc0fcd2692b5219f87ba61ce11da As Date Implements ScheduleItem.c2c90fc0fcd2692b5219f87ba61ce11da
-    Private _c392b50e57355c40f1dfab33b5bcdc858 As Object
-    Public Property c392b50e57355c40f1dfab33b5bcdc858(Optional ByVal a0 As Object = Nothing) As Object
-        Get
-            Return _c392b50e57355c40f1dfab33b5bcdc858
-        End Get
-        Set(ByVal value As Object)
-            _c392b50e57355c40f1dfab33b5bcdc858 = value
-        End Set
-    End Property
-    Public Property c3da0b2c8eae9c17f0a5faac7d50bcdcd As Object
+
     Public Property c47312231c1b8c6f7125ee8a682ba6e68 As Object
     Public Property c5129f340ede88acea76abdf46adeec76 As Boolean
-    Private _c5e067fceb82ba105eb24c2973cbbea19 As Global.App.AttendanceStatus.AttendanceStatusEnum
-    Public Property c5e067fceb82ba105eb24c2973cbbea19(Optional ByVal a0 As Object = Nothing) As Global.App.AttendanceStatus.AttendanceStatusEnum
-        Get
-            Return _c5e067fceb82ba105eb24c2973cbbea19
-        End Get
-        Set(ByVal value As Global.App.AttendanceStatus.AttendanceStatusEnum)
-            _c5e067fceb82ba105eb24c2973cbbea19 = value
-        End Set
-    End Property
+
     Public Property c6193248ce8c869a92e62f5c34b408094 As Object Implements ScheduleItem.c6193248ce8c869a92e62f5c34b408094
     Public Property c7c1781401f8e3706b62eaa37e8a9fcd5 As Object
     Public Property c7fded243f4e0ad759c97c1b62cd65ec4 As Object
     Public Property c8c2adee3d4b09f60b828e0628a26fe94 As Object Implements ScheduleItem.c8c2adee3d4b09f60b828e0628a26fe94
     Public Property cbbf456de273e74abaa3769159f1e2fbb As Object
-    Private _cbc58cae263bd3d899df831291303dbe0 As Object
-    Public Property cbc58cae263bd3d899df831291303dbe0(Optional ByVal a0 As Object = Nothing) As Object
-        Get
-            Return _cbc58cae263bd3d899df831291303dbe0
-        End Get
-        Set(ByVal value As Object)
-            _cbc58cae263bd3d899df831291303dbe0 = value
-        End Set
-    End Property
+
     Private _cbeba45cc9a6806c84cb9123062cd5749 As Object
     Public Property cbeba45cc9a6806c84cb9123062cd5749(Optional ByVal a0 As Object = Nothing) As Object
         Get

@@ -17,18 +17,41 @@ Public Class PageDocument
     Public Property Lessons As Object
     Public Sub Load(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
     End Sub
-    Public Property MarkDirty As Object
+    Private _isDirty As Boolean
+    Public Sub MarkDirty()
+        _isDirty = True
+    End Sub
     Public Property ModifiedCount As Integer
     Public Property ModifiedValue As Object
     Public Property Notes As String
-    Public Property Period As Object
+    Public Property Period As DataExporter
     Public Property Quantity As Object
-    Public Property Recalculate As Object
+    ' Totals of the sheet's day entries.
+    Public Sub Recalculate()
+        TotalCount = 0
+        Amount = 0
+        If DayLists Is Nothing Then Return
+        For Each entry As DayEntry In DayLists
+            If entry.Lessons Is Nothing Then Continue For
+            TotalCount += entry.Lessons.Count
+            Amount -= entry.Discount
+        Next
+    End Sub
     Public Property RecordDate As Date
     Public Sub Reload()
     End Sub
     Public Property STD_HOUR As Object
-    Public Sub Save(ByVal a0 As Object)
+    ' The sheet's lessons keep their attendance in their records (data layer).
+    Public Sub Save(ByVal connection As Object)
+        If DayLists IsNot Nothing Then
+            For Each entry As DayEntry In DayLists
+                If entry.Lessons Is Nothing Then Continue For
+                For Each lesson As Object In entry.Lessons
+                    If TypeOf lesson Is LessonRecord Then DirectCast(lesson, LessonRecord).Save(connection)
+                Next
+            Next
+        End If
+        _isDirty = False
     End Sub
     Public Property Status As Object
     Public Property Tax As Decimal
@@ -36,8 +59,8 @@ Public Class PageDocument
     Public Property TotalCount As Integer
     Public Property TotalValue As Object
     Public Sub UpdateTotals()
+        Recalculate()
     End Sub
-
     Public Class DayEntry
         Public Property DayNumber As Integer
         Public Property Discount As Decimal
