@@ -43,7 +43,7 @@ Partial Public Class AttendanceForm
     End Sub
 
 
-    Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles CloseButton.Click
+    Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles CancelButton.Click
         ' Nothing opens when no lookup source is set.
         If _lookupSource Is Nothing Then
             Return

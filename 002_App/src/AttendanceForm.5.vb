@@ -81,7 +81,7 @@ Partial Public Class AttendanceForm
         End With
     End Sub
 
-    Private Sub OnNewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddPeriodMenuItem.Click, AddPeriodToolButton.Click
+    Private Sub OnNewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewMenuItem.Click, AddButton.Click
         AddNewPage()
     End Sub
 
@@ -181,11 +181,11 @@ Partial Public Class AttendanceForm
     ''' <summary>
     ''' Changing the year reloads the month list, and changing the month reloads the teacher grid.
     ''' </summary>
-    Private Sub OnReloadClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PayYearComboBox.SelectedIndexChanged
+    Private Sub OnReloadClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectionListBox.SelectedIndexChanged
         LoadPayMonths()
     End Sub
 
-    Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PayMonthComboBox.SelectedIndexChanged
+    Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ItemsListBox.SelectedIndexChanged
         LoadEmployeeGrid()
     End Sub
 

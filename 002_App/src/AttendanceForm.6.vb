@@ -180,7 +180,7 @@ Partial Public Class AttendanceForm
         UpdateMenuState()
     End Sub
 
-    Private Sub OnDetailsRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles DetailsButton.Click, DetailsMenuItem.Click
+    Private Sub OnDetailsRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles DetailButton.Click, DetailsMenuItem.Click
         ShowDetails()
     End Sub
 

@@ -53,12 +53,12 @@ Partial Public Class AttendanceForm2
 
     End Sub
 
-    Private Sub ClearAllClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearAllButton.Click
+    Private Sub ClearAllClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemClearAllEvents.Click
         Call ClearAllRows()
 
     End Sub
 
-    Private Sub OnDeleteClicked(sender As Object, e As EventArgs) Handles DeleteButton.Click
+    Private Sub OnDeleteClicked(sender As Object, e As EventArgs) Handles ToolStripMenuItemDeleteEvent.Click
 
         Call DeleteSelectedEntry()
 

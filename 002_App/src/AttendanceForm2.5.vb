@@ -64,11 +64,11 @@ Partial Public Class AttendanceForm2
         If Permissions.HasAccess(AppContext.CurrentUser3, Permissions.AccessLevel.Edit) Then SaveChanges()
     End Sub
 
-    Private Sub OnAddCommand(sender As Object, e As ClickEventArgs) Handles SaveScheduleCommand.Click
+    Private Sub OnAddCommand(sender As Object, e As ClickEventArgs) Handles C1CommandTBCreateDS.Click
         If Permissions.HasAccess(AppContext.CurrentUser3, Permissions.AccessLevel.Edit) Then SaveSchedule()
     End Sub
 
-    Private Sub OnRemoveClick(sender As Object, e As EventArgs) Handles SaveScheduleMenuItem.Click
+    Private Sub OnRemoveClick(sender As Object, e As EventArgs) Handles ToolStripMenuItemCreateDailyScheduleEntry.Click
         If Permissions.HasAccess(AppContext.CurrentUser3, Permissions.AccessLevel.Edit) Then SaveSchedule()
     End Sub
 
@@ -80,7 +80,7 @@ Partial Public Class AttendanceForm2
     ''' While an edit is pending, moving onto a cell that holds data is cancelled. Empty cells can
     ''' still be entered.
     ''' </summary>
-    Private Sub OnBeforeEdit(sender As Object, e As RangeEventArgs) Handles ScheduleGrid.BeforeRowColChange
+    Private Sub OnBeforeEdit(sender As Object, e As RangeEventArgs) Handles FlexGridView.BeforeRowColChange
         If Not _isLoading Then Exit Sub
         Dim cell As CellRange = Grid.GetCellRange(e.NewRange.r1, e.NewRange.c1)
         If _hasPendingEdit AndAlso cell.Data IsNot Nothing Then e.Cancel = True
@@ -140,7 +140,7 @@ Partial Public Class AttendanceForm2
         If _hasPendingEdit Then PrepareCellEditor()
     End Sub
 
-    Private Sub OnRefreshRequested(sender As Object, e As EventArgs) Handles ScheduleGrid.RowColChange
+    Private Sub OnRefreshRequested(sender As Object, e As EventArgs) Handles FlexGridView.RowColChange
         RefreshDisplay()
     End Sub
 
@@ -152,7 +152,7 @@ Partial Public Class AttendanceForm2
         End If
     End Function
 
-    Private Sub ToggleGroupColumns(sender As Object, e As EventArgs) Handles ScheduleGrid.DoubleClick
+    Private Sub ToggleGroupColumns(sender As Object, e As EventArgs) Handles FlexGridView.DoubleClick
         Dim col As Integer
         Dim rng As CellRange
         Dim row As Integer = Grid.MouseRow
@@ -183,7 +183,7 @@ Partial Public Class AttendanceForm2
         End If
     End Sub
 
-    Private Sub OnGridRightClick(sender As Object, e As MouseEventArgs) Handles ScheduleGrid.MouseDown
+    Private Sub OnGridRightClick(sender As Object, e As MouseEventArgs) Handles FlexGridView.MouseDown
         Dim col As Integer
         Dim rng As CellRange
         Dim row As Integer = Grid.MouseRow
@@ -207,11 +207,11 @@ Partial Public Class AttendanceForm2
         ShowDetailsDialog()
     End Sub
 
-    Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles CloseButton.Click
+    Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles ButtonClose.Click
         Close()
     End Sub
 
-    Private Sub DispatchSelection() Handles SelectionList.SelectionConfirmed
+    Private Sub DispatchSelection() Handles UCDYSingleLesson1.DetailRequested
         ' Dispatches on the runtime type of the selection. Any other type, or Nothing, is ignored.
         If TypeOf _currentSelection Is CellData Then
             ApplySelectionState()
@@ -220,19 +220,19 @@ Partial Public Class AttendanceForm2
         End If
     End Sub
 
-    Private Sub OnReloadClick(sender As Object, e As ClickEventArgs) Handles ModeCommand.Click
+    Private Sub OnReloadClick(sender As Object, e As ClickEventArgs) Handles C1CommandTBReloadDS.Click
         CycleAttendanceMode()
     End Sub
 
-    Private Sub OnReloadCommand(sender As Object, e As EventArgs) Handles ModeMenuItem.Click
+    Private Sub OnReloadCommand(sender As Object, e As EventArgs) Handles ToolStripMenuItemReloadSchedule.Click
         CycleAttendanceMode()
     End Sub
 
-    Private Sub OnPreviousDayClick(sender As Object, e As ClickEventArgs) Handles PreviousDayCommand.Click
+    Private Sub OnPreviousDayClick(sender As Object, e As ClickEventArgs) Handles C1CommandTBNavLastDay.Click
         AddDays(-1)
     End Sub
 
-    Private Sub OnNextDayClick(sender As Object, e As ClickEventArgs) Handles NextDayCommand.Click
+    Private Sub OnNextDayClick(sender As Object, e As ClickEventArgs) Handles C1CommandTBNavNextDay.Click
         AddDays(1)
     End Sub
 
@@ -240,7 +240,7 @@ Partial Public Class AttendanceForm2
         If _isLoading Then AddDays(-7)
     End Sub
 
-    Private Sub OnWeekNavigationCommand(sender As Object, e As ClickEventArgs) Handles NextWeekCommand.Click
+    Private Sub OnWeekNavigationCommand(sender As Object, e As ClickEventArgs) Handles C1CommandTBNavNextWeek.Click
         Dim days As Integer
         If _isLoading Then
             days = 7
@@ -250,19 +250,19 @@ Partial Public Class AttendanceForm2
         End If
     End Sub
 
-    Private Sub OnPreviousWeekKey(sender As Object, e As EventArgs) Handles PreviousWeekMenuItem.Click
+    Private Sub OnPreviousWeekKey(sender As Object, e As EventArgs) Handles LastWeekToolStripMenuItem.Click
         If _isLoading Then AddDays(-7)
     End Sub
 
-    Private Sub OnPreviousDayKey(sender As Object, e As EventArgs) Handles PreviousDayMenuItem.Click
+    Private Sub OnPreviousDayKey(sender As Object, e As EventArgs) Handles LastDayToolStripMenuItem.Click
         If _isLoading Then AddDays(-1)
     End Sub
 
-    Private Sub OnNextDayKey(sender As Object, e As EventArgs) Handles NextDayMenuItem.Click
+    Private Sub OnNextDayKey(sender As Object, e As EventArgs) Handles NextDayToolStripMenuItem.Click
         If _isLoading Then AddDays(1)
     End Sub
 
-    Private Sub OnWeekNavigationKey(sender As Object, e As EventArgs) Handles NextWeekMenuItem.Click
+    Private Sub OnWeekNavigationKey(sender As Object, e As EventArgs) Handles NextWeekToolStripMenuItem.Click
         Dim days As Integer
         If _isLoading Then
             days = 7
@@ -306,7 +306,7 @@ Partial Public Class AttendanceForm2
 
 #End Region
 
-    Private Sub OnFormSaveAction(sender As Object, e As EventArgs) Handles EditCellMenuItem.Click
+    Private Sub OnFormSaveAction(sender As Object, e As EventArgs) Handles ToolStripMenuEditLesson.Click
         OpenCellEditor()
     End Sub
 
@@ -318,7 +318,7 @@ Partial Public Class AttendanceForm2
         OpenNoteEditor()
     End Sub
 
-    Private Sub OnFormRefreshAction(sender As Object, e As EventArgs) Handles ApplyCellMenuItem.Click, ApplyCellButton.Click
+    Private Sub OnFormRefreshAction(sender As Object, e As EventArgs) Handles ToolStripMenuItemModifyLessonDetails.Click, ApplyCellButton.Click
         ApplyCellByType()
     End Sub
 

@@ -208,6 +208,7 @@ Partial Public Class AttendanceForm2
 
         'This call is required by the Windows Form Designer.
         InitializeComponents()
+        Grid = FlexGridView
 
         'Add any initialization after the InitializeComponent() call
 

@@ -80,7 +80,7 @@ Partial Public Class AttendanceForm3
     ''' While a comment is pending, moving onto a cell that holds data is cancelled. Empty cells can
     ''' still be selected. Nothing happens while the form is inactive.
     ''' </summary>
-    Private Sub OnBeforeEditCell(sender As System.Object, e As C1.Win.C1FlexGrid.RangeEventArgs) Handles FlexGrid.BeforeRowColChange
+    Private Sub OnBeforeEditCell(sender As System.Object, e As C1.Win.C1FlexGrid.RangeEventArgs) Handles GridControl.BeforeRowColChange
         If Me._isActive = False Then Return
         Dim cell = Me.Grid.GetCellRange(e.NewRange.r1, e.NewRange.c1)
         If (Me._hasPendingComment AndAlso cell.Data IsNot Nothing) Then
@@ -142,14 +142,14 @@ Partial Public Class AttendanceForm3
         If Me._hasPendingComment Then Me.SaveCellComment()
     End Sub
 
-    Private Sub OnLoadGrid(sender As System.Object, e As EventArgs) Handles FlexGrid.RowColChange
+    Private Sub OnLoadGrid(sender As System.Object, e As EventArgs) Handles GridControl.RowColChange
         Me.RefreshGrid()
     End Sub
     Private Function GetStudentInfo(item As ScheduleItem) As Teacher
         If item Is Nothing Then Return Nothing
         Return item.Teacher
     End Function
-    Private Sub OnGridClickToggleColumns(sender As System.Object, e As EventArgs) Handles FlexGrid.DoubleClick
+    Private Sub OnGridClickToggleColumns(sender As System.Object, e As EventArgs) Handles GridControl.DoubleClick
         Dim row As Integer = Me.Grid.MouseRow
         Dim col As Integer = Me.Grid.MouseCol
         Dim range = Me.Grid.GetCellRange(0, col)
@@ -191,7 +191,7 @@ Partial Public Class AttendanceForm3
             End If
         End If
     End Sub
-    Private Sub OnGridMouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles FlexGrid.MouseDown
+    Private Sub OnGridMouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles GridControl.MouseDown
         Dim row As Integer = Me.Grid.MouseRow
         Dim col As Integer = Me.Grid.MouseCol
         Dim cellData As Object = Nothing
@@ -213,7 +213,7 @@ Partial Public Class AttendanceForm3
     Private Sub OnRecalculateRequested(sender As System.Object, e As EventArgs) Handles RecalculateButton.Click
         Me.ShowAttendanceReport()
     End Sub
-    Private Sub OnCloseRequested(sender As System.Object, e As EventArgs) Handles CloseButton.Click
+    Private Sub OnCloseRequested(sender As System.Object, e As EventArgs) Handles ButtonClose.Click
         Me.Close()
     End Sub
 
@@ -225,23 +225,23 @@ Partial Public Class AttendanceForm3
             Me.ShowRecordDetail()
         End If
     End Sub
-    Private Sub OnReloadCommandClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles ReloadCommand.Click
+    Private Sub OnReloadCommandClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles C1CommandTBReloadDS.Click
         Me.ToggleStatus()
     End Sub
-    Private Sub OnReloadClick(sender As System.Object, e As EventArgs) Handles ReloadButton.Click
+    Private Sub OnReloadClick(sender As System.Object, e As EventArgs) Handles ToolStripMenuItemReloadSchedule.Click
         Me.ToggleStatus()
     End Sub
 
-    Private Sub OnPreviousDateClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles PreviousDateCommand.Click
+    Private Sub OnPreviousDateClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles C1CommandTBNavLastDay.Click
         Me.NavigateToDate(-1)
     End Sub
-    Private Sub OnNextDateClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles NextDateCommand.Click
+    Private Sub OnNextDateClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles C1CommandTBNavNextDay.Click
         Me.NavigateToDate(1)
     End Sub
     Private Sub OnPreviousWeekCommandClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles CommandBar2.Click
         If Me._isActive Then Me.NavigateToDate(-7)
     End Sub
-    Private Sub OnShiftCommandClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles NextWeekCommand.Click
+    Private Sub OnShiftCommandClick(sender As System.Object, e As C1.Win.C1Command.ClickEventArgs) Handles C1CommandTBNavNextWeek.Click
         If Not Me._isActive Then Return
         Dim days = 7
         If sender Is Me.CommandBar2 Then
@@ -250,16 +250,16 @@ Partial Public Class AttendanceForm3
         Me.NavigateToDate(days)
 
     End Sub
-    Private Sub OnPreviousWeekRequested(sender As System.Object, e As EventArgs) Handles PreviousWeekButton.Click
+    Private Sub OnPreviousWeekRequested(sender As System.Object, e As EventArgs) Handles LastWeekToolStripMenuItem.Click
         If Me._isActive Then Me.NavigateToDate(-7)
     End Sub
-    Private Sub OnPreviousDayRequested(sender As System.Object, e As EventArgs) Handles PreviousDayButton.Click
+    Private Sub OnPreviousDayRequested(sender As System.Object, e As EventArgs) Handles LastDayToolStripMenuItem.Click
         If Me._isActive Then Me.NavigateToDate(-1)
     End Sub
-    Private Sub OnNextDayRequested(sender As System.Object, e As EventArgs) Handles NextDayButton.Click
+    Private Sub OnNextDayRequested(sender As System.Object, e As EventArgs) Handles NextDayToolStripMenuItem.Click
         If Me._isActive Then Me.NavigateToDate(1)
     End Sub
-    Private Sub OnShiftRequested(sender As System.Object, e As EventArgs) Handles NextWeekButton.Click
+    Private Sub OnShiftRequested(sender As System.Object, e As EventArgs) Handles NextWeekToolStripMenuItem.Click
         If Not Me._isActive Then Return
         Dim days = 7
         If sender Is Me.CommandBar2 Then

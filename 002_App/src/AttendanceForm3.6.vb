@@ -198,7 +198,7 @@ Partial Public Class AttendanceForm3
         End With
     End Sub
 
-    Private Sub OnMergeClick(ByVal sender As Object, ByVal e As EventArgs) Handles MergeMenuItem.Click, MergeToolButton.Click, MergeContextMenuItem.Click
+    Private Sub OnMergeClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItemTop_ReplaceTeacher.Click, MergeToolButton.Click, ToolStripMenuDS_ReplaceTeacherForTheDay.Click
         EditMergedRange()
     End Sub
 

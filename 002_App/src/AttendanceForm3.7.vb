@@ -57,7 +57,7 @@ Partial Public Class AttendanceForm3
     If TypeOf cell Is ContainerItem Then ShowDetails(CType(cell, ScheduleItem))
 	End Sub
 
-	Private Sub OnEditClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditCellMenuItem.Click, EditCellButton.Click
+	Private Sub OnEditClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuDS_EditLesson.Click, EditCellButton.Click
 		EditOrAddCell()
 	End Sub
 

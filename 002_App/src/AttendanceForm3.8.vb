@@ -178,11 +178,11 @@ Partial Public Class AttendanceForm3
         End If
     End Sub
 
-    Private Sub OpenDocumentMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenDocumentMenuItem.Click
+    Private Sub OpenDocumentMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuDS_ViewStudentProfile.Click
         ShowDocument()
     End Sub
 
-    Private Sub LessonInfoMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LessonInfoMenuItem.Click
+    Private Sub LessonInfoMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuDS_ViewStudentHistory.Click
         ShowLessonInfo()
     End Sub
 

@@ -59,7 +59,7 @@ Partial Public Class AttendanceForm4
     ''' The menu command passes the selected teacher as the report options, while the report button
     ''' passes _monthState. Both open the report modally for the selected month.
     ''' </summary>
-    Private Sub ShowStatusDialog(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles MonthlyReportCommand.Click
+    Private Sub ShowStatusDialog(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles _printMonthCommand.Click
         Dim reportForm As New MonthlyReportForm
         reportForm._defaultDate = _selectedMonth
         reportForm._options = Me.CaptionFormatter.SelectedTeacher
@@ -71,11 +71,11 @@ Partial Public Class AttendanceForm4
     ''' Delete does nothing when no payment calculator is loaded. Confirmation is left to
     ''' ConfirmDelete.
     ''' </summary>
-    Private Sub ReleaseActiveView(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles DeleteCommand.Click
+    Private Sub ReleaseActiveView(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles _deleteLessonCommand.Click
         If Me._paymentCalculator IsNot Nothing Then ConfirmDelete(Me._paymentCalculator)
     End Sub
 
-    Private Sub LoadActiveView(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles EditCommand.Click
+    Private Sub LoadActiveView(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles _modifyLessonCommand.Click
         Me.OpenItemEditor(Me._paymentCalculator)
     End Sub
 
@@ -118,7 +118,7 @@ Partial Public Class AttendanceForm4
     ''' <summary>
     ''' Unlike the menu command, this passes _monthState, which can be Nothing.
     ''' </summary>
-    Private Sub ShowItemDetailDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonthlyReportButton.Click
+    Private Sub ShowItemDetailDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _printMonthButton.Click
         Dim reportForm As New MonthlyReportForm
         reportForm._defaultDate = _selectedMonth
         reportForm._options = Me._monthState
@@ -126,11 +126,11 @@ Partial Public Class AttendanceForm4
         reportForm.ShowDialog()
     End Sub
 
-    Private Sub ReloadActiveView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditButton.Click
+    Private Sub ReloadActiveView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _viewEditLessonButton.Click
         Me.OpenItemEditor(Me._paymentCalculator)
     End Sub
 
-    Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+    Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _closeButton.Click
         Me.Close()
     End Sub
 

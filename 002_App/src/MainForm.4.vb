@@ -291,7 +291,7 @@ Partial Public Class MainForm
     Private Sub OnDeleteClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         ConfirmDeleteNode()
     End Sub
-    Private Sub OnCloseClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitCommand.Click
+    Private Sub OnCloseClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseCommand.Click
         Me.Close()
     End Sub
     Private Sub ConfirmDeleteNode()
@@ -304,7 +304,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub OnDeleteRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteRibbonCommand.Click
+    Private Sub OnDeleteRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteLessonCommand.Click
         ConfirmDeleteNode()
     End Sub
 

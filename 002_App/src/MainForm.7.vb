@@ -113,7 +113,7 @@ Partial Public Class MainForm
     Private Sub OnNoopClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles c33cab437767f2352867204d0205e2391.Click
     End Sub
 
-    Private Sub OnEditCellClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cdcc90a597d37dc454b636c07f3f8493b.Click
+    Private Sub OnEditCellClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles EditCommand.Click
         OpenCellEditor(_grids(_activeGridIndex).Row, _grids(_activeGridIndex).Col, _activeGridIndex)
     End Sub
 
@@ -121,19 +121,19 @@ Partial Public Class MainForm
         RefreshCellState(_grids(_activeGridIndex), True, False)
     End Sub
 
-    Private Sub OnAddClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cea6cdc3e751973cb3b98617a80589772.Click
+    Private Sub OnAddClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles AddCommand.Click
         EditCell(_grids(_activeGridIndex).Row, _grids(_activeGridIndex).Col, _activeGridIndex)
     End Sub
 
-    Private Sub OnDuplicateClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles c98a8d75b6dafab60161b913877ff9a5a.Click
+    Private Sub OnDuplicateClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles CopyCommand.Click
         EditCell(_grids(_activeGridIndex).Row, _grids(_activeGridIndex).Col, _activeGridIndex)
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cdd298fec0c8e4660e74aa95e5188db2e.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles PrintCommand.Click
         ConfirmDeleteNode()
     End Sub
 
-    Private Sub OnExportClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cd6a778882a7a75c0860c237242f113ab.Click
+    Private Sub OnExportClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles ExportCommand.Click
         OpenPreview()
     End Sub
 
