@@ -135,6 +135,10 @@ Partial Public Class Account
         Students.Remove(aStudent)
     End Sub
 
+    Public Function GetStudentNames() As String
+        Return String.Join(", ", Students.Select(Function(s) s.Name))
+    End Function
+
     ' The family's students from the file.
     Public Sub LoadDetails(ByVal connection As String, ParamArray unused() As Object)
         Students.Clear()

@@ -69,7 +69,6 @@ Public Class Student
     Public MeetsClassMaxDate As Boolean = True
     Public Assignments As Object
     Public Schedules As Object
-    Public Lesson As Object
     Public Entries As Object
     Public Attendance As Object
 
@@ -142,6 +141,15 @@ Public Class Student
     End Property
 
     Public Property Parent As Account
+        Get
+            Return Family
+        End Get
+        Set(ByVal value As Account)
+            Family = value
+        End Set
+    End Property
+
+    Public Property Lesson As Account
         Get
             Return Family
         End Get
