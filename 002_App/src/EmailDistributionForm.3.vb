@@ -306,7 +306,7 @@ Partial Public Class EmailDistributionForm
     End Sub
 
     Private Sub ShowSettings()
-        My.Forms.SettingsForm.ShowDialog(Me)
+        My.Forms.OptionsForm.ShowDialog(Me)
     End Sub
 
     Friend Sub SendNextMessage()

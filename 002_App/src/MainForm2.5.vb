@@ -310,7 +310,7 @@ Partial Public Class MainForm2
 						If Not matches.Contains(item.Account) Then matches.AddItem(item.Account)
 					End If
 				Else
-					If item.Account.MatchesName(searchText, True) Then
+					If item.Account.MatchesParentName(searchText, True) Then
 						If Not matches.Contains(item.Account) Then matches.AddItem(item.Account)
 					End If
 				End If
