@@ -241,6 +241,15 @@ Friend Class ControlRegistry
             CollapsedControls.Add(target)
         End If
     End Sub
+
+    ' ConfigurationForm's names for SetDisabled and IsNotDisabled.
+    Friend Sub SetActive(ByVal target As Object, ByVal state As Boolean)
+        SetDisabled(target, state)
+    End Sub
+
+    Friend Function IsActive(ByVal target As Object) As Boolean
+        Return IsNotDisabled(target)
+    End Function
 #End Region
 
 End Class
