@@ -42,13 +42,13 @@ Public Class PageEditorForm
     End Property
     Public Property SelectedPageId As Int32
         Get
-            If Me.m_CV_Selected Is Nothing Then Return -1 Else Return Me.m_CV_Selected.CV_ID
+            If Me.m_CV_Selected Is Nothing Then Return -1 Else Return Me.m_CV_Selected.Id22
         End Get
         Set(ByVal value As Int32)
             If value <= 0 Then Return
             For Each r As Row In PageGrid.Rows
                 Dim rSelected As Category = TryCast(r(1), Category)
-                If Not (rSelected Is Nothing) AndAlso (rSelected.CV_ID = value) Then
+                If Not (rSelected Is Nothing) AndAlso (rSelected.Id22 = value) Then
                     PageGrid.Row = r.Index
                     Return
                 End If
@@ -58,14 +58,14 @@ Public Class PageEditorForm
     End Property
     Public ReadOnly Property SelectedPageTitle As String
         Get
-            If Not (Me.m_CV_Selected Is Nothing) Then Return Me.m_CV_Selected.CV_Name Else Return ""
+            If Not (Me.m_CV_Selected Is Nothing) Then Return Me.m_CV_Selected.Name Else Return ""
         End Get
     End Property
 
     Friend Sub AddPage()
         Dim r As Row = PageGrid.Rows.Add
         Dim newCV As New Category
-        newCV.CV_Name = "Example"
+        newCV.Name = "Example"
         newCV.Position = 1
         Me._pages.Add(newCV)
         ' Must be set before the save, which writes whichever page is current.
@@ -106,7 +106,7 @@ Public Class PageEditorForm
             e.Cancel = True
             Return
         End If
-        Me.m_CV_Selected.CV_Name = newTitle
+        Me.m_CV_Selected.Name = newTitle
         UpdateCurrentCVToDB()
     End Sub
     Private Sub PageGrid_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageGrid.DoubleClick
