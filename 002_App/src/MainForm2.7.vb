@@ -17,6 +17,7 @@ Partial Public Class MainForm2
 
         Dispatcher.AddDataChangedHandler(New Dispatcher.DataChangedHandler(AddressOf RefreshAllViews))
         DataFile.AddRecentFilesHandler(New DataFile.RecentFilesHandler(AddressOf RefreshAndInvalidate))
+        DatabaseSourceForm.RegisterOpenWindow(Me)
 
         AppContext.RememberUser = True
         ' Set last, after the shared instance, fields and change handlers are in place.
