@@ -1,0 +1,45 @@
+' A family's invoices (its transactions).
+Public Class ColumnLayout
+    Inherits List(Of Invoice)
+
+    Private _connection As String
+    Private _account As Object
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal connection As String, ByVal first As Object, Optional ByVal code As Object = Nothing)
+        _connection = connection
+        If code IsNot Nothing Then
+            _account = first
+            AddRange(Invoice.LoadForAccount(connection, BillingStore.IdOf(first)))
+            For Each inv In Me
+                inv.Settings = first
+            Next
+        End If
+    End Sub
+
+    ' Takes the statement's payments as the payments of the matching invoices.
+    Public Sub LoadFrom(ByVal statement As BalanceStatement)
+        If statement Is Nothing Then Return
+        For Each inv In Me
+            For Each p As Contact In statement
+                If p IsNot Nothing AndAlso p.Invoice Is Nothing AndAlso Not inv.Payments.Any(Function(q) q.Id = p.Id) AndAlso IsPaymentOf(p, inv) Then
+                    p.Invoice = inv
+                    inv.Payments.Add(p)
+                End If
+            Next
+        Next
+    End Sub
+
+    Private Function IsPaymentOf(ByVal p As Contact, ByVal inv As Invoice) As Boolean
+        If _connection Is Nothing OrElse p.Id <= 0 Then Return False
+        Return BillingStore.Load(_connection, "BillPayment", "Id", p.Id).Any(Function(r) CInt(If(r("InvoiceId"), 0)) = inv.Id)
+    End Function
+
+    Public Sub Save(ByVal connection As String)
+        For Each inv In Me
+            inv.CommitAll(connection)
+        Next
+    End Sub
+End Class
