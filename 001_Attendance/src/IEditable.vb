@@ -4,8 +4,6 @@ Public Interface IEditable(Of T)
     ReadOnly Property IsModified As Boolean
     ReadOnly Property IsDeleted As Boolean
     Sub MarkDeleted()
-    Sub Delete()
-    ReadOnly Property IsCommitted As Boolean
     Sub MarkModified()
     Sub AcceptChanges()
     Sub EndEdit()

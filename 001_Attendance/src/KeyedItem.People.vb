@@ -19,15 +19,9 @@ Partial Public Class KeyedItem(Of cCloneableType)
         End Get
     End Property
 
-    Private Sub EditMarkDeleted() Implements IEditable(Of cCloneableType).MarkDeleted, IEditable(Of cCloneableType).Delete
+    Private Sub EditMarkDeleted() Implements IEditable(Of cCloneableType).MarkDeleted
         MarkDeleted()
     End Sub
-
-    Private ReadOnly Property EditIsCommitted As Boolean Implements IEditable(Of cCloneableType).IsCommitted
-        Get
-            Return Not _isDirty2 AndAlso Not _isNew2
-        End Get
-    End Property
 
     Private Sub EditMarkModified() Implements IEditable(Of cCloneableType).MarkModified, IEditable(Of cCloneableType).EndEdit, IEditable(Of cCloneableType).Update
         MarkDirty()

@@ -96,9 +96,27 @@ Friend Class AccessChecker
         End Get
     End Property
 
-    Public Sub Update() Implements IEditable(Of AccessChecker).Update
+    Public Sub Update() Implements IEditable(Of AccessChecker).Update, IEditable(Of AccessChecker).EndEdit
         If DisplayName.Length = 0 Then DisplayName = UserID
     End Sub
+
+    Private ReadOnly Property IsDeleted As Boolean Implements IEditable(Of AccessChecker).IsDeleted
+        Get
+            Return (Rights And AccessRight.Deleted) <> 0
+        End Get
+    End Property
+
+    Private Sub MarkDeleted() Implements IEditable(Of AccessChecker).MarkDeleted
+        Rights = Rights Or AccessRight.Deleted
+    End Sub
+
+    Private Sub MarkModified() Implements IEditable(Of AccessChecker).MarkModified
+        _saved = ""
+    End Sub
+
+    Private Function Clone() As Object Implements IEditable(Of AccessChecker).Clone
+        Return MemberwiseClone()
+    End Function
 
     Private Sub AcceptChanges() Implements IEditable(Of AccessChecker).AcceptChanges
         _saved = State

@@ -1,13 +1,5 @@
-Imports JasperDataLayer
-
 ' The family accounts the workbook import fills and saves.
 Partial Public Class BatchFormFilter
-    Inherits BaseCollection(Of Account)
-
-    Public Sub AddItem(ByVal item As Account)
-        AddUnique(item)
-    End Sub
-
     Public Function FindByName(ByVal name As String) As Account
         For Each a As Account In Me
             If String.Compare(a.Name, name, True) = 0 Then Return a

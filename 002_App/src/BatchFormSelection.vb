@@ -104,10 +104,6 @@ Public Class BatchFormSelection
         MarkModified()
     End Sub
 
-    Private Sub AcceptSelection() Implements IEditable(Of BatchFormSelection).AcceptChanges
-        AcceptChanges()
-    End Sub
-
     Private ReadOnly Property SelectionDeleted As Boolean Implements IEditable(Of BatchFormSelection).IsDeleted
         Get
             Return IsDeleted

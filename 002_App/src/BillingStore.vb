@@ -103,10 +103,6 @@ Public MustInherit Class BillingRecord(Of T)
         _isDirty = True
     End Sub
 
-    Public Sub AcceptChanges() Implements IEditable(Of T).AcceptChanges
-        _isDirty = False
-    End Sub
-
     Public ReadOnly Property IsDeleted As Boolean Implements IEditable(Of T).IsDeleted
         Get
             Return _isDeleted

@@ -344,6 +344,11 @@ Namespace C1.Win.C1Command
         Protected Overrides Sub InsertItem(index As Integer, item As C1Command)
             If Not Contains(item) Then MyBase.InsertItem(index, item)
         End Sub
+
+        Public Shadows Function Add(item As C1Command) As Integer
+            MyBase.Add(item)
+            Return IndexOf(item)
+        End Function
     End Class
 
     Public Class C1CommandHolder
