@@ -69,6 +69,9 @@ Partial Public Class Account
     Public DateText As String = ""
     Public EndDate As String = ""
     Public DateCreated As Date
+    Public Parent1Name As String = ""
+    Public Parent2Name As String = ""
+    Public Country As String = ""
     Public FirstCode As String = ""
     Public FirstItemName As String = ""
     Public FirstPartner As String = ""
@@ -121,6 +124,204 @@ Partial Public Class Account
         End Get
     End Property
 
+    Public ReadOnly Property FatherFirstName As String
+        Get
+            Return Parent1Name
+        End Get
+    End Property
+
+    Public ReadOnly Property MotherFirstName As String
+        Get
+            Return Parent2Name
+        End Get
+    End Property
+
+    Public ReadOnly Property ParentName(Optional ByVal index As Integer = 1) As String
+        Get
+            Return If(index = 2, Parent2Name, Parent1Name)
+        End Get
+    End Property
+
+    Public ReadOnly Property Parent1 As String
+        Get
+            Return Parent1Name
+        End Get
+    End Property
+
+    Public ReadOnly Property Parent2 As String
+        Get
+            Return Parent2Name
+        End Get
+    End Property
+
+    Public ReadOnly Property ParentName1 As String
+        Get
+            Return Parent1Name
+        End Get
+    End Property
+
+    Public ReadOnly Property ParentName2 As String
+        Get
+            Return Parent2Name
+        End Get
+    End Property
+
+    Public ReadOnly Property PrimaryName As String
+        Get
+            Return Parent1Name
+        End Get
+    End Property
+
+    Public ReadOnly Property SecondaryName As String
+        Get
+            Return Parent2Name
+        End Get
+    End Property
+
+    Public ReadOnly Property AlternateName As String
+        Get
+            Return Contact
+        End Get
+    End Property
+
+    ' The first phone number is the home phone, the second the mobile.
+    Public ReadOnly Property HomePhone As String
+        Get
+            Return PhoneNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property Phone1 As String
+        Get
+            Return PhoneNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property Parent1Phone As String
+        Get
+            Return PhoneNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property cPhone As String
+        Get
+            Return PhoneNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property MobilePhone As String
+        Get
+            Return SecondPhoneNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property Mobile As String
+        Get
+            Return SecondPhoneNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property Phone2 As String
+        Get
+            Return SecondPhoneNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property Parent2Phone As String
+        Get
+            Return SecondPhoneNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property cOtherPhone As String
+        Get
+            Return SecondPhoneNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property WorkPhone As String
+        Get
+            Return AlternateTelephone
+        End Get
+    End Property
+
+    Public ReadOnly Property Street As String
+        Get
+            Return Address
+        End Get
+    End Property
+
+    Public ReadOnly Property PostalCode As String
+        Get
+            Return ZipCode
+        End Get
+    End Property
+
+    Public ReadOnly Property Region As String
+        Get
+            Return State
+        End Get
+    End Property
+
+    Public ReadOnly Property AccountId As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+
+    Public ReadOnly Property Number As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+
+    Public ReadOnly Property cStudents As StudentList
+        Get
+            Return Students
+        End Get
+    End Property
+
+    ' The family name, else the account holder's name.
+    Public ReadOnly Property DisplayName As String
+        Get
+            Return If(Name.Length > 0, Name, FullName)
+        End Get
+    End Property
+
+    Public Function GetDisplayName(ByVal withCode As Boolean) As String
+        Return If(withCode AndAlso Code.Length > 0, Code & " " & DisplayName, DisplayName)
+    End Function
+
+    Public Function FormatName(ByVal withCode As Boolean) As String
+        Return GetDisplayName(withCode)
+    End Function
+
+    Public Function GetCustAbbr(ByVal withCode As Boolean) As String
+        Return GetDisplayName(withCode)
+    End Function
+
+    ' 1: the code, 2: the name.
+    Public Function GetDisplayText(ByVal part As Byte) As String
+        Return If(part = 1, Code, DisplayName)
+    End Function
+
+    ' 1: the name, 2: the code.
+    Public Function GetField(ByVal part As Integer) As String
+        Return If(part = 2, Code, DisplayName)
+    End Function
+
+    Public Function MatchesName(ByVal text As String, ByVal ignoreCase As Boolean) As Boolean
+        Return Contains(DisplayName, text, ignoreCase) OrElse MatchesParentName(text, ignoreCase) OrElse MatchesChildName(text, ignoreCase)
+    End Function
+
+    ' Every word of the text is in the name or the code.
+    Public Function MatchesPhrases(ByVal text As String, ByVal ignoreCase As Boolean) As Boolean
+        For Each w In text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            If Not Contains(DisplayName, w, ignoreCase) AndAlso Not Contains(Code, w, ignoreCase) Then Return False
+        Next
+        Return True
+    End Function
+
     Public Sub AddStudent(ByVal aStudent As Student)
         If aStudent Is Nothing OrElse Students.Contains(aStudent) Then Exit Sub
         Students.Add(aStudent)
@@ -156,8 +357,6 @@ Partial Public Class Account
         Return 4
     End Function
 
-    Public FatherFirstName As String = ""
-    Public MotherFirstName As String = ""
 
     Public Function MatchesChildName(ByVal text As String, ByVal ignoreCase As Boolean) As Boolean
         For Each s As Student In Students

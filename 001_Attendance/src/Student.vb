@@ -215,6 +215,42 @@ Public Class Student
         End Get
     End Property
 
+    Public ReadOnly Property FullName As String
+        Get
+            Return Name
+        End Get
+    End Property
+
+    Public ReadOnly Property DisplayName As String
+        Get
+            Return Name
+        End Get
+    End Property
+
+    Public ReadOnly Property cRecordName As String
+        Get
+            Return Name
+        End Get
+    End Property
+
+    Public ReadOnly Property Number As Integer
+        Get
+            Return m_Id
+        End Get
+    End Property
+
+    Public ReadOnly Property Contact As Account
+        Get
+            Return Family
+        End Get
+    End Property
+
+    Public ReadOnly Property Settings As Account
+        Get
+            Return Family
+        End Get
+    End Property
+
     Public ReadOnly Property cache_FullNameReverse As String
         Get
             Return If(FirstName.Length = 0, LastName, LastName & ", " & FirstName)

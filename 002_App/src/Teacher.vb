@@ -291,6 +291,73 @@ Public Class Teacher
         End Set
     End Property
 
+    Public ReadOnly Property TeacherName As String
+        Get
+            Return FullName
+        End Get
+    End Property
+
+    Public ReadOnly Property StaffId As Integer
+        Get
+            Return m_Id
+        End Get
+    End Property
+
+    Public ReadOnly Property Mobile As String
+        Get
+            Return MobilePhone
+        End Get
+    End Property
+
+    Public ReadOnly Property BackgroundColor As Color
+        Get
+            Return BackColor
+        End Get
+    End Property
+
+    Public ReadOnly Property TextColor As Color
+        Get
+            Return ForeColor
+        End Get
+    End Property
+
+    ' What a lesson with this teacher costs the student (price) and the school (cost).
+    Public ReadOnly Property Price As Decimal
+        Get
+            Return LessonRate
+        End Get
+    End Property
+
+    Public ReadOnly Property DefaultPrice As Decimal
+        Get
+            Return LessonRate
+        End Get
+    End Property
+
+    Public ReadOnly Property UsualPrice As Decimal
+        Get
+            Return LessonRate
+        End Get
+    End Property
+
+    Public ReadOnly Property Cost As Decimal
+        Get
+            Return DefaultBasicRate
+        End Get
+    End Property
+
+    Public ReadOnly Property DefaultCost As Decimal
+        Get
+            Return DefaultBasicRate
+        End Get
+    End Property
+
+    Public ReadOnly Property UsualCost As Decimal
+        Get
+            Return DefaultBasicRate
+        End Get
+    End Property
+
     Public Overrides Function ToString() As String
         Return FullName
     End Function

@@ -45,6 +45,26 @@ Public Class TeacherCollection
         Return Nothing
     End Function
 
+    Public Sub SortByName()
+        Dim sorted = Me.OrderBy(Function(t) t.LastName).ThenBy(Function(t) t.FirstName).ToList()
+        Clear()
+        For Each t In sorted
+            Add(t)
+        Next
+    End Sub
+
+    Public Sub Sort()
+        SortByName()
+    End Sub
+
+    Public Function FilterByStatus(ByVal status As Teacher.TeacherStatus) As TeacherCollection
+        Dim list As New TeacherCollection
+        For Each t As Teacher In Me
+            If t.Status = status Then list.Add(t)
+        Next
+        Return list
+    End Function
+
     Public Sub Save(ByVal connection As String)
         For Each t As Teacher In Me
             t.Save(connection)
