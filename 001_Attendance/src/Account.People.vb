@@ -1,5 +1,7 @@
 ' The family side of an account: its students, contacts and the details the App's family forms show.
 Partial Public Class Account
+    Implements ContactGroup
+
     Public Enum SelectionCode As Byte
         None
     End Enum

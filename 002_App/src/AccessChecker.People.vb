@@ -1,6 +1,8 @@
 Imports Mono.Data.Sqlite
 
 Partial Friend Class AccessChecker
+    Implements ContactGroup
+
     ' Every user of the file of a connection string.
     Public Shared Function LoadAll(ByVal connection As String) As List(Of AccessChecker)
         Dim list As New List(Of AccessChecker)

@@ -1,6 +1,7 @@
 ' A teacher, kept in the Teachers table.
 Public Class Teacher
     Inherits KeyedItem(Of Teacher)
+    Implements ContactGroup
 
     Public Enum TeacherStatus
         Active = 0
