@@ -236,7 +236,7 @@ Public Class InstrumentSelectionForm
 
         ' The caller must set SelectedInstruments before showing the form.
         If Me.SelectedInstruments Is Nothing Then
-            Throw New Exception(GetString(144599))
+            Throw New Exception(StringTable.GetString(144599))
         End If
         SetHelpStrings(Me)
         ' Buttons reflect the current state before change notifications start. The subscription is
