@@ -13,15 +13,15 @@ Partial Public Class DepositBatchForm
 
 #Region "Events"
 
-    Private Sub ProcessSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearButton.Click
+    Private Sub ProcessSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
         SaveInvoice(_currentFilter)
     End Sub
 
-    Private Sub OpenSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListDismissButton.Click
+    Private Sub OpenSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewButton.Click
         LoadCategory(_currentFilter)
     End Sub
 
-    Private Sub RefreshItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListCancelButton.Click
+    Private Sub RefreshItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton2.Click
         ResetOptions()
     End Sub
 
@@ -43,7 +43,7 @@ Partial Public Class DepositBatchForm
         If SelectionGrid.MouseRow < 0 Then SelectionGrid.Row = -1
     End Sub
 
-    Private Sub RefreshFirstOption(ByVal sender As Object, ByVal e As System.EventArgs) Handles SecondListBox.SelectedIndexChanged
+    Private Sub RefreshFirstOption(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectedList.SelectedIndexChanged
 
         ' Handlers here only act while _isClosing is True; UpdateRadioFont clears it while it
         ' restyles a radio button, so changes made then are ignored.
@@ -53,7 +53,7 @@ Partial Public Class DepositBatchForm
     End Sub
 
 
-    Private Sub RefreshSecondOption(ByVal sender As Object, ByVal e As System.EventArgs) Handles ItemsListBox.SelectedIndexChanged
+    Private Sub RefreshSecondOption(ByVal sender As Object, ByVal e As System.EventArgs) Handles AvailableList.SelectedIndexChanged
 
         If Not _isClosing Then Return 'to prevent recursive loop
         RefreshGrid()
@@ -87,7 +87,7 @@ Partial Public Class DepositBatchForm
 
     End Sub
 
-    Private Sub ToggleFirstOptionGroup(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioOptionOne.CheckedChanged, RadioOptionDefault.CheckedChanged, RadioOptionThree.CheckedChanged
+    Private Sub ToggleFirstOptionGroup(ByVal sender As Object, ByVal e As System.EventArgs) Handles FirstOptionRadio.CheckedChanged, RadioKindTwo.CheckedChanged, DetailRadio.CheckedChanged
         If Not _isClosing Then Exit Sub
 
         ' CheckedChanged fires for the radio button being cleared as well as the one being set, so
@@ -151,7 +151,7 @@ Partial Public Class DepositBatchForm
         _isClosing = True
     End Sub
 
-    Private Sub ApplyFilter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviewButton.Click
+    Private Sub ApplyFilter(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewButton2.Click
         ResetView()
     End Sub
 
@@ -167,12 +167,12 @@ Partial Public Class DepositBatchForm
         RenderReport(_currentFilter, Nothing)
     End Sub
 
-    Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton3.Click
+    Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         Me.Close()
 
     End Sub
 
-    Private Sub LoadBatchItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+    Private Sub LoadBatchItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         Dim boolActive As Boolean = ConfirmGroup.Visible
         ' The confirm panel is collapsed before the new selection is created and loaded.
         If boolActive Then ToggleExpandPanel()

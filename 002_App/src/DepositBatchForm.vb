@@ -49,7 +49,6 @@ Partial Public Class DepositBatchForm
     Friend WithEvents _panelCreateBatch As System.Windows.Forms.Panel
     Friend WithEvents _buttonPrintBatch As System.Windows.Forms.Button
     Friend WithEvents _buttonToggleView As System.Windows.Forms.Button
-    Friend WithEvents _batchReport As C1.Win.C1Report.C1Report
     Friend WithEvents _helpProvider As System.Windows.Forms.HelpProvider
 
     ''' <summary>
