@@ -8,4 +8,14 @@ Partial Public Class Account
     Public Statement As Object
     Public Bookings As Object
     Public Invoices As Object
+    Public ReadOnly Permissions As New BillingGrants
+
+    ' The billing codes granted on the account, such as the highlighting of arrears.
+    Public Class BillingGrants
+        Inherits List(Of Integer)
+
+        Public Function IsGranted(ByVal code As Integer) As Boolean
+            Return Contains(code)
+        End Function
+    End Class
 End Class

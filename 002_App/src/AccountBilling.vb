@@ -12,4 +12,31 @@ Friend Module AccountBilling
         If account.Invoices Is Nothing Then account.LoadInvoices(AppContext.AppDatabase.Connection, AppContext.Codes.Id)
         Return DirectCast(account.Invoices, ColumnLayout)
     End Function
+
+    <Extension()>
+    Public Function AccountId(ByVal account As Account) As Integer
+        Return account.Id
+    End Function
+
+    ' What the family was billed, with or without the taxes.
+    <Extension()>
+    Public Function GetTotalCost(ByVal account As Account, ByVal withTaxes As Boolean) As Decimal
+        Return account.Transactions.Sum(Function(i) If(withTaxes, i.Total, i.GetFees()))
+    End Function
+
+    <Extension()>
+    Public Function Fees(ByVal account As Account) As Decimal
+        Return account.Transactions.Sum(Function(i) i.GetFees())
+    End Function
+
+    <Extension()>
+    Public Function Discounts(ByVal account As Account) As Decimal
+        Return account.Transactions.Sum(Function(i) i.SecondTotal)
+    End Function
+
+    ' What is still to be collected.
+    <Extension()>
+    Public Function Misc(ByVal account As Account) As Decimal
+        Return account.Transactions.Sum(Function(i) Math.Max(0D, i.Balance))
+    End Function
 End Module

@@ -1,2 +1,8 @@
+' A list the session's schedule caches hold; it keeps the file it was opened on.
 Friend Class AccountKey
+    Private ReadOnly _connection As String
+
+    Public Sub New(ByVal connection As String, ByVal limit As Integer)
+        _connection = connection
+    End Sub
 End Class

@@ -15,11 +15,11 @@ Partial Public Class BillingForm
     Private Sub OnNoOpClick(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnSearchClick(sender As Object, e As EventArgs) Handles SaveItemsButton.Click
+    Private Sub OnSearchClick(sender As Object, e As EventArgs) Handles AddButton2.Click
         SaveItems()
     End Sub
 
-    Private Sub OnReloadClick(sender As Object, e As EventArgs) Handles ColumnsButton.Click
+    Private Sub OnReloadClick(sender As Object, e As EventArgs) Handles ClearButton.Click
         HideGridColumns()
     End Sub
 
@@ -35,23 +35,23 @@ Partial Public Class BillingForm
         ExportEntry()
     End Sub
 
-    Private Sub OnRefreshCommandClick(sender As Object, e As C1.Win.C1Command.ClickEventArgs) Handles RemoveCommand.Click
+    Private Sub OnRefreshCommandClick(sender As Object, e As C1.Win.C1Command.ClickEventArgs) Handles RefreshCommand.Click
         DeleteSelectedEntry()
     End Sub
 
-    Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles CloseButton.Click
+    Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles OkButton.Click
         Me.Close()
     End Sub
 
-    Private Sub OnDeleteCommandClick(sender As Object, e As C1.Win.C1Command.ClickEventArgs) Handles DeleteCommand.Click
+    Private Sub OnDeleteCommandClick(sender As Object, e As C1.Win.C1Command.ClickEventArgs) Handles SaveCommand2.Click
         RemoveEntry()
     End Sub
 
-    Private Sub OnAddClick(sender As Object, e As EventArgs) Handles NewEntryButton.Click
+    Private Sub OnAddClick(sender As Object, e As EventArgs) Handles CancelButton.Click
         AddEntry()
     End Sub
 
-    Private Sub OnClearClick(sender As Object, e As EventArgs) Handles PeriodComboBox.SelectedIndexChanged
+    Private Sub OnClearClick(sender As Object, e As EventArgs) Handles FilterComboBox.SelectedIndexChanged
         LoadEntries(True)
     End Sub
 
@@ -99,7 +99,7 @@ Partial Public Class BillingForm
 
     End Sub
 
-    Private Sub OnSettingsClick(sender As Object, e As EventArgs) Handles SettingsButton.Click
+    Private Sub OnSettingsClick(sender As Object, e As EventArgs) Handles ApplyButton.Click
         ' current is 1 only when this form is owned by the shared EntryForm instance.
         Dim current As Integer = If(Me.Owner Is Nothing, 0, If(Me.Owner Is EntryForm.Instance, 1, 0))
         ' When EntryForm already opened this form, closing returns to that form instead of
@@ -176,7 +176,7 @@ Partial Public Class BillingForm
         LoadEntries(True)
     End Sub
 
-    Private Sub OnFormResize(sender As Object, e As EventArgs) Handles EntryList.DoubleClick
+    Private Sub OnFormResize(sender As Object, e As EventArgs) Handles DetailGrid.DoubleClick
         EditItem()
     End Sub
 

@@ -283,7 +283,7 @@ Partial Public Class BillingForm
         With EntryGrid
             .Redraw = False
             .Rows.Count = 1
-            Dim mItems As Batch = _batch
+            Dim mItems As ColumnLayout = _batch
             ' Sorting before listing makes the rows follow the batch's sort order.
             mItems.SortItems()
             For Each mItem As BillingState In mItems

@@ -239,7 +239,7 @@ Partial Public Class BillingForm
 			Case Invoice.CollectionStatus.Open : KindZeroRadio.Checked = True
 		End Select
 	End Sub
-	Private Sub SettingsComboChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProfileButton.Click
+	Private Sub SettingsComboChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseButton2.Click
 		Dim selectedIndex As Integer = CategoryComboBox.SelectedIndex
 		' With nothing selected, the name box and the hint are left as they are.
 		If selectedIndex < 0 Then Return

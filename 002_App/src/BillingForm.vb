@@ -19,7 +19,6 @@ Partial Public Class BillingForm
     Friend WithEvents _buttonClose As System.Windows.Forms.Button
     Friend WithEvents _buttonLaunchInitialPayment As System.Windows.Forms.Button
     Friend WithEvents _buttonViewFamilyProfile As System.Windows.Forms.Button
-    Friend WithEvents _commandHolder As C1.Win.C1Command.C1CommandHolder
     Friend WithEvents _commandMenu As C1.Win.C1Command.C1CommandMenu
     Friend WithEvents _commandLink3 As C1.Win.C1Command.C1CommandLink
     Friend WithEvents _commandLink4 As C1.Win.C1Command.C1CommandLink
@@ -120,7 +119,6 @@ Partial Public Class BillingForm
     Friend WithEvents _label11 As System.Windows.Forms.Label
     Friend WithEvents _copyChequeNameAlternateButton As System.Windows.Forms.Button
     Friend WithEvents _copyChequeNameParent2Button As System.Windows.Forms.Button
-    Friend WithEvents _helpMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _showHelpBoxMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents _paymentsContextMenu As C1.Win.C1Command.C1ContextMenu
     Friend WithEvents _printInvoiceLink As C1.Win.C1Command.C1CommandLink
@@ -151,7 +149,7 @@ Partial Public Class BillingForm
     Private _billingState As BillingState
     Private _bookingDraft As Booking
     Private _selectedLine As Student
-    Private _batch As Batch
+    Private _batch As ColumnLayout
     Private _creditCardProcessor As AccountTotalsLoader
     Private _receiptPrinter As AccountKey
     Private _paymentCalculator As BranchKey

@@ -37,6 +37,23 @@ Public Class ColumnLayout
         Return BillingStore.Load(_connection, "BillPayment", "Id", p.Id).Any(Function(r) CInt(If(r("InvoiceId"), 0)) = inv.Id)
     End Function
 
+    Public Sub AddItem(ByVal item As Invoice)
+        If Not Contains(item) Then Add(item)
+    End Sub
+
+    Public Sub SortItems()
+        Sort(Function(a, b) a.TransactionDate.CompareTo(b.TransactionDate))
+    End Sub
+
+    Public Function GetBatchTotal() As Decimal
+        Return Me.Sum(Function(i) i.Total)
+    End Function
+
+    ' What is billed on invoices not yet posted.
+    Public Function GetUnposted() As Decimal
+        Return Me.Where(Function(i) Not i.IsPosted AndAlso Not i.IsCancelled).Sum(Function(i) i.Total)
+    End Function
+
     Public Sub Save(ByVal connection As String)
         For Each inv In Me
             inv.CommitAll(connection)

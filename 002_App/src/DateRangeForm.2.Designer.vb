@@ -44,6 +44,7 @@ Partial Class DateRangeForm
     Friend WithEvents SaveCommand As C1.Win.C1Command.C1Command
     Friend WithEvents DeleteCommand As C1.Win.C1Command.C1Command
     Friend WithEvents AddCommand As C1.Win.C1Command.C1Command
+    Friend WithEvents AddAccountCommand As New C1.Win.C1Command.C1Command
     Friend WithEvents NewLink As C1.Win.C1Command.C1CommandLink
     Friend WithEvents OpenLink As C1.Win.C1Command.C1CommandLink
     Friend WithEvents EditLink As C1.Win.C1Command.C1CommandLink

@@ -257,7 +257,7 @@ Partial Public Class DateRangeForm
     Private Sub ShowSplitDialog()
         If _selectedAccount Is Nothing Then Exit Sub
         Dim ch As New StudentRentalsForm
-        ch.Settings = _selectedAccount.Settings
+        ch.Settings = _selectedAccount.Family
         ch.Student = _selectedAccount
         ch.Rental = Nothing
         ch.IsSplit = True

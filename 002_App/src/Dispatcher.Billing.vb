@@ -36,6 +36,12 @@ Partial Friend Class Dispatcher
         End Get
     End Property
 
+    Public ReadOnly Property HighlightArrears As Integer
+        Get
+            Return 6
+        End Get
+    End Property
+
     Public ReadOnly Property GridEntry As Integer
         Get
             Return 5

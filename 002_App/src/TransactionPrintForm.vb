@@ -329,7 +329,7 @@ Public Class TransactionPrintForm
 
     End Function
 
-    Private Function StudentTable(ByVal students As AttendanceService, ByVal SelectedOnly As Boolean) As DataTable
+    Private Function StudentTable(ByVal students As IEnumerable(Of Student), ByVal SelectedOnly As Boolean) As DataTable
 
         Dim returnTable As New DataTable()
 
