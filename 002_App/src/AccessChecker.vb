@@ -114,13 +114,13 @@ Friend Class AccessChecker
         _saved = ""
     End Sub
 
-    Private Sub AcceptChanges() Implements IEditable(Of AccessChecker).AcceptChanges
-        _saved = State
-    End Sub
-
     Private Function Clone() As Object Implements IEditable(Of AccessChecker).Clone
         Return MemberwiseClone()
     End Function
+
+    Private Sub AcceptChanges() Implements IEditable(Of AccessChecker).AcceptChanges
+        _saved = State
+    End Sub
 
     Private Shared Function Open(ByVal dbName As String) As SqliteConnection
         Dim b As New SqliteConnectionStringBuilder()

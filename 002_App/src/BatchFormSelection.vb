@@ -96,12 +96,12 @@ Public Class BatchFormSelection
         MarkDeleted()
     End Sub
 
-    Private Sub ModifySelection() Implements IEditable(Of BatchFormSelection).MarkModified, IEditable(Of BatchFormSelection).EndEdit, IEditable(Of BatchFormSelection).Update
-        MarkModified()
-    End Sub
-
     Private Sub AcceptSelection() Implements IEditable(Of BatchFormSelection).AcceptChanges
         AcceptChanges()
+    End Sub
+
+    Private Sub ModifySelection() Implements IEditable(Of BatchFormSelection).MarkModified, IEditable(Of BatchFormSelection).EndEdit, IEditable(Of BatchFormSelection).Update
+        MarkModified()
     End Sub
 
     Private ReadOnly Property SelectionDeleted As Boolean Implements IEditable(Of BatchFormSelection).IsDeleted

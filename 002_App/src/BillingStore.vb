@@ -94,12 +94,13 @@ Public MustInherit Class BillingRecord(Of T)
         _isDirty = True
     End Sub
 
-    Public Sub EndEdit() Implements IEditable(Of T).EndEdit, IEditable(Of T).Update
-        _isDirty = True
+    Public Sub AcceptChanges() Implements IEditable(Of T).AcceptChanges
+        _isNew = False
+        _isDirty = False
     End Sub
 
-    Public Sub AcceptChanges() Implements IEditable(Of T).AcceptChanges
-        _isDirty = False
+    Public Sub EndEdit() Implements IEditable(Of T).EndEdit, IEditable(Of T).Update
+        _isDirty = True
     End Sub
 
     Public ReadOnly Property IsDeleted As Boolean Implements IEditable(Of T).IsDeleted
