@@ -326,10 +326,10 @@ Partial Public Class Invoice
     End Function
 
     ' The account's invoices with their lines and payments.
-    Friend Shared Function LoadForAccount(ByVal connection As String, ByVal accountId As Integer) As List(Of Invoice)
+    Friend Shared Function LoadForAccount(ByVal connection As String, ByVal accountId As Integer?) As List(Of Invoice)
         Dim list As New List(Of Invoice)
-        For Each r In BillingStore.Load(connection, "BillInvoice", "AccountId", accountId)
-            Dim inv As New Invoice With {._id = CInt(r("Id")), ._isNew = False, ._accountId = accountId}
+        For Each r In BillingStore.Load(connection, "BillInvoice", If(accountId.HasValue, "AccountId", Nothing), accountId)
+            Dim inv As New Invoice With {._id = CInt(r("Id")), ._isNew = False, ._accountId = CInt(If(r("AccountId"), 0))}
             With inv
                 .Status = CType(CInt(If(r("Status"), 0)), CollectionStatus)
                 .Mode = CType(CInt(If(r("Mode"), 0)), FilterMode)
