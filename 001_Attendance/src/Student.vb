@@ -69,7 +69,6 @@ Public Class Student
     Public MeetsClassMaxDate As Boolean = True
     Public Assignments As Object
     Public Schedules As Object
-    Public Lesson As Object
     Public Entries As Object
     Public Attendance As Object
 
@@ -150,6 +149,15 @@ Public Class Student
         End Set
     End Property
 
+    Public Property Lesson As Account
+        Get
+            Return Family
+        End Get
+        Set(ByVal value As Account)
+            Family = value
+        End Set
+    End Property
+
     Public ReadOnly Property ParentContact As Account
         Get
             Return Family
@@ -204,6 +212,42 @@ Public Class Student
     Public ReadOnly Property Name As String
         Get
             Return (FirstName & " " & LastName).Trim()
+        End Get
+    End Property
+
+    Public ReadOnly Property FullName As String
+        Get
+            Return Name
+        End Get
+    End Property
+
+    Public ReadOnly Property DisplayName As String
+        Get
+            Return Name
+        End Get
+    End Property
+
+    Public ReadOnly Property cRecordName As String
+        Get
+            Return Name
+        End Get
+    End Property
+
+    Public ReadOnly Property Number As Integer
+        Get
+            Return m_Id
+        End Get
+    End Property
+
+    Public ReadOnly Property Contact As Account
+        Get
+            Return Family
+        End Get
+    End Property
+
+    Public ReadOnly Property Settings As Account
+        Get
+            Return Family
         End Get
     End Property
 
