@@ -23,7 +23,7 @@ Partial Public Class ExportForm
     ''' CheckedChanged fires both on the radio being cleared and on the one being set, so only the
     ''' newly checked radio rebuilds. This keeps one radio switch to a single rebuild.
     ''' </summary>
-    Private Sub OnRadioChecked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterRadio1.CheckedChanged, FilterRadio2.CheckedChanged, FilterRadio3.CheckedChanged, FilterRadio4.CheckedChanged
+    Private Sub OnRadioChecked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioTwelfth.CheckedChanged, RadioHoliday.CheckedChanged, RadioFourteenth.CheckedChanged, RadioFifteenth.CheckedChanged
         If TypeOf sender Is RadioButton Then
             With DirectCast(sender, RadioButton)
                 If .Checked Then
@@ -149,11 +149,11 @@ Partial Public Class ExportForm
         End If
     End Sub
 
-    Private Sub RefreshOnKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SearchTextBox1.KeyUp, SearchTextBox2.KeyUp
+    Private Sub RefreshOnKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FilterTextBox.KeyUp, SearchBox.KeyUp
         If Me._isLoading Then Me.ApplyFilter()
     End Sub
 
-    Private Sub ReloadGrid(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportButton.Click
+    Private Sub ReloadGrid(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrimaryButton.Click
         Me.ExportSelectedInvoices()
     End Sub
 
@@ -161,7 +161,7 @@ Partial Public Class ExportForm
         Me.HandleFormLoad()
     End Sub
 
-    Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+    Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondaryButton.Click
         Me.Close()
     End Sub
 

@@ -79,15 +79,15 @@ Partial Public Class ExportForm
 
     End Sub
 
-    Private Sub HandleInfoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoMenuItem.Click, InfoContextMenuItem.Click
+    Private Sub HandleInfoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem2.Click, ToolsMenuItem.Click
         ShowPageInfo()
     End Sub
 
-    Private Sub HandleCloseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClosePageMenuItem.Click, ClosePageContextMenuItem.Click
+    Private Sub HandleCloseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportMenuItem.Click, ExportPdfMenuItem.Click
         ClosePage()
     End Sub
 
-    Private Sub HandleOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenMenuItem.Click, OpenContextMenuItem.Click
+    Private Sub HandleOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintMenuItem.Click, PrintPreviewMenuItem.Click
         OpenPage()
     End Sub
 

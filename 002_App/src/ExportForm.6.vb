@@ -167,7 +167,7 @@ Partial Public Class ExportForm
 		Dim ret As DialogResult = rptPrev.ShowDialog()
 	End Sub
 
-	Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles btnPrint.Click
+	Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles ActionButton.Click
 
 		PrintGridReport()
 
