@@ -6,6 +6,28 @@ Partial Friend Class Dispatcher
         End Get
     End Property
 
+    ' The months the term bills: from its first month to its last.
+    Public ReadOnly Property FirstBillingMonth As Date
+        Get
+            Return New Date(StartDate.Year, StartDate.Month, 1)
+        End Get
+    End Property
+
+    Public ReadOnly Property LastBillingMonth As Date
+        Get
+            Return New Date(EndDate.Year, EndDate.Month, 1)
+        End Get
+    End Property
+
+    Public ReadOnly Property CurrentPeriod As Date
+        Get
+            Dim m As New Date(Today.Year, Today.Month, 1)
+            If m < FirstBillingMonth Then Return FirstBillingMonth
+            If m > LastBillingMonth Then Return LastBillingMonth
+            Return m
+        End Get
+    End Property
+
     Public ReadOnly Property DefaultType As Integer
         Get
             Return 1

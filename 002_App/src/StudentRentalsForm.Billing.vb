@@ -1,5 +1,13 @@
 ' The names the opening forms give the rental dialog's settings.
 Partial Class StudentRentalsForm
+    Private Const DColRentalItemID As String = "RentalItemID"
+    Private Const DColCoachNom As String = "StudentName"
+    Private Const DColRentalSport As String = "Instrument"
+    Private Const DColRentalDate As String = "RentalDate"
+    Private Const DColPaymentDate As String = "PaymentDate"
+    Private Const DColRentalTotal As String = "Total"
+    Private Const CstImgComment As String = "Comment"
+
     Friend Property Settings As AppSettings
         Get
             Return Records
