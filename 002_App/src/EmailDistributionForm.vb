@@ -107,7 +107,7 @@ Partial Public Class EmailDistributionForm
     Friend _recipients As Permissions
     Friend OriginalPages As ItemCollection
     Friend Pages As ItemCollection
-    Private _scheduleMode As ContactDetailFlags.ItemDetails = ContactDetailFlags.ItemDetails.None
+    Private _scheduleMode As ContactReport.ItemDetails = ContactReport.ItemDetails.None
     Private _schedule As ScheduleRecord
     Private _currentPageIndex As Integer = 0
     Private _totalRecipients As Integer = 0

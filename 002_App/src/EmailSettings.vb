@@ -358,7 +358,7 @@ Module EmailSettings
         Public Property OutputPath As String
         Public Property IsEnabled As Boolean = False
         Public Property SourcePath As String
-        Public Property Folder As ContactDetailFlags.ItemDetails
+        Public Property Folder As ContactReport.ItemDetails
         Public Property Description As String = ""
 
         ''' <summary>
@@ -380,20 +380,20 @@ Module EmailSettings
             Set(ByVal value As EmailSettings.EmailTypeEnum)
                 _emailType = value
                 Select Case _emailType
-                    Case EmailTypeEnum.Family_DailyScheduleLessonReminder : Folder = ContactDetailFlags.ItemDetails.LessonReminder
-                    Case EmailTypeEnum.Family_Invoice : Folder = ContactDetailFlags.ItemDetails.Invoice
-                    Case EmailTypeEnum.Family_LessonCancelled : Folder = ContactDetailFlags.ItemDetails.None
-                    Case EmailTypeEnum.Family_PaymentOverdue : Folder = ContactDetailFlags.ItemDetails.None
-                    Case EmailTypeEnum.Family_RegularScheduleConfirmation : Folder = ContactDetailFlags.ItemDetails.RegularSchedule
-                    Case EmailTypeEnum.Family_SchoolClosed : Folder = ContactDetailFlags.ItemDetails.SchoolClosed
-                    Case EmailTypeEnum.GenericEmail : Folder = ContactDetailFlags.ItemDetails.None
-                    Case EmailTypeEnum.Teacher_MonthlyLessonCheckList : Folder = ContactDetailFlags.ItemDetails.LessonCheckList
-                    Case EmailTypeEnum.Teacher_WeeklySchedule : Folder = ContactDetailFlags.ItemDetails.WeeklySchedule
-                    Case EmailTypeEnum.Teacher_DailyScheduleChange : Folder = ContactDetailFlags.ItemDetails.ScheduleChange
-                    Case EmailTypeEnum.Staff_DailySchedule : Folder = ContactDetailFlags.ItemDetails.StaffSchedule
-                    Case EmailTypeEnum.Unknown : Folder = ContactDetailFlags.ItemDetails.None
+                    Case EmailTypeEnum.Family_DailyScheduleLessonReminder : Folder = ContactReport.ItemDetails.LessonReminder
+                    Case EmailTypeEnum.Family_Invoice : Folder = ContactReport.ItemDetails.Invoice
+                    Case EmailTypeEnum.Family_LessonCancelled : Folder = ContactReport.ItemDetails.None
+                    Case EmailTypeEnum.Family_PaymentOverdue : Folder = ContactReport.ItemDetails.None
+                    Case EmailTypeEnum.Family_RegularScheduleConfirmation : Folder = ContactReport.ItemDetails.RegularSchedule
+                    Case EmailTypeEnum.Family_SchoolClosed : Folder = ContactReport.ItemDetails.SchoolClosed
+                    Case EmailTypeEnum.GenericEmail : Folder = ContactReport.ItemDetails.None
+                    Case EmailTypeEnum.Teacher_MonthlyLessonCheckList : Folder = ContactReport.ItemDetails.LessonCheckList
+                    Case EmailTypeEnum.Teacher_WeeklySchedule : Folder = ContactReport.ItemDetails.WeeklySchedule
+                    Case EmailTypeEnum.Teacher_DailyScheduleChange : Folder = ContactReport.ItemDetails.ScheduleChange
+                    Case EmailTypeEnum.Staff_DailySchedule : Folder = ContactReport.ItemDetails.StaffSchedule
+                    Case EmailTypeEnum.Unknown : Folder = ContactReport.ItemDetails.None
                     ' Unknown and unlisted types fall back to None.
-                    Case Else : Folder = ContactDetailFlags.ItemDetails.None
+                    Case Else : Folder = ContactReport.ItemDetails.None
                 End Select
                 Description = GetEmailTypeText(_emailType)
             End Set
