@@ -165,7 +165,7 @@ Partial Public Class AttendanceForm
         ' form saves through the SaveItem handler, so only the refresh below is needed here.
         If TypeOf item Is GroupItem Then
             Dim group As GroupItem = DirectCast(item, GroupItem)
-            Dim dialog As New CellEditDialog()
+            Dim dialog As New LessonEditForm2()
             dialog.Period = group.GroupPeriod
             dialog.IsEditMode = True
             dialog.Entry = group
@@ -180,7 +180,7 @@ Partial Public Class AttendanceForm
             editForm.Period = container.Period
             editForm.Record = container
             editForm.IsEditMode = True
-            editForm.SetSaveHandlers(Nothing, New LessonEditForm2.LessonOverlapCheck(AddressOf Me.SaveItem))
+            editForm.SetSiblingActions(Nothing, New LessonEditForm2.LessonOverlapCheck(AddressOf Me.SaveItem))
             editForm.SelectedDate = container.Period.StartDate
             If editForm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 saved = True

@@ -13,7 +13,7 @@ Partial Public Class AttendanceForm2
             Dim ColumIntex As Integer = LC.StartDay
             Dim RowIntex As Integer = LC.LastDay
             Dim Emp As Category = LC.Employee
-            Dim LastRowIndex As Integer = GetLastRowIndex(Emp)
+            Dim LastRowIndex As Integer = GetCategoryColumn(Emp)
             ' An employee with no column is skipped and counted as success, not failure.
             If LastRowIndex <= 0 Then Return True
             LastRowIndex += InsertRows
@@ -70,7 +70,7 @@ Partial Public Class AttendanceForm2
             Dim ColumIntex As Byte = lc.StartDay
             Dim RowIntex As Byte = lc.LastDay
             Dim Emp As Category = lc.Employee
-            Dim LastRowIndex As Integer = GetLastRowIndex(Emp)
+            Dim LastRowIndex As Integer = GetCategoryColumn(Emp)
             ' An entry with a status goes one column further right than one without.
             If lc.AttendanceStatus(Nothing) <> AttendanceStatus.AttendanceStatusEnum.None Then LastRowIndex += 1
             If LastRowIndex <= 0 Then Return True
@@ -134,7 +134,7 @@ Partial Public Class AttendanceForm2
             If CE.LeaveType Is Nothing Then Return False
             Dim Emp As Category = CE.Employee
             If CE.LeaveCategory Is Nothing Then Return False
-            Dim LastRowIndex As Integer = GetLastRowIndex(Emp)
+            Dim LastRowIndex As Integer = GetCategoryColumn(Emp)
             If LastRowIndex <= 0 Then Return True
             Dim CR As CellRange = Grid.GetCellRange(ColumIntex - 27, LastRowIndex, RowIntex - 28, LastRowIndex)
             ' The link is set before the record is stored as cell data.
@@ -160,7 +160,7 @@ Partial Public Class AttendanceForm2
         ' The dialog opens only on an empty cell. An occupied cell is left to the other
         ' editors.
         If LC IsNot Nothing Then Exit Sub
-        Dim d As New CellEditDialog
+        Dim d As New LessonEditForm2
         d.Attendance = Attendance
         d.DoPayOff = True
         ' Row r maps back to day r + 27, the reverse of the offset used when placing entries.
@@ -189,7 +189,7 @@ Partial Public Class AttendanceForm2
         d.Period = CurrentDate
         ' The dialog gets this form's conflict check and save routine, so entries made there
         ' follow the same rules as AddAttendanceRecord.
-        d.SetHandlers(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
+        d.SetSiblingActions(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
         dr = d.ShowDialog
     End Sub
 
@@ -232,7 +232,7 @@ Partial Public Class AttendanceForm2
         ' These are separate If statements, not ElseIf, so each type test is checked on its
         ' own.
         If TypeOf Item Is GroupItem Or TypeOf Item Is ResultRecord Then EditEntry(Item)
-        If TypeOf Item Is ContainerItem Or TypeOf Item Is Assignment2 Then EditAssignment(Item)
+        If TypeOf Item Is ContainerItem Or TypeOf Item Is Assignment2 Then EditLesson(Item)
         If TypeOf Item Is AttendanceRecord Then EditEntry(Item)
     End Sub
 End Class

@@ -6,7 +6,7 @@ Partial Public Class AttendanceForm2
     Private Sub EditEntry(ByVal item As ScheduleItem)
         ' Only these three entry types open the cell dialog. Any other type does nothing.
         If Not (TypeOf item Is AttendanceRecord Or TypeOf item Is ResultRecord Or TypeOf item Is GroupItem) Then Return
-        Dim trnsfrstudclass As New CellEditDialog
+        Dim trnsfrstudclass As New LessonEditForm2
         trnsfrstudclass.Schedule = Me.Attendance
         trnsfrstudclass.blnTrnsfr = False
         If TypeOf item Is GroupItem Then
@@ -38,7 +38,7 @@ Partial Public Class AttendanceForm2
         trnsfrstudclass.Lesson = prprt
         trnsfrstudclass.blnTrnsfr = False
         ' The dialog calls back into this form to resolve and save lessons.
-        trnsfrstudclass.SetHandlers(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
+        trnsfrstudclass.SetSiblingActions(New LessonEditForm2.LessonSelectHandler(AddressOf ResolveItem), New LessonEditForm2.LessonOverlapCheck(AddressOf SaveItem))
         trnsfrstudclass.IsNew = False
         trnsfrstudclass.Category = prprt.Category
         trnsfrstudclass.Dt = Me.CurrentDate

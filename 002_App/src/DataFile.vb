@@ -13,7 +13,11 @@ Friend MustInherit Class DataFile
     Public LocationName As String = ""
     Public BackupPath As String = ""
     Public FormColor As Color = SystemColors.Control
-    Public SchoolId As Integer
+    Public ReadOnly Property SchoolId As String
+        Get
+            Return Connection
+        End Get
+    End Property
     Public SchoolYearId As Integer
     Public CurrentTermId As Integer
     Public CurrentPeriodId As Integer
@@ -63,7 +67,7 @@ Friend MustInherit Class DataFile
 
     Public ReadOnly Property CurrentFolder As String
         Get
-            Return Path.GetDirectoryName(FilePath)
+            Return Connection
         End Get
     End Property
 
@@ -190,6 +194,7 @@ Friend MustInherit Class DataFile
     Public Shared Sub Load()
         AppContext.IsInitialized = AppContext.AppDatabase IsNot Nothing AndAlso AppContext.AppDatabase.IsValid
         AppContext.LoadConfiguration()
+        If AppContext.IsInitialized Then AppContext.Environment2 = DataStore.Load(AppContext.AppDatabase.Connection)
     End Sub
 
     Public Shared Function LoadRecentFiles() As ArrayList

@@ -1,0 +1,177 @@
+Public Class AttendanceStatus
+    Public Enum AttendanceStatusEnum
+        None = 0
+        Present = 1
+        Absent = 2
+        Late = 3
+        LateIn = 4
+        LateOut = 5
+        Excused = 6
+        Sick = 7
+        Permission = 8
+        Completed = 9
+        Dropped = 10
+        Removed = 11
+        ReEntry = 12
+        Promotion = 13
+        Mission = 14
+        Fingerprint = 15
+        PrimeLeave = 16
+        ShortLeave = 17
+        PH = 18
+        Other = 19
+        Unknown = 20
+        A = 21
+        P = 22
+        D = 23
+        V = 24
+        AttendanceDate = 25
+        FullDayAbsent = 26
+        Atostogos = 27
+        Komandiruotes = 28
+        Liga = 29
+        Nedarbingumo = 30
+        NeisPlaneris = 31
+        X = 32
+        Day = 33
+        LeftEarly = 34
+        Year = 35
+    End Enum
+    <Flags()> Public Enum AttendanceFlag
+        None = 0
+        Changed = 1
+        Contained = 2
+        [Default] = 4
+        Editable = 8
+        Editing = 16
+        Grouped = 32
+        Locked = 64
+        Marked = 128
+        [ReadOnly] = 256
+        ReadOnlyBkColor = 512
+        Selected = 1024
+    End Enum
+    Public Enum LoadState
+        None = 0
+        Normal = 1
+        Found = 2
+        NoData = 3
+        Detailed = 4
+        Approved = 5
+        Drop = 6
+        Hall = 7
+        Room = 8
+    End Enum
+
+    Public Sub Cancel(ByVal user As Object)
+        ModifiedBy = user
+        State = LoadState.Approved
+    End Sub
+    ' The user who handled the day; Deny keeps the sheet open, Cancel (submit) approves it.
+    Public Property ModifiedBy As Object
+    Public Sub Deny(ByVal user As Object)
+        ModifiedBy = user
+        State = LoadState.Normal
+    End Sub
+    Private Shared _describeAction As Object
+    Public Shared Property DescribeAction(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Object
+        Get
+            Return _describeAction
+        End Get
+        Set(ByVal value As Object)
+            _describeAction = value
+        End Set
+    End Property
+    Public Property IsCurrent As Boolean
+
+    Private Shared _isPeriodClosed As Boolean
+    Public Shared Property IsPeriodClosed(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Boolean
+        Get
+            Return _isPeriodClosed
+        End Get
+        Set(ByVal value As Boolean)
+            _isPeriodClosed = value
+        End Set
+    End Property
+
+    Public Property Name As String
+
+    Public Property ScheduleItems As Object
+    Public Property SelectedDate As Date
+    Public Property State As Global.App.AttendanceStatus.LoadState
+
+    Public Property Venue As Object
+
+    Public Property cbac8088029beecce6226dc14c376b322 As Object
+    Private Shared _ccc520ba2e46c02f2b9da2fd1f971f7c9 As Object
+    Public Shared Property ccc520ba2e46c02f2b9da2fd1f971f7c9(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Object
+        Get
+            Return _ccc520ba2e46c02f2b9da2fd1f971f7c9
+        End Get
+        Set(ByVal value As Object)
+            _ccc520ba2e46c02f2b9da2fd1f971f7c9 = value
+        End Set
+    End Property
+    Public Property cd1c2dfb16b2e7d83fed57002de707d81 As Global.App.AttendanceStatus.LoadState
+
+    Private _connection As String
+    Public Property IsLocked As Boolean
+    Public Property ScheduleDate As Date
+    Public ReadOnly Property Items As New List(Of ScheduleItem)
+    Public Property Records As Object = New SlotCollection
+    Public ReadOnly Property Changes As New SlotCollection
+
+    Public Sub New()
+    End Sub
+
+    ' A day's schedule: the lessons and attendance records of scheduleDate.
+    Public Sub New(ByVal connection As String, ByVal scheduleDate As Date, ParamArray ByVal sources() As Object)
+        _connection = connection
+        Me.ScheduleDate = scheduleDate.Date
+        State = LoadState.Normal
+    End Sub
+
+    Public Shared Function Load(ByVal connection As String, ByVal codes As Object, ByVal scheduleDate As Date, ParamArray ByVal sources() As Object) As AttendanceStatus
+        Return New AttendanceStatus(connection, scheduleDate, sources)
+    End Function
+
+    Public ReadOnly Property IsEmpty As Boolean
+        Get
+            Return Items.Count = 0 AndAlso Records.Count = 0
+        End Get
+    End Property
+
+    Public Sub AddRecord(ByVal record As Object)
+        If Not Records.Contains(record) Then Records.Add(record)
+    End Sub
+
+    Public Function CheckConflict(ByVal item As ScheduleItem) As ConflictCheck.ConflictResult
+        If IsLocked Then Return ConflictCheck.ConflictResult.DateLocked
+        Return ConflictCheck.Find(item, Items)
+    End Function
+
+    Public Function CheckMove(ByVal item As ScheduleItem) As ConflictCheck.ConflictResult
+        Return CheckConflict(item)
+    End Function
+
+    ' Writes the changed lessons and the day's attendance records through the data layer.
+    Public Sub Save(ByVal connection As String, ParamArray ByVal sources() As Object)
+        For Each item As Object In Changes
+            item.Save(connection)
+        Next
+        Changes.Clear()
+        For Each record As Object In Records
+            If TypeOf record Is AttendanceRecord Then DirectCast(record, AttendanceRecord).SaveToDatabase(connection)
+        Next
+    End Sub
+
+    Public Shared Function StatusText(ByVal status As AttendanceStatusEnum, Optional ByVal isForEdit As Boolean = False) As String
+        Return [Enum].GetName(GetType(AttendanceStatusEnum), status)
+    End Function
+
+    Public Shared Function ParseStatus(ByVal text As Object) As AttendanceStatusEnum
+        Dim result As AttendanceStatusEnum
+        If [Enum].TryParse(CStr(text), True, result) Then Return result
+        Return AttendanceStatusEnum.Unknown
+    End Function
+End Class
