@@ -166,9 +166,9 @@ Public Class DataLayerTests
     <Fact>
     Public Sub TeachersPayPeriodReportCountsAttendedLessonsByWeekday()
         Dim teacher As New PhoneCallRecord()
-        For Each day In {#3/1/2027#, #3/8/2027#, #3/2/2027#, #3/15/2027#}
-            Dim lesson As New AttendanceRecord5 With {.CurrentStudent = New AttendanceRecord4 With {.Date = day}, .StartSlot = 36}
-            If day = #3/8/2027# Then lesson.Status = AttendanceRecord4.AttendanceStatusEnum.StudentCancelled
+        For Each lessonDay In {#3/1/2027#, #3/8/2027#, #3/2/2027#, #3/15/2027#}
+            Dim lesson As New AttendanceRecord5 With {.CurrentStudent = New AttendanceRecord4 With {.Date = lessonDay}, .StartSlot = 36}
+            If lessonDay = #3/8/2027# Then lesson.Status = AttendanceRecord4.AttendanceStatusEnum.StudentCancelled
             teacher.Details.AddUnique(lesson)
         Next
         Dim report As New CallSchedule With {.CallRecord = teacher, .PayPeriod = New PayPeriod With {.StartDate = #3/1/2027#, .EndDate = #3/14/2027#}}
