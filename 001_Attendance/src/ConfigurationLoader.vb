@@ -442,6 +442,7 @@ Public Class ConfigurationLoader
             Me.Flags.Primary.Editable.Save(csFilename)
             Me.Flags.Primary.[ReadOnly].Save(csFilename)
             Me.Flags.Primary.Searchable.Save(csFilename)
+            Me.Flags.Primary.Sortable.Save(csFilename)
             Me.Flags.Secondary.Visible.Save(csFilename)
             Me.Flags.Secondary.Caption.Save(csFilename)
             Me.Flags.Secondary.Order.Save(csFilename)
@@ -450,6 +451,7 @@ Public Class ConfigurationLoader
             Me.Flags.Secondary.Editable.Save(csFilename)
             Me.Flags.Secondary.[ReadOnly].Save(csFilename)
             Me.Flags.Secondary.Searchable.Save(csFilename)
+            Me.Flags.Secondary.Sortable.Save(csFilename)
 
             Return True
 

@@ -1,13 +1,17 @@
-' The open file's settings groups, read from its key/value table by the data layer.
+' The open file's settings groups, read from its key/value table by the data layer (defaults where it can't be read).
 Partial Friend Class AppContext
-    Public Shared Configuration As Global.Attendance.ConfigurationLoader
+    Private Shared _environment As Global.Attendance.ConfigurationLoader
+    Private Shared _environmentFile As DataFile
+
+    Public Shared ReadOnly Property Environment2 As Global.Attendance.ConfigurationLoader
+        Get
+            If _environmentFile IsNot AppDatabase Then LoadConfiguration()
+            Return _environment
+        End Get
+    End Property
 
     Friend Shared Sub LoadConfiguration()
-        Configuration = Nothing
-        If Not IsInitialized Then Return
-        Try
-            Configuration = New Global.Attendance.ConfigurationLoader(AppDatabase.Connection)
-        Catch ex As Exception
-        End Try
+        _environmentFile = AppDatabase
+        _environment = If(AppDatabase Is Nothing, Nothing, Global.Attendance.ConfigurationLoader.Open(AppDatabase.Connection))
     End Sub
 End Class

@@ -76,7 +76,6 @@ Partial Friend Class AppContext
     Public Shared Numbers As Dispatcher
 
     ' Settings and records of the open file, loaded by the data layer.
-    Public Shared Environment2 As Object
     Public Shared Settings As Object
     Public Shared Options As Object
     Public Shared Current As Object

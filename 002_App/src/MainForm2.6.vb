@@ -262,7 +262,7 @@ Partial Public Class MainForm2
         Else
             Me.Text = AppContext.AppDatabase.Title
             StatusBar.Invalidate()
-            If AppContext.Environment2 IsNot Nothing AndAlso Not AppContext.Environment2.Options.Startup.IsConfigured Then
+            If AppContext.Environment2 IsNot Nothing AndAlso Not AppContext.Environment2.State.IsConfigured.Value Then
                 ContentPanel.Visible = True
                 MsgBox(StringTable.GetString(143697), MsgBoxStyle.Information, StringTable.GetString(143971))
             End If
