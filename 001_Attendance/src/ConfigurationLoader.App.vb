@@ -340,6 +340,21 @@ Partial Public Class ConfigurationLoader
     End Structure
 
     Partial Public Structure FormatSettings
+        Public ReadOnly Property SmtpServer As PersistentValue(Of String)
+            Get
+                Return Suffix
+            End Get
+        End Property
+        Public ReadOnly Property UserName As PersistentValue(Of String)
+            Get
+                Return Separator
+            End Get
+        End Property
+        Public ReadOnly Property Password As PersistentValue(Of String)
+            Get
+                Return Prefix
+            End Get
+        End Property
         Public ReadOnly Property Email As PersistentValue(Of String)
             Get
                 Return Pattern

@@ -194,7 +194,6 @@ Friend MustInherit Class DataFile
     Public Shared Sub Load()
         AppContext.IsInitialized = AppContext.AppDatabase IsNot Nothing AndAlso AppContext.AppDatabase.IsValid
         AppContext.LoadConfiguration()
-        If AppContext.IsInitialized Then AppContext.Environment2 = DataStore.Load(AppContext.AppDatabase.Connection)
     End Sub
 
     Public Shared Function LoadRecentFiles() As ArrayList
