@@ -1,4 +1,27 @@
 Partial Public Class AttendanceForm
+    ' Locks or unlocks the pay sheet for editing.
+    Private Sub SetReadOnly(ByVal value As Boolean)
+        DetailGrid.AllowEditing = Not value
+        SaveButton.Enabled = Not value
+    End Sub
+
+    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+        SetReadOnly(AppContext.IsReadOnly OrElse (_currentOrder IsNot Nothing AndAlso _currentOrder.IsFinalized))
+    End Sub
+
+    Private Sub ApplyEntryStatus(ByVal status As Object)
+        StatusLabel.Text = If(status Is Nothing, "", status.ToString())
+    End Sub
+
+    Private Sub ShowDetails()
+        PopulatePayPeriodDetails()
+    End Sub
+
+    ' The teachers of the period, loaded once from the file.
+    Private Sub LoadEmployeeInfo(ByVal period As DataExporter)
+        If period.Teachers Is Nothing Then period.Teachers = New TeacherCollection(AppContext.AppDatabase.Connection, -1)
+    End Sub
+
     ' Controls the handlers name that no designer part creates.
     Friend WithEvents ExitMenuItem As New System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RemoveCommand As New C1.Win.C1Command.C1Command

@@ -141,6 +141,11 @@ Public Class AttendanceStatus
         End Get
     End Property
 
+    Public Sub Add(ByVal item As ScheduleItem)
+        Items.Add(item)
+        Changes.AddItem(item)
+    End Sub
+
     Public Sub AddRecord(ByVal record As Object)
         If Not Records.Contains(record) Then Records.Add(record)
     End Sub

@@ -10,7 +10,16 @@ Public Class DataExporter
         MonthTo1510to25 = 4
     End Enum
 
-    Public Property Assignments As Object
+    Public Property Assignments As SheetList
+
+    ' The teachers' pay sheets of the period.
+    Public Class SheetList
+        Inherits List(Of PageDocument)
+
+        Public Function FindByTeacherId(ByVal teacherId As Integer) As PageDocument
+            Return Find(Function(d) d.Teacher IsNot Nothing AndAlso d.Teacher.Id = teacherId)
+        End Function
+    End Class
 
     Public Property IsVerified As Boolean
 
@@ -22,6 +31,6 @@ Public Class DataExporter
             Return StartDate
         End Get
     End Property
-    Public Property Teachers As Object
+    Public Property Teachers As TeacherCollection
     Public Property TotalHours As Decimal
 End Class

@@ -1,31 +1,49 @@
+' The weekly lessons (slots) of the term, by weekday.
 Public Class DetailBinder
-    Private _cellValueCollection As Object
-    Public Property CellValueCollection(Optional ByVal a0 As Object = Nothing) As Object
-        Get
-            Return _cellValueCollection
-        End Get
-        Set(ByVal value As Object)
-            _cellValueCollection = value
-        End Set
-    End Property
-    Public Shared Function ChangeTeacher() As Object
+    Inherits List(Of LessonRecord)
+
+    Private _connection As String
+    Private _term As Object
+
+    Public Sub Setup(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
+        _connection = connection
+        _term = term
+    End Sub
+
+    Public Sub Fill(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
+        Setup(connection, term)
+    End Sub
+
+    ' The lessons of the term.
+    Public Function GetEntries(ByVal term As Object) As List(Of LessonRecord)
+        Dim d As Dispatcher = TryCast(term, Dispatcher)
+        Return FindAll(Function(l) d Is Nothing OrElse (l.EndDate = Date.MinValue OrElse l.EndDate >= d.StartDate) AndAlso l.StartDate <= d.EndDate)
     End Function
-    Public Property Count As Integer
-    Public Sub Fill(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
-    End Sub
-    Private _forDay As Integer
-    Public Property ForDay(Optional ByVal a0 As Object = Nothing) As Integer
-        Get
-            Return _forDay
-        End Get
-        Set(ByVal value As Integer)
-            _forDay = value
-        End Set
-    End Property
-    Public Sub GetEntries(ByVal a0 As Object)
-    End Sub
-    Public Function Setup() As Object
+
+    Public Function CellValueCollection(ByVal codes As Object) As List(Of LessonRecord)
+        Return GetEntries(codes)
     End Function
-    Public Sub Sort()
-    End Sub
+
+    ' The lessons of a weekday in start-time order.
+    Public Function ForDay(ByVal dayIndex As Integer) As List(Of LessonRecord)
+        Dim result As List(Of LessonRecord) = FindAll(Function(l) l.DayIndex = dayIndex)
+        result.Sort(Function(a, b) Date.Compare(a.StartTime, b.StartTime))
+        Return result
+    End Function
+
+    ' Gives the lessons of a studio's day and slot span in the day sheets already opened to another teacher.
+    Public Shared Function ChangeTeacher(ByVal connection As String, ByVal teacherId As Integer, ByVal lessonId As Integer, ByVal day As Integer, ByVal studioId As Integer, ByVal startSlot As Integer, ByVal finishSlot As Integer) As Integer
+        Dim count As Integer
+        Dim sheets As CalendarModel = TryCast(AppContext.AppDatabase.DataCache.Calendar, CalendarModel)
+        If sheets Is Nothing Then Return 0
+        For Each sheet As AttendanceStatus In sheets
+            For Each item As ScheduleItem In sheet.Items
+                If item.StudioID = studioId AndAlso item.StartSlot >= startSlot AndAlso item.EndSlot <= finishSlot AndAlso item.TeacherID <> teacherId Then
+                    item.TeacherID = teacherId
+                    count += 1
+                End If
+            Next
+        Next
+        Return count
+    End Function
 End Class

@@ -1,28 +1,42 @@
+' The day's group totals and records of the term.
 Public Class DetailRecordSet
     Inherits List(Of Object)
+
+    Private _connection As String
+
+    Public Sub Prepare(ByVal connection As String, ParamArray ByVal sources() As Object)
+        _connection = connection
+    End Sub
+
+    Public Sub Fill(ByVal connection As String, ParamArray ByVal sources() As Object)
+        Prepare(connection)
+    End Sub
+
+    Public Sub Populate(ByVal connection As String, ParamArray ByVal sources() As Object)
+        Prepare(connection)
+    End Sub
+
+    ' The records of the term (records with no dates count for every term).
+    Public Function GetEntries(ByVal term As Object) As List(Of Object)
+        Dim d As Dispatcher = TryCast(term, Dispatcher)
+        If d Is Nothing Then Return New List(Of Object)(Me)
+        Return FindAll(Function(x) Not TypeOf x Is LessonRecord OrElse DirectCast(x, LessonRecord).StartDate <= d.EndDate)
+    End Function
+
+    Public Function CellValueCollection(ByVal codes As Object) As List(Of Object)
+        Return GetEntries(codes)
+    End Function
+
+    Public Function SelectFor(ByVal codes As Object) As DetailRecordSet
+        Dim result As New DetailRecordSet()
+        result.AddRange(GetEntries(codes))
+        Return result
+    End Function
 
     Public Sub AddItem(ByVal item As Object)
         Add(item)
     End Sub
-    Private _cellValueCollection As Object
-    Public Property CellValueCollection(Optional ByVal a0 As Object = Nothing) As Object
-        Get
-            Return _cellValueCollection
-        End Get
-        Set(ByVal value As Object)
-            _cellValueCollection = value
-        End Set
-    End Property
-    Public Sub Fill(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
-    End Sub
-    Public Sub GetEntries(ByVal a0 As Object)
-    End Sub
-    Public Sub Populate(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
-    End Sub
-    Public Function Prepare() As Object
-    End Function
-    Public Function SelectFor(ByVal a0 As Object) As Object
-    End Function
+
     Public Sub SortByTimeLessonStarts()
         Sort(Function(a, b) Date.Compare(a.StartTime, b.StartTime))
     End Sub
