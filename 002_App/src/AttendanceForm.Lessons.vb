@@ -1,4 +1,6 @@
 Partial Public Class AttendanceForm
+    Implements ChangeBroadcaster.ISubscriber
+
     ' Locks or unlocks the pay sheet for editing.
     Private Sub SetReadOnly(ByVal value As Boolean)
         DetailGrid.AllowEditing = Not value
