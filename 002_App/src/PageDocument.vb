@@ -27,15 +27,21 @@ Public Class PageDocument
     Public Property Period As DataExporter
     Public Property Quantity As Object
     ' Totals of the sheet's day entries.
+    ' The sheet's lesson count and value, from its day entries.
     Public Sub Recalculate()
-        TotalCount = 0
-        Amount = 0
-        If DayLists Is Nothing Then Return
-        For Each entry As DayEntry In DayLists
-            If entry.Lessons Is Nothing Then Continue For
-            TotalCount += entry.Lessons.Count
-            Amount -= entry.Discount
-        Next
+        Dim count As Integer
+        Dim value As Decimal
+        If DayLists IsNot Nothing Then
+            For Each entry As DayEntry In DayLists
+                If entry.Lessons Is Nothing Then Continue For
+                For Each lesson As Object In entry.Lessons
+                    count += 1
+                    If TypeOf lesson Is LessonRecord Then value += DirectCast(lesson, LessonRecord).Price(Nothing)
+                Next
+            Next
+        End If
+        TotalCount = count
+        TotalValue = value
     End Sub
     Public Property RecordDate As Date
     Public Sub Reload()
