@@ -1,4 +1,11 @@
 Public Class Assignment
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal student As Object)
+        Me.Student = student
+    End Sub
+
     Public Property Completed As Boolean
     Public Property Container As Object
     Private _cost As Decimal

@@ -1,5 +1,13 @@
 Public Class ChildItem
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal student As Object)
+        Me.Student = student
+    End Sub
+
     Public Function Clone() As Object
+        Return MemberwiseClone()
     End Function
     Public Property Confirmed As Boolean
     Private _cost As Decimal

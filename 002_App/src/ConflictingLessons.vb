@@ -1,23 +1,36 @@
+' Lessons kept aside for a period (secondary pages, period-end lists), filtered by dates.
 Public Class ConflictingLessons
-    Public Sub AddItem(ByVal a0 As Object)
+    Inherits List(Of Object)
+
+    Private _connection As String
+
+    Public Sub AddItem(ByVal item As Object)
+        If Not Contains(item) Then Add(item)
     End Sub
-    Public Function GetPeriod(ByVal a0 As Object, ByVal a1 As Object) As Object
+
+    Public Sub Initialize(ByVal connection As String, ParamArray ByVal sources() As Object)
+        _connection = connection
+    End Sub
+
+    Public Sub Populate(ByVal connection As String, ParamArray ByVal sources() As Object)
+        Initialize(connection)
+    End Sub
+
+    Public Function ToEntries(ByVal term As Object) As List(Of Object)
+        Return New List(Of Object)(Me)
     End Function
-    Public Sub Initialize(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
-    End Sub
-    Public Function Load(ByVal a0 As Object, ByVal a1 As Object) As Object
+
+    ' The lessons that start within the dates (a lesson without a date counts everywhere).
+    Public Function Load(ByVal fromDate As Date, ByVal toDate As Date) As List(Of Object)
+        Return FindAll(Function(x) Not TypeOf x Is LessonRecord OrElse InRange(DirectCast(x, LessonRecord).StartDate, fromDate, toDate))
     End Function
-    Public Sub Populate(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
-    End Sub
-    Public Sub Remove(ByVal a0 As Object)
-    End Sub
-    Private _toEntries As Object
-    Public Property ToEntries(Optional ByVal a0 As Object = Nothing) As Object
-        Get
-            Return _toEntries
-        End Get
-        Set(ByVal value As Object)
-            _toEntries = value
-        End Set
-    End Property
+
+    Public Function GetPeriod(ByVal year As Integer, ByVal month As Integer) As List(Of Object)
+        Dim first As New Date(year, month, 1)
+        Return Load(first, first.AddMonths(1).AddDays(-1))
+    End Function
+
+    Private Shared Function InRange(ByVal day As Date, ByVal fromDate As Date, ByVal toDate As Date) As Boolean
+        Return day = Date.MinValue OrElse (day.Date >= fromDate.Date AndAlso day.Date <= toDate.Date)
+    End Function
 End Class

@@ -4,18 +4,32 @@ Public Class PageDocument
     Public Property Amount As Decimal
     Public Property DayLists As Object
     Public Property Discount As Decimal
-    Public Sub Fill(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
+    Public Sub Fill(ByVal connection As Object, ParamArray ByVal sources() As Object)
+        Load(connection)
     End Sub
-    Public Function GetFinalizedStatus() As Object
+    Public Property FinalizedOn As Date
+
+    ' The sheet itself once finalized (its FinalizedOn tells when), else Nothing.
+    Public Function GetFinalizedStatus() As PageDocument
+        If IsFinalized Then Return Me
+        Return Nothing
     End Function
-    Public Sub Initialize(ByVal a0 As Object)
+    ' One day entry for each day of the sheet's month.
+    Public Sub Initialize(ByVal connection As Object)
+        Dim days As New List(Of DayEntry)
+        For d As Integer = 1 To Date.DaysInMonth(RecordDate.Year, RecordDate.Month)
+            days.Add(New DayEntry With {.DayNumber = d, .Lessons = New List(Of Object)})
+        Next
+        DayLists = days
+        Recalculate()
     End Sub
     Public Property IsClosed As Boolean
     Public Property IsFinalized As Boolean
     Public Property IsLocked As Boolean
     Public Property Items As Object
     Public Property Lessons As Object
-    Public Sub Load(ByVal a0 As Object, ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object)
+    Public Sub Load(ByVal connection As Object, ParamArray ByVal sources() As Object)
+        If DayLists Is Nothing Then Initialize(connection) Else Recalculate()
     End Sub
     Private _isDirty As Boolean
     Public Sub MarkDirty()
@@ -45,6 +59,7 @@ Public Class PageDocument
     End Sub
     Public Property RecordDate As Date
     Public Sub Reload()
+        Recalculate()
     End Sub
     Public Property STD_HOUR As Object
     ' The sheet's lessons keep their attendance in their records (data layer).
@@ -57,6 +72,7 @@ Public Class PageDocument
                 Next
             Next
         End If
+        If IsFinalized AndAlso FinalizedOn = Date.MinValue Then FinalizedOn = Date.Today
         _isDirty = False
     End Sub
     Public Property Status As Object
