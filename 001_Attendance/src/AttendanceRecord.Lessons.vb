@@ -113,7 +113,7 @@ Partial Public Class AttendanceRecord
     Public Shared Sub Restore(ByVal target As Object, ByVal source As Object)
         CopyFrom(DirectCast(target, AttendanceRecord), DirectCast(source, AttendanceRecord))
     End Sub
-    Public Property Result As Integer
+    Public Property Result As Object
     Public Property RowKey As String
     Public Sub Save(ByVal connectionString As Object)
         SaveToDatabase(CStr(connectionString))

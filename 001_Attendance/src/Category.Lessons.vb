@@ -26,6 +26,7 @@ Partial Public Class Category
 
     Public Property [Date] As Date
     Public Property ScheduleNumber As Integer
+    Public Property Month As Date
 
     Public Function IsDirty(ByVal connectionString As Object) As Boolean
         Return IsDirty4

@@ -1,5 +1,9 @@
 ' The grid column of a category id.
 Partial Public Class AttendanceForm2
+    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+        If Grid IsNot Nothing Then Grid.AllowEditing = Not (AppContext.IsReadOnly OrElse (Attendance IsNot Nothing AndAlso Attendance.IsLocked))
+    End Sub
+
     Friend Function FindRowIndex(ByVal categoryId As Integer) As Integer
         If Filter Is Nothing Then Return -1
         Return GetCategoryColumn(Filter.GetById(categoryId))

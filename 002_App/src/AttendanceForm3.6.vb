@@ -246,7 +246,7 @@ Partial Public Class AttendanceForm3
             ' The record joins the in-memory list only after the database save succeeds, so a
             ' failed save leaves Context unchanged.
             Context.Records.AddItem(record)
-            RefreshGrid(Context)
+            RefreshStatus(Context)
         Else
             Dim inserts As New PendingInserts
             Dim updates As New PendingUpdates

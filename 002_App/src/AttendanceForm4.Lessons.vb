@@ -1,5 +1,6 @@
 Partial Public Class AttendanceForm4
     ' Controls the handlers name that no designer part creates.
+    Friend WithEvents TitleLabel As New System.Windows.Forms.Label
     Friend WithEvents StatusCommand3 As New C1.Win.C1Command.C1Command
     Friend WithEvents StatusCommand4 As New C1.Win.C1Command.C1Command
     Friend WithEvents StatusCommand5 As New C1.Win.C1Command.C1Command

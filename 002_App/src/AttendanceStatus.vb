@@ -117,7 +117,15 @@ Public Class AttendanceStatus
     Private _connection As String
     Public Property IsLocked As Boolean
     Public Property ScheduleDate As Date
-    Public ReadOnly Property Items As New List(Of ScheduleItem)
+    Public ReadOnly Property Items As New ItemList
+
+    Public Class ItemList
+        Inherits List(Of ScheduleItem)
+
+        Public Sub AddNew(ByVal item As ScheduleItem)
+            Add(item)
+        End Sub
+    End Class
     Public Property Records As Object = New SlotCollection
     Public ReadOnly Property Changes As New SlotCollection
 
@@ -153,6 +161,11 @@ Public Class AttendanceStatus
     Public Function CheckConflict(ByVal item As ScheduleItem) As ConflictCheck.ConflictResult
         If IsLocked Then Return ConflictCheck.ConflictResult.DateLocked
         Return ConflictCheck.Find(item, Items)
+    End Function
+
+    ' Whether two lessons clash (same slots and the same teacher, student or room).
+    Public Shared Function CheckConflict(ByVal first As ScheduleItem, ByVal second As ScheduleItem) As ConflictCheck.ConflictResult
+        Return ConflictCheck.Find(second, New ScheduleItem() {first})
     End Function
 
     Public Function CheckMove(ByVal item As ScheduleItem) As ConflictCheck.ConflictResult

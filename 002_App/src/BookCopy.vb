@@ -1,3 +1,3 @@
+' A booked lesson of a student (the base of the lesson family).
 Public Class BookCopy
-
 End Class

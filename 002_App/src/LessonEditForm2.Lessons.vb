@@ -120,6 +120,14 @@ Partial Public Class LessonEditForm2
             IsTimeLocked = value
         End Set
     End Property
+    Public Shadows Property Container As ContainerItem
+        Get
+            Return MainLesson
+        End Get
+        Set(ByVal value As ContainerItem)
+            MainLesson = value
+        End Set
+    End Property
     Public Property Group As Object
     Public Property Period As Object
     Public Property TimeSlot As Integer

@@ -1,7 +1,11 @@
 Public Class LessonRecord
+    Inherits BookCopy
     Implements ScheduleItem
 
     Private _amount As Decimal
+    Public Property WeekdayIndex As Integer
+    Public Property IsDirectDiscount As Boolean
+    Public Property IsFullPayment As Boolean
     Public Property Amount(Optional ByVal a0 As Object = Nothing) As Decimal Implements ScheduleItem.Amount
         Get
             Return _amount

@@ -1,4 +1,13 @@
 Partial Public Class MainForm
+    ' The teacher the detail panel shows.
+    Private ReadOnly Property CurrentTeacherId As Integer
+        Get
+            Dim panel As Object = DetailPanel
+            If panel Is Nothing OrElse panel._currentTeacher Is Nothing Then Return 0
+            Return panel._currentTeacher.Id
+        End Get
+    End Property
+
     ' Controls the handlers name that no designer part creates.
     Friend WithEvents DeleteButton As New System.Windows.Forms.Button
     Friend WithEvents DockLayoutCommand As New C1.Win.C1Command.C1Command
