@@ -39,6 +39,15 @@ Public Class AttendanceService
         Return GetById(id)
     End Function
 
+    ' The families of these students, as the list the import matches accounts in.
+    Public Function CreateFilter() As BatchFormFilter
+        Dim list As New BatchFormFilter
+        For Each f As Account In GetFamilies()
+            list.AddItem(f)
+        Next
+        Return list
+    End Function
+
     ' The families of these students, each once.
     Public Function GetFamilies() As ChangedFamilies
         Dim list As New ChangedFamilies

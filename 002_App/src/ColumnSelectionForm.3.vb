@@ -29,6 +29,10 @@ Partial Public Class ColumnSelectionForm
     Friend WithEvents ResultLabelTwo As System.Windows.Forms.Label
     Friend WithEvents ResultLabelThree As System.Windows.Forms.Label
     Friend WithEvents ResultLabelFour As System.Windows.Forms.Label
+    Friend WithEvents PreviousButtonTwo As System.Windows.Forms.Button
+    Friend WithEvents PreviousButtonThree As System.Windows.Forms.Button
+    Friend WithEvents SelectFileButton As System.Windows.Forms.Button
+    Friend WithEvents OptionCheckBox As System.Windows.Forms.CheckBox
 
     Private Sub HandleBackClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonThree.Click, PreviousButtonTwo.Click, PreviousButtonThree.Click
         ' Any value other than 1 steps back one page, so this goes back a single page.
