@@ -193,7 +193,6 @@ Friend MustInherit Class DataFile
     ' Loads the open file's session after a login or a change of file.
     Public Shared Sub Load()
         AppContext.IsInitialized = AppContext.AppDatabase IsNot Nothing AndAlso AppContext.AppDatabase.IsValid
-        If AppContext.IsInitialized Then AppContext.Environment2 = DataStore.Load(AppContext.AppDatabase.Connection)
     End Sub
 
     Public Shared Function LoadRecentFiles() As ArrayList
