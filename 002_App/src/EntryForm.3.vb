@@ -78,7 +78,7 @@ Partial Public Class EntryForm
         EmailInput.Select(0, 0)
     End Sub
 
-    Private Sub OnDropDownEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles FirstDropDown.TextChanged, SecondDropDown.TextChanged
+    Private Sub OnDropDownEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles CategoryDropDown2.TextChanged, CategoryDropDown.TextChanged
         If Not IsLoading Then Exit Sub
 
         Dim dropDown = CType(sender, C1.Win.C1Input.C1DropDownControl)
