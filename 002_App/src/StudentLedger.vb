@@ -1,0 +1,31 @@
+Imports System.Runtime.CompilerServices
+
+' A student's charges on the family's invoices.
+Public Class StudentLedger
+    Private ReadOnly _studentId As Integer
+
+    Friend Sub New(ByVal student As Student)
+        _studentId = student.Id
+    End Sub
+
+    ' The student's invoice lines of one kind kept in the file.
+    Public Function CountCharges(ByVal connection As String, ByVal schoolYear As Object, ByVal kind As LedgerEntry.ChargeType) As Integer
+        Return BillingStore.Load(connection, "BillLine", "StudentId", _studentId).Where(Function(r) CInt(If(r("EntryType"), -1)) = kind).Count()
+    End Function
+
+    Public Function cCreditCount(ByVal connection As String, ByVal documentType As Object, ByVal kind As LedgerEntry.ChargeType) As Integer
+        Return CountCharges(connection, documentType, kind)
+    End Function
+End Class
+
+Friend Module StudentBilling
+    <Extension()>
+    Public Function Ledger(ByVal student As Student) As StudentLedger
+        Return New StudentLedger(student)
+    End Function
+
+    <Extension()>
+    Public Function cLedger(ByVal student As Student) As StudentLedger
+        Return New StudentLedger(student)
+    End Function
+End Module
