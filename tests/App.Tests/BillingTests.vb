@@ -63,6 +63,21 @@ Public Class BillingTests
     End Sub
 
     <Fact>
+    Public Sub ANewPaymentOpensPrefilledWithTheInvoiceBalance()
+        Using f As New PaymentForm
+            f._customer = New Attendance.Account()
+            f._invoice = MonthlyInvoice()
+            f._initialAmount = f._invoice.Balance
+            f._prefillRequested = True
+            f.Show()
+            Assert.Equal(115.5D, CDec(f.PaymentAmount.Value))
+            Assert.Equal(Global.App.DepositMonthScope.Cash, f._currentPayment.paymentMethod)
+            Assert.Same(f._customer, f._currentPayment.customer)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ACardNumberFailingItsCheckDigitIsRefused()
         Assert.True(Contact.IsCreditCardValid("4111 1111 1111 1111"))
         Assert.False(Contact.IsCreditCardValid("4111 1111 1111 1112"))
