@@ -12,7 +12,7 @@ Friend Module BillingStore
         Dim b As New Data.Common.DbConnectionStringBuilder()
         b.ConnectionString = connection
         Dim path As String = CStr(If(b.ContainsKey("Data Source"), b("Data Source"), connection))
-        Dim cn As New SqliteConnection("Data Source=" & path)
+        Dim cn As New SqliteConnection(New SqliteConnectionStringBuilder With {.DataSource = path}.ConnectionString)
         cn.Open()
         Using cmd As New SqliteCommand(Schema, cn)
             cmd.ExecuteNonQuery()
