@@ -6,6 +6,7 @@ Friend Module BillingStore
         "CREATE TABLE IF NOT EXISTS BillInvoice (Id INTEGER PRIMARY KEY, AccountId INT, Status INT, Mode INT, DocumentType INT, InvoiceDate DATETIME, StartDate DATETIME, EndDate DATETIME, PaidDate DATETIME, EffectiveDate DATETIME, Notes TEXT, IsPaid BIT, IsPosted BIT, IsReturn BIT, IsCancelled BIT, Tax1Rate REAL, Tax2Rate REAL);" &
         "CREATE TABLE IF NOT EXISTS BillLine (Id INTEGER PRIMARY KEY, InvoiceId INT, AccountId INT, StudentId INT, EntryType INT, EntryDate DATETIME, Amount REAL, Quantity INT, IsTax1 BIT, IsTax2 BIT, Tax1Rate REAL, Tax2Rate REAL, Flags INT);" &
         "CREATE TABLE IF NOT EXISTS BillPayment (Id INTEGER PRIMARY KEY, InvoiceId INT, AccountId INT, PayerId INT, BatchId INT, Amount REAL, Method INT, Status INT, Scope INT, Kind INT, PaidOn DATETIME, DueDate DATETIME, EndDate DATETIME, CreatedOn DATETIME, Code TEXT, Reference TEXT, CheckNumber TEXT, Description TEXT, Memo TEXT, IsCancelled BIT, IsRecorded BIT, IsPosted BIT, IsPaid BIT, IsOpen BIT);" &
+        "CREATE TABLE IF NOT EXISTS BillRental (Id INTEGER PRIMARY KEY, StudentId INT, Instrument TEXT, RentalDate DATETIME, PaymentDate DATETIME, EffectiveDate DATETIME, EndDate DATETIME, Total REAL, Notes TEXT, IsDeleted BIT);" &
         "CREATE TABLE IF NOT EXISTS BillBatch (Id INTEGER PRIMARY KEY, BatchType INT, Kind INT, AccountId INT, Status INT, Scope INT, IssueDate DATETIME, StartDate DATETIME, EndDate DATETIME, Notes TEXT, IsPrinted BIT, IsClosed BIT, IsCompleted BIT)"
 
     Friend Function Open(ByVal connection As String) As SqliteConnection
@@ -86,7 +87,7 @@ Public MustInherit Class BillingRecord(Of T)
         Return MemberwiseClone()
     End Function
 
-    Public Sub MarkDeleted() Implements IEditable(Of T).MarkDeleted, IEditable(Of T).Delete
+    Public Sub MarkDeleted() Implements IEditable(Of T).MarkDeleted, IEditable(Of T).Delete, IEditable(Of T).DeleteItem
         _isDeleted = True
     End Sub
 

@@ -28,4 +28,26 @@ Friend Module StudentBilling
     Public Function cLedger(ByVal student As Student) As StudentLedger
         Return New StudentLedger(student)
     End Function
+
+    <Extension()>
+    Public Sub LoadRentals(ByVal student As Student, ByVal connection As String, ByVal schoolYear As Object)
+        student.Rentals = New PaymentTransaction(connection, student, schoolYear)
+    End Sub
+
+    <Extension()>
+    Public Sub prFillRentals(ByVal student As Student, ByVal connection As String, ByVal code As Object)
+        student.LoadRentals(connection, code)
+    End Sub
+
+    <Extension()>
+    Public Function ctRentals(ByVal student As Student) As PaymentTransaction
+        Return DirectCast(student.Rentals, PaymentTransaction)
+    End Function
+
+    ' Every rental of the student, the deleted ones too.
+    <Extension()>
+    Public Function LoadRentalRecords(ByVal student As Student, ByVal connection As String, ByVal code As Object, ByVal a As Object, ByVal b As Object, ByVal c As Object) As Object
+        student.RentalRecords = New PaymentTransaction(connection, student, code, True)
+        Return student.RentalRecords
+    End Function
 End Module
