@@ -1,5 +1,5 @@
 Partial Public Class KeyedItem(Of cCloneableType)
-    Private Sub EditDelete() Implements IEditable(Of cCloneableType).Delete, IEditable(Of cCloneableType).DeleteItem
+    Private Sub EditDelete() Implements IEditable(Of cCloneableType).Delete
         MarkDeleted()
     End Sub
 

@@ -1,6 +1,6 @@
 ' AccessChecker's part of the IEditable members the billing screens use.
 Partial Friend Class AccessChecker
-    Private Sub DeleteUser() Implements IEditable(Of AccessChecker).Delete, IEditable(Of AccessChecker).DeleteItem
+    Private Sub DeleteUser() Implements IEditable(Of AccessChecker).Delete
         MarkDeleted()
     End Sub
 

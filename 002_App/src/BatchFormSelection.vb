@@ -92,7 +92,7 @@ Public Class BatchFormSelection
         Return Clone()
     End Function
 
-    Private Sub DeleteSelection() Implements IEditable(Of BatchFormSelection).MarkDeleted, IEditable(Of BatchFormSelection).Delete, IEditable(Of BatchFormSelection).DeleteItem
+    Private Sub DeleteSelection() Implements IEditable(Of BatchFormSelection).MarkDeleted, IEditable(Of BatchFormSelection).Delete
         MarkDeleted()
     End Sub
 

@@ -87,7 +87,7 @@ Public MustInherit Class BillingRecord(Of T)
         Return MemberwiseClone()
     End Function
 
-    Public Sub MarkDeleted() Implements IEditable(Of T).MarkDeleted, IEditable(Of T).Delete, IEditable(Of T).DeleteItem
+    Public Sub MarkDeleted() Implements IEditable(Of T).MarkDeleted, IEditable(Of T).Delete
         _isDeleted = True
     End Sub
 

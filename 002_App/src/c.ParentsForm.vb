@@ -104,7 +104,7 @@ Partial Class StudentRentalsForm
         End If
         If MsgBox("Voulez-vous supprimer ce tarif?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             ' The item is marked deleted first, and then the save writes that change.
-            CType(CurrentRentalItem, IEditable(Of RentalItem)).DeleteItem()
+            CType(CurrentRentalItem, IEditable(Of RentalItem)).Delete()
             CurrentRentalItem.SaveItem(AppContext.AppDatabase.Connection)
 
             RefreshStudentList()
