@@ -174,9 +174,9 @@ Partial Public Class AttendanceReportForm2
         _printLayout.SetChart(_chart)
         _printLayout.SetColumns(_columnLayout)
 
-        _payments = New PaymentTransaction(AppContext.AppDatabase.Connection, AppContext.Codes.Current)
+        _paymentTransaction = New PaymentTransaction(AppContext.AppDatabase.Connection, AppContext.Codes.Current)
         _chartBuilder.LoadPayments()
-        _payments.Bind(_chartBuilder)
+        _paymentTransaction.Bind(_chartBuilder)
     End Sub
 #End Region
 
@@ -257,20 +257,20 @@ Partial Public Class AttendanceReportForm2
         RefreshRecentFiles()
         ' Radio buttons in these four tabs also get SelectRadioButton, on top of what
         ' HookRadioButtons(Me) attached. This runs before HideUnusedTabPages removes any tab.
-        HookRadioButtonsRefresh(GeneralTab)
+        HookRadioButtonsRefresh(LayoutPage1)
         HookRadioButtonsRefresh(FilterTab)
         HookRadioButtonsRefresh(SettingsTab)
-        HookRadioButtonsRefresh(AdvancedTab)
+        HookRadioButtonsRefresh(LayoutPage4)
         HideUnusedTabPages()
         _yearPicker.Value = DateSerial(Today.Year - 1, 1, 1)
         IsBusy = True
         HelpMessagePanel.WireHoverEvents(Me, AddressOf OnMenuItemClick, AddressOf OnReloadRequested)
         ' Chart and Advanced are removed at every level. Settings stays only when ShowWarnings is
         ' on.
-        ReportTabs.TabPages.Remove(ChartTab)
-        ReportTabs.TabPages.Remove(AdvancedTab)
+        LayoutTabs.TabPages.Remove(LayoutPage3)
+        LayoutTabs.TabPages.Remove(LayoutPage4)
         If AppContext.ShowWarnings Then Return
-        ReportTabs.TabPages.Remove(SettingsTab)
+        LayoutTabs.TabPages.Remove(SettingsTab)
     End Sub
 #End Region
 
@@ -313,6 +313,10 @@ Partial Public Class AttendanceReportForm2
 
     Private Class LedgerEntryList
         Inherits BaseCollection(Of EmployeeDayTotals)
+
+        Friend Sub AddOrUpdate(ByVal entry As EmployeeDayTotals)
+            If Not Contains(entry) Then Add(entry)
+        End Sub
 
         Friend Function FindEntry(ByVal owner As Student, ByVal code As Department) As EmployeeDayTotals
             ' A missing owner or code returns Nothing without scanning the list.
