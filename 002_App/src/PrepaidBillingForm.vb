@@ -255,6 +255,7 @@ Public Class PrepaidBillingForm
     Private Sub ViewPrepaidReportButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ViewPrepaidReportButton.Click
 
         Dim PrepaidLessonList As New LessonPaymentForm
+        PrepaidLessonList.ShowDialog(Me)
 
     End Sub
 
