@@ -43,3 +43,20 @@ Public Class LessonsTests
         Assert.Equal(70D, sheet.TotalValue)
     End Sub
 End Class
+
+' The school terms the term and year windows list, read from the file through the data layer.
+Public Class TermTests
+    <Fact>
+    Public Sub TheTermsOfTheFileAreLoadedAndFoundByDate()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        Attendance.DatabaseSchema.CreateDatabase(file)
+        Dim cs As String = New App.AppStartup(file).Connection
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & file), cmd As New Mono.Data.Sqlite.SqliteCommand("INSERT INTO CounterBalance_C (E38911, E27190, E38930, E38951, E38964) VALUES ('Spring', '2027-03-01 00:00:00', '2027-06-30 00:00:00', 1, '')", c)
+            c.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        Dim terms As New App.Selector(cs)
+        Assert.Equal("Spring", terms.FindByDate(#3/15/2027#).Title)
+        Assert.Null(terms.FindByDate(#7/15/2027#))
+    End Sub
+End Class
