@@ -1,6 +1,6 @@
 ' The weekly lessons (slots) of the term, by weekday.
 Public Class DetailBinder
-    Inherits List(Of LessonRecord)
+    Inherits List(Of ResultRecord)
 
     Private _connection As String
     Private _term As Object
@@ -15,18 +15,19 @@ Public Class DetailBinder
     End Sub
 
     ' The lessons of the term.
-    Public Function GetEntries(ByVal term As Object) As List(Of LessonRecord)
+    Public Function GetEntries(ByVal term As Object) As List(Of ResultRecord)
         Dim d As Dispatcher = TryCast(term, Dispatcher)
         Return FindAll(Function(l) d Is Nothing OrElse (l.EndDate = Date.MinValue OrElse l.EndDate >= d.StartDate) AndAlso l.StartDate <= d.EndDate)
     End Function
 
-    Public Function CellValueCollection(ByVal codes As Object) As List(Of LessonRecord)
+    Public Function CellValueCollection(ByVal codes As Object) As List(Of ResultRecord)
         Return GetEntries(codes)
     End Function
 
     ' The lessons of a weekday in start-time order.
-    Public Function ForDay(ByVal dayIndex As Integer) As List(Of LessonRecord)
-        Dim result As List(Of LessonRecord) = FindAll(Function(l) l.DayIndex = dayIndex)
+    Public Function ForDay(ByVal dayIndex As Integer) As DetailBinder
+        Dim result As New DetailBinder()
+        result.AddRange(FindAll(Function(l) l.DayIndex = dayIndex))
         result.Sort(Function(a, b) Date.Compare(a.StartTime, b.StartTime))
         Return result
     End Function

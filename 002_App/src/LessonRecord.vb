@@ -492,7 +492,7 @@ Public Class LessonRecord
     End Property
     Public Property Shift As Object
     Public Property ShowCost As Boolean
-    Public Property Slot As Integer Implements ScheduleItem.Slot
+    Public Property Slot As Byte Implements ScheduleItem.Slot
     Public Property SlotCount As Integer
     Public Property StartCol As Integer
     Private _startDate As Date

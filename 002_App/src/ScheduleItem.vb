@@ -26,7 +26,7 @@ Public Interface ScheduleItem
     Property Overtime(Optional ByVal a0 As Object = Nothing) As Decimal
     Property Price(Optional ByVal a0 As Object = Nothing) As Decimal
     Property Room(Optional ByVal a0 As Object = Nothing) As Object
-    Property Slot As Integer
+    Property Slot As Byte
     Property StartPeriod As Integer
     Property StartSlot As Integer
     Property StartTime(Optional ByVal a0 As Object = Nothing) As Date

@@ -22,8 +22,8 @@ Friend Class SessionCache
     Public CurrentTerm As Object
     Public DaySelection As Object
     Public Department As Object
-    Public detailBinder As Object
-    Public detailRecords As Object
+    Public detailBinder As DetailBinder
+    Public detailRecords As DetailRecordSet
     Public DetailSet As Object
     Public Document As Object
     Public EndPeriodCalculator As Object
