@@ -274,7 +274,7 @@ Partial Public Class AttendanceForm2
 #Region "Menu Handling"
 
     Private Sub OnStatusMenuClick(sender As Object, e As EventArgs) Handles AttendToolStripMenuItem.Click, ToolStripMenuItem2.Click, ToolStripMenuItem4.Click, ToolStripMenuItem5.Click, AbsentNotNotifyToolStripMenuItem.Click, AbsentNotifiedToolStripMenuItem.Click
-        Dim iStatus As AttendanceTypes.AttendanceStatusEnum = 0
+        Dim iStatus As AttendanceStatus.AttendanceStatusEnum = 0
         Dim iRow As Integer = Grid.Row
         Dim iCol As Integer = Grid.Col
         ' Exits on headers and on cells without a GridItem, so ApplyStatus always gets a record.
