@@ -1,3 +1,6 @@
-Public Class Period
-
-End Class
+' How often a lesson's fee is charged.
+Public Enum Period
+    Weekly
+    Monthly
+    Yearly
+End Enum
