@@ -1,3 +1,6 @@
 Public Class AttendanceMark
-    Inherits LessonRecord
+    Inherits Global.App.LessonRecord
+
+    ' The student the billed lesson belongs to.
+    Public Property LessonRecord As Object
 End Class

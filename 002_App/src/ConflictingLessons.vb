@@ -33,4 +33,12 @@ Public Class ConflictingLessons
     Private Shared Function InRange(ByVal day As Date, ByVal fromDate As Date, ByVal toDate As Date) As Boolean
         Return day = Date.MinValue OrElse (day.Date >= fromDate.Date AndAlso day.Date <= toDate.Date)
     End Function
+
+    ' The payment lines of a lesson and a rental (each kept once).
+    Public Sub LoadPayments(ByVal connection As String, ByVal term As Object, ByVal lesson As Object, ByVal rental As Object, ParamArray ByVal sources() As Object)
+        Initialize(connection)
+        Clear()
+        If lesson IsNot Nothing Then AddItem(lesson)
+        If rental IsNot Nothing Then AddItem(rental)
+    End Sub
 End Class

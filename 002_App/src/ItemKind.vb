@@ -12,4 +12,6 @@ Public Enum ItemKind
     Fall = 9
     Spring = 10
     Summer = 11
+    Exam = 12
+    Lesson = 13
 End Enum

@@ -83,6 +83,19 @@ Public Class PageDocument
     Public Sub UpdateTotals()
         Recalculate()
     End Sub
+    Public Property TotalHours As Decimal
+    Public Property SaturdayHours As Decimal
+    Public Property SundayHours As Decimal
+    Public Property Comment As String
+
+    ' The day sheet of the sheet's date, when it is open.
+    Public Function GetStatus() As AttendanceStatus
+        Dim sheets As CalendarModel = Nothing
+        If AppContext.AppDatabase IsNot Nothing Then sheets = TryCast(AppContext.AppDatabase.DataCache.Calendar, CalendarModel)
+        If sheets Is Nothing Then Return Nothing
+        Return sheets.FindByDate(RecordDate)
+    End Function
+
     Public Class DayEntry
         Public Property DayNumber As Integer
         Public Property Discount As Decimal

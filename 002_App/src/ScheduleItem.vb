@@ -40,4 +40,7 @@ Public Interface ScheduleItem
     Property c2c90fc0fcd2692b5219f87ba61ce11da As Date
     Property c6193248ce8c869a92e62f5c34b408094 As Object
     Property c8c2adee3d4b09f60b828e0628a26fe94 As Object
+    Property RelatedStudent As Object
+    Property ItemCode As String
+    Property Course As Object
 End Interface
