@@ -218,7 +218,7 @@ Partial Public Class AttendanceForm3
         If Context.IsLocked = True Then Return
 
         ' Submitting applies only to a record that is unlocked and in the Drop load state.
-        If Context.cd1c2dfb16b2e7d83fed57002de707d81 <> AttendanceStatus.LoadState.Drop Then Return
+        If Context.State <> AttendanceStatus.LoadState.Drop Then Return
 
         Dim answer As MsgBoxResult = MsgBox(StringTable.GetString(72929), MsgBoxStyle.YesNo, StringTable.GetString(73063))
 
@@ -227,7 +227,7 @@ Partial Public Class AttendanceForm3
         ' When the environment has the extra value, the user is told its text before the submit
         ' goes ahead.
         If AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c.c9efc428a2433772e6b4c377a084aff46 IsNot Nothing Then
-            Dim text As String = AttendanceStatus.ccc520ba2e46c02f2b9da2fd1f971f7c9(AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c.c9efc428a2433772e6b4c377a084aff46.c1dde4f9c92b6390d5929c591f7f754c3, False)
+            Dim text As String = AttendanceStatus.DescribeAction(AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c.c9efc428a2433772e6b4c377a084aff46.c1dde4f9c92b6390d5929c591f7f754c3, False)
             Dim infoResult As MsgBoxResult = MsgBox(StringTable.GetString(73108) & text & StringTable.GetString(73248), MsgBoxStyle.Information, StringTable.GetString(73482))
         End If
 
@@ -250,7 +250,7 @@ Partial Public Class AttendanceForm3
         Dim builder As New ReportBuilder
 
         'loop thru scholar terms of the enrollment and create containers
-        For Each entry As ScheduleItem In Context.cbac8088029beecce6226dc14c376b322
+        For Each entry As ScheduleItem In Context.Items
             Dim lesson As LessonRecord = entry
             Dim container As ContainerItem
 

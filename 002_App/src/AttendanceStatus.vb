@@ -73,46 +73,30 @@ Public Class AttendanceStatus
         ModifiedBy = user
         State = LoadState.Normal
     End Sub
-    Private Shared _describeAction As Object
-    Public Shared Property DescribeAction(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Object
-        Get
-            Return _describeAction
-        End Get
-        Set(ByVal value As Object)
-            _describeAction = value
-        End Set
-    End Property
+    ' The text of a pending action: a status code gives its status name.
+    Public Shared Function DescribeAction(ByVal action As Object, Optional ByVal isForEdit As Boolean = False) As String
+        If action Is Nothing Then Return ""
+        If IsNumeric(action) Then Return StatusText(CType(CInt(action), AttendanceStatusEnum), isForEdit)
+        Return action.ToString()
+    End Function
     Public Property IsCurrent As Boolean
 
-    Private Shared _isPeriodClosed As Boolean
-    Public Shared Property IsPeriodClosed(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Boolean
-        Get
-            Return _isPeriodClosed
-        End Get
-        Set(ByVal value As Boolean)
-            _isPeriodClosed = value
-        End Set
-    End Property
-
+    ' A lesson outside the current term can no longer be booked.
+    Public Shared Function IsPeriodClosed(ByVal connection As Object, ByVal lesson As Object) As Boolean
+        Dim item As BookCopy = TryCast(lesson, BookCopy)
+        Return item IsNot Nothing AndAlso AppContext.Codes IsNot Nothing AndAlso Not AppContext.Codes.ContainsDate(item.StartDate)
+    End Function
     Public Property Name As String
 
     Public Property ScheduleItems As Object
-    Public Property SelectedDate As Date
+    Public ReadOnly Property SelectedDate As Date
+        Get
+            Return ScheduleDate
+        End Get
+    End Property
     Public Property State As Global.App.AttendanceStatus.LoadState
 
     Public Property Venue As Object
-
-    Public Property cbac8088029beecce6226dc14c376b322 As Object
-    Private Shared _ccc520ba2e46c02f2b9da2fd1f971f7c9 As Object
-    Public Shared Property ccc520ba2e46c02f2b9da2fd1f971f7c9(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Object
-        Get
-            Return _ccc520ba2e46c02f2b9da2fd1f971f7c9
-        End Get
-        Set(ByVal value As Object)
-            _ccc520ba2e46c02f2b9da2fd1f971f7c9 = value
-        End Set
-    End Property
-    Public Property cd1c2dfb16b2e7d83fed57002de707d81 As Global.App.AttendanceStatus.LoadState
 
     Private _connection As String
     Public Property IsLocked As Boolean
