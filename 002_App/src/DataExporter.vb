@@ -34,6 +34,12 @@ Public Class DataExporter
     Public Property Teachers As TeacherCollection
     Public Property TotalHours As Decimal
     Public Property IsAllBranch As Boolean
+
+    Public ReadOnly Property Period As Integer
+        Get
+            Return PeriodNumber
+        End Get
+    End Property
     Public Property Column3Total As Decimal
     Public Property Column4Total As Decimal
     Public Property Column5Total As Decimal
