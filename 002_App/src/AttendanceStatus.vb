@@ -73,51 +73,43 @@ Public Class AttendanceStatus
         ModifiedBy = user
         State = LoadState.Normal
     End Sub
-    Private Shared _describeAction As Object
-    Public Shared Property DescribeAction(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Object
-        Get
-            Return _describeAction
-        End Get
-        Set(ByVal value As Object)
-            _describeAction = value
-        End Set
-    End Property
+    ' The text of a pending action: a status code gives its status name.
+    Public Shared Function DescribeAction(ByVal action As Object, Optional ByVal isForEdit As Boolean = False) As String
+        If action Is Nothing Then Return ""
+        If IsNumeric(action) Then Return StatusText(CType(CInt(action), AttendanceStatusEnum), isForEdit)
+        Return action.ToString()
+    End Function
     Public Property IsCurrent As Boolean
 
-    Private Shared _isPeriodClosed As Boolean
-    Public Shared Property IsPeriodClosed(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Boolean
-        Get
-            Return _isPeriodClosed
-        End Get
-        Set(ByVal value As Boolean)
-            _isPeriodClosed = value
-        End Set
-    End Property
-
+    ' A lesson outside the current term can no longer be booked.
+    Public Shared Function IsPeriodClosed(ByVal connection As Object, ByVal lesson As Object) As Boolean
+        Dim item As BookCopy = TryCast(lesson, BookCopy)
+        Return item IsNot Nothing AndAlso AppContext.Codes IsNot Nothing AndAlso Not AppContext.Codes.ContainsDate(item.StartDate)
+    End Function
     Public Property Name As String
 
     Public Property ScheduleItems As Object
-    Public Property SelectedDate As Date
+    Public ReadOnly Property SelectedDate As Date
+        Get
+            Return ScheduleDate
+        End Get
+    End Property
     Public Property State As Global.App.AttendanceStatus.LoadState
 
     Public Property Venue As Object
 
-    Public Property cbac8088029beecce6226dc14c376b322 As Object
-    Private Shared _ccc520ba2e46c02f2b9da2fd1f971f7c9 As Object
-    Public Shared Property ccc520ba2e46c02f2b9da2fd1f971f7c9(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing) As Object
-        Get
-            Return _ccc520ba2e46c02f2b9da2fd1f971f7c9
-        End Get
-        Set(ByVal value As Object)
-            _ccc520ba2e46c02f2b9da2fd1f971f7c9 = value
-        End Set
-    End Property
-    Public Property cd1c2dfb16b2e7d83fed57002de707d81 As Global.App.AttendanceStatus.LoadState
-
     Private _connection As String
     Public Property IsLocked As Boolean
     Public Property ScheduleDate As Date
-    Public ReadOnly Property Items As New List(Of ScheduleItem)
+    Public ReadOnly Property Items As New ItemList
+
+    Public Class ItemList
+        Inherits List(Of ScheduleItem)
+
+        Public Sub AddNew(ByVal item As ScheduleItem)
+            Add(item)
+        End Sub
+    End Class
     Public Property Records As Object = New SlotCollection
     Public ReadOnly Property Changes As New SlotCollection
 
@@ -141,6 +133,11 @@ Public Class AttendanceStatus
         End Get
     End Property
 
+    Public Sub Add(ByVal item As ScheduleItem)
+        Items.Add(item)
+        Changes.AddItem(item)
+    End Sub
+
     Public Sub AddRecord(ByVal record As Object)
         If Not Records.Contains(record) Then Records.Add(record)
     End Sub
@@ -148,6 +145,11 @@ Public Class AttendanceStatus
     Public Function CheckConflict(ByVal item As ScheduleItem) As ConflictCheck.ConflictResult
         If IsLocked Then Return ConflictCheck.ConflictResult.DateLocked
         Return ConflictCheck.Find(item, Items)
+    End Function
+
+    ' Whether two lessons clash (same slots and the same teacher, student or room).
+    Public Shared Function CheckConflict(ByVal first As ScheduleItem, ByVal second As ScheduleItem) As ConflictCheck.ConflictResult
+        Return ConflictCheck.Find(second, New ScheduleItem() {first})
     End Function
 
     Public Function CheckMove(ByVal item As ScheduleItem) As ConflictCheck.ConflictResult
