@@ -1,6 +1,6 @@
 ' Runs the SQL of the people records (students, families, teachers) through the OleDb stand-in.
-Public Module PeopleStore
-    Public Function Query(ByVal connection As String, ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+Public NotInheritable Class PeopleStore
+    Public Shared Function Query(ByVal connection As String, ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
         Dim cn As New OleDb.OleDbConnection(connection)
         cn.Open()
         Try
@@ -25,7 +25,7 @@ Public Module PeopleStore
     End Function
 
     ' Runs one write; returns the identity it made.
-    Public Function Execute(ByVal connection As String, ByVal sql As String, ByVal ParamArray values() As Object) As Integer
+    Public Shared Function Execute(ByVal connection As String, ByVal sql As String, ByVal ParamArray values() As Object) As Integer
         Dim cn As New OleDb.OleDbConnection(connection)
         cn.Open()
         Try
@@ -39,7 +39,7 @@ Public Module PeopleStore
         End Try
     End Function
 
-    Private Sub AddValues(ByVal cmd As OleDb.OleDbCommand, ByVal values() As Object)
+    Private Shared Sub AddValues(ByVal cmd As OleDb.OleDbCommand, ByVal values() As Object)
         For Each v In values
             Dim kind As OleDb.OleDbType = OleDb.OleDbType.VarChar
             If TypeOf v Is Integer OrElse TypeOf v Is [Enum] OrElse TypeOf v Is Byte Then
@@ -53,15 +53,15 @@ Public Module PeopleStore
         Next
     End Sub
 
-    Public Function Text(ByVal v As Object) As String
+    Public Shared Function Text(ByVal v As Object) As String
         Return If(v Is Nothing OrElse IsDBNull(v), "", CStr(v))
     End Function
 
-    Public Function Number(ByVal v As Object) As Integer
+    Public Shared Function Number(ByVal v As Object) As Integer
         Return If(v Is Nothing OrElse IsDBNull(v), 0, CInt(v))
     End Function
 
-    Public Function Day(ByVal v As Object) As Date
+    Public Shared Function Day(ByVal v As Object) As Date
         Return If(v Is Nothing OrElse IsDBNull(v), Nothing, CDate(v))
     End Function
-End Module
+End Class
