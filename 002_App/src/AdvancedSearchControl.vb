@@ -34,15 +34,30 @@ Public Class AdvancedSearchControl
         Size = New Size(320, 224)
     End Sub
 
-    ' On when any criterion is checked.
+    Public StudentList As StudentListControl
+
+    ' On when the panel is enabled and any criterion is checked.
     Public ReadOnly Property IsActive As Boolean
         Get
+            If Not Enabled Then Return False
             For Each c As Control In Controls
                 If TypeOf c Is CheckBox AndAlso DirectCast(c, CheckBox).Checked Then Return True
             Next
             Return False
         End Get
     End Property
+
+    Public ReadOnly Property IsAdvancedSearch As Boolean
+        Get
+            Return IsActive
+        End Get
+    End Property
+
+    Public Sub CancelAdvancedSearch()
+        For Each c As Control In Controls
+            If TypeOf c Is CheckBox Then DirectCast(c, CheckBox).Checked = False
+        Next
+    End Sub
 
     Public ReadOnly Property ScheduleMinDate As Date
         Get

@@ -114,7 +114,7 @@ Partial Public Class ConfigurationForm
         If Not _selectedPage Is Nothing Then Dialogs.ShowPrompt(_selectedPage, True)
     End Sub
 
-    Private Sub DisableCurrentItem() Handles PageTree.OpenRequested
+    Private Sub DisableCurrentItem() Handles PageTree.ItemActivated
         _selectedPage = PageTree.SelectedPage
         If Not _selectedPage Is Nothing Then Dialogs.ShowPrompt(_selectedPage, False)
     End Sub
@@ -151,7 +151,7 @@ Partial Public Class ConfigurationForm
     ''' Runs before the selection moves, so CurrentIndex still points at the page being left. It
     ''' saves only if the name text differs from the snapshot taken when that page was selected.
     ''' </summary>
-    Private Sub ReloadIfChanged() Handles PageTree.SelectionChanging
+    Private Sub ReloadIfChanged() Handles PageTree.BeforeRowChange
         If _isDirty = False OrElse _lastSearchTerm Is Nothing OrElse _lastSearchTerm = _
         NameTextBox.Text Then Return
         Me.SaveRename(PageTree.CurrentIndex)
