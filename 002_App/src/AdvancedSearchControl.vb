@@ -34,7 +34,7 @@ Public Class AdvancedSearchControl
         Size = New Size(320, 224)
     End Sub
 
-    Public StudentList As StudentListControl
+    Friend StudentList As StudentListControl
 
     ' On when the panel is enabled and any criterion is checked.
     Public ReadOnly Property IsActive As Boolean
