@@ -3,8 +3,8 @@ Public Class BalanceStatement
     Inherits List(Of Contact)
 
     Private _connection As String
-    Private _chart As BatchFormFilter
-    Private _columns As ColumnLayout
+    Private _from As Date = Date.MinValue
+    Private _to As Date = Date.MaxValue
 
     Public Sub New()
     End Sub
@@ -14,10 +14,8 @@ Public Class BalanceStatement
     Public Sub New(ByVal connection As String, ByVal first As Object, Optional ByVal second As Object = Nothing)
         _connection = connection
         If TypeOf first Is Date AndAlso TypeOf second Is Date Then
-            For Each r In BillingStore.Load(connection, "BillPayment", Nothing, Nothing)
-                Dim p = Contact.FromRow(r)
-                If p.PaidOn >= CDate(first) AndAlso p.PaidOn <= CDate(second) Then Add(p)
-            Next
+            _from = CDate(first) : _to = CDate(second)
+            Retrieve(Nothing)
         ElseIf TypeOf second Is Boolean Then
             If CBool(second) Then Retrieve(Nothing)
         ElseIf second IsNot Nothing Then
@@ -73,29 +71,36 @@ Public Class BalanceStatement
         Return s
     End Function
 
-    ' Every payment in the file.
-    Public Sub Retrieve(ByVal chart As BatchFormFilter)
-        If chart IsNot Nothing Then _chart = chart
+    ' The payments of the file (of its period when it has one), each given its account from the list.
+    Public Sub Retrieve(ByVal accounts As BatchFormFilter)
         Clear()
         For Each r In BillingStore.Load(_connection, "BillPayment", Nothing, Nothing)
-            Add(Contact.FromRow(r))
+            Dim p = Contact.FromRow(r)
+            If p.PaidOn < _from OrElse p.PaidOn > _to Then Continue For
+            If accounts IsNot Nothing Then p.Account = accounts.FirstOrDefault(Function(a) a.Id = p.AccountId OrElse a.Id = p.PayerId)
+            Add(p)
         Next
     End Sub
 
     Public Sub SetChart(ByVal chart As BatchFormFilter)
-        _chart = chart
+        FillAccounts(chart)
     End Sub
 
     Public Sub SetColumns(ByVal columns As ColumnLayout)
-        _columns = columns
+        FillLayout(columns)
     End Sub
 
+    ' Every payment of the file; each account of the list gets its own statement.
     Public Sub FillAccounts(ByVal accounts As BatchFormFilter)
-        _chart = accounts
-        Retrieve(Nothing)
+        Retrieve(accounts)
+        If accounts Is Nothing Then Return
+        For Each a In accounts
+            a.Statement = ForAccount(a)
+        Next
     End Sub
 
+    ' Ties the payments to the invoices of the layout they were made on.
     Public Sub FillLayout(ByVal layout As ColumnLayout)
-        _columns = layout
+        If layout IsNot Nothing Then layout.LoadFrom(Me)
     End Sub
 End Class

@@ -2,18 +2,14 @@
 Public Class ColumnLayout
     Inherits List(Of Invoice)
 
-    Private _connection As String
-    Private _account As Object
 
     Public Sub New()
     End Sub
 
     Public Sub New(ByVal connection As String, ByVal first As Object, Optional ByVal code As Object = Nothing)
-        _connection = connection
         If code Is Nothing Then
             AddRange(Invoice.LoadForAccount(connection, Nothing))
         Else
-            _account = first
             AddRange(Invoice.LoadForAccount(connection, BillingStore.IdOf(first)))
             For Each inv In Me
                 inv.Settings = first
@@ -30,7 +26,7 @@ Public Class ColumnLayout
                 If line IsNot Nothing Then line.CopyBillingState(inv) : inv.Entries.AddItem(line)
             Next
         End If
-        Dim layout As New ColumnLayout With {._account = account}
+        Dim layout As New ColumnLayout
         layout.Add(inv)
         Return layout
     End Function
@@ -52,7 +48,7 @@ Public Class ColumnLayout
     ' Gives each account of the list its own invoices.
     Public Sub Fill(ByVal accounts As BatchFormFilter)
         For Each a In accounts
-            Dim own As New ColumnLayout With {._connection = _connection, ._account = a}
+            Dim own As New ColumnLayout
             own.AddRange(Me.Where(Function(i) i.AccountId = a.Id))
             For Each inv In own
                 inv.Settings = a
@@ -79,18 +75,13 @@ Public Class ColumnLayout
         If statement Is Nothing Then Return
         For Each inv In Me
             For Each p As Contact In statement
-                If p IsNot Nothing AndAlso p.Invoice Is Nothing AndAlso Not inv.Payments.Any(Function(q) q.Id = p.Id) AndAlso IsPaymentOf(p, inv) Then
+                If p IsNot Nothing AndAlso p.Invoice Is Nothing AndAlso inv.Id > 0 AndAlso p.InvoiceId = inv.Id AndAlso Not inv.Payments.Any(Function(q) q.Id = p.Id) Then
                     p.Invoice = inv
                     inv.Payments.Add(p)
                 End If
             Next
         Next
     End Sub
-
-    Private Function IsPaymentOf(ByVal p As Contact, ByVal inv As Invoice) As Boolean
-        If _connection Is Nothing OrElse p.Id <= 0 Then Return False
-        Return BillingStore.Load(_connection, "BillPayment", "Id", p.Id).Any(Function(r) CInt(If(r("InvoiceId"), 0)) = inv.Id)
-    End Function
 
     Public Sub AddItem(ByVal item As Invoice)
         If Not Contains(item) Then Add(item)

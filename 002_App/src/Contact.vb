@@ -48,6 +48,7 @@ Public Class Contact
     Protected EndOn As Date
     Protected CodeText As String = ""
     Private _paymentId As Integer
+    Private _invoiceId As Integer
     Private _accountId As Integer
 
     Public ReadOnly Property Id As Integer
@@ -128,6 +129,12 @@ Public Class Contact
         End Get
     End Property
 
+    Friend ReadOnly Property InvoiceId As Integer
+        Get
+            Return If(Invoice Is Nothing, _invoiceId, Invoice.Id)
+        End Get
+    End Property
+
     Public ReadOnly Property PaymentId As Integer
         Get
             Return If(Payment Is Nothing, _paymentId, Payment.Id)
@@ -195,6 +202,7 @@ Public Class Contact
         With p
             ._id = CInt(r("Id")) : ._isNew = False
             ._accountId = CInt(If(r("AccountId"), 0))
+            ._invoiceId = CInt(If(r("InvoiceId"), 0))
             .PayerId = CInt(If(r("PayerId"), 0))
             .Amount = CDec(If(r("Amount"), 0))
             .paymentMethod = CType(CInt(If(r("Method"), 0)), Global.App.DepositMonthScope)
