@@ -2,7 +2,6 @@
 Public Class ColumnLayout
     Inherits List(Of Invoice)
 
-
     Public Sub New()
     End Sub
 
