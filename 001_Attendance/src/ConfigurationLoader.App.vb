@@ -113,7 +113,7 @@ Partial Public Class ConfigurationLoader
     End Property
 
     Public Function SaveGeneral(ByVal csFilename As String) As Boolean
-        Return ValidateLabels(csFilename)
+        Return ValidateLabels(csFilename) AndAlso ValidateBillingLabels(csFilename)
     End Function
     Public Function SaveProfile(ByVal csFilename As String) As Boolean
         Return ValidateToggles(csFilename)
@@ -128,7 +128,7 @@ Partial Public Class ConfigurationLoader
         Return ValidateStatus(csFilename)
     End Function
     Public Function SaveSettings(ByVal csFilename As String) As Boolean
-        Return ValidateFlags(csFilename)
+        Return ValidateFlags(csFilename) AndAlso ValidateBillingValues(csFilename)
     End Function
     Public Function SaveMailSettings(ByVal csFilename As String) As Boolean
         Return ValidateFormats(csFilename)

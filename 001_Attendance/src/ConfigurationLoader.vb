@@ -177,7 +177,8 @@ Public Class ConfigurationLoader
                     Case EmbeddedStrings.ReadString(56341)
                         ' The default attendance status is read as an AttendanceStatusEnum value.
                         Me.Status.[Default] = New PersistentValue(Of AttendanceRecord4.AttendanceStatusEnum)(dr, True)
-
+                    Case Else
+                        LoadBillingValue(key, dr)
                 End Select
 
             End While
@@ -281,6 +282,7 @@ Public Class ConfigurationLoader
         '==============================================================================================================
         Me.Toggles.Active = New PersistentValue(Of Boolean)(EmbeddedStrings.ReadString(57442), True)
         Me.Toggles.Priority = New PersistentValue(Of Integer)(EmbeddedStrings.ReadString(57469), 1)
+        InitializeBillingDefaults()
 
     End Sub
 #End Region

@@ -190,7 +190,7 @@ Partial Public Class ExportForm
             ' skipped.
             oBatch = Nothing
             Try
-                oBatch = ColumnLayout.Create(_batchSelection, AppContext.Codes.ExportCode, _document, AppContext.Environment2.CurrentUser, colChanges)
+                oBatch = ColumnLayout.Create(_batchSelection, AppContext.Codes.ExportCode, _document, AppContext.CurrentUser, colChanges)
             Catch ex As Exception
             End Try
 

@@ -139,7 +139,7 @@ Partial Class ExportForm
                         ' If the new set cannot be created, the layout stays Nothing, so neither
                         ' export nor column fill happens.
                         Try
-                            aLayout = ColumnLayout.Create(aAccount, AppContext.Codes.DefaultCode, _document, AppContext.Environment2.CurrentUser, Nothing)
+                            aLayout = ColumnLayout.Create(aAccount, AppContext.Codes.DefaultCode, _document, AppContext.CurrentUser, Nothing)
                         Catch ex As Exception
                         End Try
                         If bSingle AndAlso aLayout IsNot Nothing Then aLayout.SetFilter(aMode)

@@ -184,7 +184,7 @@ Public Class PaymentListForm
         ' Day 8 means all days, so no day filter is applied. This list is then limited to the
         ' current user's branch.
         If dayno <> 8 Then accounts = _batchFilter.FilterByDay(dayno)
-        accounts = accounts.FilterByBranch(AppContext.Environment2.CurrentUser.Branch.BranchId)
+        accounts = accounts.FilterByBranch(AppContext.CurrentUser)
         accounts.LoadDay(dayno)
         rowcount = 1
 

@@ -122,7 +122,7 @@ Public Class TransactionPrintForm
             dtView = courseDetail.DefaultView
             C1Report1.Fields("Subreport2").Subreport.Fields("TrackReport").Subreport.DataSource.Recordset = dtView
 
-            C1Report1.Fields("AdditionalCost").Text = AppContext.Environment2.Settings.AdditionalCost.ToString()
+            C1Report1.Fields("AdditionalCost").Text = AppContext.Environment2.Fees.AdditionalCost.ToString()
             C1Report1.Fields("Members").Text = AppContext.Environment2.Profile.Members.ToString()
             C1Report1.Fields("Guests").Text = AppContext.Environment2.Profile.Guests.ToString()
 
