@@ -8,6 +8,22 @@ Partial Public Class AttendanceService
         Return f
     End Function
 
+    Public Function GetItemProvider() As BatchFormFilter
+        Return CreateBatchFilter()
+    End Function
+
+    Public Sub Reset()
+        Clear()
+    End Sub
+
+    Public Sub Fill()
+        Reload()
+    End Sub
+
+    Public Sub LoadLessons()
+        Reload()
+    End Sub
+
     Public Function GetFormFilter() As BatchFormFilter
         Return CreateBatchFilter()
     End Function

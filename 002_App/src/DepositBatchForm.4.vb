@@ -218,7 +218,7 @@ Partial Public Class DepositBatchForm
         Dim partLabel As DepositBatchForm.CellLabel
 
 
-        Dim description As String = account.GetDescription()
+        Dim description As String = account.GetStudentNames()
         row(StringTable.GetString(23369)) = description
         Dim isValid As Boolean = False
 

@@ -185,7 +185,7 @@ Partial Public Class DepositBatchForm
                 Return Nothing
             End If
 
-            If Not Contact.IsValidKey(_source.Key) Then
+            If Not Contact.IsValidKey(_source.DisplayName) Then
                 Return Nothing
             End If
 
@@ -203,7 +203,7 @@ Partial Public Class DepositBatchForm
 
                 If _useDisplayName Then
 
-                    Return Contact.GetDisplayName(_source.Key)
+                    Return Contact.GetDisplayName(_source.DisplayName)
 
                 Else
 

@@ -109,7 +109,7 @@ Partial Public Class ExportForm
             dt = cL.CurrentImplementationDate()
             ' A year of 2100 or later is treated as no date, so no day count is written.
             If dt.Year < 2100 Then
-              Dim k = cQuotes.cv_Parent.DaysBetweenDates(dt, AppContext.Codes.PeriodStart, AppContext.AppDatabase.PeriodEnd)
+              Dim k = cQuotes.cv_Parent.DaysBetweenDates(dt, AppContext.Codes.PeriodStart, AppContext.Codes.PeriodEnd)
               If k > 0 Then
                 cFrstRowadded(StringTable.GetString(46681)) = k
               End If

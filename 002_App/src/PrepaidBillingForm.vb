@@ -64,7 +64,7 @@ Public Class PrepaidBillingForm
             'Set number of rows initially = 1 (Removes all existing rows)
             .Rows.Count = 1
 
-            For Each Lesson In _selectedStudent.StudentList
+            For Each Lesson In _selectedStudent.Students
 
                 If Lesson Is Nothing Then
                     'Nothing to show for an empty entry
@@ -345,11 +345,11 @@ Public Class PrepaidBillingForm
         ' A period other than these three leaves BillType at the LedgerEntry default.
         Select Case Charges.PaymentPeriod
             Case Period.Weekly
-                NewBill.BillType = LedgerEntry.ChargeType.PrepaidLesson
+                NewBill.EntryType = LedgerEntry.ChargeType.PrepaidLesson
             Case Period.Monthly
-                NewBill.BillType = LedgerEntry.ChargeType.PrepaidMonth
+                NewBill.EntryType = LedgerEntry.ChargeType.PrepaidMonth
             Case Period.Yearly
-                NewBill.BillType = LedgerEntry.ChargeType.PrepaidYear
+                NewBill.EntryType = LedgerEntry.ChargeType.PrepaidYear
         End Select
         If TypeOf Charges Is Assignment2 Then NewBill.HasMisc = True
         NewBill.TotalAmount = LessonTotalAmount
@@ -529,7 +529,7 @@ Public Class PrepaidBillingForm
                 'Set number of rows initially = 1 (Removes all existing rows)
                 .Rows.Count = 1
 
-                For Each Bill In _selectedStudent.StudentList
+                For Each Bill In _selectedStudent.Students
                     If Bill Is Nothing Then
                         'Nothing to show for an empty entry
                     Else
