@@ -39,4 +39,31 @@ Friend Module AccountBilling
     Public Function Misc(ByVal account As Account) As Decimal
         Return account.Transactions.Sum(Function(i) Math.Max(0D, i.Balance))
     End Function
+
+    <Extension()>
+    Public Function cv_Quotes(ByVal account As Account) As Account.StudentList
+        Return account.Students
+    End Function
+
+    <Extension()>
+    Public Function cv_Billings(ByVal account As Account) As ColumnLayout
+        Return account.Transactions
+    End Function
+
+    <Extension()>
+    Public Function cv_PaymentsMade(ByVal account As Account) As List(Of Invoice)
+        Return account.Transactions.Where(Function(i) i.IsPaid OrElse i.PaidAmount > 0).ToList()
+    End Function
+
+    <Extension()>
+    Public Function Ledger(ByVal account As Account) As AccountLedger
+        Return New AccountLedger(account)
+    End Function
+
+    ' The days of the period from the day on.
+    <Extension()>
+    Public Function DaysBetweenDates(ByVal account As Account, ByVal day As Date, ByVal periodStart As Date, ByVal periodEnd As Date) As Integer
+        Dim first As Date = If(day > periodStart, day, periodStart)
+        Return Math.Max(0, CInt((periodEnd.Date - first.Date).TotalDays) + 1)
+    End Function
 End Module

@@ -141,12 +141,12 @@ Partial Public Class BillingForm
                 ' A student with no assignments still keeps the row added above, showing only
                 ' name and description.
                 If mStudent.Assignments Is Nothing Then Continue For
-                Dim mOrdered = From mAssignment In mStudent.Assignments
+                Dim mOrdered = From mAssignment In mStudent.Lessons
                                Select mWrapped = Wrap(mAssignment)
                                Order By GetFirstCode(mWrapped), GetSecondCode(mWrapped)
 
 
-                For Each mCell As GridCell In mOrdered
+                For Each mCell As BookCopy In mOrdered
 
                     If mCell Is Nothing Then Continue For
                     ' The first assignment shares the student's row. Each later one gets its
@@ -160,18 +160,18 @@ Partial Public Class BillingForm
                         mRow.Item(ResourceStrings.GetString(41370)) = .Title
                     End With
 
-                    mRow.Item(ResourceStrings.GetString(1953)) = DirectCast(mCell, GridItem).StartTime.ToShortTimeString
+                    mRow.Item(ResourceStrings.GetString(1953)) = mCell.StartTime.ToShortTimeString
 
-                    If Not DirectCast(mCell, GridItem).Owner Is Nothing Then _
-                        mRow.Item(ResourceStrings.GetString(25650)) = DirectCast(mCell, GridItem).Owner.Name
+                    If Not mCell.Owner Is Nothing Then _
+                        mRow.Item(ResourceStrings.GetString(25650)) = mCell.Owner.Name
 
                     mRow.Item(ResourceStrings.GetString(11182)) = mCell.StartDate(mStudent).ToString(ResourceStrings.GetString(2261))
                     mRow.Item(ResourceStrings.GetString(41377)) = mCell.EndDate(mStudent).ToString(ResourceStrings.GetString(2261))
 
 
-                    mRow.Item(ResourceStrings.GetString(41398)) = DirectCast(mCell, GridItem).TotalHours(mStudent).ToString(ResourceStrings.GetString(18709))
+                    mRow.Item(ResourceStrings.GetString(41398)) = mCell.TotalHours(mStudent).ToString(ResourceStrings.GetString(18709))
                     Dim mPeriod As String = ""
-                    Dim mKind = DirectCast(mCell, GridItem).Kind
+                    Dim mKind = mCell.Kind
                     ' Kinds not listed here leave the period cell empty.
                     Select Case mKind
                         Case ItemKind.Absence

@@ -219,7 +219,7 @@ Partial Public Class ExportForm
 
             ' Nothing entries are neither counted nor summed. For amounts 10.50 and 4.50 the
             ' result is 15.00 followed by the count text for 2.
-            For Each item In page.Items
+            For Each item In page.ctRentals
                 If item Is Nothing Then
                 Else
                     intCount += 1

@@ -109,7 +109,7 @@ Partial Public Class ExportForm
             dt = cL.CurrentImplementationDate()
             ' A year of 2100 or later is treated as no date, so no day count is written.
             If dt.Year < 2100 Then
-              Dim k = cQuotes.cv_Parent.DaysBetweenDates(dt, AppContext.Codes.PeriodStart, AppContext.Codes.PeriodEnd)
+              Dim k = cQuotes.Parent.DaysBetweenDates(dt, AppContext.Codes.PeriodStart, AppContext.Codes.PeriodEnd)
               If k > 0 Then
                 cFrstRowadded(StringTable.GetString(46681)) = k
               End If
@@ -155,7 +155,7 @@ Partial Public Class ExportForm
 
           cFrstRowadded.UserData = Ccr
 
-          cFrstRowadded(StringTable.GetString(23369)) = cQuotes.LastStatus
+          cFrstRowadded(StringTable.GetString(23369)) = cQuotes.Status
           cFrstRowadded(StringTable.GetString(11375)) = NetL
 
           Dim PayMeth As String = ""

@@ -134,7 +134,7 @@ Partial Class ExportForm
                     ' An account with no invoices gets a new set built and exported; excluded
                     ' accounts are left alone.
                     If bNoInvoices Then
-                        If aAccount.Details.IsExcluded() Then Continue For
+                        If Not aAccount.IsActive Then Continue For
                         Dim aLayout As ColumnLayout = Nothing
                         ' If the new set cannot be created, the layout stays Nothing, so neither
                         ' export nor column fill happens.

@@ -219,7 +219,7 @@ Public Class FeeSummaryForm
                 End If
 
                 ' Only billable assignments are listed, sorted by SortOrder then SortKey.
-                items = From a In s.Assignments Order By a.SortOrder, a.SortKey Where a.IsBillable(Nothing) Select a
+                items = From a In s.Lessons Order By a.SortOrder, a.SortKey Where a.IsBillable(Nothing) Select a
 
                 For Each item As BookCopy In items
                     If item IsNot Nothing Then
