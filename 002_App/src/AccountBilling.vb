@@ -66,4 +66,14 @@ Friend Module AccountBilling
         Dim first As Date = If(day > periodStart, day, periodStart)
         Return Math.Max(0, CInt((periodEnd.Date - first.Date).TotalDays) + 1)
     End Function
+
+    <Extension()>
+    Public Function ctHBookings(ByVal account As Account) As ColumnLayout
+        Return DirectCast(account.Invoices, ColumnLayout)
+    End Function
+
+    <Extension()>
+    Public Sub prFillBookings(ByVal account As Account, ByVal location As Object, ByVal type As Object)
+        account.LoadInvoices(AppContext.AppDatabase.Connection, AppContext.Codes.Id)
+    End Sub
 End Module

@@ -9,6 +9,11 @@ Public Class StudentLessons
         Return Enumerable.Count(Me, Function(l) Not activeOnly OrElse IsRunning(l))
     End Function
 
+    ' The lessons the student still has to take.
+    Public Function cDaysRemaining(ByVal activeOnly As Boolean) As Integer
+        Return CountActive(activeOnly)
+    End Function
+
     ' The price of the student's first running lesson.
     Public Function GetPrice() As Decimal
         Dim running = Enumerable.FirstOrDefault(Me, Function(l) IsRunning(l))
@@ -51,4 +56,19 @@ Friend Module StudentLessonLoader
     Public Function LessonRate(ByVal student As Student) As StudentLessons
         Return student.Lessons
     End Function
+
+    <Extension()>
+    Public Function cCreditInfo(ByVal student As Student) As StudentLessons
+        Return student.Lessons
+    End Function
+
+    <Extension()>
+    Public Function ctCoursesBooked(ByVal student As Student) As List(Of ResultRecord)
+        Return student.Lessons.OfType(Of ResultRecord)().ToList()
+    End Function
+
+    <Extension()>
+    Public Sub prFillBookingAndPermanentCourse(ByVal student As Student, ByVal location As Object, ByVal type As Object, ByVal a As Object, ByVal b As Object, ByVal c As Object)
+        student.LoadAssignments(AppContext.AppDatabase.Connection, type, a, b, c)
+    End Sub
 End Module
