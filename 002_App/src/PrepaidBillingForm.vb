@@ -437,7 +437,7 @@ Public Class PrepaidBillingForm
                 'Set number of rows initially = 1 (Removes all existing rows)
                 .Rows.Count = 1
 
-                For Each CurrentHoliday As Holiday In CachedHolidayList.LoadHolidaysForMonth(FirstDayInMonth.Year, FirstDayInMonth.Month)
+                For Each CurrentHoliday As Entry In CachedHolidayList.LoadHolidaysForMonth(FirstDayInMonth.Year, FirstDayInMonth.Month)
 
                     NewRow = .Rows.Add
                     ThisDate = CurrentHoliday.HolidayDate
@@ -533,11 +533,11 @@ Public Class PrepaidBillingForm
                     If Bill Is Nothing Then
                         'Nothing to show for an empty entry
                     Else
-                        If Bill.Holidays Is Nothing Then Continue For
+                        If Bill.Lessons Is Nothing Then Continue For
                         FirstItemFromBill = True
                         ' Only holidays active for the month are kept. They are ordered by
                         ' weekday, then index, so the rows for one day stay together.
-                        HolidayList = From NextHoliday As BookCopy In Bill.Holidays Where NextHoliday.ActiveMonth(Nothing) Order By NextHoliday.LessonWeekday, NextHoliday.AbsoluteIndex
+                        HolidayList = From NextHoliday As BookCopy In Bill.Lessons Where NextHoliday.ActiveMonth(Nothing) Order By NextHoliday.LessonWeekday, NextHoliday.AbsoluteIndex
 
                         For Each Charges As BookCopy In HolidayList
                             ' A charge is listed only if its range overlaps the month: it must
@@ -548,7 +548,7 @@ Public Class PrepaidBillingForm
                                 If Charges.EndDate(Nothing) < FirstDayInMonth Then Continue For
 
                                 NewRow = .Rows.Add
-                                If FirstItemFromBill Then NewRow(HolidayColumns.ChargeID) = Bill.Name
+                                If FirstItemFromBill Then NewRow(PrintBillCol.StudentName) = Bill.Name
                                 FirstItemFromBill = False
 
                                 NewRow(PrintBillCol.Period) = Charges.DayNumber
@@ -625,7 +625,7 @@ Public Class PrepaidBillingForm
 
         ' Each shared cache is built only when it is empty. Later opens of the form reuse the
         ' lists already loaded.
-        If AppContext.AppDatabase.DataCache.HolidayList Is Nothing Then AppContext.AppDatabase.DataCache.HolidayList = New DateValidator(AppContext.AppDatabase.OrganizationID, AppContext.Codes.CurrentPeriod)
+        If AppContext.AppDatabase.DataCache.HolidayList Is Nothing Then AppContext.AppDatabase.DataCache.HolidayList = New DateValidator(AppContext.AppDatabase.Connection)
         If AppContext.AppDatabase.DataCache.MasterBillList Is Nothing Then AppContext.AppDatabase.DataCache.MasterBillList = New TeacherCollection(AppContext.AppDatabase.OrganizationID, -1)
         If AppContext.AppDatabase.DataCache.AllBillList Is Nothing Then AppContext.AppDatabase.DataCache.AllBillList = New ChangeEventArgs(AppContext.AppDatabase.OrganizationID)
         If AppContext.AppDatabase.DataCache.AllLessonList Is Nothing Then AppContext.AppDatabase.DataCache.AllLessonList = New CategoryList(AppContext.AppDatabase.OrganizationID, -1)

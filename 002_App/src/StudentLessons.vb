@@ -71,4 +71,17 @@ Friend Module StudentLessonLoader
     Public Sub prFillBookingAndPermanentCourse(ByVal student As Student, ByVal location As Object, ByVal type As Object, ByVal a As Object, ByVal b As Object, ByVal c As Object)
         student.LoadAssignments(AppContext.AppDatabase.Connection, type, a, b, c)
     End Sub
+
+    <Extension()>
+    Public Function LoadAllLineItemsForMonth(ByVal student As Student, ByVal organization As Object, ByVal month As Date, ByVal bills As Object, ByVal lessons As Object, ByVal allBills As Object) As ReportFilter
+        Dim charges As New ReportFilter
+        charges.LoadLessons(student, month)
+        Return charges
+    End Function
+
+    ' What the student's running lessons cost.
+    <Extension()>
+    Public Function TotalBillDisplayString(ByVal student As Student) As String
+        Return student.Lessons().Where(Function(l) l.EndDate() = Date.MinValue OrElse l.EndDate() >= Today).Sum(Function(l) l.LessonRate()).ToString("C")
+    End Function
 End Module
