@@ -8,7 +8,7 @@ Public Class FamilySchedule
         _account = account
     End Sub
 
-    Private Function Lessons() As IEnumerable(Of BookCopy)
+    Friend Function Lessons() As IEnumerable(Of BookCopy)
         Return _account.Students.SelectMany(Function(s) s.Lessons())
     End Function
 
@@ -68,5 +68,10 @@ Friend Module FamilyScheduleAccess
     <Extension()>
     Public Function IsEnrollmentFee(ByVal account As Account, ByVal paidOnly As Boolean) As Boolean
         Return New FamilySchedule(account).HasRegistration(paidOnly)
+    End Function
+
+    <Extension()>
+    Public Function Lessons(ByVal account As Account) As List(Of BookCopy)
+        Return New FamilySchedule(account).Lessons().ToList()
     End Function
 End Module
