@@ -1,5 +1,5 @@
 ' A list the session's schedule caches hold; it keeps the file it was opened on.
-Friend Class AccountKey
+Partial Friend Class AccountKey
     Private ReadOnly _connection As String
 
     Public Sub New(ByVal connection As String, ByVal limit As Integer)

@@ -272,7 +272,7 @@ Public Class AttendanceReportForm
 
         repository = AppContext.AppDatabase.DataCache.repository
 
-        batchFilter = repository.GetFilter()
+        batchFilter = repository.CreateFilter()
 
         typeLoader = AppContext.AppDatabase.DataCache.typeLoader
     End Sub

@@ -146,7 +146,7 @@ Partial Public Class MonthlyReportForm
         ' The mark is added to the preview pages after all documents are assembled, so it covers
         ' every page.
         If applyWatermark Then
-            PrintDispatcher.AddWatermark(previewForm.PrintPreview.Pages, False)
+            PrintDispatcher.ExportPages(previewForm.PrintPreview.Pages, False)
         End If
 
 

@@ -9,7 +9,7 @@ Partial Public Class MonthlyReportForm
         If AppContext.Session.ScheduleLists.Department Is Nothing Then AppContext.Session.ScheduleLists.Department = New DataProvider(AppContext.Session.Connection, -1)
         If AppContext.Session.ScheduleLists.Branch Is Nothing Then AppContext.Session.ScheduleLists.Branch = New BranchKey(AppContext.Session.Connection)
         If AppContext.Session.ScheduleLists.Account Is Nothing Then AppContext.Session.ScheduleLists.Account = New AccountKey(AppContext.Session.Connection, -1)
-        If AppContext.Session.ScheduleLists.Formatter Is Nothing Then AppContext.Session.ScheduleLists.Formatter = New DateFormatter()
+        If AppContext.Session.ScheduleLists.Formatter Is Nothing Then AppContext.Session.ScheduleLists.Formatter = New CalendarModel()
         If AppContext.Session.ScheduleLists.ContextHelp Is Nothing Then AppContext.Session.ScheduleLists.ContextHelp = New ContextHelpHolder()
         If AppContext.Session.ScheduleLists.FieldBinder Is Nothing Then AppContext.Session.ScheduleLists.FieldBinder = New DateRangeFilter()
         If AppContext.Session.ScheduleLists.EndPeriodCalculator Is Nothing Then AppContext.Session.ScheduleLists.EndPeriodCalculator = New ConflictingLessons()

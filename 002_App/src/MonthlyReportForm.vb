@@ -113,7 +113,7 @@ Partial Public Class MonthlyReportForm
     Private _branch As BranchKey
     Private _account As AccountKey
     Private _category As PageStore
-    Private _dateFormatter As DateFormatter
+    Private _dateFormatter As CalendarModel
     Private _contextHelp As ContextHelpHolder
 
 End Class

@@ -1,5 +1,5 @@
 ' What a report or printed schedule is restricted to: the students, teachers and changes it takes.
-Public Class ReportFilter
+Partial Public Class ReportFilter
     Inherits List(Of Object)
 
     Private ReadOnly _connection As String
