@@ -54,16 +54,16 @@ Partial Public Class AttendanceReportForm2
         Dim result As DialogResult = dlg.ShowDialog()
     End Sub
 
-    Private Sub HandleRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterRadioButton1.CheckedChanged, FilterRadioButton2.CheckedChanged, FilterRadioButton3.CheckedChanged
+    Private Sub HandleRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoggingCheckBox.CheckedChanged, CompressCheckBox.CheckedChanged, ShowHiddenCheckBox.CheckedChanged
         PopulateGrid()
     End Sub
 
-    Private Sub UpdateContactPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowContactButton.Click
+    Private Sub UpdateContactPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuildButton.Click
         UpdateSelectedContactType()
         If _context IsNot Nothing Then ShowContactDetails()
     End Sub
 
-    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelReportButton.Click
+    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AbortButton.Click
         AttendanceReport.Cancel = True
         ProgressPanel.Visible = False
     End Sub
@@ -72,11 +72,11 @@ Partial Public Class AttendanceReportForm2
         RefreshReport()
     End Sub
 
-    Private Sub OnEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckAllButton.Click
+    Private Sub OnEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         SetAllRowsChecked(True)
     End Sub
 
-    Private Sub OnViewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UncheckAllButton.Click
+    Private Sub OnViewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         SetAllRowsChecked(False)
     End Sub
 
@@ -88,23 +88,23 @@ Partial Public Class AttendanceReportForm2
         ShowSettingsDialog()
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click, ChooseAccountsButton.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click, GenerateButton.Click
         ChooseAccounts()
     End Sub
 
-    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearExportsButton.Click
+    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolButton.Click
         ClearOldExports()
     End Sub
 
-    Private Sub OnNoOpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoButton.Click
+    Private Sub OnNoOpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondaryButton.Click
 
     End Sub
 
-    Private Sub OnReloadClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearExportsMenuItem.Click
+    Private Sub OnReloadClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutMenuItem.Click
         ClearOldExports()
     End Sub
 
-    Private Sub OnToolStripItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles SettingsFilesMenuItem.DropDownItemClicked
+    Private Sub OnToolStripItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles ExportDropDownButton.DropDownItemClicked
         ' Items with no text are skipped, so LoadSettingsFile never gets an empty name.
         If Not (e.ClickedItem.Text Is Nothing OrElse e.ClickedItem.Text.Length <= 0) Then
             LoadSettingsFile(e.ClickedItem.Text)
@@ -158,8 +158,8 @@ Partial Public Class AttendanceReportForm2
         If (grpBox IsNot Nothing) Then
             If (rdoSender.Checked) Then
                 grpBox.Font = New Font(grpBox.Font, FontStyle.Bold)
-                ShowContactButton.Text = String.Format(StringTable.GetString(217979), CStr(rdoSender.Tag))
-                ShowContactButton.Visible = True
+                BuildButton.Text = String.Format(StringTable.GetString(217979), CStr(rdoSender.Tag))
+                BuildButton.Visible = True
             Else
                 grpBox.Font = New Font(grpBox.Font, FontStyle.Regular)
             End If
@@ -271,7 +271,7 @@ Partial Public Class AttendanceReportForm2
                 DetailLabel.Text = .Caption(ContactReport.RequestField.Detail)
             End If
         End With
-        SectionTabs.SelectedTab = DetailsTabPage
+        SectionTabs.SelectedTab = CriteriaTab
     End Sub
 
     ''' <summary>
