@@ -76,7 +76,7 @@ Partial Public Class AttendanceReportForm2
                 Me.Cursor = Cursors.Default
             Else
                 ErrorLabel.Visible = False
-                .BuildReport()
+                .BuildGroups()
                 Me.UpdateView()
                 Me.UpdateToolbarState()
                 Me.Cursor = Cursors.Default

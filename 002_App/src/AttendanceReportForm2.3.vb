@@ -16,9 +16,9 @@ Partial Public Class AttendanceReportForm2
 
             Dim statusColumn = .Cols(StringTable.GetString(218018))
             Dim statusMap As New Hashtable
-            statusMap.Add(MailItem.TelephoneContactedStatusEnum.Contacted, StringTable.GetString(218464))
+            statusMap.Add(MailItem.TelephoneContactedStatusEnum.Spoke, StringTable.GetString(218464))
             statusMap.Add(MailItem.TelephoneContactedStatusEnum.NoAnswer, StringTable.GetString(218473))
-            statusMap.Add(MailItem.TelephoneContactedStatusEnum.None, "")
+            statusMap.Add(MailItem.TelephoneContactedStatusEnum.NotCalledYet, "")
             statusMap.Add(MailItem.TelephoneContactedStatusEnum.Busy, StringTable.GetString(218500))
             statusMap.Add(MailItem.TelephoneContactedStatusEnum.LeftMessage, StringTable.GetString(218519))
             statusMap.Add(MailItem.TelephoneContactedStatusEnum.WrongNumber, StringTable.GetString(218538))
@@ -245,7 +245,7 @@ Partial Public Class AttendanceReportForm2
 
             If notes Is Nothing OrElse notes.Count <= 0 Then Exit Sub
 
-            Dim note As NoteEntry
+            Dim note As BookCopy
 
             Dim targetRow = startRow
             For Each note In notes

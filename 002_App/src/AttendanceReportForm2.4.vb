@@ -3,7 +3,7 @@ Imports C1.Win.C1FlexGrid
 Partial Public Class AttendanceReportForm2
     Inherits System.Windows.Forms.Form
 
-    Private Sub FormatSummaryRow(row As Row, entry As NoteEntry)
+    Private Sub FormatSummaryRow(row As Row, entry As BookCopy)
         If row Is Nothing OrElse entry Is Nothing Then Return
         With entry
             '' Appointment

@@ -144,18 +144,18 @@ Partial Public Class AttendanceReportForm2
 
     Private Sub ChooseAccounts()
         ' Tests the Email bit of the feature flags, so other flags set alongside it do not matter.
-        If _context IsNot Nothing AndAlso (_context.Features And ReportFeatures.Email) = ReportFeatures.Email Then
+        If _context IsNot Nothing AndAlso (_context.Options And Platform.ReportOptions.AllowEmail) = Platform.ReportOptions.AllowEmail Then
             Me.Cursor = Cursors.WaitCursor
             CollectSelectedAccounts()
             RefreshGrid()
-            _context.LoadMailItems()
-            If _context.MailItems IsNot Nothing AndAlso _context.MailItems.Count > 0 Then
+            _context.CollectReminders()
+            If _context.Reminders IsNot Nothing AndAlso _context.Reminders.Count > 0 Then
                 Me.Cursor = Cursors.Default
                 Dim dialog As New EmailDistributionForm
                 ' The dialog calls back into HighlightSelectedRows so the grid can show each
                 ' recipient's send status.
                 dialog._sendStage = New EmailDistributionForm.SendStage(AddressOf HighlightSelectedRows)
-                dialog.OriginalPages = _context.MailItems
+                dialog.OriginalPages = _context.Reminders
                 dialog.ShowDialog(Me)
             Else
                 MsgBox(StringTable.GetString(219582))
@@ -170,7 +170,7 @@ Partial Public Class AttendanceReportForm2
     ''' skips them.
     ''' </summary>
     Friend Sub HighlightSelectedRows()
-        If _context IsNot Nothing AndAlso _context.MailItems IsNot Nothing Then
+        If _context IsNot Nothing AndAlso _context.Reminders IsNot Nothing Then
             Dim grid As C1FlexGrid = Nothing
             If TypeOf _context Is ReportWindow Then
                 grid = DetailGrid
@@ -183,7 +183,7 @@ Partial Public Class AttendanceReportForm2
             End If
             Dim hasSelectColumn As Boolean = grid.Cols.Contains(StringTable.GetString(49729))
             With grid
-                For Each item As MailItem In _context.MailItems
+                For Each item As MailItem In _context.Reminders
                     If item.Recipient IsNot Nothing Then
                         Dim row As Row = GridRowHelpers.FindRowByUserData(grid, item.Recipient)
                         If row IsNot Nothing Then
@@ -232,14 +232,14 @@ Partial Public Class AttendanceReportForm2
     Private Sub RefreshGrid()
         If _context IsNot Nothing Then
             Me.Cursor = Cursors.WaitCursor
-            _context.Reload()
+            _context.BuildGroups()
             Me.Cursor = Cursors.Default
         End If
     End Sub
 
     Private Sub ShowInfoDialog()
         Dim previewForm As New PrintPreviewForm
-        previewForm._documents = _context.Documents
+        previewForm._documents = _context.PrintDocuments
         Dim result As DialogResult = previewForm.ShowDialog(Me)
     End Sub
 
@@ -258,7 +258,7 @@ Partial Public Class AttendanceReportForm2
         If _context IsNot Nothing Then
             Me.Cursor = Cursors.WaitCursor
             Dim folder As String = Application.CommonAppDataPath
-            Dim reportName As String = _context.ExportName
+            Dim reportName As String = _context.ReportTitle
             Dim fileName As String = folder & StringTable.GetString(82333) & reportName & StringTable.GetString(29771) & Today.ToString(StringTable.GetString(219643)) & StringTable.GetString(219664)
             Dim files() As String = Directory.GetFiles(folder, reportName & StringTable.GetString(14556), SearchOption.TopDirectoryOnly)
             For Each existingFile As String In files
@@ -267,7 +267,7 @@ Partial Public Class AttendanceReportForm2
             ' An export error is reported to the user, and the recent-files list and cursor are
             ' still updated afterwards.
             Try
-                _context.ExportTo(fileName)
+                _context.TrySave(fileName)
             Catch ex As Exception
                 MsgBox(StringTable.GetString(219673) & fileName, MsgBoxStyle.Critical, StringTable.GetString(219732))
             End Try

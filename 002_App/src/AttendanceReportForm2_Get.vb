@@ -243,9 +243,9 @@ Partial Public Class AttendanceReportForm2
         ButtonFlowPanel.Visible = True
         SaveButton.Visible = True
         With _context
-            NoteLabel.Text = .Title
+            NoteLabel.Text = .ReportTitle
             NoteLabel.Visible = True
-            SaveButton.Text = String.Format(StringTable.GetString(217979), .Title)
+            SaveButton.Text = String.Format(StringTable.GetString(217979), .ReportTitle)
             ' Fields is a bit mask: 1 preview, 2 header, 4 summary, 8 list, 16 detail. For
             ' example, Fields = 10 shows the header and list panels.
             If (.Fields And 2) = 2 Then
