@@ -17,4 +17,13 @@ Partial Public Class BatchFormFilter
             Next
         Next
     End Sub
+
+    ' The other families holding the same bank account value (debit or credit).
+    Public Shared Function LoadGroups(ByVal connection As String, ByVal value As String, ByVal exceptId As Integer) As BatchFormFilter
+        Dim list As New BatchFormFilter
+        For Each a As Account In New AttendanceService(connection).GetFamilies()
+            If a.Id <> exceptId AndAlso (a.Discount = value OrElse a.EndDate = value) Then list.AddItem(a)
+        Next
+        Return list
+    End Function
 End Class

@@ -10,4 +10,10 @@ Partial Friend Class Dispatcher
             Return EndDate
         End Get
     End Property
+
+    Public ReadOnly Property Relative As String
+        Get
+            Return Name
+        End Get
+    End Property
 End Class
