@@ -91,8 +91,8 @@ Public Class StudentSelectionForm
                 If myChild Is Nothing Then Continue For
                 ' Entries marked for delete or marked historical are skipped, so only current
                 ' students are listed.
-                If DirectCast(myChild, IEditable(Of ChildItem)).MarkForDelete = True Then Continue For
-                If DirectCast(myChild, IEditable(Of ChildItem)).IsHistorical = True Then Continue For
+                If DirectCast(myChild, IEditable(Of ChildItem)).IsDeleted = True Then Continue For
+                If myChild.IsHistorical = True Then Continue For
 
                 Dim myStudent As Student
                 myStudent = myChild.Student
@@ -119,8 +119,8 @@ Public Class StudentSelectionForm
 
                 For Each myAssignment As Assignment In mTheStudentsBySection.StudentList
                     If myAssignment Is Nothing Then Continue For
-                    If DirectCast(myAssignment, IEditable(Of Assignment)).MarkForDelete = True Then Continue For
-                    If DirectCast(myAssignment, IEditable(Of Assignment)).IsHistorical = True Then Continue For
+                    If DirectCast(myAssignment, IEditable(Of Assignment)).IsDeleted = True Then Continue For
+                    If myAssignment.IsHistorical = True Then Continue For
 
                     Dim myStudent As Student
                     myStudent = myAssignment.Student
