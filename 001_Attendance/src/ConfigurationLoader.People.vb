@@ -44,6 +44,14 @@ Partial Public Class ConfigurationLoader
         End Property
     End Structure
 
+    Partial Public Structure FormatSettings
+        Public ReadOnly Property SenderName As PersistentValue(Of String)
+            Get
+                Return Placeholder
+            End Get
+        End Property
+    End Structure
+
     Partial Public Structure LabelSettings
         Public ReadOnly Property VenueList As PersistentValue(Of String)
             Get

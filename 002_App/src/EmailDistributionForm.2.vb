@@ -36,11 +36,11 @@ Partial Class EmailDistributionForm
     Friend WithEvents CountLabel As Label
     Private WithEvents SmtpSender As System.Net.Mail.SmtpClient
 
-    Private Sub HandleSettingsClick(sender As Object, e As EventArgs) Handles SettingsButton.Click
+    Private Sub HandleSettingsClick(sender As Object, e As EventArgs) Handles PrimaryButton.Click
         OnSendClicked()
     End Sub
 
-    Private Sub HandleCancelSend(sender As Object, e As EventArgs) Handles CancelSendButton.Click
+    Private Sub HandleCancelSend(sender As Object, e As EventArgs) Handles SecondaryButton.Click
         ' Cancelling makes SendCompleted arrive with Cancelled set. That branch only cleans
         ' up, because sending has already been ended here.
         If SmtpSender IsNot Nothing Then SmtpSender.SendAsyncCancel()
@@ -127,7 +127,7 @@ Partial Class EmailDistributionForm
         End If
     End Sub
 
-    Private Sub HandleAddAttachmentClick(sender As Object, e As EventArgs) Handles InsertTextButton.Click
+    Private Sub HandleAddAttachmentClick(sender As Object, e As EventArgs) Handles ThirdButton.Click
         InsertDefaultText()
     End Sub
 
@@ -139,7 +139,7 @@ Partial Class EmailDistributionForm
         InsertDefaultTextAndFocus()
     End Sub
 
-    Private Sub HandleRadioChecked(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged, RadioButton4.CheckedChanged, RadioButton5.CheckedChanged, RadioButton6.CheckedChanged, RadioButton7.CheckedChanged
+    Private Sub HandleRadioChecked(sender As Object, e As EventArgs) Handles OptionRadioOne.CheckedChanged, OptionRadioTwo.CheckedChanged, OptionRadioThree.CheckedChanged, OptionRadioFour.CheckedChanged, OptionRadioFive.CheckedChanged, OptionRadioSix.CheckedChanged, OptionRadioSeven.CheckedChanged
         Dim radio As RadioButton
         If TypeOf sender Is RadioButton Then
             radio = DirectCast(sender, RadioButton)

@@ -321,7 +321,7 @@ Partial Public Class EmailDistributionForm
         ' Rows that already carry an error text are skipped without a send attempt. Each skip
         ' recurses once, so stack depth grows with the number of consecutive skipped rows.
         If _currentPageIndex >= Pages.Count Then
-            FinishSending(False)
+            EndSending(False)
         Else
             item = Pages(_currentPageIndex)
             If Not String.IsNullOrWhiteSpace(item.ErrorMessage) Then
@@ -349,7 +349,7 @@ Partial Public Class EmailDistributionForm
                             ' With no schedule nothing can be addressed, so the batch ends instead
                             ' of failing each row.
                             If _schedule Is Nothing Then
-                                FinishSending(False)
+                                EndSending(False)
                                 Return
                             End If
 
@@ -380,7 +380,7 @@ Partial Public Class EmailDistributionForm
                                     ' row.
                                     MsgBox(StringTable.GetString(103810), MsgBoxStyle.Critical, StringTable.GetString(103958))
                                     ApplyRowStyle(MailItem.SendStage.Failed, "")
-                                    FinishSending(False)
+                                    EndSending(False)
                                     Return
                                 End Try
                             End If
@@ -394,7 +394,7 @@ Partial Public Class EmailDistributionForm
                             ApplyRowStyle(MailItem.SendStage.Failed, ex.Message)
                             ResultsListView.Items.Add(ex.Message)
                             CleanUpSendState(message)
-                            FinishSending(False)
+                            EndSending(False)
                         End Try
                     End If
                 End With

@@ -156,7 +156,7 @@ Partial Public Class EmailDistributionForm
 
     Private Sub PickTextColor(ByVal sender As Object, _
                               ByVal e As System.EventArgs) _
-                              Handles TextColorButton.Click
+                              Handles ToolStripSendButton.Click
 
         If ColorPicker.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ContentEditor.SelectionColor = ColorPicker.Color
@@ -236,7 +236,7 @@ Partial Public Class EmailDistributionForm
 
         _contact = AppContext.AppDatabase.DataCache.Contact
 
-        _pageBinding = _contact.CreateBinding()
+        _pageBinding = _contact.GetFamilies()
         _daySelection = AppContext.AppDatabase.DataCache.DaySelection
         _gridSource = AppContext.AppDatabase.DataCache.GridSource
 
@@ -245,14 +245,14 @@ Partial Public Class EmailDistributionForm
     Private Sub ConnectPageController()
         _mergeEngine = _
             New ReportFilter(AppContext.AppDatabase.Connection, _
-                             AppContext.Codes.CurrentCode)
+                             AppContext.Codes.Current)
 
         ' Contacts are reloaded before the merge engine gets them, so it sees current data.
         _contact.Reload()
 
-        _mergeEngine.SetContacts(_contact)
-        _mergeEngine.SetGridSource(_gridSource)
-        _mergeEngine.SetDaySelection(_daySelection)
+        _mergeEngine.SetBatches(_contact)
+        _mergeEngine.SetTeachers(_gridSource)
+        _mergeEngine.SetChanges(_daySelection)
         ' Marks the page set as needing a refresh after the engine is rewired.
         _isDirty = True
 

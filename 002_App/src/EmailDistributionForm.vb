@@ -121,7 +121,7 @@ Partial Public Class EmailDistributionForm
     Private _family As DocumentInfo
     Private _gridSource As AccountKey
     Private _daySelection As BranchKey
-    Private _mergeEngine As EntryList3
+    Private _mergeEngine As ReportFilter
     Friend _sendStage As SendStage
     Private _isPreviewing As Boolean = False
     Private _retryCount As Integer = 0

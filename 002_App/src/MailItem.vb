@@ -58,6 +58,12 @@ Public Class MailItem
         End Set
     End Property
 
+    Public ReadOnly Property Details As MailItem
+        Get
+            Return Me
+        End Get
+    End Property
+
     Public ReadOnly Property Contact As ContactGroup
         Get
             Return Group

@@ -1,0 +1,3 @@
+' A document's details (held by the e-mail distribution form).
+Public Class DocumentInfo
+End Class
