@@ -21,15 +21,20 @@ Public Class LessonsTests
 
     <Fact>
     Public Sub AHolidayClosesADayOfTheTerm()
+        Dim previous = App.AppContext.AppDatabase
         App.AppContext.AppDatabase = New App.AppStartup(IO.Path.Combine(IO.Path.GetTempPath(), "lessons.jsp"))
-        Dim holidays As New App.DateValidator()
-        holidays.Add(New Attendance.Entry With {.HolidayDate = #3/16/2027#})
-        App.AppContext.AppDatabase.DataCache.Holidays = holidays
-        Dim term As New App.Dispatcher With {.StartDate = #3/1/2027#, .EndDate = #6/30/2027#}
-        Assert.True(term.IsSchoolDay(#3/15/2027#))
-        Assert.False(term.IsSchoolDay(#3/16/2027#))
-        Assert.Equal(#3/17/2027#, term.NextSchoolDay(#3/15/2027#))
-        Assert.True(term.IsClosed(#7/1/2027#))
+        Try
+            Dim holidays As New App.DateValidator()
+            holidays.Add(New Attendance.Entry With {.HolidayDate = #3/16/2027#})
+            App.AppContext.AppDatabase.DataCache.Holidays = holidays
+            Dim term As New App.Dispatcher With {.StartDate = #3/1/2027#, .EndDate = #6/30/2027#}
+            Assert.True(term.IsSchoolDay(#3/15/2027#))
+            Assert.False(term.IsSchoolDay(#3/16/2027#))
+            Assert.Equal(#3/17/2027#, term.NextSchoolDay(#3/15/2027#))
+            Assert.True(term.IsClosed(#7/1/2027#))
+        Finally
+            App.AppContext.AppDatabase = previous
+        End Try
     End Sub
 
     <Fact>
@@ -58,12 +63,17 @@ Public Class TermTests
         Dim terms As New App.Selector(cs)
         Assert.Equal("Spring", terms.FindByDate(#3/15/2027#).Title)
         Assert.Null(terms.FindByDate(#7/15/2027#))
+        Dim previous = App.AppContext.AppDatabase
         App.AppContext.AppDatabase = New App.AppStartup(file)
-        Using f As New App.SchoolYearSelectForm
-            f.Show()
-            Application.DoEvents()
-            Assert.Equal(2, f.YearGrid.Rows.Count)
-            Assert.Equal("Spring", DirectCast(f.YearGrid.Rows(1).UserData, App.Dispatcher).Title)
-        End Using
+        Try
+            Using f As New App.SchoolYearSelectForm
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal(2, f.YearGrid.Rows.Count)
+                Assert.Equal("Spring", DirectCast(f.YearGrid.Rows(1).UserData, App.Dispatcher).Title)
+            End Using
+        Finally
+            App.AppContext.AppDatabase = previous
+        End Try
     End Sub
 End Class
