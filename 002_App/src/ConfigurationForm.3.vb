@@ -105,7 +105,7 @@ Partial Public Class ConfigurationForm
         ToggleButton.Visible = HintLabel.Visible
     End Sub
 
-    Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+    Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         Dialogs.ShowEmptyPrompt()
     End Sub
 

@@ -5,25 +5,25 @@ Partial Public Class ConfigurationForm
     Private Sub DeletePage(ByVal page As Student)
         If (page Is Nothing) Then Return
         ' Deletion needs a Yes answer. Any other reply leaves the project untouched.
-        If MsgBox("是否删除项目[ " & page.c75664a4355d424e165a70adc278a5719 & " ]?", MsgBoxStyle.YesNo, "删除项目提示") <> MsgBoxResult.Yes Then Return
-        Dim records As String = page.cd2250b9ea3756fbd6de90c522544f025(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+        If MsgBox("是否删除项目[ " & page.Name & " ]?", MsgBoxStyle.YesNo, "删除项目提示") <> MsgBoxResult.Yes Then Return
+        Dim records As String = page.Family.GetBlockReason(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
         ' A non-empty result means goods transaction records exist. Deletion stops here, and the
         ' result text is shown to the user.
         If records.Length > 0 Then
             MsgBox("项目存在货物交易记录，不能删除！" & vbCrLf & records & StringTable.GetString(131416), MsgBoxStyle.Information, "")
         Else
-            Dim settings As AppSettings = page.c73c8cf1d085d263d379a8f6ecb6401c8
-            page.c63d01309574ea45bed2f46c1d691c5a0()
-            page.c392b50e57355c40f1dfab33b5bcdc858(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+            Dim settings As AppSettings = page.Family
+            page.MarkDeleted()
+            page.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
             ' The page is detached from its settings only after its own database call has run. The
             ' count check below then sees the remaining pages.
-            settings.c9656995133a9d320b2046b512e934cd1(page)
+            settings.RemoveStudent(page)
             ' When no pages are left, the settings object is processed and written as well. A
             ' failure there is reported, but the list is still refreshed.
-            If settings.c827df20b7fdf1d61a4e132a05c321666.Count = 0 Then
-                settings.c63d01309574ea45bed2f46c1d691c5a0()
+            If settings.Students.Count = 0 Then
+                settings.MarkDeleted()
                 Try
-                    settings.c392b50e57355c40f1dfab33b5bcdc858(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+                    settings.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
                 Catch ex As Exception
                     LogModule.ShowError(ex, True)
                 End Try
@@ -91,13 +91,13 @@ Partial Public Class ConfigurationForm
     End Sub
     Private Sub FillRow(ByVal row As C1.Win.C1FlexGrid.Row, ByVal item As ChapterItem)
         If row Is Nothing OrElse item Is Nothing Then Return
-        row.Item("c598960effc871178ad94e57f43c150c8") = item.c2a87ed1f20e629693034ee7d3df59342
+        row.Item("c598960effc871178ad94e57f43c150c8") = item.CorrespondenceDate
         ' The selection and delete handlers read the row's item back from UserData.
         row.UserData = item
-        row.Item("c6b2a82c8eb4f4606a2143b1c3d47d579") = item.ce25bfd8aa67c28e77ef0e4e531881367
+        row.Item("c6b2a82c8eb4f4606a2143b1c3d47d579") = item.MessageType
         Dim range As C1.Win.C1FlexGrid.CellRange = Me.ItemGrid.GetCellRange(row.Index, Me.ItemGrid.Cols.Item("c6b2a82c8eb4f4606a2143b1c3d47d579").Index)
         With range
-            If SelectionChecker.c0b5e952e328d85953225374726b273a1(item.caf900e40455aa13f7c5fc8b0ee2b6524, 1) Then
+            If SelectionChecker.c0b5e952e328d85953225374726b273a1(item.Notes, 1) Then
                 .Image = AppContext.cbe21dea18cec67ab713678c71faeb836.Images(0)
                 .StyleNew.ImageAlign = C1.Win.C1FlexGrid.ImageAlignEnum.RightTop
                 .Style.ImageSpacing = 0
@@ -119,45 +119,45 @@ Partial Public Class ConfigurationForm
         If Me._isDirty = False OrElse item Is Nothing Then Return
         _controlGroup.SetDisabled(Me.EditButton2, True)
         Me.EditButton2.Enabled = _controlGroup.CanEdit(Me.EditButton2)
-        Me.RenameTextBox.Visible = True : Me.RenameTextBox.Text = item.caf900e40455aa13f7c5fc8b0ee2b6524
+        Me.RenameTextBox.Visible = True : Me.RenameTextBox.Text = item.Notes
         Me._selectedItem = item
     End Sub
 
     Private Sub AddChapter()
         If Me._chapterItems Is Nothing Then Return
-        If Me._selectedPage Is Nothing OrElse Me._selectedPage.c73c8cf1d085d263d379a8f6ecb6401c8 Is Nothing Then Return
+        If Me._selectedPage Is Nothing OrElse Me._selectedPage.Family Is Nothing Then Return
         Dim dialog As Form = New CorrespondenceForm
         ' The dialog receives the current project's settings. Only an OK result with a non-null
         ' item is stored.
-        CType(dialog, CorrespondenceForm)._sender = Me._selectedPage.c73c8cf1d085d263d379a8f6ecb6401c8
+        CType(dialog, CorrespondenceForm)._sender = Me._selectedPage.Family
         Dim result As DialogResult = dialog.ShowDialog()
         If result <> Windows.Forms.DialogResult.OK Then Return
-        Dim newItem As ChapterItem = CType(dialog, CorrespondenceForm).cdb8eca820d2b6c9e5ae7f5505d558a21
+        Dim newItem As ChapterItem = CType(dialog, CorrespondenceForm).NewMessage
         If (newItem Is Nothing) Then Return
         Try
-            newItem.c392b50e57355c40f1dfab33b5bcdc858(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
-            Me._chapterItems.cea3d99f3d98144e2072690aaf38ff09c(newItem)
+            newItem.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+            Me._chapterItems.Add(newItem)
         Catch ex As Exception
             LogModule.ShowError(ex, True)
         End Try
         ' The grid is rebuilt even when the save failed, so it shows what the database holds.
-        Me.PopulateGrid(Me._selectedPage.c73c8cf1d085d263d379a8f6ecb6401c8)
+        Me.PopulateGrid(Me._selectedPage.Family)
     End Sub
 
     Private Sub DeleteAllChapters()
         If Me._chapterItems Is Nothing OrElse Me._chapterItems.Count <= 0 Then Return
         If MsgBox("确定删除当前项目下的所有联系人信息吗？", MsgBoxStyle.YesNo, "删除提示") <> MsgBoxResult.Yes Then Return
         For Each item As ChapterItem In Me._chapterItems
-            item.c63d01309574ea45bed2f46c1d691c5a0()
+            item.MarkDeleted()
         Next
         Try
-            Me._chapterItems.c392b50e57355c40f1dfab33b5bcdc858(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+            Me._chapterItems.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
             ' The collection is cleared only if the write succeeds.
             Me._chapterItems.Clear()
         Catch ex As Exception
             LogModule.ShowError(ex, True)
         End Try
-        Me.PopulateGrid(Me._selectedPage.c73c8cf1d085d263d379a8f6ecb6401c8)
+        Me.PopulateGrid(Me._selectedPage.Family)
     End Sub
 
     Private Sub DeleteSelectedChapter()
@@ -165,16 +165,16 @@ Partial Public Class ConfigurationForm
         ' With no row selected, single delete is disabled and nothing is written.
         If selected Is Nothing Then Me.EditButton2.Enabled = False : _controlGroup.SetDisabled(Me.EditButton2, False) : Return
         With selected
-            .c63d01309574ea45bed2f46c1d691c5a0()
+            .MarkDeleted()
             Try
-                Me._chapterItems.c392b50e57355c40f1dfab33b5bcdc858(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+                Me._chapterItems.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
                 ' The item leaves the collection only after the write succeeds.
                 Me._chapterItems.Remove(selected)
             Catch ex As Exception
                 LogModule.ShowError(ex, True)
             End Try
         End With
-        Me.PopulateGrid(Me._selectedPage.c73c8cf1d085d263d379a8f6ecb6401c8)
+        Me.PopulateGrid(Me._selectedPage.Family)
     End Sub
 
     Private Sub ConfigureGrid2()
@@ -187,28 +187,28 @@ Partial Public Class ConfigurationForm
         ' Details are cleared before the page check, so no page or a flagged page leaves blank
         ' fields.
         Me.ClearDetails()
-        If Me._selectedPage Is Nothing OrElse Me._selectedPage.c86feb905a85790d87ecf21397c2dec57 = True Then Return
+        If Me._selectedPage Is Nothing OrElse Me._selectedPage.IsDeleted = True Then Return
         Try
             With Me._selectedPage
-                Dim pageName As String = CommonHelpers.AsString(.ce889ed37abb84660536c0bce11481339)
-                Dim pageCode As String = CommonHelpers.AsString(.c83c3067266f6f9a8a66c9fc0aa9eae19)
-                If .c116da8b4cf73feae2eecfc84bd1b09c8 Then
+                Dim pageName As String = CommonHelpers.AsString(.FullName)
+                Dim pageCode As String = CommonHelpers.AsString(.Code)
+                If .IsSettled Then
                     Me.AuthorLabel.Text = "自有项目"
                 Else
-                    Me.AuthorLabel.Text = .cf70ec4d498a6a76450400903e579dea9
+                    Me.AuthorLabel.Text = .Reference
                 End If
                 Me.CaptionLabel.Text = pageName & "（" & pageCode
-                Me.EditorLabel.Text = CommonHelpers.FormatPhoneNumber(.c73c8cf1d085d263d379a8f6ecb6401c8.c876d60cf146e67349442ed711887995c)
-                Me.CreatedLabel.Text = CommonHelpers.FormatPhoneNumber(.c73c8cf1d085d263d379a8f6ecb6401c8.cd765ddf3f3f4c6d1403d173233fb5cb3)
-                Me.HintLabel2.Text = .c73c8cf1d085d263d379a8f6ecb6401c8.c20e4a9ab8cb8fc2eb1232ad86870656c
-                Me.RevisionLabel.Text = .c73c8cf1d085d263d379a8f6ecb6401c8.c44c9a0bb6e59a88893a2d6bd6af32bb2
-                Me.CodeLabel.Text = .c73c8cf1d085d263d379a8f6ecb6401c8.c5cdf1f6f1708ae3edd51b7919ca6dd66
-                Me.DescriptionLabel.Text = .c73c8cf1d085d263d379a8f6ecb6401c8.cc49a7a6a60a850fa22e549ad3e70f026
-                Me.OwnerLabel.Text = .c89b1925d7d2f69673a0a9babe2a535bc
+                Me.EditorLabel.Text = CommonHelpers.FormatPhoneNumber(.Family.PhoneNumber)
+                Me.CreatedLabel.Text = CommonHelpers.FormatPhoneNumber(.Family.SecondPhoneNumber)
+                Me.HintLabel2.Text = .Family.Address
+                Me.RevisionLabel.Text = .Family.City
+                Me.CodeLabel.Text = .Family.Code
+                Me.DescriptionLabel.Text = .Family.Email
+                Me.OwnerLabel.Text = .Description
                 ' Uses 24-hour time, so 2:05 PM shows as 14:05:00.
-                Me.DateLabel.Text = Format(.c499f9bdf2dca05a1cd15b7deeaa5ad83, "yyyy-MM-dd HH:mm:ss")
-                Me.NotesLabel.Text = .c926ba236a592b847ed0a1532c7f88239
-                Me.NameTextBox.Text = .caf900e40455aa13f7c5fc8b0ee2b6524
+                Me.DateLabel.Text = Format(.RegisteredDate, "yyyy-MM-dd HH:mm:ss")
+                Me.NotesLabel.Text = .Comment
+                Me.NameTextBox.Text = .Notes
             End With
         Catch ex As Exception
             ' A failure while filling labels is shown, but the display and grid are still
@@ -216,7 +216,7 @@ Partial Public Class ConfigurationForm
             MsgBox(ex.Message)
         End Try
         Me.RefreshDisplay()
-        Me.PopulateGrid(Me._selectedPage.c73c8cf1d085d263d379a8f6ecb6401c8)
+        Me.PopulateGrid(Me._selectedPage.Family)
     End Sub
     Private Sub ClearDetails()
         ' Only labels placed directly in DetailsPanel are cleared. Labels inside nested containers
@@ -231,8 +231,8 @@ Partial Public Class ConfigurationForm
         ' Ids of zero or below are ignored.
         If studentId <= 0 Or Me._selectedPage Is Nothing Then Return
         Dim notes As String = CommonHelpers.AsString(Me.NameTextBox.Text)
-        Me._selectedPage.caf900e40455aa13f7c5fc8b0ee2b6524 = notes
-        Me._selectedPage.c392b50e57355c40f1dfab33b5bcdc858(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
+        Me._selectedPage.Notes = notes
+        Me._selectedPage.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
     End Sub
 
 End Class

@@ -61,13 +61,13 @@ Partial Public Class ConfigurationForm
     End Sub
 
 #Region "Events"
-    Private Sub OnNextClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NextButton.Click
+    Private Sub OnNextClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
         ' Keeps the index within 0 to count - 1. With 3 items it stops at 2, and with no items it
         ' does not move.
         If _activeTabIndex < _currentStudentId - 1 Then _activeTabIndex += 1
         ShowItem(_selectedPage, _activeTabIndex)
     End Sub
-    Private Sub OnPreviousClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviousButton.Click
+    Private Sub OnPreviousClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton2.Click
         If _activeTabIndex > 0 Then _activeTabIndex -= 1
         ShowItem(_selectedPage, _activeTabIndex)
     End Sub
@@ -103,7 +103,7 @@ Partial Public Class ConfigurationForm
         ' The index is zero-based but shown one-based: index 0 of 3 items shows 1 and 3.
         FooterLabel.Text = StringTable.GetString(131980) & CStr(index + 1) & StringTable.GetString(131999) & CStr(_currentStudentId)
     End Sub
-    Private Sub OnEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditButton.Click
+    Private Sub OnEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         If _selectedPage Is Nothing Then Exit Sub
 
 
@@ -113,17 +113,17 @@ Partial Public Class ConfigurationForm
         myForm.ShowDialog(Me)
 
     End Sub
-    Private Sub OnAddClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
+    Private Sub OnAddClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportButton.Click
 
         Dim myForm As New StudentRentalsForm
         myForm.Settings = _selectedPage.Account
         myForm.SelectedStudent = _selectedPage
-        myForm.EditMode = False
+        myForm.AddOnLoad = False
 
         Dim dr As System.Windows.Forms.DialogResult = myForm.ShowDialog()
 
     End Sub
-    Private Sub OnViewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewButton.Click
+    Private Sub OnViewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton3.Click
 
         If _selectedPage Is Nothing Then Exit Sub
         If _selectedPage.Account Is Nothing Then Exit Sub
@@ -184,7 +184,7 @@ Partial Public Class ConfigurationForm
 
 #End Region
 
-    Private Sub OnReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportButton.Click
+    Private Sub OnReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
         ShowReportDialog()
     End Sub
     Private Sub ShowReportDialog()

@@ -141,8 +141,8 @@ Partial Public Class ConfigurationForm
 
     Private _activeControl As Control
 
-    Private _chapterItems As SelectedStudentInfo = Nothing
-    Private _selectedItem As BuildInfo = Nothing
+    Private _chapterItems As ChapterItems = Nothing
+    Private _selectedItem As ChapterItem = Nothing
     ''' <summary>
     ''' Created with the form, so it is never Nothing, unlike the two fields above.
     ''' </summary>

@@ -30,7 +30,7 @@ Partial Public Class EntryForm
 
     Private Sub OnShowDetailsClick(ByVal sender As Object, ByVal e As ClickEventArgs) Handles ShowDetailsCommand.Click
         Dim f As New StudentRentalsForm
-        f.SelectedLesson = Me.SelectedLesson
+        f.Settings = Me.SelectedLesson
         f.ShowDialog()
     End Sub
 

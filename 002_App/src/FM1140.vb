@@ -18,7 +18,7 @@ Partial Public Class ConfigurationForm
     Friend Shared Instance As ConfigurationForm
     Dim _lessonRecord As PageStore
     Dim _pageSource As BranchKey
-    Dim _historyView As HistoryView
+    Dim _historyView As Catalog2
 
     Private Sub ApplyControlStates()
         Dim btn As System.Windows.Forms.Control
@@ -190,8 +190,8 @@ Partial Public Class ConfigurationForm
 
     End Sub
 
-    Private Shared Function GetBuildTime(ByVal item As BuildInfo) As Date
-        Return item.BuildTime
+    Private Shared Function GetBuildTime(ByVal item As ChapterItem) As Date
+        Return item.CorrespondenceDate
     End Function
 
 #End Region
