@@ -95,7 +95,7 @@ Partial Public Class ConfigurationForm
             .Rows(5)(1) = Format(item.StartDate(Nothing), StringTable.GetString(13879))
             .Rows(6)(1) = Format(item.StartTime(Nothing), StringTable.GetString(13879))
 
-            .Rows(7)(1) = item.Duration(Nothing).ToString(StringTable.GetString(18709))
+            .Rows(7)(1) = item.Duration.ToString(StringTable.GetString(18709))
             .Rows(8)(1) = item.TravelTime(Nothing).ToString(StringTable.GetString(18709))
 
         End With
@@ -171,9 +171,9 @@ Partial Public Class ConfigurationForm
         If _lessonRecord Is Nothing Then Exit Sub
         ' The lesson cache is cleared first so family members and payments are loaded against
         ' fresh lesson data.
-        _lessonRecord.ClearCache()
-        _familyMemberRecord.LoadFamilyMembers(AppContext.AppDatabase.Connection, AppContext.Codes, _lessonRecord, _rentalRecord, Nothing, _pageSource)
-        _paymentRecord.LoadPayments(AppContext.AppDatabase.Connection, AppContext.Codes, _lessonRecord, _rentalRecord, Nothing, _pageSource)
+        _lessonRecord.Reload()
+        _familyMemberRecord.Fill(AppContext.AppDatabase.Connection, AppContext.Codes, _lessonRecord, _rentalRecord, Nothing, _pageSource)
+        _paymentRecord.Fill(AppContext.AppDatabase.Connection, AppContext.Codes, _lessonRecord, _rentalRecord, Nothing, _pageSource)
     End Sub
 
     Public Sub SaveAndReset()

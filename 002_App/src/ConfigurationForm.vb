@@ -124,11 +124,11 @@ Partial Public Class ConfigurationForm
     Private _activeTabIndex As Integer = 0
     Private _selectedPage As Student
 
-    Private _familyMemberRecord As DateRangeFilter
-    Private _paymentRecord As ConflictingLessons
+    Private _familyMemberRecord As DetailBinder
+    Private _paymentRecord As DetailRecordSet
 
 
-    Private _rentalRecord As AccountKey
+    Private _rentalRecord As TeacherCollection
 
     ''' <summary>
     ''' Starts empty rather than Nothing, so string members can be called on it before anything is

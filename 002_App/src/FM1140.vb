@@ -17,7 +17,7 @@ Partial Public Class ConfigurationForm
 #Region " Khai bao bien va ham cho form khai bao "
     Friend Shared Instance As ConfigurationForm
     Dim _lessonRecord As PageStore
-    Dim _pageSource As BranchKey
+    Dim _pageSource As ChangeEventArgs
     Dim _historyView As Catalog2
 
     Private Sub ApplyControlStates()

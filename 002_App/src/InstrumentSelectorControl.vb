@@ -1,8 +1,8 @@
 Partial Public Class InstrumentSelectorControl
 
     Dim lgbrush As System.Drawing.Drawing2D.LinearGradientBrush
-    Dim InstrumentList As BranchKey
-    Dim InstrumentGroupList As CorrespondenceRecord
+    Dim InstrumentList As List(Of Instrument)
+    Dim InstrumentGroupList As List(Of InstrumentGroup)
 
     '///////////////////////////////////////////////////
     'Events
@@ -34,7 +34,7 @@ Partial Public Class InstrumentSelectorControl
     End Sub
 
     Private Sub ApplyButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
-        Dim InstList As BranchKey = GetFilteredList()
+        Dim InstList As List(Of Instrument) = GetFilteredList()
         ' Handlers receive only the checked instruments.
         RaiseEvent InstrumentsApplied(InstList)
     End Sub
@@ -239,8 +239,8 @@ Partial Public Class InstrumentSelectorControl
         End If
     End Sub
 
-    Private Function GetFilteredList() As BranchKey
-        Dim FilteredList As New BranchKey
+    Private Function GetFilteredList() As List(Of Instrument)
+        Dim FilteredList As New List(Of Instrument)
 
         Dim rowCount = InstrumentGrid.Rows.Count
         For Each fr As C1.Win.C1FlexGrid.Row In InstrumentGrid.Rows
@@ -259,14 +259,14 @@ Partial Public Class InstrumentSelectorControl
 
                 Dim inst As Instrument = TryCast(fr.UserData, Instrument)
                 If inst IsNot Nothing Then
-                    FilteredList.AddItem(inst)
+                    FilteredList.Add(inst)
                 End If
             End If
         Next
         Return FilteredList
     End Function
 
-    Public Delegate Sub InstrumentsAppliedHandler(ByVal FilterInstrumentList As BranchKey)
+    Public Delegate Sub InstrumentsAppliedHandler(ByVal FilterInstrumentList As List(Of Instrument))
     Public Delegate Sub CancelRequestedHandler()
 
 End Class

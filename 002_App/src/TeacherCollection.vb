@@ -70,4 +70,10 @@ Public Class TeacherCollection
             t.Save(connection)
         Next
     End Sub
+
+    Public Sub SetPageSource(ByVal instruments As Object)
+        For Each t As Teacher In Me
+            t.Instruments = instruments
+        Next
+    End Sub
 End Class
