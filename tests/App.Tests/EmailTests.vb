@@ -1,0 +1,58 @@
+Imports System.Diagnostics
+
+' E-mail distribution: a family's message goes to the server the open file's mail settings name.
+Public Class EmailTests
+    <Fact>
+    Public Sub AFamilysMessageGoesToTheServerTheMailSettingsName()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port = DirectCast(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim received As New Text.StringBuilder
+        Dim server = New Process With {.StartInfo = New ProcessStartInfo("/usr/bin/python3", "-u -m aiosmtpd -n -l 127.0.0.1:" & port) With {.UseShellExecute = False, .RedirectStandardOutput = True}}
+        AddHandler server.OutputDataReceived, Sub(s, e)
+                                                   SyncLock received
+                                                       received.AppendLine(e.Data)
+                                                   End SyncLock
+                                               End Sub
+        server.Start()
+        server.BeginOutputReadLine()
+        Try
+            Assert.Equal("", App.AppUtilities.ImportFile(DataLayerTests.NewDatabase().Split(""""c)(1)))
+            With App.AppContext.Environment2.MailSettings
+                .SmtpServer.Value = "127.0.0.1" : .Port.Value = port : .IsApproved.Value = False
+                .UserName.Value = "office" : .Password.Value = "secret" : .EmailAddress.Value = "office@school.test"
+            End With
+            Dim item As New App.MailItem With {.Group = New Attendance.Account With {.Name = "Lee", .Email = "lee@family.test"}}
+            Using f As New App.EmailDistributionForm
+                f.OriginalPages = New Attendance.ItemCollection From {item}
+                f.Show()
+                f.SubjectTextBox.Text = "Recital on Sunday"
+                Dim until = Now.AddSeconds(10)
+                Do
+                    Try
+                        Using c As New Net.Sockets.TcpClient("127.0.0.1", port)
+                        End Using
+                        Exit Do
+                    Catch ex As Net.Sockets.SocketException
+                        Threading.Thread.Sleep(100)
+                    End Try
+                Loop While Now < until
+                f.PrimaryButton.PerformClick()
+                until = Now.AddSeconds(20)
+                While Now < until AndAlso (item.Status = App.MailItem.SendStage.Pending OrElse item.Status = App.MailItem.SendStage.Sending)
+                    Application.DoEvents()
+                End While
+            End Using
+            Assert.Equal(App.MailItem.SendStage.Sent, item.Status)
+            Threading.Thread.Sleep(500)
+            SyncLock received
+                Assert.Contains("lee@family.test", received.ToString())
+                Assert.Contains("Recital on Sunday", received.ToString())
+            End SyncLock
+        Finally
+            App.AppUtilities.ResetCurrentFile()
+            server.Kill()
+        End Try
+    End Sub
+End Class
