@@ -12,6 +12,7 @@ Partial Public Class EmailDistributionForm
                 UpdateRow(row, item)
             Next
         End With
+        StatusLabel.Text = CStr(OriginalPages.Count)
         UpdateSelectedCount()
     End Sub
 
