@@ -17,4 +17,12 @@ Public Class FormsTests
         End Using
         Assert.Equal(IO.File.ReadAllBytes(db), IO.File.ReadAllBytes(file.BackupPath))
     End Sub
+
+    <Fact>
+    Public Sub ViewLogWindowOpens()
+        Using f As New App.LogEntryForm
+            f.Show()
+            Assert.True(f.Visible)
+        End Using
+    End Sub
 End Class
