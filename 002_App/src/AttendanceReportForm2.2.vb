@@ -94,11 +94,11 @@ Partial Public Class AttendanceReportForm2
             Return
         End If
         Dim connectionString = AppContext.AppDatabase.ConnectionString
-        Dim currentId = AppContext.Codes.CurrentId
+        Dim currentId = AppContext.Codes.Current
         With report
             If Me.HasOption(report, ContactReport.RequestPart.Title) Then
                 If _titleSettings Is Nothing Then
-                    _titleSettings = New TitleSettings(connectionString)
+                    _titleSettings = New ConfigurationLoader(connectionString)
                 End If
                 .Title = _titleSettings
             End If
@@ -121,7 +121,7 @@ Partial Public Class AttendanceReportForm2
             If Me.HasOption(report, ContactReport.RequestPart.Batches) Then
                 If _chart Is Nothing Then
                     _chartBuilder = New AttendanceService(connectionString)
-                    _chart = _chartBuilder.LoadBatches()
+                    _chart = _chartBuilder.CreateFilter()
                 Else
                     _chartBuilder.Clear()
                     _chartBuilder.Reload()

@@ -129,7 +129,7 @@ Partial Public Class AttendanceReportForm2
             row.item(StringTable.GetString(218563)) = CommonHelpers.FormatPhoneNumber(.WorkPhone)
             row.item(StringTable.GetString(23369)) = row.item(StringTable.GetString(25665))
 
-            row.item(StringTable.GetString(218580)) = MailItem.FormatStatus(account.LastContactInfo, "")
+            row.item(StringTable.GetString(218580)) = MailItem.StatusLabel(account.LastContactInfo, "")
             row.item(StringTable.GetString(218018)) = account.ContactedStatus
 
             row.item(StringTable.GetString(49729)) = True
@@ -241,7 +241,7 @@ Partial Public Class AttendanceReportForm2
 
         If account Is Nothing OrElse startRow Is Nothing Then Exit Sub
         With account
-            Dim notes = .Notes
+            Dim notes = .NoteEntries
 
             If notes Is Nothing OrElse notes.Count <= 0 Then Exit Sub
 

@@ -66,7 +66,7 @@ Partial Public Class AttendanceReportForm2
 
             row("Date") = CommonHelpers.FormatPhoneNumber(.Phone)
             row("Time") = CommonHelpers.FormatPhoneNumber(.Mobile)
-            row("Status") = MailItem.FormatStatus(staff.Status, "")
+            row("Status") = MailItem.StatusLabel(staff.Status, "")
             row("IsChecked") = True
 
             row.UserData = staff

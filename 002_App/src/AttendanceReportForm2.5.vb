@@ -214,7 +214,7 @@ Partial Public Class AttendanceReportForm2
         Dim value As Object
         Dim selectedTeacher As Teacher
         If TypeOf _context Is DetailReport Then
-            Dim options As New ExportOptions
+            Dim options As New TeacherCollection
             For Each row As Row In DataGrid.Rows
                 value = row(StringTable.GetString(49729))
                 ' Unset cells hold a non-Boolean value and count as unchecked.

@@ -146,7 +146,7 @@ Partial Public Class AttendanceReportForm2
         If AppContext.AppDatabase.DataCache.ColumnFilter Is Nothing Then AppContext.AppDatabase.DataCache.ColumnFilter = New ChangeEventArgs(AppContext.AppDatabase.Connection)
         If AppContext.AppDatabase.DataCache.Attendance Is Nothing Then AppContext.AppDatabase.DataCache.Attendance = New AttendanceService(AppContext.AppDatabase.Connection)
         _chartBuilder = AppContext.AppDatabase.DataCache.Attendance
-        _chart = _chartBuilder.CreateChart()
+        _chart = _chartBuilder.CreateFilter()
         _columnFilter = AppContext.AppDatabase.DataCache.ColumnFilter
     End Sub
 
@@ -157,7 +157,7 @@ Partial Public Class AttendanceReportForm2
     Private Sub ConfigureReportComponents()
         _detailBinder = New DetailBinder(AppContext.AppDatabase.Connection, AppContext.Codes.Current)
         _detailRecords = New DetailRecordSet(AppContext.AppDatabase.Connection, AppContext.Codes.Current)
-        _chartBuilder.LoadDetails()
+        _chartBuilder.LoadLessons()
         _detailBinder.Attach(_chartBuilder)
         _detailRecords.Attach(_chartBuilder)
         _detailBinder.ApplySelection(_selectionState)

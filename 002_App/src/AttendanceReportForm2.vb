@@ -136,7 +136,7 @@ Partial Public Class AttendanceReportForm2
     Private _detailRecords As DetailRecordSet
     Private _detailBinder As DetailBinder
     Private _reportFilter As ReportFilter
-    Private _titleSettings As TitleSettings
+    Private _titleSettings As ConfigurationLoader
     Private _columnLayout As ColumnLayout
     Private _printLayout As BalanceStatement
     Private _paymentTransaction As PaymentTransaction

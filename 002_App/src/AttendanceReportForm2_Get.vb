@@ -22,7 +22,7 @@ Partial Public Class AttendanceReportForm2
             ' DirectCast needs the cell value to be a boxed TelephoneContactedStatusEnum; any
             ' other type throws InvalidCastException here.
             Dim eSelected As MailItem.TelephoneContactedStatusEnum = DirectCast(oSelected, MailItem.TelephoneContactedStatusEnum)
-            ci.Status = eSelected
+            CType(ci, Account).ContactedStatus = eSelected
         End If
     End Sub
 
@@ -192,21 +192,21 @@ Partial Public Class AttendanceReportForm2
     End Function
 
     Private Sub UpdateSelectedContactType()
-        Dim selected As RadioButton = FindCheckedRadioButton(ContactTypeGroupBox)
+        Dim selected As RadioButton = FindCheckedRadioButton(LayoutTabs)
         Select Case True
             ' None, Any and no checked button leave _context as it was. A context chosen earlier
             ' stays in place.
-            Case selected Is NoneRadioButton
-            Case selected Is AnyRadioButton
-            Case selected Is PhoneRadioButton
+            Case selected Is GeneralRadioButton
+            Case selected Is TextRadioButton
+            Case selected Is LayoutOption1
                 _context = New PhoneContactType()
-            Case selected Is EmailRadioButton
+            Case selected Is LayoutOption2
                 _context = New LockedState()
-            Case selected Is FaxRadioButton
+            Case selected Is SmallRadioButton
                 _context = New FaxContactType()
             Case selected Is LargeRadioButton
                 _context = New MobileContactType()
-            Case selected Is PagerRadioButton
+            Case selected Is MediumRadioButton
                 _context = New PagerContactType()
             Case selected Is OtherRadioButton
                 _context = New OtherContactType()

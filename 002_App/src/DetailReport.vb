@@ -1,0 +1,4 @@
+' A report whose rows are the teachers in its entries.
+Public Class DetailReport
+    Inherits ContactReport
+End Class

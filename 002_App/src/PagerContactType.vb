@@ -1,0 +1,4 @@
+' A family report the reports window offers as one of its contact types.
+Public Class PagerContactType
+    Inherits ReportWindow
+End Class
