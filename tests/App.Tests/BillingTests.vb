@@ -84,4 +84,20 @@ Public Class BillingTests
         Assert.Equal("Visa", Contact.FormatCode("4111111111111111"))
         Assert.Equal("************1111", Contact.GetMaskedCreditCardNumber("4111111111111111"))
     End Sub
+
+    <Fact>
+    Public Sub AFamilyOwesItsRegistrationUntilTheInvoiceWithTheFeeIsPaid()
+        Dim family As New Attendance.Account()
+        Dim inv As New Invoice With {.TransactionDate = #3/1/2027#}
+        Dim lines As New ChargeLineCollection
+        lines.AddItem(New LedgerEntry With {.EntryType = LedgerEntry.ChargeType.Registration, .Amount = 25D})
+        inv.Lines = lines
+        family.Invoices = New ColumnLayout From {inv}
+        Dim schedule = family.Schedule()
+        Assert.True(schedule.IsRegistrationDue())
+        Assert.True(family.IsEnrollmentFee(False))
+        inv.IsPaid = True
+        Assert.False(schedule.IsRegistrationDue())
+        Assert.Equal(1, schedule.CountRegistrationsPaid(Nothing, Nothing))
+    End Sub
 End Class
