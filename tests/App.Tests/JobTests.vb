@@ -1,0 +1,64 @@
+Imports App
+Imports Attendance
+
+' Jobs of the windows that show a grid, a print preview, a workbook and commands, run under Xvfb.
+Public Class JobTests
+    ' Choose instruments: the window lists the file's instruments by name, the ones already chosen in their own grid.
+    <Fact>
+    Public Sub InstrumentPickerListsTheFilesInstrumentsAndTheChosenOnes()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        DatabaseSchema.CreateDatabase(path)
+        Assert.Equal("", AppUtilities.ImportFile(path))
+        Try
+            DataLayerTests.Insert(AppContext.AppDatabase.Connection, "CREATE TABLE Instruments (Id INTEGER PRIMARY KEY AUTOINCREMENT, Name TEXT, Title TEXT, Description TEXT); INSERT INTO Instruments (Name) VALUES ('Violin'), ('Cello'), ('Piano')")
+            Dim cache As New ChangeEventArgs(AppContext.AppDatabase.Connection)
+            AppContext.AppDatabase.DataCache.Instruments = cache
+            Dim chosen As New ChangeEventArgs()
+            chosen.AddItem(cache.Single(Function(d) d.Name = "Cello"))
+            Using f As New InstrumentSelectionForm With {.SelectedInstruments = chosen}
+                f.Show()
+                Application.DoEvents()
+                Dim master = f.MasterInstrumentList
+                Assert.Equal({"Cello", "Piano", "Violin"}, master.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) DirectCast(r.UserData, Department).Name))
+                Assert.EndsWith("Piano", CStr(master(1, 0)))
+                Assert.False(master.Rows(0).Visible)
+                Dim picked As C1.Win.C1FlexGrid.Row = Assert.Single(f.SelectedInstrumentList.Rows.Cast(Of C1.Win.C1FlexGrid.Row))
+                Assert.Same(chosen(0), picked.UserData)
+                f.Close()
+            End Using
+        Finally
+            AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
+
+    ' A teacher's pay-period attendance sheets (AttendanceReport3) shown in the print preview, one after another.
+    <Fact>
+    Public Sub AttendanceSheetsOfThePeriodAreShownInThePreview()
+        Dim period As New PayPeriod With {.StartDate = #3/1/2027#, .EndDate = #3/14/2027#, .Items = New NodeCollection()}
+        Dim students As New List(Of Account)
+        For Each student In {"Ann", "Tom"}
+            students.Add(New Account With {.FirstName = student, .LastName = "Lee"})
+            Dim teacher As New PhoneCallRecord()
+            teacher.Details.AddUnique(New AttendanceRecord5 With {.CurrentStudent = New AttendanceRecord4 With {.Date = #3/8/2027#}, .StartSlot = 36, .Owner = students.Last()})
+            teacher.Schedule = New CallSchedule With {.CallRecord = teacher, .PayPeriod = period}
+            period.Items.AddUnique(teacher)
+        Next
+        Dim report As New AttendanceReport3 With {.Period = period}
+        report.CollectLessons()
+        report.CollectPrintDocuments()
+        Dim sheets As ArrayList = report.PrintDocuments
+        Using f As New PrintPreviewForm With {._documents = sheets}
+            f.Show()
+            Application.DoEvents()
+            Dim first As C1.C1PrintDocument.C1PrintDocument = sheets(0)
+            Assert.Same(first, f.PrintPreview.Document)
+            Assert.Equal(first.PageCount + CType(sheets(1), C1.C1PrintDocument.C1PrintDocument).PageCount, f.PrintPreview.PageCount)
+            Dim pdf = IO.Path.GetTempFileName()
+            first.ExportToPDF(pdf, False)
+            Dim text = IO.File.ReadAllText(pdf)
+            Assert.Contains("(" & students(0).FullName & ") Tj", text)
+            Assert.DoesNotContain("(" & students(1).FullName & ") Tj", text)
+            f.Close()
+        End Using
+    End Sub
+End Class
