@@ -61,4 +61,41 @@ Public Class JobTests
             f.Close()
         End Using
     End Sub
+
+    ' File > Import teachers: a workbook's rows become teachers of the open file; a name on file or too short is refused.
+    ' (The export side, ExportOptionsForm and the grids' SaveExcel callers, is still out of the build: the workbook is written here.)
+    <Fact>
+    Public Sub TeachersAreImportedFromAWorkbook()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        DatabaseSchema.CreateDatabase(path)
+        Assert.Equal("", AppUtilities.ImportFile(path))
+        Try
+            Dim cs = AppContext.AppDatabase.Connection
+            Call New Teacher With {.FirstName = "Ann", .LastName = "Smith"}.Save(cs)
+            Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
+            Dim book As New C1.C1Excel.C1XLBook
+            Dim sheet = book.Sheets.Add()
+            sheet.Name = "Staff"
+            Dim rows = {({"Name", "Phone"}), ({"Carla Diaz", "5550101"}), ({"Ann Smith", "5550102"}), ({"Bo", "5550103"})}
+            For r = 0 To rows.Length - 1
+                For c = 0 To 1
+                    sheet(r, c).Value = rows(r)(c)
+                Next
+            Next
+            book.Save(file)
+
+            Assert.Contains("Staff", WorkbookImporter.GetSheetNames(file).Cast(Of String))
+            Dim table = WorkbookImporter.LoadSheetTable(file, "Staff")
+            Dim map As New Dictionary(Of String, Integer) From {{StringTable.GetString(88375), 1}, {StringTable.GetString(89471), 2}}
+            Dim count As Integer
+            WorkbookImporter.ImportDetailRows(table, map, New TeacherCollection(cs, -1), True, count)
+            Assert.Equal(1, count)
+            Assert.Equal({True, False, False}, table.Rows.Cast(Of Data.DataRow).Skip(1).Select(Function(r) CBool(r(StringTable.GetString(88086)))))
+            Dim onFile As New TeacherCollection(cs, -1)
+            Assert.Equal(2, onFile.Count)
+            Assert.Equal("5550101", onFile.FindByName("Carla Diaz").Phone)
+        Finally
+            AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
 End Class
