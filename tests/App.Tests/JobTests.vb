@@ -3,28 +3,51 @@ Imports Attendance
 
 ' Jobs of the windows that show a grid, a print preview, a workbook and commands, run under Xvfb.
 Public Class JobTests
-    ' Choose instruments: the window lists the file's instruments by name, the ones already chosen in their own grid.
-    <Fact>
-    Public Sub InstrumentPickerListsTheFilesInstrumentsAndTheChosenOnes()
+    ' The instrument picker on a new file with three instruments, Cello already chosen.
+    Private Shared Function OpenInstrumentPicker() As InstrumentSelectionForm
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
         DatabaseSchema.CreateDatabase(path)
         Assert.Equal("", AppUtilities.ImportFile(path))
+        DataLayerTests.Insert(AppContext.AppDatabase.Connection, "CREATE TABLE Instruments (Id INTEGER PRIMARY KEY AUTOINCREMENT, Name TEXT, Title TEXT, Description TEXT); INSERT INTO Instruments (Name) VALUES ('Violin'), ('Cello'), ('Piano')")
+        Dim cache As New ChangeEventArgs(AppContext.AppDatabase.Connection)
+        AppContext.AppDatabase.DataCache.Instruments = cache
+        Dim chosen As New ChangeEventArgs()
+        chosen.AddItem(cache.Single(Function(d) d.Name = "Cello"))
+        Dim f As New InstrumentSelectionForm With {.SelectedInstruments = chosen}
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' Choose instruments: the window lists the file's instruments by name, the ones already chosen in their own grid.
+    <Fact>
+    Public Sub InstrumentPickerListsTheFilesInstrumentsAndTheChosenOnes()
         Try
-            DataLayerTests.Insert(AppContext.AppDatabase.Connection, "CREATE TABLE Instruments (Id INTEGER PRIMARY KEY AUTOINCREMENT, Name TEXT, Title TEXT, Description TEXT); INSERT INTO Instruments (Name) VALUES ('Violin'), ('Cello'), ('Piano')")
-            Dim cache As New ChangeEventArgs(AppContext.AppDatabase.Connection)
-            AppContext.AppDatabase.DataCache.Instruments = cache
-            Dim chosen As New ChangeEventArgs()
-            chosen.AddItem(cache.Single(Function(d) d.Name = "Cello"))
-            Using f As New InstrumentSelectionForm With {.SelectedInstruments = chosen}
-                f.Show()
-                Application.DoEvents()
+            Using f = OpenInstrumentPicker()
                 Dim master = f.MasterInstrumentList
                 Assert.Equal({"Cello", "Piano", "Violin"}, master.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) DirectCast(r.UserData, Department).Name))
                 Assert.EndsWith("Piano", CStr(master(1, 0)))
                 Assert.False(master.Rows(0).Visible)
                 Dim picked As C1.Win.C1FlexGrid.Row = Assert.Single(f.SelectedInstrumentList.Rows.Cast(Of C1.Win.C1FlexGrid.Row))
-                Assert.Same(chosen(0), picked.UserData)
+                Assert.Same(f.SelectedInstruments(0), picked.UserData)
                 f.Close()
+            End Using
+        Finally
+            AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
+
+    ' Add moves the current instrument into the chosen grid; Save hands the chosen ones back in the grid's order.
+    <Fact>
+    Public Sub AnInstrumentIsAddedAndTheChoiceSaved()
+        Try
+            Using f = OpenInstrumentPicker()
+                f.MasterInstrumentList.Row = 2
+                f.ButtonAddInstrument.PerformClick()
+                Assert.False(f.MasterInstrumentList.Rows(2).Visible)
+                f.ButtonSave.PerformClick()
+                Assert.Equal(DialogResult.OK, f.DialogResult)
+                Assert.Equal({"Cello", "Violin"}, f.SelectedInstruments.Select(Function(d) d.Name))
             End Using
         Finally
             AppUtilities.ResetCurrentFile()
