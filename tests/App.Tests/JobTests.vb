@@ -1,7 +1,7 @@
 Imports App
 Imports Attendance
 
-' Jobs of the windows that show a grid, a print preview, a workbook and commands, run under Xvfb.
+' Jobs of the windows that show a grid or a print preview, and the workbook import, run under Xvfb.
 Public Class JobTests
     ' The instrument picker on a new file with three instruments, Cello already chosen.
     Private Shared Function OpenInstrumentPicker() As InstrumentSelectionForm
