@@ -38,6 +38,7 @@ Partial Public Class ConfigurationLoader
             Case "LabelMembers" : Labels.Members = New PersistentValue(Of String)(dr, True)
             Case "LabelGuests" : Labels.Guests = New PersistentValue(Of String)(dr, True)
             Case "LabelServerTime" : Labels.ServerTime = New PersistentValue(Of String)(dr, True)
+            Case Else : LoadReportValue(key, dr)
         End Select
     End Sub
 

@@ -283,6 +283,7 @@ Public Class ConfigurationLoader
         Me.Toggles.Active = New PersistentValue(Of Boolean)(EmbeddedStrings.ReadString(57442), True)
         Me.Toggles.Priority = New PersistentValue(Of Integer)(EmbeddedStrings.ReadString(57469), 1)
         InitializeBillingDefaults()
+        InitializeReportDefaults()
 
     End Sub
 #End Region

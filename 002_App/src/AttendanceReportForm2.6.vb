@@ -223,18 +223,18 @@ Partial Public Class AttendanceReportForm2
                 Case ReportLevel.Enterprise
 
                 Case ReportLevel.Standard
-                    ReportTabs.TabPages.Remove(ChartTab)
-                    ReportTabs.TabPages.Remove(SettingsTab)
+                    LayoutTabs.TabPages.Remove(LayoutPage3)
+                    LayoutTabs.TabPages.Remove(SettingsTab)
                 Case ReportLevel.Administrator
 
                 Case ReportLevel.Viewer
-                    ReportTabs.TabPages.Remove(ChartTab)
-                    ReportTabs.TabPages.Remove(SettingsTab)
+                    LayoutTabs.TabPages.Remove(LayoutPage3)
+                    LayoutTabs.TabPages.Remove(SettingsTab)
                 Case ReportLevel.Professional
-                    ReportTabs.TabPages.Remove(SettingsTab)
+                    LayoutTabs.TabPages.Remove(SettingsTab)
                 Case ReportLevel.None
-                    ReportTabs.TabPages.Remove(ChartTab)
-                    ReportTabs.TabPages.Remove(SettingsTab)
+                    LayoutTabs.TabPages.Remove(LayoutPage3)
+                    LayoutTabs.TabPages.Remove(SettingsTab)
             End Select
         End If
     End Sub
