@@ -2,7 +2,7 @@
 Partial Public Class Account
     Public Property LastContactInfo As ContactReport2.ResultStatusEnum
     Public Property ContactedStatus As ContactReport2.TelephoneContactedStatusEnum
-    Public Property Timeline As IList
+    Public Property Lessons As IList
     Public Property NoteEntries As IList
     Public Property GroupName As String = ""
     Public Property GroupCode As String = ""

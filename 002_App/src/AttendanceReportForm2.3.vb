@@ -30,7 +30,7 @@ Partial Public Class AttendanceReportForm2
 
             Dim report = TryCast(Me._context, ReportWindow)
 
-            If report Is Nothing OrElse report.Groups Is Nothing OrElse report.Groups.Count <= 0 Then
+            If report Is Nothing OrElse report.Items Is Nothing OrElse report.Items.Count <= 0 Then
                 .Redraw = True
                 Exit Sub
             End If
@@ -43,7 +43,7 @@ Partial Public Class AttendanceReportForm2
             Next
 
             Dim account As AppSettings
-            For Each group As ContactGroup In report.Groups
+            For Each group As ContactGroup In report.Items
 
                 account = TryCast(group, AppSettings)
 
@@ -169,7 +169,7 @@ Partial Public Class AttendanceReportForm2
 
         If account Is Nothing OrElse startRow Is Nothing Then Exit Sub
         With account
-            Dim timeline = .Timeline
+            Dim timeline = .Lessons
 
             If timeline Is Nothing OrElse timeline.Count <= 0 Then Exit Sub
 

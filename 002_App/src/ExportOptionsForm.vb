@@ -44,7 +44,7 @@ Public Class ExportOptionsForm
 
         ' The label stays empty when no report is set.
         If Not Me.Report Is Nothing Then
-            DataSourceLabel.Text = StringTable.GetString(106691) & Report.DataSourceName
+            DataSourceLabel.Text = StringTable.GetString(106691) & Report.ReportTitle
         End If
 
     End Sub
@@ -73,7 +73,7 @@ Public Class ExportOptionsForm
         If Me.Report Is Nothing Then Exit Sub
         ' The report must also be a ReportWindow, or the button does nothing and shows no message.
         If Not TypeOf Me.Report Is ReportWindow Then Exit Sub
-        If Me.Report.Records Is Nothing Then
+        If Me.Report.Items Is Nothing Then
             ' Only a missing collection is an error. An empty one still saves a workbook with just
             ' the title and header rows.
             MsgBox(StringTable.GetString(106741), MsgBoxStyle.Critical, StringTable.GetString(106881))
@@ -88,7 +88,7 @@ Public Class ExportOptionsForm
         dialog.AddExtension = True
         dialog.DefaultExt = StringTable.GetString(15977)
         Dim dateText As String = Today.ToShortDateString.Replace(StringTable.GetString(15984), StringTable.GetString(15987))
-        dialog.FileName = Me.Report.DataSourceName & StringTable.GetString(46713) & dateText
+        dialog.FileName = Me.Report.ReportTitle & StringTable.GetString(46713) & dateText
         dialog.Filter = StringTable.GetString(15990)
         Dim result As DialogResult = dialog.ShowDialog()
         ' On cancel no book is created and no file is written.
@@ -127,7 +127,7 @@ Public Class ExportOptionsForm
         lastLessonHeader = 0
 
         'Add contact data to sheet
-        For Each record As ContactGroup In Me.Report.Records
+        For Each record As ContactGroup In Me.Report.Items
             ' Records that are not AppSettings are skipped without using up a row.
             If Not TypeOf record Is AppSettings Then Continue For
             Dim contact As AppSettings = CType(record, AppSettings)
