@@ -13,23 +13,23 @@ Partial Public Class ReportForm
 
         ' OrderBy is stable, so records with the same date keep their order from Records. The
         ' query runs once, in the loop below.
-        Dim lstItemAll = Records.Where(New Func(Of ReportRecord2, Boolean)(AddressOf IsReportTarget)).OrderBy(New Func(Of ReportRecord2, Date)(AddressOf GetReportDate))
+        Dim lstItemAll = Records.Where(New Func(Of DataExporter, Boolean)(AddressOf IsSelectedRecord)).OrderBy(New Func(Of DataExporter, Date)(AddressOf GetRecordDate))
 
-        Dim lstItem As New RecordCollection
+        Dim lstItem As New ReportRange
         For Each i In lstItemAll
             lstItem.Add(i)
         Next
 
         Dim tmp As New ReportBuilder
-        tmp.lstItem = lstItem
+        tmp.Items = lstItem
         tmp.UserId = AppContext.Session.UserId
-        tmp.strNinCd = Me.Department
-        tmp.strHinmei = Me.Category
-        tmp.strKbn = Me.Columns
-        tmp.strUnq = Me.Company
-        tmp.dstJuchu_Zaiko = Me.Grouping
+        tmp.Department = Me.Department
+        tmp.Category = Me.Category
+        tmp.Columns = Me.Columns
+        tmp.Company = Me.Company
+        tmp.Grouping = Me.Grouping
 
-        Dim report As DataTable = tmp.CreateReportTable()
+        Dim report As DataTable = tmp.BuildTable()
         ' If the builder returns Nothing, there is nothing to print. The user is told, and the
         ' report is never loaded.
         If report Is Nothing Then

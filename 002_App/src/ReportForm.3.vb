@@ -45,8 +45,8 @@ Partial Public Class ReportForm
             Dim branc As String = ""
             ' Without an environment, the title and branch fields are left blank.
             If AppContext.Environment2 IsNot Nothing Then
-                ss = AppContext.Environment2.Session.Location.Name
-                branc = AppContext.Environment2.Profile.Branch.Name
+                ss = AppContext.Environment2.Company.CompanyName.Value
+                branc = AppContext.Environment2.Company.BranchName.Value
             End If
 
             ' The report is bound to the in-memory table set next, not to a connection.
@@ -143,8 +143,8 @@ Partial Public Class ReportForm
         ' Here branc holds the location name and com the branch name, the same values as ss and
         ' branc in PrintReport.
         If AppContext.Environment2 IsNot Nothing Then
-            branc = AppContext.Environment2.Session.Location.Name
-            com = AppContext.Environment2.Profile.Branch.Name
+            branc = AppContext.Environment2.Company.CompanyName.Value
+            com = AppContext.Environment2.Company.BranchName.Value
         End If
 
         ' WriteHeaderRows returns the row where the column headings go.

@@ -58,8 +58,8 @@ Partial Public Class ReportForm
                 ' Without Environment2 the titles are written with empty company and office
                 ' names.
                 If AppContext.Environment2 IsNot Nothing Then
-                    companyName = AppContext.Environment2.Account.Company.Name
-                    officeName = AppContext.Environment2.Profile.Office.Name
+                    companyName = AppContext.Environment2.Company.CompanyName.Value
+                    officeName = AppContext.Environment2.Company.BranchName.Value
                 End If
 
                 'title rows
@@ -165,7 +165,7 @@ Partial Public Class ReportForm
             MsgBox(StringTable.GetString(13292), MsgBoxStyle.Information, StringTable.GetString(13464))
         Else
             Dim preview As PrintPreviewForm
-            Dim options As ExportOptions
+            Dim options As TeacherCollection
             Dim report As New PagerContactType()
             report.Source = Filter
             Try
@@ -178,7 +178,7 @@ Partial Public Class ReportForm
             End Try
             ' Prepare and Render must run before Documents is handed to the preview.
             report.Prepare()
-            options = New ExportOptions()
+            options = New TeacherCollection()
             report.DocumentName = report.DefaultName
             report.Render()
             preview = New PrintPreviewForm()

@@ -24,7 +24,7 @@ Partial Public Class ReportForm
         End If
 
         ' Both bounds are inclusive, and the matching records come out in ascending bp_date order.
-        Dim tempList = From item In Records Where item.bp_date >= StartDate.c8cadc823d6b09545b5cc35a6c97055da AndAlso item.bp_date <= EndDate.c1cea57f7bd1706b4aad0be7a6aab6df1 Order By item.bp_date
+        Dim tempList = From item In Records Where item.StartDate >= StartDate.c8cadc823d6b09545b5cc35a6c97055da AndAlso item.StartDate <= EndDate.c1cea57f7bd1706b4aad0be7a6aab6df1 Order By item.StartDate
 
         ' Matches are copied into a new ReportRange, so the builder gets only the period's records
         ' and Records is only read.
@@ -35,16 +35,16 @@ Partial Public Class ReportForm
         Next
 
         Dim _qe As New ReportBuilder
-        _qe.c3cb4da89928dc64c4115dc273d18fb0f = listExec
-        _qe.c08ec65860abcfe5b378ccf9b042552b1 = AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1
-        _qe.c1017603844b2fd0df17a829508e20963 = Department
-        _qe.c827df20b7fdf1d61a4e132a05c321666 = Category
-        _qe.cc6fd7c3cbac841d67c0f4110c5230e05 = Columns
-        _qe.c5ae4f7b9f3c837864a8fb30c43f74f2a = Company
-        _qe.c42ff92f25b6d0e56a3e8b1261aee5eb9 = Grouping
+        _qe.Items = listExec
+        _qe.UserId = AppContext.AppDatabase.UserId
+        _qe.Department = Department
+        _qe.Category = Category
+        _qe.Columns = Columns
+        _qe.Company = Company
+        _qe.Grouping = Grouping
         ' A Nothing result means no data. The message below then ends the method before any report
         ' work starts.
-        Dim dt As DataTable = _qe.c0388c0dda05de14efd19f1dafdb60f2b()
+        Dim dt As DataTable = _qe.BuildTable()
 
         If dt Is Nothing Then
             MsgBox("No Data.", MsgBoxStyle.Information, "Warning")
@@ -62,8 +62,8 @@ Partial Public Class ReportForm
             Dim compID As String = ""
             Dim compName As String = ""
             If Not AppContext.Environment2 Is Nothing Then
-                compID = AppContext.Environment2.cee76ddf26ff56b68207d8ca4f07e497f.cb7e0efdf4f482389f453b555f3994ccb.c1dde4f9c92b6390d5929c591f7f754c3
-                compName = AppContext.Environment2.Profile.c4b582328271d8619e8131e8764f4c96a.c1dde4f9c92b6390d5929c591f7f754c3
+                compID = AppContext.Environment2.Company.CompanyName.Value
+                compName = AppContext.Environment2.Company.BranchName.Value
             End If
 
 
@@ -341,11 +341,11 @@ Partial Public Class ReportForm
     End Sub
 
 #Region "action"
-    Private Sub HandleShowClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c4190ae920b532b7c20f4515ca2cd1b5b.SelectedIndexChanged
+    Private Sub HandleShowClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SourceList.SelectedIndexChanged
         c906740a2dd4f9e67ce21fbbceae01178()
     End Sub
 
-    Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c282763a7aec502ef743bed40c3774c6b.SelectedIndexChanged
+    Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TargetList.SelectedIndexChanged
         c99ef3b32f91faffb328ac8844a6081d1()
     End Sub
 #End Region
@@ -371,7 +371,7 @@ Partial Public Class ReportForm
     End Sub
 #End Region
 
-    Private Sub HandleClearDates(ByVal sender As Object, ByVal e As System.EventArgs) Handles c8fa5aa749d8bd779af825a1664bcd52d.Click
+    Private Sub HandleClearDates(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         ' With both dates cleared, ShowReport refuses to run until new dates are chosen.
         StartDate = Nothing
         EndDate = Nothing
