@@ -1,6 +1,6 @@
 ' The weekly lessons (slots) of the term, by weekday.
 Public Class DetailBinder
-    Inherits List(Of LessonRecord)
+    Inherits List(Of ResultRecord)
 
     Private _connection As String
     Private _term As Object
@@ -15,18 +15,19 @@ Public Class DetailBinder
     End Sub
 
     ' The lessons of the term.
-    Public Function GetEntries(ByVal term As Object) As List(Of LessonRecord)
+    Public Function GetEntries(ByVal term As Object) As List(Of ResultRecord)
         Dim d As Dispatcher = TryCast(term, Dispatcher)
         Return FindAll(Function(l) d Is Nothing OrElse (l.EndDate = Date.MinValue OrElse l.EndDate >= d.StartDate) AndAlso l.StartDate <= d.EndDate)
     End Function
 
-    Public Function CellValueCollection(ByVal codes As Object) As List(Of LessonRecord)
+    Public Function CellValueCollection(ByVal codes As Object) As List(Of ResultRecord)
         Return GetEntries(codes)
     End Function
 
     ' The lessons of a weekday in start-time order.
-    Public Function ForDay(ByVal dayIndex As Integer) As List(Of LessonRecord)
-        Dim result As List(Of LessonRecord) = FindAll(Function(l) l.DayIndex = dayIndex)
+    Public Function ForDay(ByVal dayIndex As Integer) As DetailBinder
+        Dim result As New DetailBinder()
+        result.AddRange(FindAll(Function(l) l.DayIndex = dayIndex))
         result.Sort(Function(a, b) Date.Compare(a.StartTime, b.StartTime))
         Return result
     End Function
@@ -46,4 +47,30 @@ Public Class DetailBinder
         Next
         Return count
     End Function
+
+    ' What the report forms hand over: the chart, the selection, the batch, the service and the teachers.
+    Public Property Source As Object
+    Public Property Selection As Object
+    Public Property Service As Object
+    Public Property Teachers As Object
+
+    Public Sub Attach(ByVal source As Object)
+        Me.Source = source
+    End Sub
+
+    Public Sub ApplySelection(ByVal selection As Object)
+        Me.Selection = selection
+    End Sub
+
+    Public Sub Bind(ByVal source As Object)
+        Me.Source = source
+    End Sub
+
+    Public Sub SetService(ByVal service As Object)
+        Me.Service = service
+    End Sub
+
+    Public Sub SetTeachers(ByVal teachers As Object)
+        Me.Teachers = teachers
+    End Sub
 End Class
