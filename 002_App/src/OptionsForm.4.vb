@@ -54,27 +54,27 @@ Partial Public Class OptionsForm
         AppContext.Environment2.General.Field1.Value = InputTextBox1.Text
         ' Each value is closed with EndEdit before the save call, so the save sees the committed
         ' value.
-        DirectCast(AppContext.Environment2.General.Field1, IEditable(Of ValueHolder(Of String))).EndEdit()
+        DirectCast(AppContext.Environment2.General.Field1, IEditable(Of PersistentValue(Of String))).EndEdit()
         AppContext.Environment2.General.Field7.Value = InputTextBox7.Text
-        DirectCast(AppContext.Environment2.General.Field7, IEditable(Of ValueHolder(Of String))).EndEdit()
+        DirectCast(AppContext.Environment2.General.Field7, IEditable(Of PersistentValue(Of String))).EndEdit()
         AppContext.Environment2.Profile.Field6.Value = InputTextBox6.Text
-        DirectCast(AppContext.Environment2.Profile.Field6, IEditable(Of ValueHolder(Of String))).EndEdit()
+        DirectCast(AppContext.Environment2.Profile.Field6, IEditable(Of PersistentValue(Of String))).EndEdit()
         AppContext.Environment2.Profile.Field5.Value = InputTextBox5.Text
-        DirectCast(AppContext.Environment2.Profile.Field5, IEditable(Of ValueHolder(Of String))).EndEdit()
+        DirectCast(AppContext.Environment2.Profile.Field5, IEditable(Of PersistentValue(Of String))).EndEdit()
         AppContext.Environment2.Profile.Field4.Value = InputTextBox4.Text
-        DirectCast(AppContext.Environment2.Profile.Field4, IEditable(Of ValueHolder(Of String))).EndEdit()
+        DirectCast(AppContext.Environment2.Profile.Field4, IEditable(Of PersistentValue(Of String))).EndEdit()
         AppContext.Environment2.Profile.Field3.Value = InputTextBox3.Text
-        DirectCast(AppContext.Environment2.Profile.Field3, IEditable(Of ValueHolder(Of String))).EndEdit()
+        DirectCast(AppContext.Environment2.Profile.Field3, IEditable(Of PersistentValue(Of String))).EndEdit()
         AppContext.Environment2.Profile.Language.Value = LanguageComboBox.Text
-        DirectCast(AppContext.Environment2.Profile.Language, IEditable(Of ValueHolder(Of String))).EndEdit()
+        DirectCast(AppContext.Environment2.Profile.Language, IEditable(Of PersistentValue(Of String))).EndEdit()
         AppContext.Environment2.Profile.Field2.Value = InputTextBox2.Text
-        DirectCast(AppContext.Environment2.Profile.Field2, IEditable(Of ValueHolder(Of String))).EndEdit()
+        DirectCast(AppContext.Environment2.Profile.Field2, IEditable(Of PersistentValue(Of String))).EndEdit()
         AppContext.Environment2.Profile.Theme.Value = ThemeComboBox.Text
-        DirectCast(AppContext.Environment2.Profile.Theme, IEditable(Of ValueHolder(Of String))).EndEdit()
+        DirectCast(AppContext.Environment2.Profile.Theme, IEditable(Of PersistentValue(Of String))).EndEdit()
 
         ' Saving this group always marks the environment as configured, even if no field changed.
         AppContext.Environment2.State.IsConfigured.Value = True
-        DirectCast(AppContext.Environment2.State.IsConfigured, IEditable(Of ValueHolder(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Environment2.State.IsConfigured, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
 
         '//////// Save info
@@ -169,9 +169,9 @@ Partial Public Class OptionsForm
         End If
 
         AppContext.Environment2.Options.Enabled.Value = EnableCheckBox2.Checked
-        DirectCast(AppContext.Environment2.Options.Enabled, IEditable(Of ValueHolder(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Environment2.Options.Enabled, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
         AppContext.Environment2.Options.UseSecond.Value = SecondRadioButton.Checked
-        DirectCast(AppContext.Environment2.Options.UseSecond, IEditable(Of ValueHolder(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Environment2.Options.UseSecond, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
         If IsNumeric(TimeoutNumericEdit.Value) Then
             Dim timeout = CDbl(TimeoutNumericEdit.Value)
             ' CInt rounds to the nearest whole hundredth, so 2.5 is stored as 250. Keep this
@@ -182,11 +182,11 @@ Partial Public Class OptionsForm
             ' value.
             AppContext.Environment2.Options.Timeout.Value = 0
         End If
-        DirectCast(AppContext.Environment2.Options.Timeout, IEditable(Of ValueHolder(Of Integer))).EndEdit()
+        DirectCast(AppContext.Environment2.Options.Timeout, IEditable(Of PersistentValue(Of Integer))).EndEdit()
         AppContext.Environment2.Options.Option1.Value = OptionCheckBox1.Checked
-        DirectCast(AppContext.Environment2.Options.Option1, IEditable(Of ValueHolder(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Environment2.Options.Option1, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
         AppContext.Environment2.Options.Option2.Value = OptionCheckBox2.Checked
-        DirectCast(AppContext.Environment2.Options.Option2, IEditable(Of ValueHolder(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Environment2.Options.Option2, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
         If IsNumeric(RetryNumericEdit.Value) Then
             Dim retry = CDbl(RetryNumericEdit.Value)
             ' Retry uses the same hundredths scaling as Timeout, so 1.25 is stored as 125.
@@ -194,7 +194,7 @@ Partial Public Class OptionsForm
         Else
             AppContext.Environment2.Options.Retry.Value = 0
         End If
-        DirectCast(AppContext.Environment2.Options.Retry, IEditable(Of ValueHolder(Of Integer))).EndEdit()
+        DirectCast(AppContext.Environment2.Options.Retry, IEditable(Of PersistentValue(Of Integer))).EndEdit()
 
         If IsNumeric(QuantityEdit.Value) Then
             Dim quantity = CDbl(QuantityEdit.Value)
@@ -203,7 +203,7 @@ Partial Public Class OptionsForm
         Else
             AppContext.Environment2.Options.Quantity.Value = 0
         End If
-        DirectCast(AppContext.Environment2.Options.Quantity, IEditable(Of ValueHolder(Of Integer))).EndEdit()
+        DirectCast(AppContext.Environment2.Options.Quantity, IEditable(Of PersistentValue(Of Integer))).EndEdit()
 
         '//////// Save info
         Dim saved = AppContext.Environment2.SaveOptions(AppContext.AppDatabase.Connection)

@@ -75,7 +75,7 @@ Partial Public Class OptionsForm
         End If
 
         ' The status is set, then committed through IEditable, then saved. Keep this order.
-        CType(AppContext.Environment2.Attendance.Status, IEditable(Of ValueHolder(Of AttendanceStatus.AttendanceStatusEnum))).EndEdit()
+        CType(AppContext.Environment2.Attendance.Status, IEditable(Of PersistentValue(Of AttendanceStatus.AttendanceStatusEnum))).EndEdit()
 
         Dim isSuccess As Boolean = AppContext.Environment2.SaveAttendance(AppContext.AppDatabase.Connection)
         If Not isSuccess Then

@@ -240,29 +240,29 @@ Partial Public Class OptionsForm
         Select Case True
             Case RadioButton2.Checked
                 AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.Weekly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
+                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
             Case BiWeeklyRadio.Checked
                 AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.BiWeekly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
+                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
             Case RadioButton1.Checked
                 AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.SemiMonthly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
+                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
             Case ModeRadio.Checked
                 AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.Monthly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of ValueHolder(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
+                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
         End Select
 
         AppContext.Environment2.PayrollSettings.Option6.Value = CheckBox6.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
         AppContext.Environment2.PayrollSettings.Option4.Value = CheckBox4.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
         AppContext.Environment2.PayrollSettings.AllowOvertime.Value = AllowOvertimeCheckBox.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
         AppContext.Environment2.PayrollSettings.Option2.Value = CheckBox2.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of ValueHolder(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
         ' An empty or non-numeric value is stored as 0.
         If IsNumeric(DirectCast(PercentageNumericEdit, C1.Win.C1Input.C1TextBox).Value) Then
@@ -274,7 +274,7 @@ Partial Public Class OptionsForm
             AppContext.Environment2.PayrollSettings.Percentage.Value = 0
         End If
 
-        DirectCast(AppContext.Environment2.PayrollSettings.Percentage, IEditable(Of ValueHolder(Of Integer))).EndEdit()
+        DirectCast(AppContext.Environment2.PayrollSettings.Percentage, IEditable(Of PersistentValue(Of Integer))).EndEdit()
 
         Dim saved As Boolean = AppContext.Environment2.SavePayrollSettings(AppContext.AppDatabase.Connection)
 
