@@ -44,11 +44,7 @@ Public Class ExportOptionsForm
 
         ' The label stays empty when no report is set.
         If Not Me.Report Is Nothing Then
-<<<<<<< HEAD
             DataSourceLabel.Text = StringTable.GetString(106691) & Report.Caption
-=======
-            DataSourceLabel.Text = StringTable.GetString(106691) & Report.ReportTitle
->>>>>>> reports
         End If
 
     End Sub
@@ -92,11 +88,7 @@ Public Class ExportOptionsForm
         dialog.AddExtension = True
         dialog.DefaultExt = StringTable.GetString(15977)
         Dim dateText As String = Today.ToShortDateString.Replace(StringTable.GetString(15984), StringTable.GetString(15987))
-<<<<<<< HEAD
         dialog.FileName = Me.Report.Caption & StringTable.GetString(46713) & dateText
-=======
-        dialog.FileName = Me.Report.ReportTitle & StringTable.GetString(46713) & dateText
->>>>>>> reports
         dialog.Filter = StringTable.GetString(15990)
         Dim result As DialogResult = dialog.ShowDialog()
         ' On cancel no book is created and no file is written.
