@@ -24,7 +24,7 @@ Partial Public Class ReportForm
         Try
             ' This runs before GetData, so any change it makes to Filter is in place when the data
             ' is read. A failure is logged and nothing is shown.
-            ModifyRptDef(Filter)
+            Filter.Reload()
         Catch ex As Exception
             LogModule.ShowError(ex, True)
             Return
@@ -116,7 +116,7 @@ Partial Public Class ReportForm
         Try
             ' The same order is kept as in PrintReport: the definition is adjusted first, then the
             ' data is read.
-            ModifyRptDef(Filter)
+            Filter.Reload()
         Catch ex As Exception
             LogModule.ShowError(ex, True)
             Return

@@ -167,11 +167,11 @@ Partial Public Class ReportForm
             Dim preview As PrintPreviewForm
             Dim options As TeacherCollection
             Dim report As New PagerContactType()
-            report.Source = Filter
+            report._Parent_Source = Filter
             Try
                 ' If preparing the filter fails, the error is logged and no report is rendered
                 ' or shown.
-                PrepareFilter(Filter)
+                Filter.Reload()
             Catch ex As Exception
                 LogModule.ShowError(ex, True)
                 Return
@@ -179,10 +179,10 @@ Partial Public Class ReportForm
             ' Prepare and Render must run before Documents is handed to the preview.
             report.Prepare()
             options = New TeacherCollection()
-            report.DocumentName = report.DefaultName
-            report.Render()
+            report.ReportName = report.GetName()
+            report.CollectPrintDocuments()
             preview = New PrintPreviewForm()
-            preview._documents = report.Documents
+            preview._documents = report.PrintDocuments
             ' The preview is modal and owned by this form.
             preview.ShowDialog(Me)
         End If
