@@ -1,4 +1,4 @@
-' The teachers' pay over the chosen pay periods, one row per teacher (as SummaryTableBuilder.BuildTable).
+' The teachers' pay over the chosen pay periods, one row per teacher (as SummaryTableBuilder.BuildTable; amounts as PayPeriod.CalculateTotals).
 Partial Friend Class ReportBuilder
     Public Property Items As ReportRange
     Public Property UserId As String
@@ -23,17 +23,19 @@ Partial Friend Class ReportBuilder
         Next
         t.Columns.Add(StringTable.GetString(14937), GetType(String))
         Dim rows As New Dictionary(Of Integer, DataRow)
-        Dim allCommented As Boolean = True
+        Dim allIncluded As Boolean = True
         For Each p As DataExporter In Items
-            Dim statement As RecordCollection2
+            Dim statement As RecordCollection2 = p.Statement
             Try
-                statement = New RecordCollection2(Company.Connection, p.Id22)
+                If statement Is Nothing Then statement = New RecordCollection2(Company.Connection, p.Id22)
             Catch ex As Exception
                 Return Nothing
             End Try
+            Dim counted As New List(Of Integer)
             For Each r As CallSchedule In statement
                 Dim teacher As Teacher = Columns.FindById(r.TypeID)
-                If teacher Is Nothing Then Continue For
+                If teacher Is Nothing OrElse counted.Contains(r.TypeID) Then Continue For
+                counted.Add(r.TypeID)
                 Dim row As DataRow = Nothing
                 If Not rows.TryGetValue(teacher.Id22, row) Then
                     row = t.NewRow()
@@ -44,17 +46,17 @@ Partial Friend Class ReportBuilder
                     rows.Add(teacher.Id22, row)
                     t.Rows.Add(row)
                 End If
-                Dim values As Object() = {r.OriginalCount, r.OriginalTotal, r.NewCount, r.NewTotal, r.ModifiedCount, r.ModifiedTotal, r.Offered, r.OfferedTotal}
+                Dim values As Object() = {r.Active, r.Earned, r.Inactive, r.Tax, r.Active + r.Inactive, r.Deduction, r.Benefit, r.PeriodAmount}
                 For i As Integer = 0 To Sums.Length - 1
                     row(StringTable.GetString(Sums(i))) = CDec(row(StringTable.GetString(Sums(i)))) + CDec(values(i))
                 Next
-                If Not r.HasComment Then
+                If Not r.Included Then
                     row(StringTable.GetString(14937)) = StringTable.GetString(14556)
-                    allCommented = False
+                    allIncluded = False
                 End If
             Next
         Next
-        Items.IsSummary = allCommented
+        Items.IsSummary = allIncluded
         Return t
     End Function
 End Class
