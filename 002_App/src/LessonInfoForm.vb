@@ -106,7 +106,7 @@ Public Class LessonInfoForm
                     s3 = "(Trans. From)"
                 End If
                 ' The leading tab leaves column 0 empty, so the fields land in columns 1 to 5.
-                Dim listViewItem2 As C1.Win.C1FlexGrid.Row = GridStudentList.AddItem(vbTab & CommonHelpers.AsString(abstractStudent.FullName) & vbTab & CommonHelpers.AsString(abstractStudent.Code) & vbTab & abstractStudent.Contact & vbTab & s3 & vbTab & abstractStudent.Notes)
+                Dim listViewItem2 As C1.Win.C1FlexGrid.Row = GridStudentList.AddItem(vbTab & CommonHelpers.AsString(abstractStudent.FullName) & vbTab & CommonHelpers.AsString(abstractStudent.Code) & vbTab & abstractStudent.Contact?.ToString() & vbTab & s3 & vbTab & abstractStudent.Notes)
                 listViewItem2.UserData = abstractStudent
                 ' The match is by reference (Is), so InitialStudent must be the same object held
                 ' in StudentSource.Students. An equal copy is never selected, and k stays -1,

@@ -298,7 +298,7 @@ Friend Class LessonMoveForm
                 .Department = Me.instrumentDropDown.SelectedInstrument
                 ' LessonStatus must be set by the caller, since CheckMove is called on it below. A
                 ' Nothing value ends in the Catch.
-                .Status = Me.LessonStatus
+                .Attendance = Me.LessonStatus
 
                 .Teacher = Me.TargetTeacher
 

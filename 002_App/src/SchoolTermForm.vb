@@ -514,7 +514,7 @@ Public Class SchoolTermForm
 
             If bUpdated Then
                 Try
-                    CType(Term, IEditable(Of Dispatcher)).Validate()
+                    Term.Validate()
                     Term.Update(AppContext.AppDatabase.SchoolId)
                 Catch ex As Exception
                     LogModule.ShowError(ex, True)
