@@ -296,7 +296,7 @@ Partial Public Class AttendanceForm4
         _gridSettings = AppContext.AppDatabase.DataCache.calendarData
         _invoiceBuilder = AppContext.AppDatabase.DataCache.invoices
         ' This runs on every call, including calls where nothing new was created.
-        _cancellationPolicy.Attach(_costCalculator)
+        _cancellationPolicy.SetPageSource(_costCalculator)
     End Sub
     ''' <summary>
     ''' Walks the whole control tree recursively. Only controls whose Tag is a String get a help

@@ -174,7 +174,7 @@ Partial Public Class GroupClassEditForm
 
             ' The payment button is hidden only for an inactive group that still has active
             ' students. studentCount stays 0 when Enrollments is Nothing.
-            If CType(groupClass, IEditable(Of Assignment2)).IsActive OrElse studentCount <= 0 Then
+            If groupClass.IsCurrent(Nothing) OrElse studentCount <= 0 Then
                 Me.ButtonLaunchGroupPaymentManager.Visible = True
             Else
                 Me.ButtonLaunchGroupPaymentManager.Visible = False
@@ -429,7 +429,7 @@ Partial Public Class GroupClassEditForm
                 selObj.EndDate(Nothing) = _groupClone.EndDate(Nothing)
             End If
 
-            If CType(selObj, IEditable(Of ChildItem)).IsActive Then
+            If selObj.IsActive Then
                 StudentActive = StudentActive + 1
             End If
         Next
@@ -460,7 +460,7 @@ Partial Public Class GroupClassEditForm
             ' old values through _groupBackup; on failure the backup is copied back while
             ' _groupClone keeps the user's edits.
             Assignment2.CopyValues(_groupModel, _groupClone)
-            CType(_groupModel, IEditable(Of Assignment2)).MarkChanged()
+            CType(_groupModel, IEditable(Of Assignment2)).MarkModified()
             isOK = Me._saveFunction(_groupModel, _groupBackup)
             If Not isOK Then
                 Assignment2.CopyValues(_groupModel, _groupBackup)

@@ -39,7 +39,7 @@ Partial Public Class LessonBookingForm
                 ' Reloads the instruments for the teacher's branch and restores the previous
                 ' selection. The label was cleared above and is filled again by the selection
                 ' handler once initialization is on.
-                InstrumentSelect.LoadItems(tLesson.Branch, False)
+                InstrumentSelect.LoadItems(tLesson.Instruments, False)
                 InstrumentSelect.SelectedItem = myCurrentStudent
             End If
         End With
@@ -330,8 +330,8 @@ Partial Public Class LessonBookingForm
             Try
                 _lessonRecord.Student.Status = Student.EnrollmentStatus.Active
                 If _lessonRecord.Student.Family Is Nothing Then Throw New Exception("")
-                If _lessonRecord.Student.Assignments Is Nothing Then _lessonRecord.Student.Assignments = New TimelineGroup
-                DirectCast(_lessonRecord.Student.Assignments, BaseCollection(Of BookCopy)).Add(_lessonRecord)
+                If _lessonRecord.Student.Assignments Is Nothing Then _lessonRecord.Student.Assignments = New StudentLessons
+                DirectCast(_lessonRecord.Student.Assignments, StudentLessons).Add(_lessonRecord)
                 _lessonRecord.Student.RefreshLessons(AppContext.AppDatabase.Connection)
             Catch ex
                 MsgBox("Error during post-confirmation. ", MsgBoxStyle.Critical, "Internal Error")
@@ -343,10 +343,10 @@ Partial Public Class LessonBookingForm
             If _lessonRecord.Confirmed(Nothing) Then
                 If MsgBox("This registration is marked final.  Allow user to edit?", MsgBoxStyle.YesNo, "Allow edit?") = MsgBoxResult.Yes Then
                     oActivityBox = New StudentRentalsForm
-                    oActivityBox._student = _lessonRecord.Student.Family
-                    oActivityBox.mySelectedStudent = _lessonRecord.Student
-                    oActivityBox.myRegistration = _lessonRecord
-                    oActivityBox.bRegistrationCompletion = True
+                    oActivityBox.Settings = _lessonRecord.Student.Family
+                    oActivityBox.SelectedStudent = _lessonRecord.Student
+                    oActivityBox.ThisMark = _lessonRecord
+                    oActivityBox.AddOnLoad = True
                     myDialogResult = oActivityBox.ShowDialog()
                     If myDialogResult <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                 End If
@@ -481,7 +481,7 @@ Partial Public Class LessonBookingForm
         InitializeLists()
         StudentSelect.StudentFilter = "Query Between:"
         StudentSelect.RefreshStudentList()
-        InstrumentSelect.LoadItems(_instrument.Branch, True)
+        InstrumentSelect.LoadItems(_instrument.Instruments, True)
         TeacherEditForm.RegisterOpenForm(Me)
         PageRegistry.RegisterForm(Me)
 

@@ -115,9 +115,9 @@ Public Class LessonBookingForm3
         If Not AccessChecker.HasAccess(AppContext.CurrentUser3, AccessChecker.AccessRight.EditLessons) Then Exit Sub
 
         objRentalManager = New StudentRentalsForm()
-        objRentalManager.Family = objPersonNameOnly.Family
+        objRentalManager.Settings = objPersonNameOnly.Family
         objRentalManager.SelectedStudent = objPersonNameOnly
-        objRentalManager.OpenedFromBooking = True
+        objRentalManager.AddOnLoad = True
         Dim dr As DialogResult = objRentalManager.ShowDialog()
     End Sub
 
@@ -367,7 +367,7 @@ Public Class LessonBookingForm3
             ' The edits are copied into the live record and committed before the owner applies
             ' them. If applying fails, the reference is swapped back to the pre-edit clone.
             ResultRecord.CopyValues(_currentBooking, objClonedNewProgramLegacy)
-            CType(_currentBooking, IEditable(Of ResultRecord)).CommitEdit()
+            CType(_currentBooking, IEditable(Of ResultRecord)).EndEdit()
             Dim bolSucess As Boolean = objOwner.TryApplyChange(_currentBooking, objClonedOldProgramLegacy)
 
             If Not bolSucess Then

@@ -35,8 +35,8 @@ Partial Public Class MainForm
                     ' argument.
                     .DayIndex = _activeGridIndex
                     .IsCancelled(Nothing) = False
-                    .Room(Nothing) = CurrentPayload.Room
-                    .Subject(Nothing) = CurrentPayload.Subject
+                    .Room(Nothing) = CurrentPayload.Venue
+                    .Subject(Nothing) = CurrentPayload.Category
 
                     ' Inside the term the series starts on the next matching weekday from today;
                     ' otherwise it starts from the term start. Both cases end at the matching
@@ -178,7 +178,7 @@ Partial Public Class MainForm
         ' The group count is taken from the DetailRecordSet, not from the query.
         groupCount = groups.Count
 
-        Dim groupStudents = (From assignment In groups Select assignment).SelectMany(Function(assignment) assignment.Enrollments).Select(Function(enrollment) enrollment.Student).Distinct()
+        Dim groupStudents = (From assignment In groups Select assignment).SelectMany(Function(assignment) CType(assignment.Enrollments, IEnumerable).Cast(Of Object)()).Select(Function(enrollment) enrollment.Student).Distinct()
         Dim currentStudents = currentEntries.Select(Function(entry) entry.Student).Distinct()
         ' A student in both a group and a current lesson is counted once. For example, group
         ' students A and B plus current students B and C give 3.
@@ -203,7 +203,7 @@ Partial Public Class MainForm
         Next
         groupCount = groups.Count
 
-        Dim groupStudents = (From assignment In groups Select assignment).SelectMany(Function(assignment) assignment.Enrollments).Select(Function(enrollment) enrollment.Student).Distinct()
+        Dim groupStudents = (From assignment In groups Select assignment).SelectMany(Function(assignment) CType(assignment.Enrollments, IEnumerable).Cast(Of Object)()).Select(Function(enrollment) enrollment.Student).Distinct()
         Dim bookingStudents = bookingEntries.Select(Function(entry) entry.Student).Distinct()
         Dim studentCount = (groupStudents.Union(bookingStudents)).Count()
 

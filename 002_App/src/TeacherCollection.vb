@@ -8,6 +8,7 @@ Public Class TeacherCollection
     End Sub
 
     Public Sub New(ByVal connection As String, ByVal limit As Integer)
+        _connection = connection
         For Each t In Teacher.LoadAll(connection)
             If limit >= 0 AndAlso Count >= limit Then Exit For
             Add(t)

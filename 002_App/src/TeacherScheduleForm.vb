@@ -671,7 +671,7 @@ Public Class TeacherScheduleForm
     m_changeArgs = AppContext.AppDatabase.DataCache.ChangeArgs
     m_teachers = AppContext.AppDatabase.DataCache.Teachers
     m_entries = AppContext.AppDatabase.DataCache.Entries
-    m_teachers.ApplyFilter(m_changeArgs)
+    m_teachers.SetPageSource(m_changeArgs)
   End Sub
 
   Private Sub LoadEntries()
