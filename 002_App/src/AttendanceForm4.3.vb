@@ -122,7 +122,7 @@ Partial Public Class AttendanceForm4
     End Sub
 
     Private Sub LoadDate() Handles CaptionFormatter.SelectionChanged
-        _monthState = CaptionFormatter.CurrentRecord
+        _monthState = CaptionFormatter.SelectedTeacher
         If Not (_selectedMonth > Today OrElse _monthState Is Nothing) Then
             Dim entry As PageDocument = FindOrCreateEntry(_monthState, _selectedMonth)
             LoadEntry(entry)

@@ -50,7 +50,7 @@ Partial Public Class AttendanceForm4
             ' toprow starts one below the weekday of the 1st, with Monday as 1, so the first pass
             ' of the loop lands on the right row. If a month starts on a Wednesday, DatePart gives
             ' 3, toprow starts at 2 and day 1 goes to toprow 3.
-            toprow = DatePart(DateInterval.Weekday, monthDate, FirstDayOfWeek.Monday, 1) - 1
+            toprow = DatePart(DateInterval.Weekday, monthDate, FirstDayOfWeek.Monday, FirstWeekOfYear.Jan1) - 1
             For n = 1 To Date.DaysInMonth(monthDate.Year, monthDate.Month)
                 toprow = toprow + 1
                 ' After Sunday the count wraps back to Monday and moves one column right, so each
@@ -207,7 +207,7 @@ Partial Public Class AttendanceForm4
             End If
 
             For Each cc In record.Items
-                r1 = cc.Status
+                r1 = cc.Attendance
                 If r1 Is Nothing Then
                     Continue For
                 End If
@@ -254,18 +254,18 @@ Partial Public Class AttendanceForm4
         If DirectCast(item, ScheduleItem).Teacher Is Nothing Then
             Exit Sub
         End If
-        If item.Status Is Nothing Then
+        If item.Attendance Is Nothing Then
             Exit Sub
         End If
         cws = grid
 
         ' Dates before 1995 are skipped, although LoadEntry accepts records from 1990.
-        If item.Status.AttendanceDate.Year < 1995 Then
+        If item.Attendance.ScheduleDate.Year < 1995 Then
             Exit Sub
         End If
 
         ' 0 is Monday, which matches the order of the day rows.
-        num = DatePart(DateInterval.Weekday, item.Status.AttendanceDate, FirstDayOfWeek.Monday, FirstWeekOfYear.Jan1) - 1
+        num = DatePart(DateInterval.Weekday, item.Attendance.ScheduleDate, FirstDayOfWeek.Monday, FirstWeekOfYear.Jan1) - 1
 
         If num > 6 Then
             Exit Sub
@@ -323,7 +323,7 @@ Partial Public Class AttendanceForm4
                         reg.IsPending = False
                     Else
                         reg.IsIncluded = False
-                        reg.IsIncluded = reg.CheckPayments(AppContext.AppDatabase.Connection, AppContext.Codes.AttendanceCode, DateRangeHelpers.FirstDayOfMonth(item.Status.AttendanceDate), DateRangeHelpers.LastDayOfMonth(item.Status.AttendanceDate))
+                        reg.IsIncluded = reg.CheckPayments(AppContext.AppDatabase.Connection, AppContext.Codes.AttendanceCode, DateRangeHelpers.FirstDayOfMonth(item.Attendance.ScheduleDate), DateRangeHelpers.LastDayOfMonth(item.Attendance.ScheduleDate))
                     End If
                 End If
             End If
@@ -364,7 +364,7 @@ Partial Public Class AttendanceForm4
 
         ' The day is passed as a Byte, the same type BuildCalendarRows stores in each day cell's
         ' UserData. Only a positive column is used.
-        col = FindColumnWithValue(grid, dayRows, num, CByte(item.Status.AttendanceDate.Day))
+        col = FindColumnWithValue(grid, dayRows, num, CByte(item.Attendance.ScheduleDate.Day))
 
         If col > 0 Then
             cr = cws.GetCellRange(row.Index, col)

@@ -236,7 +236,7 @@ Partial Public Class AttendanceForm4
             If Not groupEntry.ClassGroup Is Nothing Then
                 DateLabel.Text = groupEntry.ClassGroup.Name
                 _lessonSelection = groupEntry.ClassGroup
-                _studentSelection = _lessonSelection.Students
+                _studentSelection = _lessonSelection.Family
             End If
 
             TitleLabel.Text = groupEntry.DisplayName(Nothing)

@@ -26,7 +26,7 @@ Public Class TeacherAnnualPayForm
         ' The definition is reloaded on every run. All field, data source and filter settings
         ' below must come after this call, or the load would replace them.
         LoadReportDefinition()
-        AnnualPayReport.Fields("F4").Text = AppContext.Environment2.Period.FromDate.ToString ' F4= "FromDate"
+        AnnualPayReport.Fields("F4").Text = AppContext.Codes.PeriodStart.ToString ' F4= "FromDate"
         AnnualPayReport.DataSource.ConnectionString = AppContext.AppDatabase.ConnectionString
 
         Dim recordSource As String = AnnualPayReport.DataSource.RecordSource
@@ -38,8 +38,8 @@ Public Class TeacherAnnualPayForm
         ' schoolYear here is the value stored by IsValidYear in the button click.
         AnnualPayReport.DataSource.Filter = "S_SCHOOL_YEARS.Year = " & Me.schoolYear & " AND Teachers.STAFF_ID in (" & teacherIds
         AnnualPayReport.Sections(C1.Win.C1Report.SectionTypeEnum.PageHeader).Fields("YearEd20").Text = Me.schoolYear.ToString
-        AnnualPayReport.Sections(C1.Win.C1Report.SectionTypeEnum.PageHeader).Fields("F4").Text = AppContext.Environment2.Period.FromDate.ToString ' F4= "FromDate"
-        AnnualPayReport.Sections(C1.Win.C1Report.SectionTypeEnum.PageHeader).Fields("F5").Text = AppContext.Environment2.Profile.CurrentDate.ToString ' F5= "Current Date"
+        AnnualPayReport.Sections(C1.Win.C1Report.SectionTypeEnum.PageHeader).Fields("F4").Text = AppContext.Codes.PeriodStart.ToString ' F4= "FromDate"
+        AnnualPayReport.Sections(C1.Win.C1Report.SectionTypeEnum.PageHeader).Fields("F5").Text = Today.ToString ' F5= "Current Date"
         ' Render and preview errors are shown as a message, using the inner exception's text when
         ' there is one.
         Try
