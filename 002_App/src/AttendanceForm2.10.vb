@@ -108,7 +108,7 @@ Partial Public Class AttendanceForm2
             ' phone number.
             HeaderLabel.Text = ""
             If Not MySelectedObject.Student Is Nothing Then
-                HeaderLabel.Text = CommonHelpers.FormatPhoneNumber(MySelectedObject.Student.Contact.Phone)
+                HeaderLabel.Text = CommonHelpers.FormatPhoneNumber(MySelectedObject.Student.HomePhone)
             End If
 
         End If
@@ -158,7 +158,7 @@ Partial Public Class AttendanceForm2
             End If
 
             ' Pending edits are cleaned up for each record before its row disappears.
-            DirectCast(CurItemL2, IEditable(Of AttendanceRecord)).cleanup_cur_code()
+            DirectCast(CurItemL2, IEditable(Of AttendanceRecord)).AcceptChanges()
 
         Next
 
@@ -185,7 +185,7 @@ Partial Public Class AttendanceForm2
             End If
 
             'clear the unsaved list
-            DirectCast(currentSelectedRow, IEditable(Of AttendanceRecord)).cleanup_cur_code()
+            DirectCast(currentSelectedRow, IEditable(Of AttendanceRecord)).AcceptChanges()
 
             'remove from grid
             Try
@@ -198,7 +198,7 @@ Partial Public Class AttendanceForm2
             ' above.
             Dim removedRow As C1.Win.C1FlexGrid.Row = Me.Grid2.Rows.Remove(Me.Grid2.Row)
         Else
-            DirectCast(currentSelectedRow, IEditable(Of AttendanceRecord)).cleanup_cur_code()
+            DirectCast(currentSelectedRow, IEditable(Of AttendanceRecord)).AcceptChanges()
             Try
                 currentSelectedRow.DeleteTempID(AppContext.AppDatabase.Catalogue)
             Catch ex As Exception
@@ -233,7 +233,7 @@ Partial Public Class AttendanceForm2
                 ' Matching is by reference, not by value.
                 If CurItemL2 Is parentHeader.Entry Then
                     Dim haveDelete As Boolean = CanApplyChange(CurItemL2)
-                    DirectCast(CurItemL2, IEditable(Of AttendanceRecord)).cleanup_cur_code()
+                    DirectCast(CurItemL2, IEditable(Of AttendanceRecord)).AcceptChanges()
                     ' The Exit For that follows is required, because the loop must not continue
                     ' over the collection it just changed.
                     Grid2.Rows.Remove(row)

@@ -96,7 +96,7 @@ Partial Public Class AttendanceForm2
 
             ' The three passes run in a fixed order: Late, then Session, then Present. Each query
             ' is deferred, so it reads the records' state at the moment its loop starts.
-            Query = From cr In c.Records
+            Query = From cr As AttendanceRecord In CType(c.Records, IEnumerable)
                     Where cr.State = AttendanceRecord.CellStateValue.Late AndAlso cr.IsEditing
                     Select cr
             ' Every record here has IsEditing set, so ApplyStatusChange returns after adding the
@@ -106,7 +106,7 @@ Partial Public Class AttendanceForm2
                 ApplyStatusChange(Period)
             Next
 
-            Query = From cr In c.Records
+            Query = From cr As AttendanceRecord In CType(c.Records, IEnumerable)
                     Where cr.State = AttendanceRecord.CellStateValue.Session AndAlso cr.IsEditing
                     Select cr
             For Each Period In Query
@@ -115,7 +115,7 @@ Partial Public Class AttendanceForm2
                 ApplyStatusChange(Period)
             Next
 
-            Query = From cr In c.Records
+            Query = From cr As AttendanceRecord In CType(c.Records, IEnumerable)
                     Where cr.State = AttendanceRecord.CellStateValue.Present AndAlso cr.IsEditing
                     Select cr
             For Each Period In Query

@@ -299,7 +299,7 @@ Partial Public Class AttendanceForm2
         If categoryKey <= 0 Then
             Return -1
         Else
-            Return GetCategoryColumn(Filter.FindByKey(categoryKey))
+            Return GetCategoryColumn(Filter.FindById(categoryKey))
         End If
     End Function
 

@@ -279,8 +279,8 @@ Partial Public Class AttendanceForm2
         ' The report filter is built anew for each form, from both the Ledger and the Totals value
         ' collections.
         Report = New ReportFilter
-        Report.SetColCollection(Ledger.CellValueCollection(AppContext.Codes))
-        Report.SetColCollection(Totals.CellValueCollection(AppContext.Codes))
+        Report.AddRange(Ledger.CellValueCollection(AppContext.Codes))
+        Report.AddRange(Totals.CellValueCollection(AppContext.Codes))
 
         Filter = AppContext.AppDatabase.DataCache.Filter
         Layout = AppContext.AppDatabase.DataCache.Layout

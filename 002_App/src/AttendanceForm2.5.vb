@@ -114,8 +114,8 @@ Partial Public Class AttendanceForm2
             End If
         End With
         ' The session format comes from the header cell of the selected column.
-        CurrentSession = TryCast(Grid.GetCellRange(0, col).UserData, CellFormat)
-        Dim item As GridItem = GetEntryAt(row, col)
+        CurrentSession = TryCast(Grid.GetCellRange(0, col).UserData, Category)
+        Dim item As ScheduleItem = GetEntryAt(row, col)
         _currentSelection = item
         ' When the cell holds no item, CurrentDetail keeps the teacher from the previous
         ' selection.
@@ -144,7 +144,7 @@ Partial Public Class AttendanceForm2
         RefreshDisplay()
     End Sub
 
-    Private Function GetDetailOf(item As GridItem) As Teacher
+    Private Function GetDetailOf(item As ScheduleItem) As Teacher
         If item Is Nothing Then
             Return Nothing
         Else
@@ -158,19 +158,19 @@ Partial Public Class AttendanceForm2
         Dim row As Integer = Grid.MouseRow
         col = Grid.MouseCol
         rng = Grid.GetCellRange(0, col)
-        Dim group As CellFormat, current As CellFormat
+        Dim group As Category, current As Category
         If row = 0 Then
-            group = TryCast(rng.UserData, CellFormat)
+            group = TryCast(rng.UserData, Category)
             If group IsNot Nothing Then
                 current = group
-                ' Walks left while the header cell holds the same CellFormat instance, to find the
+                ' Walks left while the header cell holds the same Category instance, to find the
                 ' group's first column. If the group spans columns 3-5, clicking column 5 stops at
                 ' column 2, sets col to 3 and toggles column 4.
                 Do While current Is group
                     If col >= 1 Then
                         col = col - 1
                         rng = Grid.GetCellRange(0, col)
-                        current = TryCast(rng.UserData, CellFormat)
+                        current = TryCast(rng.UserData, Category)
                     Else
                         current = Nothing
                     End If
@@ -280,7 +280,7 @@ Partial Public Class AttendanceForm2
         ' Exits on headers and on cells without a GridItem, so ApplyStatus always gets a record.
         If iRow <= 0 OrElse iCol <= 0 Then Exit Sub
         Dim dr As CellRange = Grid.GetCellRange(iRow, iCol)
-        Dim srec As GridItem = TryCast(dr.Data, GridItem)
+        Dim srec As ScheduleItem = TryCast(dr.Data, ScheduleItem)
         If ((srec Is Nothing)) Then
             Exit Sub
         End If

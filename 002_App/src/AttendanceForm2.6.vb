@@ -83,7 +83,7 @@ Partial Public Class AttendanceForm2
             Dim groupEntry As GroupItem = item
             ' The prompt appears only when the feature flag is on and the status is Removed or
             ' Promotion. Otherwise the requested status is applied as given.
-            If AppContext.Environment2.Config.Features.Value And (status = AttendanceStatus.AttendanceStatusEnum.Removed Or status = AttendanceStatus.AttendanceStatusEnum.Promotion) Then
+            If AppContext.Environment2.Options.Option1.Value And (status = AttendanceStatus.AttendanceStatusEnum.Removed Or status = AttendanceStatus.AttendanceStatusEnum.Promotion) Then
                 status = ConfirmStatusChange(item, status)
             End If
             ' The old status must be read for the totals before the next lines overwrite it.
@@ -211,7 +211,7 @@ Partial Public Class AttendanceForm2
         Else
             Dim msgBoxResult_1 As MsgBoxResult = MsgBox(StringTable.GetString(72775), MsgBoxStyle.YesNo, StringTable.GetString(72884))
             If msgBoxResult_1 = MsgBoxResult.No Then Exit Sub
-            Me.Attendance.Deny(AppContext.Environment2.CurrentUser)
+            Me.Attendance.Deny(AppContext.Environment2.Attendance)
             Try
                 Me.Attendance.Save(AppContext.AppDatabase.Connection)
                 Me.RefreshView()
@@ -234,11 +234,11 @@ Partial Public Class AttendanceForm2
         Dim msgBoxResult_1 As MsgBoxResult = MsgBox(StringTable.GetString(72929), MsgBoxStyle.YesNo, StringTable.GetString(73063))
         If msgBoxResult_1 = MsgBoxResult.No Then Return
         ' The pending action is only reported. It does not stop the cancellation.
-        If AppContext.Environment2.CurrentUser.PendingAction IsNot Nothing Then
-            Dim action As String = AttendanceStatus.DescribeAction(AppContext.Environment2.CurrentUser.PendingAction.Value, False)
+        If AppContext.Environment2.Attendance.Status IsNot Nothing Then
+            Dim action As String = AttendanceStatus.DescribeAction(AppContext.Environment2.Attendance.Status.Value, False)
             Dim msgBoxResult_2 As MsgBoxResult = MsgBox(StringTable.GetString(73108) & action & StringTable.GetString(73248), MsgBoxStyle.Information, StringTable.GetString(73482))
         End If
-        Me.Attendance.Cancel(AppContext.Environment2.CurrentUser)
+        Me.Attendance.Cancel(AppContext.Environment2.Attendance)
         Try
             Me.Attendance.Save(AppContext.AppDatabase.Connection)
         Catch ex As System.Exception
@@ -255,7 +255,7 @@ Partial Public Class AttendanceForm2
     ''' FindItem. Items that are neither containers nor group items are left out.
     ''' </summary>
     Private Sub ShowDetailsDialog()
-        Dim report_builder As New ReportBuilder()
+        Dim report_builder As New ItemCollection()
         For Each list_item_base As LessonRecord In Me.Attendance.Items
             If list_item_base Is Nothing Then Continue For
             If (TypeOf (list_item_base) Is ContainerItem) Then
@@ -273,7 +273,7 @@ Partial Public Class AttendanceForm2
                     ' A container is added once for each assignment, so several assignments under
                     ' the same contact place it in that group more than once.
                     pool_foreign_key.Children.Add(lib_current_person)
-                    report_builder.Add(pool_foreign_key)
+                    report_builder.AddUnique(pool_foreign_key)
                 Next
             ElseIf TypeOf list_item_base Is GroupItem Then
                 Dim current_request As GroupItem = TryCast(list_item_base, GroupItem)
@@ -284,7 +284,7 @@ Partial Public Class AttendanceForm2
                     pool_foreign_key = New MailItem With {.Group = current_lodge_settings, .Children = New RowGroup(), .Title = current_lodge_settings.DisplayName}
                 End If
                 pool_foreign_key.Children.Add(current_request)
-                report_builder.Add(pool_foreign_key)
+                report_builder.AddUnique(pool_foreign_key)
             End If
         Next
         Dim distribution_form As New EmailDistributionForm()

@@ -27,7 +27,7 @@ Partial Public Class AttendanceForm3
                 TryApplyAction(oItemVar)
             End If
 
-            DirectCast(oItemVar, IEditable(Of AttendanceRecord)).CancelEdit()
+            DirectCast(oItemVar, IEditable(Of AttendanceRecord)).AcceptChanges()
 
         Next
 
@@ -55,7 +55,7 @@ Partial Public Class AttendanceForm3
 
         ' Pending edits are cancelled before the delete, so the deleted row is not saved again
         ' afterwards.
-        DirectCast(oCurrentItem, IEditable(Of AttendanceRecord)).CancelEdit()
+        DirectCast(oCurrentItem, IEditable(Of AttendanceRecord)).AcceptChanges()
 
         Try
             oCurrentItem.Delete(AppContext.AppDatabase.Current)

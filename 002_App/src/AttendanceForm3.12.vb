@@ -17,7 +17,7 @@ Partial Public Class AttendanceForm3
         If AppContext.Session.ScheduleLists.AbsenceRecords Is Nothing Then AppContext.Session.ScheduleLists.AbsenceRecords = New DataProvider(AppContext.Session.Connection, -1)
         If AppContext.Session.ScheduleLists.LessonTemplates Is Nothing Then AppContext.Session.ScheduleLists.LessonTemplates = New BranchKey(AppContext.Session.Connection)
         If AppContext.Session.ScheduleLists.HolidayCalendar Is Nothing Then AppContext.Session.ScheduleLists.HolidayCalendar = New AccountKey(AppContext.Session.Connection, -1)
-        If AppContext.Session.ScheduleLists.LessonCache Is Nothing Then AppContext.Session.ScheduleLists.LessonCache = New DateFormatter()
+        If AppContext.Session.ScheduleLists.LessonCache Is Nothing Then AppContext.Session.ScheduleLists.LessonCache = New CalendarModel()
         _studentCache = AppContext.Session.ScheduleLists.StudentCache
         _eventCache = AppContext.Session.ScheduleLists.EventCache
         _absenceRecords = AppContext.Session.ScheduleLists.AbsenceRecords
@@ -27,7 +27,7 @@ Partial Public Class AttendanceForm3
         _lessonCache = AppContext.Session.ScheduleLists.LessonCache
         ' This needs both the holiday calendar and the lesson templates, so it must run after both
         ' lists above exist.
-        _holidayCalendar.LinkTemplates(_lessonTemplates)
+        _holidayCalendar.Attach(_lessonTemplates)
 
     End Sub
 
@@ -40,7 +40,7 @@ Partial Public Class AttendanceForm3
         _eventCache.Populate(AppContext.Session.Connection, AppContext.Numbers, _disciplineCodes, _holidayCalendar, _absenceRecords, _lessonTemplates)
         ' A new list on each load keeps entries from an earlier load from piling up. Student
         ' entries are added before event entries.
-        _scheduleLoader = New EntryList3()
+        _scheduleLoader = New ReportFilter()
         _scheduleLoader.AddRange(_studentCache.GetEntries(AppContext.Numbers))
         _scheduleLoader.AddRange(_eventCache.GetEntries(AppContext.Numbers))
     End Sub
@@ -110,7 +110,7 @@ Partial Public Class AttendanceForm3
         Dim bListEnabled As Boolean = Permissions.HasAccess(AppContext.CurrentUser3, Permissions.AccessLevel.ViewList)
         ItemList.AddButton.Enabled = bListEnabled
         bDetailsEnabled = Permissions.HasAccess(AppContext.CurrentUser3, Permissions.AccessLevel.ViewDetails)
-        Details.EditButton.Enabled = bDetailsEnabled
+        Details.ViewProfileButton.Enabled = bDetailsEnabled
 
     End Sub
 

@@ -20,7 +20,7 @@ Partial Public Class AttendanceForm3
 
         If pupil Is Nothing Then Return status
 
-        Dim pupilId As Integer = pupil.c8c2adee3d4b09f60b828e0628a26fe94
+        Dim pupilId As Integer = pupil.Id
         'determine the first and last dates of the term
 
         Select Case CurrentDate.Month
@@ -33,7 +33,7 @@ Partial Public Class AttendanceForm3
                 endDate = DateSerial(CurrentDate.Year, 12, 31)
         End Select
 
-        Dim foundDate As DateTime = pupil.c844e9ff85106a580a7e55b6e867f2673(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1, startDate, endDate, itemId)
+        Dim foundDate As DateTime = pupil.GetScheduledDate(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1, startDate, endDate, itemId)
         ' A DateTime left at its default has year 1, so only a year after 2000 counts as a found
         ' date. Any date in or before 2000 is treated as no date.
         Dim hasDate As Boolean = foundDate.Year > 2000
@@ -42,14 +42,14 @@ Partial Public Class AttendanceForm3
         ' Completed, and No keeps Dropped.
         If status = AttendanceStatus.AttendanceStatusEnum.Dropped And hasDate = True Then
             'if dropped then resume classes
-            If MsgBox(StringTable.GetString(71854) & pupil.c75664a4355d424e165a70adc278a5719 &
+            If MsgBox(StringTable.GetString(71854) & pupil.FullName &
                    StringTable.GetString(71875) & foundDate.ToString(StringTable.GetString(72075)) &
                    StringTable.GetString(72102), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Return AttendanceStatus.AttendanceStatusEnum.Completed
             End If
             Return status
         ElseIf status = AttendanceStatus.AttendanceStatusEnum.Completed And hasDate = False Then
-            If MsgBox(StringTable.GetString(71854) & pupil.c75664a4355d424e165a70adc278a5719 & StringTable.GetString(72209) &
+            If MsgBox(StringTable.GetString(71854) & pupil.FullName & StringTable.GetString(72209) &
                   startDate.ToString(StringTable.GetString(72075)) & StringTable.GetString(72423) & endDate.ToString(StringTable.GetString(72075)) &
                   StringTable.GetString(72450), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Return AttendanceStatus.AttendanceStatusEnum.Dropped
@@ -71,7 +71,7 @@ Partial Public Class AttendanceForm3
                 Dim groupRow As GroupItem = DirectCast(item, GroupItem)
 
                 'if clicking on completed then display dropped
-                If AppContext.Environment2.cb6e931b4c1d3bfb746c0d00558e61c0f.c45e8b26471b039daf0db146cf589ef77.c1dde4f9c92b6390d5929c591f7f754c3 = True _
+                If AppContext.Environment2.Options.Option1.Value = True _
                                 And status = AttendanceStatus.AttendanceStatusEnum.Completed _
                                 Or status = AttendanceStatus.AttendanceStatusEnum.Dropped Then
                     status = ResolveStatus(item, status)
@@ -199,7 +199,7 @@ Partial Public Class AttendanceForm3
 
         If answer = MsgBoxResult.No Then Exit Sub
 
-        Context.Deny(AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c)
+        Context.Deny(AppContext.Environment2.Attendance)
 
         Try
             ' The form data is reloaded only after the database write succeeds. On failure an
@@ -226,12 +226,12 @@ Partial Public Class AttendanceForm3
 
         ' When the environment has the extra value, the user is told its text before the submit
         ' goes ahead.
-        If AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c.c9efc428a2433772e6b4c377a084aff46 IsNot Nothing Then
-            Dim text As String = AttendanceStatus.DescribeAction(AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c.c9efc428a2433772e6b4c377a084aff46.c1dde4f9c92b6390d5929c591f7f754c3, False)
+        If AppContext.Environment2.Attendance.Status IsNot Nothing Then
+            Dim text As String = AttendanceStatus.DescribeAction(AppContext.Environment2.Attendance.Status.Value, False)
             Dim infoResult As MsgBoxResult = MsgBox(StringTable.GetString(73108) & text & StringTable.GetString(73248), MsgBoxStyle.Information, StringTable.GetString(73482))
         End If
 
-        Context.Cancel(AppContext.Environment2.c4160a5e168b51a1c9e8a9886744e139c)
+        Context.Cancel(AppContext.Environment2.Attendance)
 
         Try
             Context.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)
@@ -247,7 +247,7 @@ Partial Public Class AttendanceForm3
     End Sub
 
     Private Sub ShowAttendanceReport()
-        Dim builder As New ReportBuilder
+        Dim builder As New ItemCollection
 
         'loop thru scholar terms of the enrollment and create containers
         For Each entry As ScheduleItem In Context.Items
@@ -263,13 +263,13 @@ Partial Public Class AttendanceForm3
                 For Each member As Assignment In container.c7fded243f4e0ad759c97c1b62cd65ec4
                     If member.c6193248ce8c869a92e62f5c34b408094 Is Nothing Then Continue For
                     Dim settings As AppSettings = member.c6193248ce8c869a92e62f5c34b408094.c73c8cf1d085d263d379a8f6ecb6401c8
-                    Dim mail As MailItem = builder.ce62475055b9ee3e62cec475a29174de3(settings)
+                    Dim mail As MailItem = builder.FindItem(settings)
                     If mail Is Nothing Then
                         mail = New MailItem() With {
-                        .c73c4af65d87b0b3bf10ad6b863b8ba17 = settings, .c8d4ef4a4e0cf838d7b6d490504198250 = New RowGroup, .c8c1ae6a9318990a30a68c72f7507894e = settings.cae97a0de857609a49496da6875e166a6}
+                        .Group = settings, .Children = New RowGroup, .Title = settings.DisplayName}
                     End If
-                    mail.c8d4ef4a4e0cf838d7b6d490504198250.cea3d99f3d98144e2072690aaf38ff09c(container)
-                    builder.cea3d99f3d98144e2072690aaf38ff09c(mail)
+                    mail.Children.Add(container)
+                    builder.AddUnique(mail)
                 Next
             Else
                 If TypeOf lesson Is GroupItem Then
@@ -277,20 +277,20 @@ Partial Public Class AttendanceForm3
                     groupRow = CType(lesson, GroupItem)
                     If groupRow.c6193248ce8c869a92e62f5c34b408094 Is Nothing Then Continue For
                     Dim settings As AppSettings = groupRow.c6193248ce8c869a92e62f5c34b408094.c73c8cf1d085d263d379a8f6ecb6401c8
-                    Dim mail As MailItem = builder.ce62475055b9ee3e62cec475a29174de3(settings)
+                    Dim mail As MailItem = builder.FindItem(settings)
                     If mail Is Nothing Then
                         mail = New MailItem() With {
-                        .c73c4af65d87b0b3bf10ad6b863b8ba17 = settings, .c8d4ef4a4e0cf838d7b6d490504198250 = New RowGroup, .c8c1ae6a9318990a30a68c72f7507894e = settings.cae97a0de857609a49496da6875e166a6}
+                        .Group = settings, .Children = New RowGroup, .Title = settings.DisplayName}
                     End If
-                    mail.c8d4ef4a4e0cf838d7b6d490504198250.cea3d99f3d98144e2072690aaf38ff09c(groupRow)
-                    builder.cea3d99f3d98144e2072690aaf38ff09c(mail)
+                    mail.Children.Add(groupRow)
+                    builder.AddUnique(mail)
                 End If
             End If
         Next
 
         Dim dialog As New EmailDistributionForm
         ' The dialog is set to show contact details.
-        builder.c1e3fa3af28db23a644509371d2808632 = ContactReport.ItemDetails.Contacts
+        builder.ReportMode = ContactReport.ItemDetails.Contacts
         dialog.OriginalPages = builder
         Dim result As DialogResult = dialog.ShowDialog(Me)
 
@@ -298,18 +298,18 @@ Partial Public Class AttendanceForm3
 
     Private Sub ShowDetailDialog(report As ContactReport)
         'display sy list
-        If report IsNot Nothing AndAlso (CInt(report.cc351b41ff339c1ed1bebc96bb8e3aa26) And 2) = 2 Then
+        If report IsNot Nothing AndAlso (CInt(report.Options) And 2) = 2 Then
         Else
             Exit Sub
         End If
-        If report.cfd9508f818d0c2544d6ef4f7bce029df IsNot Nothing AndAlso report.cfd9508f818d0c2544d6ef4f7bce029df.Count > 0 Then
+        If report.Reminders IsNot Nothing AndAlso report.Reminders.Count > 0 Then
         Else
             Exit Sub
         End If
 
         Dim dialog As New EmailDistributionForm
         dialog._sendStage = Nothing
-        dialog.OriginalPages = report.cfd9508f818d0c2544d6ef4f7bce029df
+        dialog.OriginalPages = report.Reminders
         Dim result As DialogResult = dialog.ShowDialog(Me)
 
     End Sub

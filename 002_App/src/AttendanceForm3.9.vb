@@ -231,8 +231,7 @@ Partial Public Class AttendanceForm3
                 ' being a fresh one.
                 If Not backup.Record Is Nothing AndAlso backup.Record.Id > 0 Then
                     newRecord.AssignId(backup.Record.Id)
-                    DirectCast(newRecord, IEditable(Of AttendanceRecord)).MarkUnchanged()
-                    DirectCast(newRecord, IEditable(Of AttendanceRecord)).MarkExisting()
+                    DirectCast(newRecord, IEditable(Of AttendanceRecord)).AcceptChanges()
                 End If
                 ' If the save throws, the error is shown and the method returns before
                 ' Context.Records or entry are touched, so the screen keeps the old record.
@@ -295,8 +294,8 @@ Partial Public Class AttendanceForm3
         ' The caption is the start time, followed by the separator and the end period when one is
         ' set.
         Dim eventTimeString As String = curEvent.StartTime.ToShortTimeString
-        If Not curEvent.EndPeriod Is Nothing Then
-            eventTimeString = eventTimeString & StringTable.GetString(16717) & curEvent.EndPeriod.Description
+        If curEvent.EndPeriod <> 0 Then
+            eventTimeString = eventTimeString & StringTable.GetString(16717) & curEvent.EndTime.ToShortTimeString
         End If
 
         CaptionLabel.Text = eventTimeString
@@ -304,7 +303,7 @@ Partial Public Class AttendanceForm3
         RemarksLabel.Text = ""
         ' The phone line stays empty when the record has no student.
         If Not curEvent.Student Is Nothing Then
-            RemarksLabel.Text = CommonHelpers.FormatPhoneNumber(curEvent.Student.Contact.Phone)
+            RemarksLabel.Text = CommonHelpers.FormatPhoneNumber(curEvent.Student.HomePhone)
         End If
 
     End Sub
@@ -329,7 +328,7 @@ Partial Public Class AttendanceForm3
             End If
             request = New EditRequest()
             request.Context = Context
-            request.Fields(ContactReport.RequestField.SelectedDate) = Context.SelectedDate
+            request.FieldValue(ContactReport.RequestField.SelectedDate) = Context.SelectedDate
             records = New RecordList()
             records.AddItem(curEvent)
             request.Records = records
@@ -338,7 +337,7 @@ Partial Public Class AttendanceForm3
             request.LoadData()
             ShowDetailDialog(request)
             ' The request is closed once ShowDetailDialog returns.
-            request.Close()
+            request.Release()
         End If
     End Sub
 

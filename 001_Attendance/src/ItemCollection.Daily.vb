@@ -1,0 +1,4 @@
+' What the distribution's mails are about.
+Partial Public Class ItemCollection
+    Public Property ReportMode As ContactReport.ItemDetails
+End Class
