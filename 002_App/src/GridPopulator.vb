@@ -15,7 +15,7 @@ Module GridPopulator
 
             Dim SelRow As Row = Nothing
 
-            For Each oClan In LanList.CLanList
+            For Each oClan In LanList.Students
                 If Not IsNothing(oClan) Then
 
                     Dim AdjRow As Row = .Rows.Add
@@ -26,19 +26,19 @@ Module GridPopulator
                     If Not IsNothing(SelCLan) AndAlso SelCLan Is oClan Then SelRow = AdjRow
 
                     AdjRow(clnCLanI) = oClan.Id
-                    AdjRow(clnCLanName) = oClan.ClanName
+                    AdjRow(clnCLanName) = oClan.Name
 
                     Dim totRecords As Integer = 1
 
 
-                    Dim SubAcLg As TimelineGroup = oClan.UnselectedSubClanLevelGroups
+                    Dim SubAcLg As StudentLessons = oClan.Lessons()
                     If IsNothing(SubAcLg) OrElse SubAcLg.Count = 0 Then
 
                         AdjRow.AllowMerging = True
 
 
                         'create special row
-                        Dim SubAcLgString As String = "No " & oClan.BaseClanText()
+                        Dim SubAcLgString As String = "No " & oClan.ClassName
                         SubAcLgString = SubAcLgString.ToUpper
 
                         ' Giving all seven cells the same text lets them merge into one span, and
@@ -56,7 +56,7 @@ Module GridPopulator
                         rng.StyleNew.TextAlign = TextAlignEnum.CenterCenter
                         rng.StyleDisplay.ForeColor = Color.Red
                     Else
-                        Dim OrderedSubAcLgr = From r In SubAcLg Order By r.StateX, r.Ordinal
+                        Dim OrderedSubAcLgr = From r In SubAcLg Order By r.DayCode, r.StartTime
 
                         For Each SubAcEl In OrderedSubAcLgr
                             If Not IsNothing(SubAcEl) Then
@@ -67,16 +67,16 @@ Module GridPopulator
                                 If totRecords > 1 Then AdjRow = .Rows.Add
 
                                 With SubAcEl
-                                    AdjRow(clnDataJoin) = .DataJoin
+                                    AdjRow(clnDataJoin) = .Description
 
-                                    AdjRow(clnbeghtime) = .Starts.ToShortTimeString
+                                    AdjRow(clnbeghtime) = .StartTime.ToShortTimeString
                                     If Not IsNothing(.Teacher) Then
-                                        AdjRow(clnLastnames) = .Teacher.Lastname1
+                                        AdjRow(clnLastnames) = DirectCast(.Teacher, Teacher).LastName
                                     End If
-                                    AdjRow(clnstaffs) = .GetStaffList1(oClan).ToString("d")
-                                    AdjRow(clnstudents) = .GetStudentList1(oClan).ToString("d")
-                                    AdjRow(clnEndTime) = .Ends(oClan).ToString("d")
-                                    If TypeOf SubAcEl Is ChildItem Then
+                                    AdjRow(clnstaffs) = .StartDate(oClan).ToString("d")
+                                    AdjRow(clnstudents) = .PaidTill.ToString("d")
+                                    AdjRow(clnEndTime) = .EndDate(oClan).ToString("d")
+                                    If TypeOf CObj(SubAcEl) Is ChildItem Then
                                         AdjRow(clnType) = FourCalLanguage.ComputedM
                                     ElseIf TypeOf SubAcEl Is ResultRecord Then
                                         AdjRow(clnType) = FourCalLanguage.FixedM
@@ -84,7 +84,7 @@ Module GridPopulator
                                     ' The control column holds a checkbox value when its type is
                                     ' Boolean, and localized locked or unlocked text otherwise.
                                     Dim locked As Boolean = FlxGrid.Cols(clnControl).DataType Is GetType(Boolean)
-                                    If .IsLockedEx(Nothing) = True Then
+                                    If .IsLocked = True Then
                                         If locked Then
                                             AdjRow(clnControl) = True
                                         Else
@@ -99,9 +99,8 @@ Module GridPopulator
                                     End If
                                     If FlxGrid.Cols.Contains(clnComments) Then
                                         Dim comment As String = ""
-                                        ' The cast throws if a lesson is not a ScheduleItem.
-                                        If Not IsNothing(CType(SubAcEl, ScheduleItem).GetCurrentComment(Nothing)) Then
-                                            comment = CType(SubAcEl, ScheduleItem).GetCurrentComment(Nothing).tag
+                                        If Not IsNothing(SubAcEl.Comment) Then
+                                            comment = SubAcEl.Comment
                                         End If
                                         AdjRow(clnComments) = comment
                                     End If
