@@ -7,6 +7,5 @@ Public Class EditRequest
 
     Public Sub LoadData()
         Items = Records
-        CollectReminders()
     End Sub
 End Class
