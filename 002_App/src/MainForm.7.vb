@@ -48,7 +48,7 @@ Partial Public Class MainForm
             End If
         End If
 
-        If Not student Is Nothing AndAlso Not student.Bookings Is Nothing Then
+        If Not student Is Nothing AndAlso Not student.Lessons Is Nothing Then
             student.NotifyChanged(mark) 'แจ้งเหตุการณ์ให้ผู้ใช้ระบบอื่นรับทราบ
         End If
 
@@ -57,7 +57,7 @@ Partial Public Class MainForm
 
         mark = Nothing
         If Not student Is Nothing Then
-            Dim count As Integer = student.Bookings.Count
+            Dim count As Integer = student.Lessons.Count
             ' More than five remaining bookings get only a count; one to five are listed one by
             ' one.
             If count > 5 Then
@@ -65,7 +65,7 @@ Partial Public Class MainForm
             ElseIf count > 0 Then
                 Dim text As String = StringTable.GetString(105115)
 
-                For Each item As AttendanceMark In student.Bookings
+                For Each item As AttendanceMark In student.Lessons
                     ' Bookings with no resource are left out of the list but still counted in
                     ' count.
                     If item.Resource Is Nothing Then Continue For

@@ -99,7 +99,7 @@ Partial Public Class MainForm
 
         ' Binding runs after every list exists, because both calls use _pageView.
         _gridBinder.Attach(_pageView)
-        _expiredLessons.Bind(_pageView)
+        _expiredLessons.BindSource(_pageView)
     End Sub
 
     Private Sub InitializeBindings()
@@ -221,18 +221,18 @@ Partial Public Class MainForm
         Dim seen As ArrayList
         Dim order As Byte
         Dim col As C1.Win.C1FlexGrid.Column
-        Dim binding As CellBinding
+        Dim binding As CellData
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = _grids(0)
         seen = New ArrayList()
         order = 1
         For Each col In grid.Cols
-            binding = TryCast(_grids(0)(0, col.Index), CellBinding)
-            If binding IsNot Nothing AndAlso Not seen.Contains(binding) AndAlso binding.Record IsNot Nothing Then
-                binding.Record.SortOrder = order
+            binding = TryCast(_grids(0)(0, col.Index), CellData)
+            If binding IsNot Nothing AndAlso Not seen.Contains(binding) AndAlso binding.Source IsNot Nothing Then
+                binding.Source.SortOrder = order
                 Try
                     ' A failed save shows a message, and the loop goes on. The number still
                     ' advances, so later records keep their place in the order.
-                    binding.Record.Save(AppContext.Session.Connection)
+                    binding.Source.Save(AppContext.Session.Connection)
                 Catch ex As Exception
                     MsgBox(ResourceStrings.GetString(205625) & ex.Message, MsgBoxStyle.Critical)
                 End Try

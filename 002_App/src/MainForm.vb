@@ -194,7 +194,7 @@ Partial Public Class MainForm
     Friend _activeGridIndex As Byte
 
     '3/09 variables for new overview schedule (used with uc_calndarGridCONTROL)
-    Private _displaySettings As CellFormat
+    Private _displaySettings As Category
     Private _isReady As Boolean = False        'True when we are changing tabs
     Private _isTeacherView As Boolean = False        'True when i first load this form. ie when firsttime.
     Friend CurrentPayload As Teacher
