@@ -166,7 +166,7 @@ Public Class SchedulePrintForm
             RefreshLists(AppContext.Codes)
 
             For Each dayIndex In days
-                dayDocument = PrintDispatcher.BuildRegularSchedule(_reportFilter, itemLoader, dayIndex, AppContext.Environment2, printSize, termName, includeUnconfirmedLessons, includeEmptyStudios)
+                dayDocument = RenderRegularDay(dayIndex)
                 ' A day that gives no document is skipped and the other days still print.
                 If Not dayDocument Is Nothing Then
                     documents.Add(dayDocument)
@@ -199,7 +199,7 @@ Public Class SchedulePrintForm
 
                 ' Export runs on the combined page list before any preview, so the PDF holds
                 ' every day added above.
-                If toPdf Then PrintDispatcher.ExportToPdf(previewForm.PrintPreview.Pages, True)
+                If toPdf Then PrintDispatcher.ExportPages(previewForm.PrintPreview.Pages, True)
 
                 ' Preview is shown when ticked, even after a PDF export; without preview, a
                 ' PDF request neither shows nor prints.
@@ -281,7 +281,7 @@ Public Class SchedulePrintForm
         With doc
             .DefaultUnit = UnitTypeEnum.Inch
 
-            schoolName = AppContext.Environment2.Settings.School.Name
+            schoolName = AppContext.Environment2.Company.CompanyName.Value
             .DocumentName = AppContext.DayNames(dayIndex) & StringTable.GetString(183598) & schoolName
             .PageSettings.Landscape = True
             .PageSettings.Margins.Top = 40
@@ -488,7 +488,7 @@ Public Class SchedulePrintForm
                 pageIndex = 1
                 blankDocument = New C1PrintDocument
 
-                If toPdf Then PrintDispatcher.ExportToPdf(prtDocument)
+                If toPdf Then PrintDispatcher.ExportPages(prtDocument)
 
                 previewForm = New PrintPreviewForm
                 previewForm.PrintPreview.Document = prtDocument
@@ -625,7 +625,7 @@ Public Class SchedulePrintForm
 
     Private Sub LoadCategories()
         If AppContext.AppDatabase.DataCache.itemLoader Is Nothing Then AppContext.AppDatabase.DataCache.itemLoader = New CategoryList(AppContext.AppDatabase.Connection, -1)
-        itemLoader = AppContext.AppDatabase.DataCache.itemLoader
+        itemLoader = CType(AppContext.AppDatabase.DataCache.itemLoader, CategoryList)
     End Sub
 
     ''' <summary>
@@ -684,9 +684,9 @@ Public Class SchedulePrintForm
         If AppContext.AppDatabase.DataCache.typeLoader Is Nothing Then AppContext.AppDatabase.DataCache.typeLoader = New ChangeEventArgs(AppContext.AppDatabase.Connection)
         If AppContext.AppDatabase.DataCache.groupLoader Is Nothing Then AppContext.AppDatabase.DataCache.groupLoader = New TeacherCollection(AppContext.AppDatabase.Connection, -1)
 
-        itemLoader = AppContext.AppDatabase.DataCache.itemLoader
-        typeLoader = AppContext.AppDatabase.DataCache.typeLoader
-        groupLoader = AppContext.AppDatabase.DataCache.groupLoader
+        itemLoader = CType(AppContext.AppDatabase.DataCache.itemLoader, CategoryList)
+        typeLoader = CType(AppContext.AppDatabase.DataCache.typeLoader, ChangeEventArgs)
+        groupLoader = CType(AppContext.AppDatabase.DataCache.groupLoader, TeacherCollection)
         repository = AppContext.AppDatabase.DataCache.repository
         _detailBinder = AppContext.AppDatabase.DataCache.detailBinder
         _detailRecords = AppContext.AppDatabase.DataCache.detailRecords
