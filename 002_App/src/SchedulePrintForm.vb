@@ -560,7 +560,7 @@ Public Class SchedulePrintForm
     Private Sub SendScheduleEmails(ByVal prepareReport As Boolean)
 
         Dim distributionForm As EmailDistributionForm
-        Dim report As ContactReport = Nothing
+        Dim report As ScheduleEmailReport = Nothing
         Dim prtDocument As C1PrintDocument
         Dim staff As StaffCollection
         Dim emailReport As ScheduleEmailReport
@@ -592,7 +592,7 @@ Public Class SchedulePrintForm
             emailReport = New ScheduleEmailReport
             ' Schedule and date come from _currentSchedule, which must be set when this runs.
             emailReport.Schedule = _currentSchedule
-            emailReport.Field(ContactReport.RequestField.ScheduleDate) = _currentSchedule.ScheduleDate
+            emailReport.FieldValue(ContactReport.RequestField.ScheduleDate) = _currentSchedule.ScheduleDate
             emailReport.Staff = staff
             emailReport.Attachment = prtDocument
             emailReport.LoadRecipients()
@@ -604,13 +604,13 @@ Public Class SchedulePrintForm
         ' Sending goes on only when the value 2 bit is set in Status after ShowReport and
         ' there is at least one mail item.
         If Not report Is Nothing AndAlso (CInt(report.Status) And 2) = 2 Then
-            If report.MailItems Is Nothing OrElse report.MailItems.Count <= 0 Then
+            If report.Messages Is Nothing OrElse report.Messages.Count <= 0 Then
                 Exit Sub
             End If
 
             distributionForm = New EmailDistributionForm
             distributionForm._sendStage = Nothing
-            distributionForm.OriginalPages = report.MailItems
+            distributionForm.OriginalPages = report.Messages
             distributionForm.ShowDialog(Me)
 
             ' The log is saved after the distribution dialog is closed.
