@@ -1,0 +1,103 @@
+Imports System.IO
+Imports System.Reflection
+
+' The start: MainForm2 (created, never shown: Shown runs the licence gate) opens files and runs commands; LoginForm refuses.
+Public Class StartTests
+    Private Shared Function NewFile() As String
+        Return DataLayerTests.NewDatabase().Split(""""c)(1)
+    End Function
+
+    Private Shared Sub Switch(f As App.MainForm2, file As String)
+        GetType(App.MainForm2).GetMethod("SwitchDatabase", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {file})
+    End Sub
+
+    ' Closes the message boxes the code shows while the test runs; counts them.
+    Private Class BoxCloser
+        Implements IDisposable
+        Public Closed As Integer
+        Private ReadOnly _t As New Timer With {.Interval = 200}
+        Public Sub New()
+            AddHandler _t.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        If f.Modal Then f.Close() : Closed += 1
+                                    Next
+                                End Sub
+            _t.Start()
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _t.Dispose()
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub OpeningAFileSetsTheSessionAndTitle()
+        Dim db = NewFile()
+        Using f As New App.MainForm2
+            Try
+                Switch(f, db)
+                Assert.Equal(Path.GetFullPath(db), App.AppContext.AppDatabase.FilePath)
+                Assert.True(App.AppContext.IsConnected)
+                Assert.True(App.AppContext.HasDatabase)
+                Assert.Contains("S46713", f.Text)
+            Finally
+                App.AppUtilities.ResetCurrentFile()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFailedOpenKeepsThePreviousDatabase()
+        Dim db = NewFile()
+        Using f As New App.MainForm2, boxes As New BoxCloser
+            Try
+                Switch(f, db)
+                Dim before = App.AppContext.AppDatabase
+                Switch(f, db & ".missing")
+                Assert.Equal(1, boxes.Closed)
+                Assert.Same(before, App.AppContext.AppDatabase)
+                Assert.True(App.AppContext.HasDatabase)
+            Finally
+                App.AppUtilities.ResetCurrentFile()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordIsRefusedAndTheFourthFailureAborts()
+        Dim db = NewFile()
+        Dim u = App.Permissions.Create("Teacher", "anna", db, False)
+        u.Password = "right"
+        u.Save(db)
+        Using f As New App.LoginForm, boxes As New BoxCloser
+            f._account = New App.AppStartup(db)
+            f.Show()
+            f.TextBoxUserId.Text = "anna"
+            For i = 1 To 4
+                f.TextBoxPassword.Text = "wrong"
+                f.ButtonLogIn.PerformClick()
+                Assert.Null(f._loadedUser)
+            Next
+            Assert.Equal(3, boxes.Closed)
+            Assert.Equal(DialogResult.Abort, f.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MainPageCommandOpensItsWindow()
+        Dim db = NewFile()
+        Using f As New App.MainForm2
+            Try
+                Switch(f, db)
+                App.AppContext.CurrentUser3 = App.Permissions.Create("Teacher", "", db, False)
+                App.AppContext.Codes = New App.Dispatcher With {.IsLoaded = True, .ItemCount = 1}
+                Dim strip = DirectCast(f.MainToolBar.Controls(0), ToolStrip)
+                strip.Items(2).PerformClick()
+                Assert.Contains(f.MdiChildren, Function(c) TypeOf c Is App.AttendanceForm3)
+            Finally
+                For Each c In f.MdiChildren : c.Close() : Next
+                App.AppContext.Codes = Nothing
+                App.AppUtilities.ResetCurrentFile()
+            End Try
+        End Using
+    End Sub
+End Class
