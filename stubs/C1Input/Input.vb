@@ -285,11 +285,23 @@ Namespace C1.Win.C1Input
         End Sub
     End Class
 
+    Public Class DateEditCalendar
+        Inherits MonthCalendar
+        Public Shadows Property MonthlyBoldedDates As Date()
+            Get
+                Return MyBase.MonthlyBoldedDates
+            End Get
+            Set(value As Date())
+                MyBase.MonthlyBoldedDates = If(value, New Date() {})
+            End Set
+        End Property
+    End Class
+
     Public Class C1DateEdit
         Inherits C1DropDownControl
 
         Public Event DateValueChanged As NullableDateTimeEventHandler
-        Public ReadOnly Property Calendar As New MonthCalendar
+        Public ReadOnly Property Calendar As New DateEditCalendar
         Private ReadOnly _popup As New ToolStripDropDown
         Private _closing As Boolean
 

@@ -82,19 +82,42 @@ Public Class StartTests
         End Using
     End Sub
 
+    Private Shared Function MainPage(f As App.MainForm2) As ToolStripItemCollection
+        Return DirectCast(f.MainToolBar.Controls(0), ToolStrip).Items
+    End Function
+
     <Fact>
-    Public Sub MainPageCommandOpensItsWindow()
+    Public Sub MainPageCommandsOpenTheirWindows()
         Dim db = NewFile()
         Using f As New App.MainForm2
             Try
                 Switch(f, db)
                 App.AppContext.CurrentUser3 = App.Permissions.Create("Teacher", "", db, False)
                 App.AppContext.Codes = New App.Dispatcher With {.IsLoaded = True, .ItemCount = 1}
-                Dim strip = DirectCast(f.MainToolBar.Controls(0), ToolStrip)
-                strip.Items(2).PerformClick()
-                Assert.Contains(f.MdiChildren, Function(c) TypeOf c Is App.AttendanceForm3)
+                For Each item As ToolStripItem In MainPage(f)
+                    item.PerformClick()
+                Next
+                Assert.Equal({"ConfigurationForm", "MainForm", "AttendanceForm3"}, f.MdiChildren.Select(Function(c) c.GetType().Name))
             Finally
                 For Each c In f.MdiChildren : c.Close() : Next
+                App.AppContext.Codes = Nothing
+                App.AppUtilities.ResetCurrentFile()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MainPageCommandsOpenNothingWithoutAUser()
+        Dim db = NewFile()
+        Using f As New App.MainForm2
+            Try
+                Switch(f, db)
+                App.AppContext.Codes = New App.Dispatcher With {.IsLoaded = True, .ItemCount = 1}
+                For Each item As ToolStripItem In MainPage(f)
+                    item.PerformClick()
+                Next
+                Assert.Empty(f.MdiChildren)
+            Finally
                 App.AppContext.Codes = Nothing
                 App.AppUtilities.ResetCurrentFile()
             End Try
