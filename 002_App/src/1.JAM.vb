@@ -20,6 +20,9 @@ Friend Module Startup
             LanguageSettings.ApplyLanguage(LanguageSettings.LoadLanguage())
         Catch ex As Globalization.CultureNotFoundException
         End Try
+        Dim splash As New LicenseSplashForm
+        splash.Show()
+        Application.Run(New MainForm2)
 
     End Sub
 

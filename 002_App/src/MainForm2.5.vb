@@ -117,7 +117,6 @@ Partial Public Class MainForm2
 			If Not AppContext.CurrentUser3 Is Nothing Then DrawText = StringTable.GetString(142675) + AppContext.CurrentUser3.ProcessID
 			G.DrawString(DrawText, F, Brushes.Black, CSng(e.Bounds.X + (e.Bounds.Width / 2)), CSng(e.Bounds.Y + (e.Bounds.Height / 2)), sf)
 		End If
-		G.Dispose()
 	End Sub
 #End Region
 
