@@ -25,4 +25,26 @@ Public Class FormsTests
             Assert.True(f.Visible)
         End Using
     End Sub
+
+    ' File > Open database: DatabaseSourceForm opens the chosen file as the session.
+    <Fact>
+    Public Sub OpenDatabaseMakesTheFileTheSession()
+        Dim db As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jsp")
+        Attendance.DatabaseSchema.CreateDatabase(db)
+        Dim recent As New ArrayList(App.DataFile.LoadRecentFiles())
+        Try
+            Using f As New App.DatabaseSourceForm With {.BrowseRequested = False}
+                f.Show()
+                f.FileNameTextBox.Text = db
+                f.OkButton.PerformClick()
+                Assert.Equal(DialogResult.OK, f.DialogResult)
+            End Using
+            Assert.True(App.AppContext.IsConnected)
+            Assert.Equal(db, App.AppContext.Session.FilePath)
+            Assert.Equal(db, App.AppContext.RecentFiles(0))
+        Finally
+            App.AppUtilities.ResetCurrentFile()
+            App.DataFile.SaveRecentFiles(recent)
+        End Try
+    End Sub
 End Class
