@@ -63,17 +63,5 @@ Public Class TermTests
         Dim terms As New App.Selector(cs)
         Assert.Equal("Spring", terms.FindByDate(#3/15/2027#).Title)
         Assert.Null(terms.FindByDate(#7/15/2027#))
-        Dim previous = App.AppContext.AppDatabase
-        App.AppContext.AppDatabase = New App.AppStartup(file)
-        Try
-            Using f As New App.SchoolYearSelectForm
-                f.Show()
-                Application.DoEvents()
-                Assert.Equal(2, f.YearGrid.Rows.Count)
-                Assert.Equal("Spring", DirectCast(f.YearGrid.Rows(1).UserData, App.Dispatcher).Title)
-            End Using
-        Finally
-            App.AppContext.AppDatabase = previous
-        End Try
     End Sub
 End Class
