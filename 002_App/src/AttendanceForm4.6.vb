@@ -236,7 +236,7 @@ Partial Public Class AttendanceForm4
             If Not groupEntry.ClassGroup Is Nothing Then
                 DateLabel.Text = groupEntry.ClassGroup.Name
                 _lessonSelection = groupEntry.ClassGroup
-                _studentSelection = _lessonSelection.Students
+                _studentSelection = _lessonSelection.Family
             End If
 
             TitleLabel.Text = groupEntry.DisplayName(Nothing)
@@ -296,7 +296,7 @@ Partial Public Class AttendanceForm4
         _gridSettings = AppContext.AppDatabase.DataCache.calendarData
         _invoiceBuilder = AppContext.AppDatabase.DataCache.invoices
         ' This runs on every call, including calls where nothing new was created.
-        _cancellationPolicy.Attach(_costCalculator)
+        _cancellationPolicy.SetPageSource(_costCalculator)
     End Sub
     ''' <summary>
     ''' Walks the whole control tree recursively. Only controls whose Tag is a String get a help

@@ -16,9 +16,9 @@ Partial Public Class AttendanceReportForm2
 
             Dim statusColumn = .Cols(StringTable.GetString(218018))
             Dim statusMap As New Hashtable
-            statusMap.Add(MailItem.TelephoneContactedStatusEnum.Contacted, StringTable.GetString(218464))
+            statusMap.Add(MailItem.TelephoneContactedStatusEnum.Spoke, StringTable.GetString(218464))
             statusMap.Add(MailItem.TelephoneContactedStatusEnum.NoAnswer, StringTable.GetString(218473))
-            statusMap.Add(MailItem.TelephoneContactedStatusEnum.None, "")
+            statusMap.Add(MailItem.TelephoneContactedStatusEnum.NotCalledYet, "")
             statusMap.Add(MailItem.TelephoneContactedStatusEnum.Busy, StringTable.GetString(218500))
             statusMap.Add(MailItem.TelephoneContactedStatusEnum.LeftMessage, StringTable.GetString(218519))
             statusMap.Add(MailItem.TelephoneContactedStatusEnum.WrongNumber, StringTable.GetString(218538))
@@ -30,7 +30,7 @@ Partial Public Class AttendanceReportForm2
 
             Dim report = TryCast(Me._context, ReportWindow)
 
-            If report Is Nothing OrElse report.Groups Is Nothing OrElse report.Groups.Count <= 0 Then
+            If report Is Nothing OrElse report.Items Is Nothing OrElse report.Items.Count <= 0 Then
                 .Redraw = True
                 Exit Sub
             End If
@@ -43,7 +43,7 @@ Partial Public Class AttendanceReportForm2
             Next
 
             Dim account As AppSettings
-            For Each group As ContactGroup In report.Groups
+            For Each group As ContactGroup In report.Items
 
                 account = TryCast(group, AppSettings)
 
@@ -129,7 +129,7 @@ Partial Public Class AttendanceReportForm2
             row.item(StringTable.GetString(218563)) = CommonHelpers.FormatPhoneNumber(.WorkPhone)
             row.item(StringTable.GetString(23369)) = row.item(StringTable.GetString(25665))
 
-            row.item(StringTable.GetString(218580)) = MailItem.FormatStatus(account.LastContactInfo, "")
+            row.item(StringTable.GetString(218580)) = MailItem.StatusLabel(account.LastContactInfo, "")
             row.item(StringTable.GetString(218018)) = account.ContactedStatus
 
             row.item(StringTable.GetString(49729)) = True
@@ -169,7 +169,7 @@ Partial Public Class AttendanceReportForm2
 
         If account Is Nothing OrElse startRow Is Nothing Then Exit Sub
         With account
-            Dim timeline = .Timeline
+            Dim timeline = .Lessons
 
             If timeline Is Nothing OrElse timeline.Count <= 0 Then Exit Sub
 
@@ -241,11 +241,11 @@ Partial Public Class AttendanceReportForm2
 
         If account Is Nothing OrElse startRow Is Nothing Then Exit Sub
         With account
-            Dim notes = .Notes
+            Dim notes = .NoteEntries
 
             If notes Is Nothing OrElse notes.Count <= 0 Then Exit Sub
 
-            Dim note As NoteEntry
+            Dim note As BookCopy
 
             Dim targetRow = startRow
             For Each note In notes

@@ -134,12 +134,12 @@ Partial Class ExportForm
                     ' An account with no invoices gets a new set built and exported; excluded
                     ' accounts are left alone.
                     If bNoInvoices Then
-                        If aAccount.Details.IsExcluded() Then Continue For
+                        If Not aAccount.IsActive Then Continue For
                         Dim aLayout As ColumnLayout = Nothing
                         ' If the new set cannot be created, the layout stays Nothing, so neither
                         ' export nor column fill happens.
                         Try
-                            aLayout = ColumnLayout.Create(aAccount, AppContext.Codes.DefaultCode, _document, AppContext.Environment2.CurrentUser, Nothing)
+                            aLayout = ColumnLayout.Create(aAccount, AppContext.Codes.DefaultCode, _document, AppContext.CurrentUser, Nothing)
                         Catch ex As Exception
                         End Try
                         If bSingle AndAlso aLayout IsNot Nothing Then aLayout.SetFilter(aMode)

@@ -64,7 +64,7 @@ Public Class PrepaidBillingForm
             'Set number of rows initially = 1 (Removes all existing rows)
             .Rows.Count = 1
 
-            For Each Lesson In _selectedStudent.StudentList
+            For Each Lesson In _selectedStudent.Students
 
                 If Lesson Is Nothing Then
                     'Nothing to show for an empty entry
@@ -345,11 +345,11 @@ Public Class PrepaidBillingForm
         ' A period other than these three leaves BillType at the LedgerEntry default.
         Select Case Charges.PaymentPeriod
             Case Period.Weekly
-                NewBill.BillType = LedgerEntry.ChargeType.PrepaidLesson
+                NewBill.EntryType = LedgerEntry.ChargeType.PrepaidLesson
             Case Period.Monthly
-                NewBill.BillType = LedgerEntry.ChargeType.PrepaidMonth
+                NewBill.EntryType = LedgerEntry.ChargeType.PrepaidMonth
             Case Period.Yearly
-                NewBill.BillType = LedgerEntry.ChargeType.PrepaidYear
+                NewBill.EntryType = LedgerEntry.ChargeType.PrepaidYear
         End Select
         If TypeOf Charges Is Assignment2 Then NewBill.HasMisc = True
         NewBill.TotalAmount = LessonTotalAmount
@@ -437,7 +437,7 @@ Public Class PrepaidBillingForm
                 'Set number of rows initially = 1 (Removes all existing rows)
                 .Rows.Count = 1
 
-                For Each CurrentHoliday As Holiday In CachedHolidayList.LoadHolidaysForMonth(FirstDayInMonth.Year, FirstDayInMonth.Month)
+                For Each CurrentHoliday As Entry In CachedHolidayList.LoadHolidaysForMonth(FirstDayInMonth.Year, FirstDayInMonth.Month)
 
                     NewRow = .Rows.Add
                     ThisDate = CurrentHoliday.HolidayDate
@@ -529,15 +529,15 @@ Public Class PrepaidBillingForm
                 'Set number of rows initially = 1 (Removes all existing rows)
                 .Rows.Count = 1
 
-                For Each Bill In _selectedStudent.StudentList
+                For Each Bill In _selectedStudent.Students
                     If Bill Is Nothing Then
                         'Nothing to show for an empty entry
                     Else
-                        If Bill.Holidays Is Nothing Then Continue For
+                        If Bill.Lessons Is Nothing Then Continue For
                         FirstItemFromBill = True
                         ' Only holidays active for the month are kept. They are ordered by
                         ' weekday, then index, so the rows for one day stay together.
-                        HolidayList = From NextHoliday As BookCopy In Bill.Holidays Where NextHoliday.ActiveMonth(Nothing) Order By NextHoliday.LessonWeekday, NextHoliday.AbsoluteIndex
+                        HolidayList = From NextHoliday As BookCopy In Bill.Lessons Where NextHoliday.ActiveMonth(Nothing) Order By NextHoliday.LessonWeekday, NextHoliday.AbsoluteIndex
 
                         For Each Charges As BookCopy In HolidayList
                             ' A charge is listed only if its range overlaps the month: it must
@@ -548,7 +548,7 @@ Public Class PrepaidBillingForm
                                 If Charges.EndDate(Nothing) < FirstDayInMonth Then Continue For
 
                                 NewRow = .Rows.Add
-                                If FirstItemFromBill Then NewRow(HolidayColumns.ChargeID) = Bill.Name
+                                If FirstItemFromBill Then NewRow(PrintBillCol.StudentName) = Bill.Name
                                 FirstItemFromBill = False
 
                                 NewRow(PrintBillCol.Period) = Charges.DayNumber
@@ -625,7 +625,7 @@ Public Class PrepaidBillingForm
 
         ' Each shared cache is built only when it is empty. Later opens of the form reuse the
         ' lists already loaded.
-        If AppContext.AppDatabase.DataCache.HolidayList Is Nothing Then AppContext.AppDatabase.DataCache.HolidayList = New DateValidator(AppContext.AppDatabase.OrganizationID, AppContext.Codes.CurrentPeriod)
+        If AppContext.AppDatabase.DataCache.HolidayList Is Nothing Then AppContext.AppDatabase.DataCache.HolidayList = New DateValidator(AppContext.AppDatabase.Connection)
         If AppContext.AppDatabase.DataCache.MasterBillList Is Nothing Then AppContext.AppDatabase.DataCache.MasterBillList = New TeacherCollection(AppContext.AppDatabase.OrganizationID, -1)
         If AppContext.AppDatabase.DataCache.AllBillList Is Nothing Then AppContext.AppDatabase.DataCache.AllBillList = New ChangeEventArgs(AppContext.AppDatabase.OrganizationID)
         If AppContext.AppDatabase.DataCache.AllLessonList Is Nothing Then AppContext.AppDatabase.DataCache.AllLessonList = New CategoryList(AppContext.AppDatabase.OrganizationID, -1)

@@ -58,8 +58,8 @@ Partial Public Class ReportForm
                 ' Without Environment2 the titles are written with empty company and office
                 ' names.
                 If AppContext.Environment2 IsNot Nothing Then
-                    companyName = AppContext.Environment2.Account.Company.Name
-                    officeName = AppContext.Environment2.Profile.Office.Name
+                    companyName = AppContext.Environment2.Company.CompanyName.Value
+                    officeName = AppContext.Environment2.Company.BranchName.Value
                 End If
 
                 'title rows
@@ -165,24 +165,24 @@ Partial Public Class ReportForm
             MsgBox(StringTable.GetString(13292), MsgBoxStyle.Information, StringTable.GetString(13464))
         Else
             Dim preview As PrintPreviewForm
-            Dim options As ExportOptions
+            Dim options As TeacherCollection
             Dim report As New PagerContactType()
-            report.Source = Filter
+            report._Parent_Source = Filter
             Try
                 ' If preparing the filter fails, the error is logged and no report is rendered
                 ' or shown.
-                PrepareFilter(Filter)
+                Filter.Reload()
             Catch ex As Exception
                 LogModule.ShowError(ex, True)
                 Return
             End Try
             ' Prepare and Render must run before Documents is handed to the preview.
             report.Prepare()
-            options = New ExportOptions()
-            report.DocumentName = report.DefaultName
-            report.Render()
+            options = New TeacherCollection()
+            report.ReportName = report.GetName()
+            report.CollectPrintDocuments()
             preview = New PrintPreviewForm()
-            preview._documents = report.Documents
+            preview._documents = report.PrintDocuments
             ' The preview is modal and owned by this form.
             preview.ShowDialog(Me)
         End If

@@ -8,6 +8,7 @@ Public Class TeacherCollection
     End Sub
 
     Public Sub New(ByVal connection As String, ByVal limit As Integer)
+        _connection = connection
         For Each t In Teacher.LoadAll(connection)
             If limit >= 0 AndAlso Count >= limit Then Exit For
             Add(t)
@@ -68,6 +69,12 @@ Public Class TeacherCollection
     Public Sub Save(ByVal connection As String)
         For Each t As Teacher In Me
             t.Save(connection)
+        Next
+    End Sub
+
+    Public Sub SetPageSource(ByVal instruments As Object)
+        For Each t As Teacher In Me
+            t.Instruments = instruments
         Next
     End Sub
 End Class
