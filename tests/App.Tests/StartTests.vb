@@ -94,6 +94,9 @@ Public Class StartTests
                 Switch(f, db)
                 App.AppContext.CurrentUser3 = App.Permissions.Create("Teacher", "", db, False)
                 App.AppContext.Codes = New App.Dispatcher With {.IsLoaded = True, .ItemCount = 1}
+                ' Windows other tests built but never showed are not this main window's children.
+                App.AttendanceForm3._activeInstance = Nothing
+                App.MainForm._defaultInstance = Nothing
                 For Each item As ToolStripItem In MainPage(f)
                     item.PerformClick()
                 Next
