@@ -1,4 +1,5 @@
 Public Class Assignment
+    Inherits EditableItem(Of Assignment)
     Public Sub New()
     End Sub
 

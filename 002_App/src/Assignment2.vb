@@ -1,3 +1,3 @@
 Public Class Assignment2
-    Inherits AttendanceMark
+    Inherits EditableMark(Of Assignment2)
 End Class

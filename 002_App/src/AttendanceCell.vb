@@ -1,3 +1,3 @@
 Public Class AttendanceCell
-    Inherits AttendanceMark
+    Inherits EditableMark(Of AttendanceCell)
 End Class

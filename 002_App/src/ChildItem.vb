@@ -1,4 +1,5 @@
 Public Class ChildItem
+    Inherits EditableItem(Of ChildItem)
     Public Sub New()
     End Sub
 

@@ -1,3 +1,3 @@
 Public Class ClassRoster
-    Inherits AttendanceMark
+    Inherits EditableMark(Of ClassRoster)
 End Class

@@ -1,5 +1,5 @@
 Public Class ContainerItem
-    Inherits LessonRecord
+    Inherits EditableLesson(Of ContainerItem)
 
     Public Sub New()
     End Sub

@@ -1,7 +1,7 @@
 ' A term's rows in the database go through the data layer's ScheduleEntry (same record, other name).
 Partial Friend Class Dispatcher
+    Inherits EditableItem(Of Dispatcher)
     Public Property DateEmpty As Boolean
-    Private _isDeleted As Boolean
 
     Public ReadOnly Property Title As String
         Get
@@ -53,6 +53,10 @@ Partial Friend Class Dispatcher
         If _isDeleted Then entry.MarkDeleted()
         entry.Save(connection)
         Id = entry.Id22
+    End Sub
+
+    Protected Overrides Sub SaveEdit()
+        Update(AppContext.AppDatabase.Connection)
     End Sub
 
     Public Shared Function CopyAppointmentsFromTo(ByVal connection As String, ByVal source As Dispatcher, ByVal target As Dispatcher) As Integer

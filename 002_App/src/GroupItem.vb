@@ -1,5 +1,5 @@
 Public Class GroupItem
-    Inherits LessonRecord
+    Inherits EditableLesson(Of GroupItem)
 
     ' The group lesson item of an attendance record, put into the day's schedule.
     Public Shared Function CreateGroupItem(ByVal record As AttendanceRecord, ByVal day As AttendanceStatus) As GroupItem

@@ -1,4 +1,5 @@
 Public Class PageDocument
+    Inherits EditableItem(Of PageDocument)
     Public Property ActiveBook As Object
     Public Property Adjustment As Object
     Public Property Amount As Decimal
@@ -31,7 +32,6 @@ Public Class PageDocument
     Public Sub Load(ByVal connection As Object, ParamArray ByVal sources() As Object)
         If DayLists Is Nothing Then Initialize(connection) Else Recalculate()
     End Sub
-    Private _isDirty As Boolean
     Public Sub MarkDirty()
         _isDirty = True
     End Sub
@@ -74,6 +74,9 @@ Public Class PageDocument
         End If
         If IsFinalized AndAlso FinalizedOn = Date.MinValue Then FinalizedOn = Date.Today
         _isDirty = False
+    End Sub
+    Protected Overrides Sub SaveEdit()
+        Save(AppContext.AppDatabase.Connection)
     End Sub
     Public Property Status As Object
     Public Property Tax As Decimal

@@ -1,5 +1,5 @@
 Public Class ResultRecord
-    Inherits AttendanceMark
+    Inherits EditableMark(Of ResultRecord)
 
     Public Property cStudent As Object
     Public Property cSupervisor As Object
