@@ -118,6 +118,21 @@ Namespace C1.Win.C1FlexGrid
         Public Property ScrollBars As ScrollBars = ScrollBars.Both
         Public Property BorderStyle As Util.BaseControls.BorderStyleEnum = Util.BaseControls.BorderStyleEnum.FixedSingle
         Public Property StyleInfo As String
+        Private _colInfo As String
+        Public Property ColumnInfo As String
+            Get
+                Return _colInfo
+            End Get
+            Set(v As String)
+                _colInfo = v
+                Dim n = v.Split("|"c)
+                _cols.Count = n.Length
+                For i = 0 To n.Length - 1
+                    _cols(i).Name = n(i)
+                    _cols(i).Caption = n(i)
+                Next
+            End Set
+        End Property
         Public Property ShowCursor As Boolean
         Public Property ShowSort As Boolean
         Public Property ShowErrors As Boolean
