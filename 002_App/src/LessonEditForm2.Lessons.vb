@@ -129,8 +129,22 @@ Partial Public Class LessonEditForm2
         End Set
     End Property
     Public Property Group As Object
+        Get
+            Return CurrentStudio
+        End Get
+        Set(ByVal value As Object)
+            CurrentStudio = value
+        End Set
+    End Property
     Public Property Period As Object
     Public Property TimeSlot As Integer
+        Get
+            Return CommonHelpers.TimeToSlot(StartTime)
+        End Get
+        Set(ByVal value As Integer)
+            StartTime = CommonHelpers.SlotToDateTime(CByte(value))
+        End Set
+    End Property
     Public Property Row As Date
     Public Property Col As Object
     Public Property Tracker As Object

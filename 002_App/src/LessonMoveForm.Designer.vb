@@ -281,7 +281,7 @@ Partial Class LessonMoveForm
         '
         'DropDownInstrument
         '
-        Me.DropDownInstrument.DropDownFormClassName = "C1.Win.C1Input.C1DropDownControlForm"
+        Me.DropDownInstrument.DropDownFormClassName = "App.InstrumentSelectDropDown"
         resources.ApplyResources(Me.DropDownInstrument, "C1DropDownInstrument")
         Me.DropDownInstrument.HideSelection = False
         Me.DropDownInstrument.Label = Me.LabelInstrument

@@ -264,7 +264,7 @@ Partial Class LessonStudentsForm
         Me.InstrumentDropDown.AcceptsTab = True
         Me.InstrumentDropDown.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
         Me.InstrumentDropDown.Cursor = System.Windows.Forms.Cursors.Default
-        Me.InstrumentDropDown.DropDownFormClassName = "C1.Win.C1Input.2.InstrumentAndPriceDSImOrDDCellForm"
+        Me.InstrumentDropDown.DropDownFormClassName = "App.InstrumentSelectDropDown"
         resources.ApplyResources(Me.InstrumentDropDown, "C1DropDownInstrument")
         Me.InstrumentDropDown.Name = "C1DropDownInstrument"
         Me.InstrumentDropDown.TextDetached = True

@@ -174,6 +174,7 @@ Public Class RowPickerDialog
     End Sub
 
     Private Sub LoadData()
+        If AppContext.AppDatabase.DataCache.Lessons Is Nothing Then AppContext.AppDatabase.DataCache.Lessons = New DetailRecordSet
         _lessons = AppContext.AppDatabase.DataCache.Lessons
 
     End Sub
