@@ -94,6 +94,11 @@ Public Class AttendanceStatus
             Return ScheduleDate
         End Get
     End Property
+    Public ReadOnly Property [Date] As Date
+        Get
+            Return ScheduleDate
+        End Get
+    End Property
     Public Property State As Global.App.AttendanceStatus.LoadState
 
     Public Property Venue As Object

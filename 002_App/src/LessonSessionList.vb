@@ -5,4 +5,8 @@ Public Class LessonSessionList
     Public Sub AddItem(ByVal item As Object)
         Add(item)
     End Sub
+
+    Public Function GetAssignments() As List(Of Object)
+        Return FindAll(Function(x) TypeOf x Is Assignment)
+    End Function
 End Class
