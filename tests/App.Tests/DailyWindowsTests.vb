@@ -1,0 +1,156 @@
+Imports System.IO
+
+Public Class DailyWindowsTests
+    Private Shared Function Probe(open As Action, <Runtime.CompilerServices.CallerMemberName> Optional name As String = "") As String
+        Dim err As String = ""
+        Dim h As Threading.ThreadExceptionEventHandler = Sub(s, e) err &= e.Exception.ToString() & vbLf
+        AddHandler Application.ThreadException, h
+        Dim db As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jsp")
+        Attendance.DatabaseSchema.CreateDatabase(db)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.Modal AndAlso f.GetType().Name.Contains("Message") Then IO.File.AppendAllText("/tmp/dprobe/boxes.txt", name & ": " & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)) & vbLf)
+                                   If f.Modal Then f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            App.AppUtilities.ImportFile(db)
+            App.AppContext.Codes = New App.Dispatcher With {.IsLoaded = True, .ItemCount = 1, .StartDate = #3/1/2027#, .EndDate = #6/30/2027#}
+            open()
+        Catch ex As Exception
+            err &= "THROWN " & ex.ToString()
+        Finally
+            t.Dispose()
+            RemoveHandler Application.ThreadException, h
+            App.AppContext.Codes = Nothing
+            App.AppUtilities.ResetCurrentFile()
+        End Try
+        IO.File.WriteAllText("/tmp/dprobe/" & name & ".txt", err)
+        Return err
+    End Function
+
+    <Fact>
+    Public Sub P1_RowPicker()
+        Dim r = Probe(Sub()
+                          Dim l As New App.DetailRecordSet
+                          l.Add(New App.Assignment2 With {.DayIndex = 1, .StartTime = #10:00:00 AM#, .Period = CByte(40), .Description = "Choir"})
+                          l.Add(New App.Assignment2 With {.DayIndex = 1, .StartTime = #9:00:00 AM#, .Period = CByte(36), .Description = "Band"})
+                          App.AppContext.AppDatabase.DataCache.Lessons = l
+                          Using f As New App.RowPickerDialog
+                              AddHandler f.Shown, Sub() IO.File.WriteAllText("/tmp/dprobe/rp.txt", String.Join(";", Enumerable.Range(0, f.PageGrid.Rows.Count).Select(Function(i) f.PageGrid.Rows(i).Visible & ":" & CStr(f.PageGrid(i, 1)) & "/" & CStr(f.PageGrid(i, 2)))))
+                              f.ShowDialog()
+                          End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+
+    <Fact>
+    Public Sub P2_Swap()
+        Dim r = Probe(Sub()
+                          Using f As New App.ScheduleSwapForm
+                              f.Request = New App.AttendanceStatus("", #3/15/2027#)
+                              f.InputTeacher = New App.Teacher With {.LastName = "Bach"}
+                              f.ShowDialog()
+                          End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+
+    <Fact>
+    Public Sub P3_Details()
+        Dim r = Probe(Sub()
+                          Using owner As New App.AttendanceForm3, f As New App.LessonDetailsForm
+                              f._lessonDate = #3/15/2027#
+                              f._lengthMinutes = 40
+                              f._studio = New Attendance.Category
+                              f.SetService(owner)
+                              f._attendance = New App.AttendanceStatus("", #3/15/2027#)
+                              f.ShowDialog()
+                          End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+
+    <Fact>
+    Public Sub P4_Move()
+        Dim r = Probe(Sub()
+                          Call New App.Teacher With {.LastName = "Bach", .FirstName = "Jo"}.Save(App.AppContext.AppDatabase.Connection)
+                          Dim cache = App.AppContext.AppDatabase.DataCache
+                          cache.groupLoader = New App.TeacherCollection(App.AppContext.AppDatabase.Connection, -1)
+                          cache.groupLoader.SetPageSource(New App.ChangeEventArgs(App.AppContext.AppDatabase.Connection))
+                          Dim t = cache.groupLoader.Item(0)
+                          Dim studio As New Attendance.Category With {.Name = "Studio B"}
+                          App.AppContext.AppDatabase.DataCache.Exclusions = New ArrayList
+                          Call New App.IExclusion With {.StudioId = studio.Id, .DayOfWeek = 1, .StartSlot = 36, .FinishSlot = 48, .Teacher = t}.Save(Nothing)
+                          Using owner As New App.AttendanceForm3, f As New App.LessonMoveForm
+                              GetType(App.AttendanceForm3).GetField("_cellFlags", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(owner, Array.CreateInstance(GetType(App.AttendanceStatus.AttendanceFlag), 67, 6))
+                              f.SelectedDate = #3/15/2027#
+                              f.Item = New App.GroupItem With {.StartSlot = 40, .EndSlot = 44, .StartTime = #10:00:00 AM#, .EndTime = #11:00:00 AM#, .Teacher = t}
+                              f.Context = New App.AttendanceStatus("", #3/15/2027#)
+                              f.SetOwnerForm(owner)
+                              f.Show(owner)
+                              f.StartDate = #3/15/2027#
+                              f.Period = App.ConflictCheck.GetPeriod(CByte(40))
+                              f.Group = studio
+                              f.ShowInitialValues()
+                              IO.File.WriteAllText("/tmp/dprobe/mv.txt", f.TeacherLabel.Text & "|" & f.StartTimeLabel.Text & "|" & f.LabelTargetStudio.Text & "|" & f.LabelTeacherName.Text & "|" & f.GroupMoveTo.Visible)
+                              f.Close()
+                          End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+
+    <Fact>
+    Public Sub P5_Info()
+        Dim r = Probe(Sub()
+                          Dim fam As New Attendance.Account
+                          Dim s As New Attendance.Student With {.FirstName = "Ann"}
+                          fam.Students.Add(s)
+                          Using f As New App.LessonInfoForm
+                              f.StudentSource = fam
+                              f.InitialStudent = s
+                              f.ShowDialog()
+                          End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+
+    <Fact>
+    Public Sub P6_Students()
+        Dim r = Probe(Sub()
+                          App.AppContext.AppDatabase.DataCache.typeLoader = New App.ChangeEventArgs(App.AppContext.AppDatabase.Connection)
+                          Dim lesson As New App.ContainerItem With {.Assignments = New List(Of Object) From {New App.Assignment(New Attendance.Student With {.FirstName = "Ann", .LastName = "Lee"}) With {.StatusText = "", .Price = 20D}}}
+                          Using f As New App.LessonStudentsForm
+                              f.SelectedItem = lesson
+                              AddHandler f.Shown, Sub() IO.File.WriteAllText("/tmp/dprobe/ls.txt", String.Join(";", Enumerable.Range(0, f.SelectedStudentsGrid.Rows.Count).Select(Function(i) CStr(f.SelectedStudentsGrid(i, 0)) & "," & CStr(f.SelectedStudentsGrid(i, 1)))) & f.GroupPriceEdit.Value & f.LessonDetailsGroupBox.Text)
+                              f.ShowDialog()
+                          End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+
+    <Fact>
+    Public Sub P7_Edit()
+        Dim r = Probe(Sub()
+                          Call New App.Teacher With {.LastName = "Bach", .FirstName = "Jo"}.Save(App.AppContext.AppDatabase.Connection)
+                          App.AppContext.AppDatabase.DataCache.groupLoader = New App.TeacherCollection(App.AppContext.AppDatabase.Connection, -1)
+                          Dim t = App.AppContext.AppDatabase.DataCache.groupLoader(0)
+                          Dim studio As New Attendance.Category With {.Name = "Studio A"}
+                          App.AppContext.AppDatabase.DataCache.Exclusions = New ArrayList
+                          Call New App.IExclusion With {.StudioId = studio.Id, .DayOfWeek = 1, .StartSlot = 36, .FinishSlot = 48, .Teacher = t}.Save(Nothing)
+                          Using f As New App.LessonEditForm2
+                              AddHandler f.Shown, Sub() IO.File.WriteAllText("/tmp/dprobe/le.txt", t.Id & "/" & App.IExclusion.GetDefaultTeacherId(Nothing, f.NewStartDateTime, 0, f.CurrentStudio.Id, 40) & f.NewStartDateTime.ToString("s") & "s" & f.CurrentStudio.Id & App.IExclusion.GetDefaultTeacherId(Nothing, #3/15/2027#, 0, 0, 40) & "g" & (App.AppContext.AppDatabase.DataCache.groupLoader.GetById(1) Is Nothing) & f.MainLesson.Title & (f.MainLesson.Studio Is Nothing) & "/" & CStr(f.StartTime) & "/" & If(f.CurrentTeacher Is Nothing, "noT", f.CurrentTeacher.FullName) & "/" & If(f.MainLesson.Teacher Is Nothing, "noML", "ML") & App.AppContext.AppDatabase.DataCache.groupLoader.Count & f.LabelTeacher.Text & "|" & f.LabelStudio.Text & "|" & f.LabelDate.Text)
+                              f.Context = New App.AttendanceStatus("", #3/15/2027#)
+                              f.IsNew = True
+                              f.IsLocked = False
+                              f.TimeSlot = App.ConflictCheck.GetTimeSlot(CByte(40))
+                              f.Group = studio
+                              f.SelectedDate = #3/15/2027#
+                              f.ShowDialog()
+                          End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+End Class
