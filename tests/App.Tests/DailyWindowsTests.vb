@@ -49,9 +49,21 @@ Public Class DailyWindowsTests
     <Fact>
     Public Sub P2_Swap()
         Dim r = Probe(Sub()
+                          Dim cs = App.AppContext.AppDatabase.Connection
+                          Call New App.Teacher With {.FirstName = "Jo", .LastName = "Bach"}.Save(cs)
+                          Call New App.Teacher With {.FirstName = "Al", .LastName = "Berg"}.Save(cs)
+                          Dim ts = New App.TeacherCollection(cs, -1)
+                          Dim day As New App.AttendanceStatus("", #3/15/2027#)
+                          day.ScheduleItems = New List(Of App.ScheduleItem) From {New App.GroupItem With {.TeacherID = ts(0).Id, .StartPeriod = 40, .EndPeriod = 44}, New App.GroupItem With {.TeacherID = ts(1).Id, .StartPeriod = 42, .EndPeriod = 46}}
                           Using f As New App.ScheduleSwapForm
-                              f.Request = New App.AttendanceStatus("", #3/15/2027#)
-                              f.InputTeacher = New App.Teacher With {.LastName = "Bach"}
+                              f.Request = day
+                              f.InputTeacher = ts.FindByName("jo bach")
+                              AddHandler f.Shown, Sub()
+                                                      IO.File.WriteAllText("/tmp/dprobe/sw.txt", f.SourceSelector.SelectedTeacher?.FullName & "|" & f.SourceSelector.Enabled & "|" & f.DestSelector.TeacherCountLabel.Text & "|" & f.DateLabel.Text)
+                                                      f.DestSelector.SelectedTeacher = ts.FindByName("al berg")
+                                                      f.ButtonSave.PerformClick()
+                                                      IO.File.AppendAllText("/tmp/dprobe/sw.txt", "|" & f.DestSelector.SelectedTeacher?.FullName & "|" & f.Visible & f.DialogResult.ToString())
+                                                  End Sub
                               f.ShowDialog()
                           End Using
                       End Sub)
@@ -150,6 +162,69 @@ Public Class DailyWindowsTests
                               f.SelectedDate = #3/15/2027#
                               f.ShowDialog()
                           End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+
+    <Fact>
+    Public Sub P8_EditContainer()
+        Dim r = Probe(Sub()
+                          Dim cache = App.AppContext.AppDatabase.DataCache
+                          cache.groupLoader = New App.TeacherCollection(App.AppContext.AppDatabase.Connection, -1)
+                          Dim day As New App.AttendanceStatus("", #3/15/2027#)
+                          Dim studio As New Attendance.Category With {.Name = "Studio C"}
+                          Dim c As New App.ContainerItem(Nothing, day) With {.Title = "Duo", .Studio = studio, .StartTime = #10:00:00 AM#, .EndTime = #11:00:00 AM#, .StudentList = New App.LessonSessionList}
+                          c.StudentList.Add(New App.Assignment(New Attendance.Student With {.FirstName = "Ann"}))
+                          Using owner As New App.AttendanceForm3, f As New App.LessonEditForm2
+                              f.Context = day
+                              f.Container = c
+                              f.IsNew = False
+                              f.IsLocked = False
+                              f.Group = c.Group
+                              f.SelectedDate = #3/15/2027#
+                              AddHandler f.Shown, Sub() IO.File.WriteAllText("/tmp/dprobe/ec.txt", f.TextBoxLessonTitle.Text & "|" & f.LabelStudio.Text & "|" & f.LabelStudents.Text & "|" & f.TextBoxLessonTitle.Enabled)
+                              f.ShowDialog()
+                          End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+
+    <Fact>
+    Public Sub P9_EditGroup()
+        Dim r = Probe(Sub()
+                          Dim day As New App.AttendanceStatus("", #3/15/2027#)
+                          Dim g As New App.GroupItem With {.StartSlot = 40, .EndSlot = 44, .Context = day}
+                          Using f As New App.LessonEditForm2
+                              f.Context = day
+                              f.IsNew = False
+                              f.Item = g
+                              f.Group = g.Group
+                              f.SelectedDate = #3/15/2027#
+                              f.ShowDialog()
+                          End Using
+                      End Sub)
+        Assert.Equal("", r)
+    End Sub
+
+    <Fact>
+    Public Sub P10_Spot()
+        Dim r = Probe(Sub()
+                          Dim cache = App.AppContext.AppDatabase.DataCache
+                          cache.Exclusions = New App.EntryRepository
+                          Dim t As New App.Teacher With {.LastName = "Bach"}
+                          Using v As New App.TeacherScheduleForm, f As New App.LessonEditDialog
+                              f._isNewRecord = True
+                              f._currentTeacher = t
+                              f._lessonIndex = 40
+                              f._recordVersion = 44
+                              f._selectedOwner = New Attendance.Category
+                              f._initialDayOfWeek = 2
+                              f.SetScheduleValidator(v)
+                              AddHandler f.Shown, Sub() f.DialogResult = DialogResult.OK
+                              f.ShowDialog()
+                          End Using
+                          Dim b = DirectCast(cache.Exclusions, App.EntryRepository)(0)
+                          IO.File.WriteAllText("/tmp/dprobe/sp.txt", b.StartSlot & "-" & b.EndSlot & " " & b.DayOfWeek & " " & b.Teacher.LastName & " " & DirectCast(cache.Exclusions, App.EntryRepository).Count)
                       End Sub)
         Assert.Equal("", r)
     End Sub
