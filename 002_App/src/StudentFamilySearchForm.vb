@@ -1062,6 +1062,7 @@ Partial Public Class StudentFamilySearchForm
 
         'code is called after loading the form
         InitializeGridColumns()
+        LoadGrid()
         isLoaded = True
         Dim p As Boolean = StudentFamilyGrid.Focus
     End Sub

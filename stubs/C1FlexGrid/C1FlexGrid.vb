@@ -117,7 +117,18 @@ Namespace C1.Win.C1FlexGrid
         Public Property KeyActionTab As KeyActionEnum
         Public Property ScrollBars As ScrollBars = ScrollBars.Both
         Public Property BorderStyle As Util.BaseControls.BorderStyleEnum = Util.BaseControls.BorderStyleEnum.FixedSingle
+        Private _styleInfo As String
         Public Property StyleInfo As String
+            Get
+                Return _styleInfo
+            End Get
+            Set(v As String)
+                _styleInfo = v
+                For Each n In If(v, "").Split({"|"c}, StringSplitOptions.RemoveEmptyEntries)
+                    _styles.Add(n)
+                Next
+            End Set
+        End Property
         Private _colInfo As String
         Public Property ColumnInfo As String
             Get
@@ -130,6 +141,7 @@ Namespace C1.Win.C1FlexGrid
                 For i = 0 To n.Length - 1
                     _cols(i).Name = n(i)
                     _cols(i).Caption = n(i)
+                    _cols(i)._style = New CellStyle
                 Next
             End Set
         End Property
