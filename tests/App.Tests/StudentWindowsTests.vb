@@ -1,21 +1,37 @@
 ' Student and family windows opened as the program opens them.
 Public Class StudentWindowsTests
-    Private Class BoxCloser
-        Implements IDisposable
-        Public ReadOnly Titles As New List(Of String)
-        Private ReadOnly _t As New Timer With {.Interval = 200}
-        Public Sub New()
-            AddHandler _t.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If f.Modal AndAlso TypeOf f IsNot App.EntryForm Then Titles.Add(f.Text) : f.Close()
-                                    Next
+    ' Opens a dialog through open(); once a form of type T is up, act runs on it and it is closed. Other dialogs (boxes) are closed and their titles kept.
+    Private Shared Function Modal(Of T As Form)(open As Action, act As Action(Of T), titles As List(Of String)) As Exception
+        Dim err As Exception = Nothing, done As Boolean
+        Dim h As Threading.ThreadExceptionEventHandler = Sub(o, e) err = e.Exception
+        AddHandler Application.ThreadException, h
+        Using tm As New Timer With {.Interval = 200}, boxes As New Timer With {.Interval = 200}
+            AddHandler boxes.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                           If f.Modal AndAlso TypeOf f IsNot T Then titles.Add(f.Text) : f.Close()
+                                       Next
+                                   End Sub
+            AddHandler tm.Tick, Sub()
+                                    Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                    If f Is Nothing OrElse done Then Return
+                                    done = True
+                                    Try
+                                        act(f)
+                                    Catch ex As Exception
+                                        err = ex
+                                    End Try
+                                    If f.DialogResult = DialogResult.None Then f.Close()
                                 End Sub
-            _t.Start()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _t.Dispose()
-        End Sub
-    End Class
+            boxes.Start()
+            tm.Start()
+            Try
+                open()
+            Finally
+                RemoveHandler Application.ThreadException, h
+            End Try
+        End Using
+        Return If(err, If(done, Nothing, New Exception(GetType(T).Name & " was not shown")))
+    End Function
 
     Private Shared Function Loaded(ParamArray names As String()) As String
         Dim cs = DataLayerTests.NewDatabase()
@@ -29,30 +45,109 @@ Public Class StudentWindowsTests
 
     <Fact>
     Public Sub RapidEntryListsTheFamiliesAndAddsAMemberBelowItsFamily()
-        Loaded("Tom Lee", "Mia Lee", "Ann Cho")
-        Dim err As Exception = Nothing
-        Dim h As Threading.ThreadExceptionEventHandler = Sub(o, e) err = e.Exception
-        AddHandler Application.ThreadException, h
+        Dim cs = Loaded("Tom Lee", "Mia Lee", "Ann Cho")
         Try
-            Using f As New App.StudentFamilySearchForm, boxes As New BoxCloser
-                f.Show()
-                Application.DoEvents()
-                Assert.Null(err)
-                Dim g = f.StudentFamilyGrid
-                Assert.Equal(5, g.Rows.Count)
-                Assert.Equal({"Cho", "Lee", "Lee"}, {g(2, "LastName"), g(3, "LastName"), g(4, "LastName")})
-                g.Row = 2
-                f.AddFamilyMemberButton.PerformClick()
-                Dim added = DirectCast(g.Rows(3).UserData, Attendance.Student)
-                Assert.Equal(3, g.Row)
-                Assert.Same(DirectCast(g.Rows(2).UserData, Attendance.Student).Family, added.Family)
-                Assert.Equal("Lee", g(4, "LastName"))
-                Assert.False(f.AddStudentButton.Enabled)
-                Assert.Empty(boxes.Titles)
-                f.Close()
-            End Using
+            Dim store As New App.AttendanceService(cs)
+            Dim boxes As New List(Of String)
+            Dim err = Modal(Of App.StudentFamilySearchForm)(
+                Sub() Call New App.StudentFamilySearchForm With {._familyRepository = store, ._originalFamilies = store.GetFamilies()}.ShowDialog(),
+                Sub(f)
+                    Dim g = f.StudentFamilyGrid
+                    Assert.Equal(5, g.Rows.Count)
+                    Assert.Equal({"Cho", "Lee", "Lee"}, {g(2, "LastName"), g(3, "LastName"), g(4, "LastName")})
+                    g.Row = 2
+                    f.AddFamilyMemberButton.PerformClick()
+                    Assert.Equal(3, g.Row)
+                    Assert.Same(DirectCast(g.Rows(2).UserData, Attendance.Student).Family, DirectCast(g.Rows(3).UserData, Attendance.Student).Family)
+                    Assert.Equal("Lee", g(4, "LastName"))
+                    Assert.False(f.AddStudentButton.Enabled)
+                End Sub, boxes)
+            Assert.Null(err)
+            Assert.Empty(boxes)
         Finally
-            RemoveHandler Application.ThreadException, h
+            App.AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheGroupsStudentPickerListsItsCurrentStudents()
+        Dim cs = Loaded("Tom Lee", "Mia Lee", "Ann Cho")
+        Try
+            Dim students As New App.AttendanceService(cs)
+            Dim list As New App.ShiftSetting
+            For Each st In students.OrderBy(Function(x) x.FirstName)
+                list.AddItem(New App.ChildItem(st) With {.IsHistorical = st.FirstName = "Mia"})
+            Next
+            Dim boxes As New List(Of String), names As New List(Of String), canOpen As Boolean
+            Dim err = Modal(Of App.StudentSelectionForm)(
+                Sub() Call New App.StudentSelectionForm With {._dataSource = New App.Assignment2 With {.StudentList = list}}.ShowDialog(),
+                Sub(f)
+                    For r = 0 To f.SelectedStudentsGrid.Rows.Count - 1
+                        names.Add(CStr(f.SelectedStudentsGrid(r, 0)).Trim())
+                    Next
+                    canOpen = f.LaunchProfileButton.Enabled
+                End Sub, boxes)
+            Assert.Null(err)
+            Assert.Empty(boxes)
+            Assert.Equal({"Cho, Ann", "Lee, Tom"}, names)
+            Assert.True(canOpen)
+        Finally
+            App.AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ACorrespondenceNoteIsMadeOnlyWithACallerType()
+        Dim cs = Loaded("Tom Lee")
+        Try
+            Dim dlg As New App.CorrespondenceForm With {._sender = New App.AttendanceService(cs).GetItem(0).Family}
+            Dim boxes As New List(Of String)
+            Dim err = Modal(Of App.CorrespondenceForm)(
+                Sub() dlg.ShowDialog(),
+                Sub(f)
+                    f.TextBoxNotes.Text = "Asked about fees"
+                    f.ButtonOk.PerformClick()
+                    Assert.Null(f.NewMessage)
+                    f.ListBoxMessageType.SelectedIndex = 1
+                    f.ButtonOk.PerformClick()
+                End Sub, boxes)
+            Assert.Null(err)
+            Assert.Equal({"Error"}, boxes)
+            Assert.Equal(DialogResult.OK, dlg.DialogResult)
+            Assert.Equal("Asked about fees", dlg.NewMessage.Notes)
+            Assert.Equal(App.ChapterItem.MessageKind.Email, dlg.NewMessage.MessageType)
+            Assert.Equal(Today, dlg.NewMessage.CorrespondenceDate.Date)
+        Finally
+            App.AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheRentalsWindowListsEachStudentOfTheFamilyWithItsRentals()
+        Dim cs = Loaded("Tom Lee", "Mia Lee")
+        App.AppContext.Codes = New App.Dispatcher
+        Try
+            Dim students As New App.AttendanceService(cs)
+            Dim tom = students.Single(Function(x) x.FirstName = "Tom")
+            Call New App.RentalItem With {.Student = tom, .Sport = "Cello", .RentalDate = #3/5/2027#, .Total = 40D}.SaveItem(cs)
+            Dim boxes As New List(Of String), rows As New List(Of String), count As String = Nothing
+            Dim err = Modal(Of App.StudentRentalsForm)(
+                Sub() Call New App.StudentRentalsForm With {.Settings = tom.Family, .SelectedStudent = tom, .AddOnLoad = False}.ShowDialog(),
+                Sub(f)
+                    Dim g = f.C1FlexGridStudentList
+                    For r = 1 To g.Rows.Count - 1
+                        rows.Add(g(r, "StudentName") & "|" & g(r, "Instrument") & "|" & g(r, "Total"))
+                    Next
+                    count = f.LabelRentalCount.Text
+                End Sub, boxes)
+            Assert.Null(err)
+            Assert.Empty(boxes)
+            Assert.Equal(2, rows.Count)
+            Assert.Contains("Tom Lee|Cello|" & 40D.ToString("$ #,##0.00"), rows)
+            Assert.Contains("Mia Lee||", rows)
+            Assert.Equal("1 Item", count)
+        Finally
+            App.AppContext.Codes = Nothing
             App.AppUtilities.ResetCurrentFile()
         End Try
     End Sub
