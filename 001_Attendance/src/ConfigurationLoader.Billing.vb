@@ -89,6 +89,26 @@ Partial Public Class ConfigurationLoader
                 Return Secondary
             End Get
         End Property
+        Public ReadOnly Property PrimaryFlag As FlagRecord
+            Get
+                Return Primary
+            End Get
+        End Property
+        Public ReadOnly Property SecondaryFlag As FlagRecord
+            Get
+                Return Secondary
+            End Get
+        End Property
+        Public ReadOnly Property FirstAmount As FlagRecord
+            Get
+                Return Primary
+            End Get
+        End Property
+        Public ReadOnly Property SecondAmount As FlagRecord
+            Get
+                Return Secondary
+            End Get
+        End Property
     End Structure
 
     Partial Public Structure FlagRecord
@@ -105,6 +125,16 @@ Partial Public Class ConfigurationLoader
         Public ReadOnly Property ApplyToFees As PersistentValue(Of Boolean)
             Get
                 Return Sortable
+            End Get
+        End Property
+        Public ReadOnly Property DefaultOn As PersistentValue(Of Boolean)
+            Get
+                Return Hidden
+            End Get
+        End Property
+        Public ReadOnly Property AlwaysShow As PersistentValue(Of Boolean)
+            Get
+                Return Required
             End Get
         End Property
     End Structure

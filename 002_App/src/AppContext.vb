@@ -76,9 +76,9 @@ Partial Friend Class AppContext
     Public Shared Numbers As Dispatcher
 
     ' Settings and records of the open file, loaded by the data layer.
-    Public Shared Settings As Object
+    Public Shared Settings As Object = New BillingContext
     Public Shared Options As Object
-    Public Shared Current As Object
+    Public Shared Current As Object = New BillingContext
     Public Shared CurrentUser2 As Object
     Public Shared PayrollYear As Object
 

@@ -67,20 +67,24 @@ Public Class BillingWindowsTests
     Public Sub Probe()
         Run(Sub()
                 Dim cs = NewFile()
-                Dim family As New Account With {.FirstName = "Ann", .LastName = "Lee"}
-                Dim inv As New Invoice With {.AccountId = family.Id, .TransactionDate = #3/1/2027#}
-                Dim lines As New ChargeLineCollection
-                lines.AddItem(New LedgerEntry With {.EntryType = LedgerEntry.ChargeType.Lesson, .Amount = 40D, .Quantity = 2})
-                For Each l In lines
-                    l.CopyBillingState(inv)
-                Next
-                inv.Lines = lines
-                inv.CommitAll(cs)
-                Using f As New BillingForm
-                    f.Settings = family
+                Dim family = BilledFamily(cs)
+                Dim inv = family.Transactions()(0)
+                Using f As New DateRangeForm
+                    f.IsReadOnly = False
+                    f.Connection = family
+                    f.CurrentTransaction = inv
                     f.Show()
                     Application.DoEvents()
-                    Console.WriteLine("rows " & f.EntryGrid.Rows.Count & " detail " & f.DetailGrid.Rows.Count & " text " & f.Text)
+                    Console.WriteLine("A rows " & f.ChargeGrid.Rows.Count)
+                    f.Close()
+                End Using
+                Using f As New DateRangeForm
+                    f.IsReadOnly = True
+                    f.IsAdmin = True
+                    f.Connection = family
+                    f.Show()
+                    Application.DoEvents()
+                    Console.WriteLine("B rows " & f.ChargeGrid.Rows.Count)
                     f.Close()
                 End Using
             End Sub)
