@@ -245,7 +245,7 @@ Public Class FeeSummaryForm
                             End If
                             gridRow("col_eff_date") = Format(.EffectiveDate(s), "short date")
                             gridRow("col_end_date") = Format(.EndDate(s), "short date")
-                            gridRow("col_price") = .Price(s).ToString("currency")
+                            gridRow("col_price") = .Price(s).ToString("C")
 
                             term = ""
                             billPeriod = 0
@@ -323,7 +323,7 @@ Public Class FeeSummaryForm
                             gridRow(StringTable.GetString(1985)) = .Instrument.ToString()
                             gridRow("col_eff_date") = Format(.EffectiveDate, StringTable.GetString(47085))
                             gridRow("col_end_date") = Format(.EndDate, StringTable.GetString(47085))
-                            gridRow("col_price") = .Price.ToString("currency")
+                            gridRow("col_price") = .Price.ToString("C")
                             ' Rentals always bill a quantity of one.
                             gridRow("col_qty") = 1
                             gridRow("col_item_active") = isChecked
@@ -922,7 +922,7 @@ Public Class FeeSummaryForm
             rw("col_total") = dd
             currRowTotal += dd
         Next
-        LessonTotalLabel.Text = currRowTotal.ToString("currency")
+        LessonTotalLabel.Text = currRowTotal.ToString("C")
         _grandTotal += currRowTotal
 
         ' In deposit mode the grand total is the lesson total alone. Ticked rentals, books and
@@ -952,7 +952,7 @@ Public Class FeeSummaryForm
                 rw("col_total") = dd
                 currRowTotal += dd
             Next
-            RentalTotalLabel.Text = currRowTotal.ToString("currency")
+            RentalTotalLabel.Text = currRowTotal.ToString("C")
             _grandTotal += currRowTotal
 
             '----------registration
@@ -969,7 +969,7 @@ Public Class FeeSummaryForm
                 rw("col_total") = dd
                 currRowTotal += dd
             Next
-            RegFeeLabel.Text = currRowTotal.ToString("currency")
+            RegFeeLabel.Text = currRowTotal.ToString("C")
             _grandTotal += currRowTotal
 
             '----------books
@@ -988,7 +988,7 @@ Public Class FeeSummaryForm
                 rw("col_total") = dd
                 currRowTotal += dd
             Next
-            BookTotalLabel.Text = currRowTotal.ToString("currency")
+            BookTotalLabel.Text = currRowTotal.ToString("C")
             _grandTotal += currRowTotal
         End If
         GrandTotalLabel.Text = Format(_grandTotal, "currency")

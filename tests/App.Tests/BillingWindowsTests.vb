@@ -17,11 +17,21 @@ Public Class BillingWindowsTests
         Return AppContext.AppDatabase.Connection
     End Function
 
+    Private _boxes As New List(Of String)
+
     Private Sub Run(body As Action)
         AddHandler Application.ThreadException, AddressOf OnThreadException
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        If f.Modal Then _boxes.Add(f.Text) : Console.WriteLine("box " & String.Join("|", Environment.StackTrace.Split(CChar(vbLf)).Where(Function(l) l.Contains(" App.") AndAlso Not l.Contains("Tests")))) : f.Close()
+                                    Next
+                                End Sub
+        closer.Start()
         Try
             body()
         Finally
+            closer.Dispose()
             RemoveHandler Application.ThreadException, AddressOf OnThreadException
             AppUtilities.ResetCurrentFile()
         End Try
@@ -63,30 +73,73 @@ Public Class BillingWindowsTests
                 End Using
             End Sub)
     End Sub
+    Private Sub Try1(name As String, body As Action)
+        Try
+            body()
+        Catch ex As Exception
+            _errors.Add(New Exception(name, ex))
+        End Try
+        Dim n = _errors.Count
+        Console.WriteLine(name & " errors so far " & n)
+    End Sub
+
     <Fact>
     Public Sub Probe()
         Run(Sub()
                 Dim cs = NewFile()
                 Dim family = BilledFamily(cs)
                 Dim inv = family.Transactions()(0)
-                Using f As New DateRangeForm
-                    f.IsReadOnly = False
-                    f.Connection = family
-                    f.CurrentTransaction = inv
-                    f.Show()
+                Using editor As New DateRangeForm
+                    editor.IsReadOnly = False
+                    editor.Connection = family
+                    editor.CurrentTransaction = inv
+                    editor.Show()
                     Application.DoEvents()
-                    Console.WriteLine("A rows " & f.ChargeGrid.Rows.Count)
-                    f.Close()
+                    Try1("pay", Sub()
+                                    Using f As New PaymentForm With {._customer = family, ._currentPayment = inv.Payments(0), ._prefillRequested = False, ._invoice = inv}
+                                        f.Owner = editor
+                                        f.Show() : Application.DoEvents() : f.Close()
+                                    End Using
+                                End Sub)
+                    Try1("prepaid new", Sub()
+                                            Using f As New PrepaidBillingForm With {._promptOnSave = False, ._selectedStudent = family, ._isBillingMode = True, ._billingSaver = editor}
+                                                f.Show() : Application.DoEvents()
+                                                Try1("lessonpay", Sub()
+                                                                      Using g As New LessonPaymentForm
+                                                                          g.Show() : Application.DoEvents() : g.Close()
+                                                                      End Using
+                                                                  End Sub)
+                                                f.Close()
+                                            End Using
+                                        End Sub)
+                    Try1("prepaid edit", Sub()
+                                             Using f As New PrepaidBillingForm With {._selectedStudent = family, ._isBillingMode = False, ._billingSaver = editor, ._billingResult = inv.Entries(0)}
+                                                 f.Show() : Application.DoEvents() : f.Close()
+                                             End Using
+                                         End Sub)
+                    Try1("lesson new", Sub()
+                                           Using f As New LessonForm With {._contactInfo = family, ._isUpdate = True, ._lessonStore = editor}
+                                               f.Show() : Application.DoEvents() : f.Close()
+                                           End Using
+                                       End Sub)
+                    Try1("lesson edit", Sub()
+                                            Using f As New LessonForm With {._contactInfo = family, ._isUpdate = False, ._lessonEntry = inv.Entries(0), ._lessonStore = editor}
+                                                f.Show() : Application.DoEvents() : f.Close()
+                                            End Using
+                                        End Sub)
+                    editor.Close()
                 End Using
-                Using f As New DateRangeForm
-                    f.IsReadOnly = True
-                    f.IsAdmin = True
-                    f.Connection = family
-                    f.Show()
-                    Application.DoEvents()
-                    Console.WriteLine("B rows " & f.ChargeGrid.Rows.Count)
-                    f.Close()
-                End Using
+                Dim tom As New Student With {.FirstName = "Tom", .LastName = "Lee"}
+                Dim lesson As New BookCopy With {.Student = tom}
+                lesson.Price = 30D
+                lesson.StartDate = #9/1/2026#
+                tom.Assignments = New StudentLessons From {lesson}
+                family.Students.Add(tom)
+                Try1("fees", Sub()
+                                 Using f As New FeeSummaryForm With {._student = family, ._depositMode = False}
+                                     f.Show() : Application.DoEvents() : f.Close()
+                                 End Using
+                             End Sub)
             End Sub)
     End Sub
 End Class
