@@ -73,73 +73,121 @@ Public Class BillingWindowsTests
                 End Using
             End Sub)
     End Sub
-    Private Sub Try1(name As String, body As Action)
-        Try
-            body()
-        Catch ex As Exception
-            _errors.Add(New Exception(name, ex))
-        End Try
-        Dim n = _errors.Count
-        Console.WriteLine(name & " errors so far " & n)
+    ' The family's one student, with a lesson of 30.00 running since September.
+    Private Shared Function AddStudent(family As Account) As Student
+        Dim tom As New Student With {.FirstName = "Tom", .LastName = "Lee"}
+        Dim lesson As New BookCopy With {.Student = tom}
+        lesson.Price = 30D
+        lesson.StartDate = #9/1/2026#
+        tom.Assignments = New StudentLessons From {lesson}
+        family.Students.Add(tom)
+        Return tom
+    End Function
+
+    ' Billing > Edit transaction: the editor shows the invoice's line and the payment made on it.
+    <Fact>
+    Public Sub TheTransactionEditorShowsTheInvoicesLinesAndPayments()
+        Run(Sub()
+                Dim family = BilledFamily(NewFile())
+                Dim inv = family.Transactions()(0)
+                Using f As New DateRangeForm With {.IsReadOnly = False, .Connection = family, .CurrentTransaction = inv}
+                    f.Show()
+                    Application.DoEvents()
+                    Assert.Equal(2, f.DetailGrid.Rows.Count)
+                    Assert.Equal(40D, DirectCast(f.DetailGrid.Rows(1).UserData, LedgerEntry).Amount)
+                    Assert.Equal(2, CInt(f.DetailGrid(1, "S22028")))
+                    Assert.Equal(2, f.ChargeGrid.Rows.Count)
+                    Assert.Equal(50D, CDec(f.ChargeGrid(1, "S23473")))
+                    f.Close()
+                End Using
+            End Sub)
     End Sub
 
+    ' Billing > New transaction: a new open invoice for the family; a line added for its one student
+    ' is taxed as the file's tax settings say (first tax on and on by default, second off).
     <Fact>
-    Public Sub Probe()
+    Public Sub ALineAddedToANewTransactionTakesTheDefaultTaxes()
         Run(Sub()
-                Dim cs = NewFile()
-                Dim family = BilledFamily(cs)
-                Dim inv = family.Transactions()(0)
-                Using editor As New DateRangeForm
-                    editor.IsReadOnly = False
-                    editor.Connection = family
-                    editor.CurrentTransaction = inv
-                    editor.Show()
+                NewFile()
+                Dim family As New Account With {.FirstName = "Ann", .LastName = "Lee"}
+                Dim tom = AddStudent(family)
+                Dim tax = AppContext.Environment2.Settings
+                tax.Primary.Visible.Value = True
+                tax.Primary.Hidden.Value = True
+                tax.Secondary.Visible.Value = True
+                Using f As New DateRangeForm With {.IsReadOnly = True, .IsAdmin = True, .Connection = family}
+                    f.Show()
                     Application.DoEvents()
-                    Try1("pay", Sub()
-                                    Using f As New PaymentForm With {._customer = family, ._currentPayment = inv.Payments(0), ._prefillRequested = False, ._invoice = inv}
-                                        f.Owner = editor
-                                        f.Show() : Application.DoEvents() : f.Close()
-                                    End Using
-                                End Sub)
-                    Try1("prepaid new", Sub()
-                                            Using f As New PrepaidBillingForm With {._promptOnSave = False, ._selectedStudent = family, ._isBillingMode = True, ._billingSaver = editor}
-                                                f.Show() : Application.DoEvents()
-                                                Try1("lessonpay", Sub()
-                                                                      Using g As New LessonPaymentForm
-                                                                          g.Show() : Application.DoEvents() : g.Close()
-                                                                      End Using
-                                                                  End Sub)
-                                                f.Close()
-                                            End Using
-                                        End Sub)
-                    Try1("prepaid edit", Sub()
-                                             Using f As New PrepaidBillingForm With {._selectedStudent = family, ._isBillingMode = False, ._billingSaver = editor, ._billingResult = inv.Entries(0)}
-                                                 f.Show() : Application.DoEvents() : f.Close()
-                                             End Using
-                                         End Sub)
-                    Try1("lesson new", Sub()
-                                           Using f As New LessonForm With {._contactInfo = family, ._isUpdate = True, ._lessonStore = editor}
-                                               f.Show() : Application.DoEvents() : f.Close()
-                                           End Using
-                                       End Sub)
-                    Try1("lesson edit", Sub()
-                                            Using f As New LessonForm With {._contactInfo = family, ._isUpdate = False, ._lessonEntry = inv.Entries(0), ._lessonStore = editor}
-                                                f.Show() : Application.DoEvents() : f.Close()
-                                            End Using
-                                        End Sub)
+                    Assert.Same(family, f.CurrentTransaction.Settings)
+                    Assert.Equal(Invoice.CollectionStatus.Open, f.CurrentTransaction.Status)
+                    Assert.Same(tom, f.AccountGrid.Rows(1).UserData)
+                    GetType(DateRangeForm).GetMethod("AddEntry", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                    Dim line As LedgerEntry = f.DetailGrid.Rows(1).UserData
+                    Assert.Same(tom, line.Student)
+                    Assert.True(line.PrimaryFlag)
+                    Assert.False(line.SecondaryFlag)
+                    f.Close()
+                End Using
+            End Sub)
+    End Sub
+
+    ' Transaction > Edit payment: the cheque opens with its amount, date and number.
+    <Fact>
+    Public Sub APaymentOpensForEditingWithItsCheque()
+        Run(Sub()
+                Dim family = BilledFamily(NewFile())
+                Dim inv = family.Transactions()(0)
+                Dim saved = New BalanceStatement(AppContext.AppDatabase.Current, AppContext.Codes.Id, family).Single()
+                Using f As New PaymentForm With {._customer = family, ._currentPayment = saved, ._prefillRequested = False, ._invoice = inv}
+                    f.Show()
+                    Application.DoEvents()
+                    Assert.Equal(50D, CDec(f.PaymentAmount.Value))
+                    Assert.Equal(#3/5/2027#, CDate(f.PaymentDate.Value))
+                    Assert.True(f.ChequeRadio.Checked)
+                    Assert.Equal("1001", f.ChequeReference.Text)
+                    f.Close()
+                End Using
+            End Sub)
+    End Sub
+
+    ' Transaction > Add lesson: the family's one student is chosen, priced at its lesson rate, and the months of the term are offered.
+    <Fact>
+    Public Sub TheAddLessonWindowOffersTheStudentAtItsRateAndTheTermsMonths()
+        Run(Sub()
+                Dim family = BilledFamily(NewFile())
+                Dim tom = AddStudent(family)
+                Using editor As New DateRangeForm With {.IsReadOnly = False, .Connection = family, .CurrentTransaction = family.Transactions()(0)}
+                    editor.Show()
+                    Using f As New LessonForm With {._contactInfo = family, ._isUpdate = True, ._lessonStore = editor}
+                        f.Show()
+                        Application.DoEvents()
+                        Assert.Equal("Lee", f.StudentListGrid(1, "Surname"))
+                        Assert.Equal("Tom", f.StudentListGrid(1, "First Name"))
+                        Assert.Equal(30D, CDec(f.PriceEdit.Value))
+                        Assert.Equal(10, f.MonthListGrid.Rows.Count - 1)
+                        Assert.Equal(#9/1/2026#, f.MonthListGrid.Rows(1).UserData)
+                        f.Close()
+                    End Using
                     editor.Close()
                 End Using
-                Dim tom As New Student With {.FirstName = "Tom", .LastName = "Lee"}
-                Dim lesson As New BookCopy With {.Student = tom}
-                lesson.Price = 30D
-                lesson.StartDate = #9/1/2026#
-                tom.Assignments = New StudentLessons From {lesson}
-                family.Students.Add(tom)
-                Try1("fees", Sub()
-                                 Using f As New FeeSummaryForm With {._student = family, ._depositMode = False}
-                                     f.Show() : Application.DoEvents() : f.Close()
-                                 End Using
-                             End Sub)
+            End Sub)
+    End Sub
+
+    ' Family > Initial fees: the student with a running lesson is listed, its lesson billed at 30.00.
+    <Fact>
+    Public Sub TheInitialFeesListTheStudentsRunningLesson()
+        Run(Sub()
+                NewFile()
+                Dim family As New Account With {.FirstName = "Ann", .LastName = "Lee"}
+                Dim tom = AddStudent(family)
+                Using f As New FeeSummaryForm With {._student = family, ._depositMode = False}
+                    f.Show()
+                    Application.DoEvents()
+                    Assert.Same(tom, f.StudentGrid.Rows(1).UserData)
+                    Assert.Same(tom.Lessons()(0), f.LessonListGrid.Rows(1).UserData)
+                    Assert.Equal(30D, CDec(f.LessonListGrid(1, "col_price")))
+                    f.Close()
+                End Using
             End Sub)
     End Sub
 End Class
