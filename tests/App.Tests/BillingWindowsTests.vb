@@ -17,14 +17,15 @@ Public Class BillingWindowsTests
         Return AppContext.AppDatabase.Connection
     End Function
 
-    Private _boxes As New List(Of String)
+    Private _onModal As Action(Of Form) = Sub(f)
+                                           End Sub
 
     Private Sub Run(body As Action)
         AddHandler Application.ThreadException, AddressOf OnThreadException
         Dim closer As New Timer With {.Interval = 200}
         AddHandler closer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If f.Modal Then _boxes.Add(f.Text) : Console.WriteLine("box " & String.Join("|", Environment.StackTrace.Split(CChar(vbLf)).Where(Function(l) l.Contains(" App.") AndAlso Not l.Contains("Tests")))) : f.Close()
+                                        If f.Modal Then _onModal(f) : f.Close()
                                     Next
                                 End Sub
         closer.Start()
@@ -73,10 +74,10 @@ Public Class BillingWindowsTests
                 End Using
             End Sub)
     End Sub
-    ' The family's one student, with a lesson of 30.00 running since September.
+    ' The family's one student, with a fall lesson of 30.00 running since September.
     Private Shared Function AddStudent(family As Account) As Student
         Dim tom As New Student With {.FirstName = "Tom", .LastName = "Lee"}
-        Dim lesson As New BookCopy With {.Student = tom}
+        Dim lesson As New AttendanceMark With {.Student = tom, .Kind = ItemKind.Fall}
         lesson.Price = 30D
         lesson.StartDate = #9/1/2026#
         tom.Assignments = New StudentLessons From {lesson}
@@ -173,9 +174,9 @@ Public Class BillingWindowsTests
             End Sub)
     End Sub
 
-    ' Family > Initial fees: the student with a running lesson is listed, its lesson billed at 30.00.
+    ' Family > Initial fees: the student's running lesson is listed at 30.00; Save opens the editor on a new invoice with that line.
     <Fact>
-    Public Sub TheInitialFeesListTheStudentsRunningLesson()
+    Public Sub TheInitialFeesBillTheStudentsRunningLessonOnANewInvoice()
         Run(Sub()
                 NewFile()
                 Dim family As New Account With {.FirstName = "Ann", .LastName = "Lee"}
@@ -186,6 +187,14 @@ Public Class BillingWindowsTests
                     Assert.Same(tom, f.StudentGrid.Rows(1).UserData)
                     Assert.Same(tom.Lessons()(0), f.LessonListGrid.Rows(1).UserData)
                     Assert.Equal(30D, CDec(f.LessonListGrid(1, "col_price")))
+                    Dim line As LedgerEntry = Nothing
+                    _onModal = Sub(m)
+                                   Dim editor = TryCast(m, DateRangeForm)
+                                   If editor IsNot Nothing Then line = TryCast(editor.DetailGrid.Rows(1).UserData, LedgerEntry)
+                               End Sub
+                    f.SaveCloseButton.PerformClick()
+                    Assert.Same(tom, line.Student)
+                    Assert.Equal(30D, line.Amount)
                     f.Close()
                 End Using
             End Sub)
