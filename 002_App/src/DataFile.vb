@@ -21,7 +21,11 @@ Friend MustInherit Class DataFile
     Public SchoolYearId As Integer
     Public CurrentTermId As Integer
     Public CurrentPeriodId As Integer
-    Public OrganizationID As Integer
+    Public ReadOnly Property OrganizationID As String
+        Get
+            Return Connection
+        End Get
+    End Property
     Public ReadOnly DataCache As New SessionCache
 
     Public ReadOnly Property ScheduleLists As SessionCache
