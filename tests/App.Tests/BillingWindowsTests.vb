@@ -132,9 +132,9 @@ Public Class BillingWindowsTests
             End Sub)
     End Sub
 
-    ' Transaction > Edit payment: the cheque opens with its amount, date and number.
+    ' Transaction > Edit payment: the cheque opens with its amount, date and number; a new amount is saved to it.
     <Fact>
-    Public Sub APaymentOpensForEditingWithItsCheque()
+    Public Sub AChequeIsEditedAndItsNewAmountSaved()
         Run(Sub()
                 Dim family = BilledFamily(NewFile())
                 Dim inv = family.Transactions()(0)
@@ -146,7 +146,11 @@ Public Class BillingWindowsTests
                     Assert.Equal(#3/5/2027#, CDate(f.PaymentDate.Value))
                     Assert.True(f.ChequeRadio.Checked)
                     Assert.Equal("1001", f.ChequeReference.Text)
-                    f.Close()
+                    f.PaymentAmount.Value = 60D
+                    f.SavePaymentButton.PerformClick()
+                    Assert.Equal(DialogResult.OK, f.DialogResult)
+                    Assert.Equal(60D, saved.Amount)
+                    Assert.Same(inv, saved.Invoice)
                 End Using
             End Sub)
     End Sub
