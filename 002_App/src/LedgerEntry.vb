@@ -10,7 +10,6 @@ Public Class LedgerEntry
         FallTuition
         Lesson
         Misc
-        NotYetAttended
         Note
         OpeningBalance
         Prepaid
@@ -21,6 +20,7 @@ Public Class LedgerEntry
         Rental
         SpringTuition
         Tuition
+        NotYetAttended = Lesson
     End Enum
 
     Public EntryType As ChargeType

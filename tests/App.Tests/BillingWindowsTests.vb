@@ -203,4 +203,27 @@ Public Class BillingWindowsTests
                 End Using
             End Sub)
     End Sub
+    ' Transaction > Edit lesson line: a lesson line of the invoice opens with its student, price and count.
+    <Fact>
+    Public Sub ALessonLineOpensForEditingWithItsDetails()
+        Run(Sub()
+                Dim family = BilledFamily(NewFile())
+                Dim tom = AddStudent(family)
+                Dim line As New LedgerEntry With {.EntryType = LedgerEntry.ChargeType.Lesson, .Student = tom, .EntryDate = #3/8/2027#, .LessonCount = 2, .Price = 25D}
+                Using editor As New DateRangeForm With {.IsReadOnly = False, .Connection = family, .CurrentTransaction = family.Transactions()(0)}
+                    editor.Show()
+                    Using f As New LessonForm With {._contactInfo = family, ._isUpdate = False, ._lessonEntry = line, ._lessonStore = editor}
+                        f.Show()
+                        Application.DoEvents()
+                        Assert.True(f.Visible)
+                        Assert.Same(tom, f.StudentListGrid.Rows(f.StudentListGrid.Row).UserData)
+                        Assert.Equal(25D, CDec(f.PriceEdit.Value))
+                        Assert.Equal(2, CInt(f.LessonCountEdit.Value))
+                        Assert.True(f.RadioButtonLessonMonth.Checked)
+                        f.Close()
+                    End Using
+                    editor.Close()
+                End Using
+            End Sub)
+    End Sub
 End Class
