@@ -34,6 +34,7 @@ Public Class BillingWindowsTests
         Finally
             closer.Dispose()
             RemoveHandler Application.ThreadException, AddressOf OnThreadException
+            AppContext.Codes = Nothing
             AppUtilities.ResetCurrentFile()
         End Try
         Assert.True(_errors.Count = 0, String.Join(vbLf, _errors.Select(Function(e) e.ToString())))
