@@ -2,7 +2,7 @@
 Partial Public Class TeacherCollection
     Friend Property Layout As ChangeEventArgs
 
-    Friend Sub Attach(ByVal layout As ChangeEventArgs)
+    Public Sub Attach(ByVal layout As Object)
         Me.Layout = layout
     End Sub
 End Class
