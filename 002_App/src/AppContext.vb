@@ -80,7 +80,12 @@ Partial Friend Class AppContext
     Public Shared Options As Object
     Public Shared Current As Object
     Public Shared CurrentUser2 As Object
-    Public Shared PayrollYear As Object
+    ' The holidays window reads the selected school year under this name.
+    Public Shared ReadOnly Property PayrollYear As Object
+        Get
+            Return Codes
+        End Get
+    End Property
 
     Public Shared ReadOnly DayNames As String() = WeekDayList()
     Public Shared ReadOnly WeekDays As String() = WeekDayList()

@@ -9,6 +9,12 @@ Partial Friend Class Dispatcher
         End Get
     End Property
 
+    Public ReadOnly Property LegacyYear As String
+        Get
+            Return Name
+        End Get
+    End Property
+
     Public ReadOnly Property IsCurrent As Boolean
         Get
             Return Date.Today >= StartDate AndAlso Date.Today <= EndDate

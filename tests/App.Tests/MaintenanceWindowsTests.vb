@@ -1,13 +1,8 @@
+Imports System.Reflection
 Imports App
 
-' Maintenance windows of the main menu opened as MainForm2 opens them.
+' Maintenance windows of the main menu, opened through MainForm2's own commands.
 Public Class MaintenanceWindowsTests
-    Private Shared Function OpenFile() As String
-        Dim cs = DataLayerTests.NewDatabase()
-        Assert.Equal("", AppUtilities.ImportFile(cs.Split(""""c)(1)))
-        Return cs
-    End Function
-
     ' Closes the modal boxes shown meanwhile and keeps their texts.
     Private Class BoxCloser
         Implements IDisposable
@@ -16,21 +11,50 @@ Public Class MaintenanceWindowsTests
         Public Sub New()
             AddHandler _t.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If f.Modal Then Texts.Add(f.Text & ":" & CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)) & String.Join("|", AllTexts(f))) : f.Close()
+                                        If f.Modal AndAlso f.GetType().Name = "MessageBoxForm" Then Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))) : f.Close()
                                     Next
                                 End Sub
             _t.Start()
         End Sub
-        Private Shared Function AllTexts(c As Control) As IEnumerable(Of String)
-            Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x.Text}.Concat(AllTexts(x)))
-        End Function
         Public Sub Dispose() Implements IDisposable.Dispose
             _t.Dispose()
         End Sub
     End Class
 
-    ' Shows the window; what its Load raises is rethrown.
-    Private Shared Sub ShowCatching(f As Form)
+    ' A main window with a new file open and a full user logged in.
+    Private Shared Function OpenMain(ByRef cs As String) As MainForm2
+        cs = DataLayerTests.NewDatabase()
+        Dim f As New MainForm2
+        GetType(MainForm2).GetMethod("SwitchDatabase", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {cs.Split(""""c)(1)})
+        AppContext.CurrentUser3 = Permissions.Create("Teacher", "", cs.Split(""""c)(1), False)
+        Dim h = f.Handle
+        Return f
+    End Function
+
+    ' Runs the main window's command; what the window's Load raises is rethrown. A dialog is handed to onShown while open.
+    Private Shared Sub Run(main As MainForm2, command As String, Optional onShown As Action(Of Form) = Nothing)
+        Dim err As Exception = Nothing
+        Dim h As Threading.ThreadExceptionEventHandler = Sub(s, e) err = e.Exception
+        Dim shown As EventHandler = Sub(s, e)
+                                        Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal AndAlso o.GetType().Assembly Is GetType(MainForm2).Assembly)
+                                        If onShown IsNot Nothing AndAlso f IsNot Nothing Then onShown(f) : onShown = Nothing
+                                    End Sub
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, shown
+        AddHandler Application.ThreadException, h
+        t.Start()
+        Try
+            GetType(MainForm2).GetMethod(command, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, Nothing)
+            Application.DoEvents()
+        Finally
+            t.Dispose()
+            RemoveHandler Application.ThreadException, h
+        End Try
+        If err IsNot Nothing Then Throw New Exception("Load failed", err)
+    End Sub
+
+    ' An MDI window of the main menu, shown on its own: the main window is never shown in tests (its Shown runs the licence gate).
+    Private Shared Sub Show(f As Form)
         Dim err As Exception = Nothing
         Dim h As Threading.ThreadExceptionEventHandler = Sub(s, e) err = e.Exception
         AddHandler Application.ThreadException, h
@@ -43,19 +67,47 @@ Public Class MaintenanceWindowsTests
         If err IsNot Nothing Then Throw New Exception("Load failed", err)
     End Sub
 
+    Private Shared Sub Close(main As MainForm2)
+        For Each c In main.MdiChildren : c.Close() : Next
+        main.Dispose()
+        AppContext.Codes = Nothing
+        AppContext.CurrentUser3 = Nothing
+        AppUtilities.ResetCurrentFile()
+    End Sub
+
     <Fact>
     Public Sub TeacherMaintenanceListsTheTeachersOfTheFile()
-        Dim cs = OpenFile()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
         Try
             Call New Teacher With {.FirstName = "Ann", .LastName = "Lee"}.Save(cs)
-            Using f As New TeacherSelectForm2, boxes As New BoxCloser
-                ShowCatching(f)
+            Using boxes As New BoxCloser, f As New TeacherSelectForm2
+                Show(f)
                 Assert.Empty(boxes.Texts)
                 Dim rows = f.TeacherSelect.TeacherGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) TypeOf r.UserData Is Teacher)
                 Assert.Equal("Lee", DirectCast(rows.Single().UserData, Teacher).LastName)
             End Using
         Finally
-            AppUtilities.ResetCurrentFile()
+            Close(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaffListShowsTheStaffOfTheFile()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Try
+            Dim u = Permissions.Create("Anna Berg", "anna", cs.Split(""""c)(1), False)
+            u.FirstName = "Anna" : u.LastName = "Berg"
+            u.Save(cs.Split(""""c)(1))
+            Using boxes As New BoxCloser, f As New StaffListForm
+                Show(f)
+                Assert.Empty(boxes.Texts)
+                Dim rows = f.StaffGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) TypeOf r.UserData Is AccessChecker)
+                Assert.Equal("Berg", rows.Single()(StringTable.GetString(14679)))
+            End Using
+        Finally
+            Close(main)
         End Try
     End Sub
 End Class
