@@ -105,7 +105,34 @@ Public Class MaintenanceWindowsTests
                 Assert.Empty(boxes.Texts)
                 Dim rows = f.StaffGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) TypeOf r.UserData Is AccessChecker)
                 Assert.Equal("Berg", rows.Single()(StringTable.GetString(14679)))
+                f.Close()
+                Assert.Empty(boxes.Texts)
+                Assert.Null(StaffListForm.ActiveInstance)
             End Using
+        Finally
+            Close(main)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub AStaffPasswordIsSavedOnlyWhenLongEnoughAndConfirmed()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Dim path = cs.Split(""""c)(1)
+        Try
+            Call Permissions.Create("Anna Berg", "anna", path, False).Save(path)
+            Using boxes As New BoxCloser, f As New StaffListForm
+                Show(f)
+                f.StaffGrid.Row = 1
+                Assert.True(f.SecurityGroup.Visible)
+                For Each pw In {"abc", "secret"}
+                    f.PasswordBox.Text = pw : f.ConfirmPasswordBox.Text = pw
+                    f.SetPasswordButton.PerformClick()
+                    Application.DoEvents()
+                Next
+                Assert.Equal({"S227694"}, boxes.Texts)
+            End Using
+            Assert.Null(AccessChecker.Login("anna", "abc", path, False))
+            Assert.NotNull(AccessChecker.Login("anna", "secret", path, False))
         Finally
             Close(main)
         End Try
