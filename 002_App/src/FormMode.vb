@@ -1,5 +1,5 @@
 Friend Enum FormMode
-    Edit
+    Edit = 1
     Lookup
     Embedded
     Room

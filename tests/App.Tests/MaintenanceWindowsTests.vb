@@ -31,6 +31,19 @@ Public Class MaintenanceWindowsTests
         Return f
     End Function
 
+    ' A school year row, as the data layer reads it; its own save SQL is behind hidden strings.
+    Private Shared Function InsertYear(cs As String, title As String, start As Date, [end] As Date) As Integer
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & cs.Split(""""c)(1))
+            c.Open()
+            Using cmd As New Mono.Data.Sqlite.SqliteCommand("INSERT INTO CounterBalance_C (E38911, E27190, E38930, E38951) VALUES (@t, @s, @e, 0); SELECT last_insert_rowid();", c)
+                cmd.Parameters.AddWithValue("@t", title)
+                cmd.Parameters.AddWithValue("@s", start)
+                cmd.Parameters.AddWithValue("@e", [end])
+                Return CInt(cmd.ExecuteScalar())
+            End Using
+        End Using
+    End Function
+
     ' Runs the main window's command; what the window's Load raises is rethrown. A dialog is handed to onShown while open.
     Private Shared Sub Run(main As MainForm2, command As String, Optional onShown As Action(Of Form) = Nothing)
         Dim err As Exception = Nothing
@@ -133,6 +146,79 @@ Public Class MaintenanceWindowsTests
             End Using
             Assert.Null(AccessChecker.Login("anna", "abc", path, False))
             Assert.NotNull(AccessChecker.Login("anna", "secret", path, False))
+        Finally
+            Close(main)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub SchoolTermsAreListedAndClosingWithoutAYearSelectsTheLatest()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Try
+            InsertYear(cs, "2025/26", #9/1/2025#, #6/30/2026#)
+            Dim latest = InsertYear(cs, "2026/27", #9/1/2026#, #6/30/2027#)
+            MainForm._defaultInstance = Nothing
+            AttendanceForm3._activeInstance = Nothing
+            Dim names As String() = Nothing
+            Using boxes As New BoxCloser
+                Run(main, "ShowLoginDialog", Sub(f)
+                                                 Dim g = DirectCast(f, SchoolTermForm).C1FlexGridSchoolTerms
+                                                 names = g.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) r.UserData IsNot Nothing).Select(Function(r) CStr(r(1))).ToArray()
+                                                 f.Close()
+                                             End Sub)
+                Assert.Empty(boxes.Texts)
+            End Using
+            Assert.Equal({"2026/27", "2025/26"}, names)
+            Assert.Equal(latest, AppContext.Codes.Id)
+        Finally
+            Close(main)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub LoggingInFromTheMainWindowMakesTheUserCurrent()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Dim path = cs.Split(""""c)(1)
+        Try
+            Dim u = Permissions.Create("Anna Berg", "anna", path, False)
+            u.Password = "secret"
+            u.Save(path)
+            Using boxes As New BoxCloser
+                Run(main, "EditCompanySettings", Sub(f)
+                                                     Dim l = DirectCast(f, LoginForm)
+                                                     l.TextBoxUserId.Text = "anna"
+                                                     l.TextBoxPassword.Text = "secret"
+                                                     l.ButtonLogIn.PerformClick()
+                                                 End Sub)
+                Assert.Empty(boxes.Texts)
+            End Using
+            Assert.Equal("anna", AppContext.CurrentUser3.UserID)
+            Assert.True(AppContext.HasUser)
+        Finally
+            Close(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClickingASchoolYearMakesItTheSessionsYear()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Try
+            Dim id = InsertYear(cs, "2026/27", #9/1/2026#, #6/30/2027#)
+            main.InitializeSession()
+            Using boxes As New BoxCloser
+                Run(main, "ShowDocumentDialog", Sub(f)
+                                                    Dim g = DirectCast(f, SchoolYearSelectForm).YearGrid
+                                                    g.Size = New Drawing.Size(400, 200) ' the designer's layout is in the absent resources
+                                                    Dim y = Enumerable.Range(0, g.Height).First(Function(py) g.HitTest(30, py).Row = 1)
+                                                    Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+                                                    GetType(Control).GetMethod("OnMouseDown", flags).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 30, y, 0)})
+                                                    GetType(Control).GetMethod("OnClick", flags).Invoke(g, {EventArgs.Empty})
+                                                End Sub)
+                Assert.Empty(boxes.Texts)
+            End Using
+            Assert.Equal("2026/27", AppContext.Codes.Name)
+            Assert.Equal(id, AppContext.AppDatabase.SchoolYearId)
         Finally
             Close(main)
         End Try
