@@ -175,6 +175,33 @@ Public Class MaintenanceWindowsTests
         End Try
     End Sub
     <Fact>
+    Public Sub ATermEndingBeforeItStartsIsRefused()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Try
+            InsertYear(cs, "2026/27", #9/1/2026#, #6/30/2027#)
+            MainForm._defaultInstance = Nothing
+            AttendanceForm3._activeInstance = Nothing
+            Dim accepted As Boolean = True, endCell As Object = Nothing
+            Using boxes As New BoxCloser
+                Run(main, "ShowLoginDialog", Sub(f)
+                                                 Dim g = DirectCast(f, SchoolTermForm).C1FlexGridSchoolTerms
+                                                 g.StartEditing(2, 3)
+                                                 g.Editor.Text = "8/1/2026"
+                                                 accepted = g.FinishEditing()
+                                                 endCell = g(2, 3)
+                                                 f.Close()
+                                             End Sub)
+                Assert.Equal({"S222509"}, boxes.Texts)
+            End Using
+            Assert.False(accepted)
+            Assert.Equal(CStr(#6/30/2027#), CStr(endCell))
+        Finally
+            Close(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoggingInFromTheMainWindowMakesTheUserCurrent()
         Dim cs As String = Nothing
         Dim main = OpenMain(cs)
