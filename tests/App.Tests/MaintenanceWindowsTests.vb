@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports App
 
-' Maintenance windows of the main menu, opened through MainForm2's own commands.
+' Maintenance windows of the main menu: the dialogs through MainForm2's own commands, the MDI lists on their own.
 Public Class MaintenanceWindowsTests
     ' Closes the modal boxes shown meanwhile and keeps their texts.
     Private Class BoxCloser
@@ -126,6 +126,7 @@ Public Class MaintenanceWindowsTests
             Close(main)
         End Try
     End Sub
+
     <Fact>
     Public Sub AStaffPasswordIsSavedOnlyWhenLongEnoughAndConfirmed()
         Dim cs As String = Nothing
@@ -150,6 +151,7 @@ Public Class MaintenanceWindowsTests
             Close(main)
         End Try
     End Sub
+
     <Fact>
     Public Sub SchoolTermsAreListedAndClosingWithoutAYearSelectsTheLatest()
         Dim cs As String = Nothing
@@ -174,6 +176,7 @@ Public Class MaintenanceWindowsTests
             Close(main)
         End Try
     End Sub
+
     <Fact>
     Public Sub ATermEndingBeforeItStartsIsRefused()
         Dim cs As String = Nothing
