@@ -8,6 +8,26 @@ Partial Public Class MainForm
         End Get
     End Property
 
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        _defaultInstance = Me
+        EnsureServices()
+        InitializeGrids()
+        WireGridEvents()
+        PopulateGrids()
+        ReDim _cellStates(6, 66, _items.Count)
+        ReDim _cellHighlights(6, 66, _items.Count)
+        ReDim _assignmentFlags(6, 66, _items.Count)
+        InitializeView()
+        Refresh2()
+        ChangeBroadcaster.Subscribe(Me)
+        _isReady = True
+    End Sub
+
+    Private Sub OnFormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        ChangeBroadcaster.Unsubscribe(Me)
+        _defaultInstance = Nothing
+    End Sub
+
     ' Controls the handlers name that no designer part creates.
     Friend WithEvents DeleteButton As New System.Windows.Forms.Button
     Friend WithEvents DockLayoutCommand As New C1.Win.C1Command.C1Command
