@@ -1,31 +1,211 @@
 Imports App
 Imports Attendance
 
-' The regular (weekly) schedule window and the windows it opens, run under Xvfb.
+' The windows the regular (weekly) schedule opens, each opened as its opener does, under Xvfb.
+' (MainForm itself stops in Load on hidden SQL E31223E31317 in PageItemCollection.Populate.)
 Public Class RegularScheduleWindowsTests
-    Private Shared Sub OpenFile()
+    ' Answers the message boxes shown while a test runs (Yes where asked, else closes them) and keeps their texts.
+    Private Class Boxes
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Private ReadOnly _t As New Timer With {.Interval = 200}
+        Public Sub New()
+            AddHandler _t.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        If Not f.Modal OrElse f.GetType().Name <> "MessageBoxForm" Then Continue For
+                                        Texts.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                        Dim yes = All(f).OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Yes")
+                                        If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
+                                    Next
+                                End Sub
+            _t.Start()
+        End Sub
+        Private Shared Function All(c As Control) As IEnumerable(Of Control)
+            Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+        End Function
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _t.Dispose()
+        End Sub
+    End Class
+
+    Private Class Sink
+        Implements Dialogs.IDialogSink
+        Public Chosen As New List(Of Teacher)
+        Public Sub Notify(t As Teacher) Implements Dialogs.IDialogSink.Notify
+            Chosen.Add(t)
+        End Sub
+    End Class
+
+    ' A new file with teachers Ann Smith (Violin, Cello) and Bo Diaz, a spring term, and what the windows raise in Load.
+    Private Shared Function OpenFile(errors As List(Of Exception)) As TeacherCollection
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
         DatabaseSchema.CreateDatabase(path)
         Assert.Equal("", AppUtilities.ImportFile(path))
         AppContext.Codes = New Dispatcher With {.IsLoaded = True, .ItemCount = 1, .StartDate = #3/1/2027#, .EndDate = #6/30/2027#}
+        _errors = errors
+        AddHandler Application.ThreadException, AddressOf OnError
+        Dim cs = AppContext.AppDatabase.Connection
+        Call New Teacher With {.FirstName = "Ann", .LastName = "Smith"}.Save(cs)
+        Call New Teacher With {.FirstName = "Bo", .LastName = "Diaz"}.Save(cs)
+        DataLayerTests.Insert(cs, "CREATE TABLE Instruments (Id INTEGER PRIMARY KEY AUTOINCREMENT, Name TEXT, Title TEXT, Description TEXT); INSERT INTO Instruments (Name) VALUES ('Violin'), ('Cello')")
+        Dim teachers As New TeacherCollection(cs, -1)
+        teachers.FindByName("Ann Smith").Instruments = New ChangeEventArgs(cs)
+        Return teachers
+    End Function
+
+    Private Shared _errors As List(Of Exception)
+    Private Shared Sub OnError(s As Object, e As Threading.ThreadExceptionEventArgs)
+        _errors.Add(e.Exception)
     End Sub
 
+    Private Shared Sub CloseFile()
+        RemoveHandler Application.ThreadException, AddressOf OnError
+        AppContext.Codes = Nothing
+        AppUtilities.ResetCurrentFile()
+    End Sub
+
+    Private Shared Function RowOf(grid As C1.Win.C1FlexGrid.C1FlexGrid, t As Teacher) As Integer
+        Return grid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).First(Function(r) r.UserData Is t).Index
+    End Function
+
+    ' Choose a teacher (from the lesson edit and move windows): the file's teachers are listed, the chosen one handed back.
     <Fact>
-    Public Sub Probe()
-        OpenFile()
+    Public Sub TheTeacherPickerListsTheTeachersAndHandsBackTheChosenOne()
         Dim errors As New List(Of Exception)
-        Dim h As Threading.ThreadExceptionEventHandler = Sub(s, e) errors.Add(e.Exception)
-        AddHandler Application.ThreadException, h
+        OpenFile(errors)
         Try
-            Using f As New MainForm
+            Using f As New TeacherSelectForm
+                Dim sink As New Sink
+                f.AttachSink(sink)
                 f.Show()
                 Application.DoEvents()
-                IO.File.WriteAllText("/tmp/wt_regular/probe.txt", String.Join(vbLf & "----" & vbLf, errors.Select(Function(x) x.ToString())))
+                Dim grid = f.TeacherSelect.TeacherGrid
+                Dim listed = grid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Skip(1).Select(Function(r) DirectCast(r.UserData, Teacher)).ToList()
+                Assert.Equal({"Bo Diaz", "Ann Smith"}, listed.Select(Function(t) t.FullName))
+                grid.Row = RowOf(grid, listed(1))
+                f.ButtonSelectTeacher.PerformClick()
+                Assert.Same(listed(1), Assert.Single(sink.Chosen))
+                Assert.True(f.IsDisposed)
             End Using
+            Assert.Empty(errors)
         Finally
-            RemoveHandler Application.ThreadException, h
-            AppContext.Codes = Nothing
-            AppUtilities.ResetCurrentFile()
+            CloseFile()
+        End Try
+    End Sub
+
+    ' Change the teacher of an availability block: the block and the opened day's lessons in it go to the new teacher.
+    <Fact>
+    Public Sub ABlocksTeacherIsReplacedWithItsLessons()
+        Dim errors As New List(Of Exception)
+        Dim teachers = OpenFile(errors)
+        Try
+            Dim ann = teachers.FindByName("Ann Smith"), bo = teachers.FindByName("Bo Diaz")
+            Dim day As New AttendanceStatus("", #3/16/2027#)
+            Dim lesson As New GroupItem With {.TeacherID = bo.Id, .StudioID = 3, .StartSlot = 36, .EndSlot = 38}
+            day.Add(lesson)
+            Dim sheets As New CalendarModel
+            sheets.AddItem(day)
+            AppContext.AppDatabase.DataCache.Calendar = sheets
+            Dim block As New IExclusion With {.Teacher = bo, .StudioId = 3, .DayOfWeek = DayOfWeek.Tuesday, .StartSlot = 36, .FinishSlot = 40}
+            Using boxes As New Boxes, f As New LessonEditForm
+                f._lesson = block
+                f._studio = New Category With {.Name = "Room A"}
+                f._teacherFilter = teachers
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal({"Bo Diaz", "Room A", "09:00", "10:00", "1"}, {f.LabelTeacher.Text, f.LabelStudioValue.Text, f.LabelStartTimeValue.Text, f.LabelFinishTimeValue.Text, f.LabelLessonCount.Text})
+                Dim grid = f.TeacherPickerControl.TeacherGrid
+                grid.Row = RowOf(grid, ann)
+                f.ButtonSave.PerformClick()
+                Assert.Equal({"S232940Bo DiazS233017Ann SmithS3427", "S232436"}, boxes.Texts)
+                Assert.True(f.IsDisposed)
+            End Using
+            Assert.Same(ann, block.Teacher)
+            Assert.Equal(ann.Id, lesson.TeacherID)
+            Assert.Empty(errors)
+        Finally
+            CloseFile()
+        End Try
+    End Sub
+
+    ' Book a private lesson in a teacher's free slot: the teacher, the instruments, the slot's time and the term's last weekday.
+    <Fact>
+    Public Sub ANewLessonIsProposedForTheSlotAndTheTerm()
+        Dim errors As New List(Of Exception)
+        Dim teachers = OpenFile(errors)
+        Try
+            Dim ann = teachers.FindByName("Ann Smith")
+            Using f As New LessonBookingForm
+                f._instrument = ann
+                f._dayOfWeek = 1
+                f._lessonDate = ConflictCheck.GetSlotTime(CByte(9 + 27))
+                f._student = New Category With {.Name = "Room A"}
+                f._lessonRecord = New ResultRecord
+                f.SetLessonService(New MainForm)
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal({"Ann Smith", "Cello", "Tuesday"}, {f.LabelTeacher.Text, f.LabelInstrument.Text, f.LabelDayOfWeek.Text})
+                Assert.Equal(#9:00:00 AM#.TimeOfDay, f.LessonStartTime.StartTime.TimeOfDay)
+                Assert.Equal(#6/29/2027#, CDate(f.EndDateEdit.Value))
+                Assert.Equal("", Convert.ToString(f.StartDateEdit.Value))
+            End Using
+            Assert.Empty(errors)
+        Finally
+            CloseFile()
+        End Try
+    End Sub
+
+    ' Change a booked lesson (LessonBookingForm3) and move it (LessonBookingForm2): both show the booking they were given.
+    <Fact>
+    Public Sub ABookedLessonIsShownForChangeAndMove()
+        Dim errors As New List(Of Exception)
+        Dim teachers = OpenFile(errors)
+        Try
+            Dim tom As New Student With {.FirstName = "Tom", .LastName = "Lee"}
+            Dim booking As New ResultRecord With {.Teacher = teachers.FindByName("Ann Smith"), .Studio = New Category With {.Name = "Room A"}, .Student = tom, .Enrolment = tom, .StartSlot = 36, .EndSlot = 38, .IsLoaded = True, .Instrument = New Department With {.Description = "Cello"}}
+            Dim owner As New MainForm
+            Using boxes As New Boxes, f As New LessonBookingForm3
+                f._currentBooking = booking
+                f.SetBookingStore(owner)
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal({"Room A", "Ann Smith", "Tom Lee"}, {f.LabelStudio.Text, f.LabelTeacher.Text, f.LabelStudent.Text})
+                Assert.Empty(boxes.Texts)
+            End Using
+            Using parent As New Form, boxes As New Boxes, f As New LessonBookingForm2
+                parent.Show()
+                f.SetPresenter(owner)
+                f._booking = booking
+                f.Show(parent)
+                Application.DoEvents()
+                Assert.Empty(boxes.Texts)
+                Assert.Equal({"Ann Smith", "Room A", "Cello", "Tom Lee"}, {f.LabelSTeacher.Text, f.LabelSStudio.Text, f.LabelSInstrument.Text, f.LabelTitle.Text})
+                Assert.Equal(parent.Right - f.Width - 30, f.Left)
+            End Using
+            Assert.Empty(errors)
+        Finally
+            CloseFile()
+        End Try
+    End Sub
+
+    ' Create a group class in a teacher's free slot (MainForm.EditCell): the new class is shown with its title and teacher.
+    <Fact>
+    Public Sub ANewGroupClassIsShownForEditing()
+        Dim errors As New List(Of Exception)
+        Dim teachers = OpenFile(errors)
+        Try
+            Dim owner As New MainForm
+            Using f As New GroupClassEditForm
+                f._hasPendingChanges = True
+                f._groupModel = New Assignment2 With {.Category = New Category With {.Name = "Room A"}, .Teacher = teachers.FindByName("Ann Smith"), .DayIndex = 1, .StartSlot = 36, .SlotCount = 5, .Capacity = 30, .Title = "Choir"}
+                f.SetLessonCallbacks(AddressOf owner.FindConflict, AddressOf owner.TryApplyChange)
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal({"Choir", "Ann Smith"}, {f.TextBoxClassTitle.Text, f.LabelTeacher.Text})
+            End Using
+            Assert.Empty(errors)
+        Finally
+            CloseFile()
         End Try
     End Sub
 End Class
