@@ -10,6 +10,7 @@ Partial Public Class MainForm
 
     Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         _defaultInstance = Me
+        RegisterHelpStrings(Me)
         EnsureServices()
         InitializeGrids()
         WireGridEvents()

@@ -128,13 +128,16 @@ Public Class RegularScheduleWindowsTests
         End Try
     End Sub
 
-    ' Book a private lesson in a teacher's free slot: the teacher, the instruments, the slot's time and the term's last weekday.
+    ' Book a private lesson in a teacher's free slot: the teacher, an instrument, the slot's time, the term's last weekday, the students.
     <Fact>
     Public Sub ANewLessonIsProposedForTheSlotAndTheTerm()
         Dim errors As New List(Of Exception)
         Dim teachers = OpenFile(errors)
         Try
             Dim ann = teachers.FindByName("Ann Smith")
+            For Each first In {"Tom", "Mia"}
+                Call New Student With {.FirstName = first, .LastName = "Lee", .FamilyId = 4}.Save(AppContext.AppDatabase.Connection)
+            Next
             Using f As New LessonBookingForm
                 f._instrument = ann
                 f._dayOfWeek = 1
@@ -148,6 +151,7 @@ Public Class RegularScheduleWindowsTests
                 Assert.Equal(#9:00:00 AM#.TimeOfDay, f.LessonStartTime.StartTime.TimeOfDay)
                 Assert.Equal(#6/29/2027#, CDate(f.EndDateEdit.Value))
                 Assert.Equal("", Convert.ToString(f.StartDateEdit.Value))
+                Assert.Equal(2, f.StudentSelect.VisibleStudentCount)
             End Using
             Assert.Empty(errors)
         Finally
