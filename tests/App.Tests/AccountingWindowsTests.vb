@@ -1,56 +1,65 @@
+Imports System.Reflection
 Imports App
 Imports Attendance
 
-' The accounting windows of the main window's Accounting page, opened as their openers in MainForm2 open them.
+' The Accounting page's windows, opened by MainForm2's openers on a new file with a school year and a user.
 Public Class AccountingWindowsTests
-    Private Shared Function OpenFile() As String
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jsp")
-        DatabaseSchema.CreateDatabase(path)
-        Assert.Equal("", AppUtilities.ImportFile(path))
-        AppContext.Codes = New Dispatcher With {.IsLoaded = True, .ItemCount = 1, .StartDate = #9/1/2026#, .EndDate = #6/30/2027#}
-        Return AppContext.AppDatabase.Connection
-    End Function
+    ' The shown main window (its start-up block marked done: the licence gate refuses here) and what the windows raise.
+    Private Class Session
+        Implements IDisposable
+        Public ReadOnly Main As New MainForm2
+        Public ReadOnly Errors As New List(Of Exception)
+        Public ReadOnly Cs As String
+        Private ReadOnly _h As Threading.ThreadExceptionEventHandler = Sub(s, e) Errors.Add(e.Exception)
 
-    Private Shared Function Probe(opener As String) As String
-        Dim errs As New List(Of String)
-        Dim h As Threading.ThreadExceptionEventHandler = Sub(s, e) errs.Add(e.Exception.ToString())
-        AddHandler Application.ThreadException, h
-        Using m As New MainForm2
-            Try
-                OpenFile()
-                GetType(MainForm2).GetField("_isInitialized", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(m, False)
-                m.Show()
-                AppContext.CurrentUser3 = Permissions.Create("Teacher", "", AppContext.AppDatabase.FilePath, False)
-                GetType(MainForm2).GetMethod(opener, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, Nothing)
-                Application.DoEvents()
-                For Each f In m.MdiChildren
-                    errs.Add("child " & f.GetType().Name & " " & f.IsHandleCreated)
-                    f.CreateControl()
-                    errs.Add("created " & f.IsHandleCreated)
-                    f.Refresh()
-                    Application.DoEvents()
-                    f.Close()
-                    Application.DoEvents()
-                Next
-            Catch ex As Exception
-                errs.Add(ex.ToString())
-            Finally
-                Dispatcher.RemoveDataChangedHandler(AddressOf m.RefreshAllViews)
-                DataFile.RemoveRecentFilesHandler(AddressOf m.RefreshAndInvalidate)
-                RemoveHandler Application.ThreadException, h
-                AppUtilities.ResetCurrentFile()
-            End Try
-        End Using
-        Return String.Join(vbLf & "=====" & vbLf, errs)
-    End Function
+        Public Sub New()
+            AddHandler Application.ThreadException, _h
+            Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jsp")
+            DatabaseSchema.CreateDatabase(path)
+            Assert.Equal("", AppUtilities.ImportFile(path))
+            Cs = AppContext.AppDatabase.Connection
+            AppContext.Codes = New Dispatcher With {.IsLoaded = True, .ItemCount = 1, .StartDate = #9/1/2026#, .EndDate = #6/30/2027#}
+            AppContext.CurrentUser3 = Permissions.Create("Teacher", "", path, False)
+            GetType(MainForm2).GetField("_isInitialized", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, False)
+            Main.Show()
+        End Sub
 
+        Public Function Open(opener As String) As Form
+            GetType(MainForm2).GetMethod(opener, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, Nothing)
+            Application.DoEvents()
+            Return Main.MdiChildren.Last()
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            For Each c In Main.MdiChildren : c.Close() : Next
+            Application.DoEvents()
+            Dispatcher.RemoveDataChangedHandler(AddressOf Main.RefreshAllViews)
+            DataFile.RemoveRecentFilesHandler(AddressOf Main.RefreshAndInvalidate)
+            Main.Dispose()
+            RemoveHandler Application.ThreadException, _h
+            AppContext.Codes = Nothing
+            AppUtilities.ResetCurrentFile()
+        End Sub
+    End Class
+
+    ' Deposits: the finalised batches are listed by year and month, each with its number, bookings and total.
     <Fact>
-    Public Sub ProbeAll()
-        Dim out As New Text.StringBuilder
-        For Each p In {"OpenInvoiceEntry", "OpenProductList", "OpenOrderEntry", "OpenCategoryList", "OpenSupplierList", "OpenStockLevels"}
-            out.AppendLine("##### " & p)
-            out.AppendLine(Probe(p))
-        Next
-        IO.File.WriteAllText("/tmp/acct/probe.txt", out.ToString())
+    Public Sub FinalisedDepositBatchesAreListedByYearAndMonth()
+        Using s As New Session
+            Dim batch As New BatchFormSelection With {.BatchType = 2, .Kind = Booking.ReportKind.Deposit, .IssueDate = #3/8/2027#, .IsCompleted = True}
+            batch.Bookings.AddItem(New Booking With {.Amount = 50D, .CheckNumber = "1001"})
+            batch.Bookings.AddItem(New Booking With {.Amount = 70D, .CheckNumber = "1002"})
+            batch.VoidCheck(s.Cs)
+            Dim f = DirectCast(s.Open("OpenInvoiceEntry"), DepositBatchForm)
+            f.Refresh()
+            Assert.Equal({2027}, f.SelectedList.Items.Cast(Of Integer))
+            Assert.Equal(3, Assert.Single(f.AvailableList.Items.Cast(Of Object)).Month)
+            Dim g = f.SelectionGrid
+            Assert.Equal(2, g.Rows.Count)
+            Assert.Equal(batch.Number + 10000, g(1, "S29489"))
+            Assert.Equal(2, g(1, "S29544"))
+            Assert.Equal(120D, g(1, "S25624"))
+            Assert.Empty(s.Errors)
+        End Using
     End Sub
 End Class
