@@ -10,10 +10,19 @@ Public Class AccountingWindowsTests
         Public ReadOnly Main As New MainForm2
         Public ReadOnly Errors As New List(Of Exception)
         Public ReadOnly Cs As String
+        Public ReadOnly Boxes As New List(Of String)
         Private ReadOnly _h As Threading.ThreadExceptionEventHandler = Sub(s, e) Errors.Add(e.Exception)
+        Private ReadOnly _t As New Timer With {.Interval = 200}
 
         Public Sub New()
             AddHandler Application.ThreadException, _h
+            AddHandler _t.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(b) b.Modal).ToList()
+                                        Boxes.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)))
+                                        f.Close()
+                                    Next
+                                End Sub
+            _t.Start()
             Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jsp")
             DatabaseSchema.CreateDatabase(path)
             Assert.Equal("", AppUtilities.ImportFile(path))
@@ -30,6 +39,10 @@ Public Class AccountingWindowsTests
             Return Main.MdiChildren.Last()
         End Function
 
+        Public Sub AssertNothingRaised()
+            Assert.True(Errors.Count + Boxes.Count = 0, String.Join(vbLf, Errors.Select(Function(e) e.ToString()).Concat(Boxes)))
+        End Sub
+
         Public Sub Dispose() Implements IDisposable.Dispose
             For Each c In Main.MdiChildren : c.Close() : Next
             Application.DoEvents()
@@ -37,6 +50,7 @@ Public Class AccountingWindowsTests
             DataFile.RemoveRecentFilesHandler(AddressOf Main.RefreshAndInvalidate)
             Main.Dispose()
             RemoveHandler Application.ThreadException, _h
+            _t.Dispose()
             AppContext.Codes = Nothing
             AppUtilities.ResetCurrentFile()
         End Sub
@@ -59,7 +73,24 @@ Public Class AccountingWindowsTests
             Assert.Equal(batch.Number + 10000, g(1, "S29489"))
             Assert.Equal(2, g(1, "S29544"))
             Assert.Equal(120D, g(1, "S25624"))
-            Assert.Empty(s.Errors)
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Teachers' annual pay: the teachers started by the chosen year are offered, and Add all puts them on the report's list.
+    <Fact>
+    Public Sub TheYearsTeachersAreAddedToTheAnnualPayList()
+        Using s As New Session
+            Call New Teacher With {.FirstName = "Ann", .LastName = "Lee", .StartDate = #9/1/2020#}.Save(s.Cs)
+            Call New Teacher With {.FirstName = "Tom", .LastName = "Ray", .StartDate = New Date(Today.Year + 1, 1, 5)}.Save(s.Cs)
+            Dim f = DirectCast(s.Open("OpenCategoryList"), TeacherAnnualPayForm)
+            f.AddAllButton.PerformClick()
+            Application.DoEvents()
+            Dim row As C1.Win.C1FlexGrid.Row = Assert.Single(f.TeacherListGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row))
+            Dim ann = DirectCast(row.UserData, Teacher)
+            Assert.Equal("Ann", ann.FirstName)
+            Assert.Equal(ann.TeacherName, f.TeacherListGrid(row.Index, "S11280"))
+            s.AssertNothingRaised()
         End Using
     End Sub
 End Class
