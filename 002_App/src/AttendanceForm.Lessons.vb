@@ -24,6 +24,17 @@ Partial Public Class AttendanceForm
         If period.Teachers Is Nothing Then period.Teachers = New TeacherCollection(AppContext.AppDatabase.Connection, -1)
     End Sub
 
+    ' The file's pay periods, listed by year and month when the window opens.
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        _payPeriodCollection = New ReportRange
+        For Each p As PayPeriod In New PayPeriodCollection(AppContext.AppDatabase.Connection)
+            Dim d As New DataExporter
+            BookCopy.CopyValues(d, p)
+            _payPeriodCollection.AddItem(d)
+        Next
+        LoadPayPeriods()
+    End Sub
+
     ' Controls the handlers name that no designer part creates.
     Friend WithEvents ExitMenuItem As New System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RemoveCommand As New C1.Win.C1Command.C1Command

@@ -93,4 +93,18 @@ Public Class AccountingWindowsTests
             s.AssertNothingRaised()
         End Using
     End Sub
+
+    ' Teacher pay: the file's pay periods are listed by year, newest first, and by month, the latest month chosen.
+    ' (The month's periods grid stays empty: DateRangeHelpers.ParseMonthName compares with hidden strings.)
+    <Fact>
+    Public Sub TeacherPayListsThePayPeriodsByYearAndMonth()
+        Using s As New Session
+            DataLayerTests.Insert("x""" & AppContext.AppDatabase.FilePath & """", "INSERT INTO PayPeriod (E27190, E27209, E6095) VALUES ('2026-12-16', '2026-12-31', 1), ('2027-02-01', '2027-02-28', 2), ('2027-03-01', '2027-03-15', 3), ('2027-03-16', '2027-03-31', 4)")
+            Dim f = DirectCast(s.Open("OpenOrderEntry"), AttendanceForm)
+            Assert.Equal({2027, 2026}, f.SelectionListBox.Items.Cast(Of Integer))
+            Assert.Equal({#2/1/2027#, #3/1/2027#}.Select(Function(d) d.ToString("MMMM")), f.ItemsListBox.Items.Cast(Of String))
+            Assert.Equal(1, f.ItemsListBox.SelectedIndex)
+            s.AssertNothingRaised()
+        End Using
+    End Sub
 End Class
