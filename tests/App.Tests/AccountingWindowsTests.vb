@@ -11,6 +11,9 @@ Public Class AccountingWindowsTests
         Public ReadOnly Errors As New List(Of Exception)
         Public ReadOnly Cs As String
         Public ReadOnly Boxes As New List(Of String)
+        ' Looks at a dialog of the program the window opens, before it is closed.
+        Public Inspect As Action(Of Form)
+        Public Inspected As Integer
         Private ReadOnly _h As Threading.ThreadExceptionEventHandler = Sub(s, e) Errors.Add(e.Exception)
         Private ReadOnly _t As New Timer With {.Interval = 200}
 
@@ -18,6 +21,18 @@ Public Class AccountingWindowsTests
             AddHandler Application.ThreadException, _h
             AddHandler _t.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(b) b.Modal).ToList()
+                                        If Inspect IsNot Nothing AndAlso f.GetType().Assembly Is GetType(MainForm2).Assembly Then
+                                            _t.Stop()
+                                            Try
+                                                Inspect(f)
+                                            Catch ex As Exception
+                                                Errors.Add(ex)
+                                            End Try
+                                            Inspected += 1
+                                            f.Close()
+                                            _t.Start()
+                                            Continue For
+                                        End If
                                         Boxes.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)))
                                         f.Close()
                                     Next
@@ -104,6 +119,28 @@ Public Class AccountingWindowsTests
             Assert.Equal({2027, 2026}, f.SelectionListBox.Items.Cast(Of Integer))
             Assert.Equal({#2/1/2027#, #3/1/2027#}.Select(Function(d) d.ToString("MMMM")), f.ItemsListBox.Items.Cast(Of String))
             Assert.Equal(1, f.ItemsListBox.SelectedIndex)
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Payroll report, opened from Teacher pay: it lists the periods handed on by year, month and period; a picked period is the filter.
+    <Fact>
+    Public Sub PayrollReportListsThePeriodsOfTeacherPay()
+        Using s As New Session
+            DataLayerTests.Insert("x""" & AppContext.AppDatabase.FilePath & """", "INSERT INTO PayPeriod (E27190, E27209, E6095) VALUES ('2027-02-01', '2027-02-28', 1), ('2027-03-01', '2027-03-15', 2), ('2027-03-16', '2027-03-31', 3)")
+            Dim f = DirectCast(s.Open("OpenOrderEntry"), AttendanceForm)
+            s.Inspect = Sub(d)
+                            Dim r = DirectCast(d, ReportForm)
+                            Assert.Equal({2027}, r.TargetList.Items.Cast(Of Integer))
+                            Assert.Equal({#2/1/2027#, #3/1/2027#}, r.SourceList.Items.Cast(Of Date))
+                            Dim g = r.GridView
+                            Assert.Equal(3, g.Rows.Count)
+                            Assert.Equal(#3/16/2027#, DirectCast(g.Rows(2).UserData, DataExporter).StartDate)
+                            g.Row = 2
+                            Assert.Same(g.Rows(2).UserData, r.Filter)
+                        End Sub
+            f.AddButton2.PerformClick()
+            Assert.Equal(1, s.Inspected)
             s.AssertNothingRaised()
         End Using
     End Sub
