@@ -14,29 +14,38 @@ Public Class AccountingWindowsTests
         ' Looks at a dialog of the program the window opens, before it is closed.
         Public Inspect As Action(Of Form)
         Public Inspected As Integer
+        Private _busy As Boolean
         Private ReadOnly _h As Threading.ThreadExceptionEventHandler = Sub(s, e) Errors.Add(e.Exception)
-        Private ReadOnly _t As New Timer With {.Interval = 200}
+        Private ReadOnly _t As New Timer With {.Interval = 200}, _b As New Timer With {.Interval = 150}
+
+        ' The modal windows open: the program's own dialogs, or the message boxes.
+        Private Shared Function Modals(ofProgram As Boolean) As List(Of Form)
+            Return Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso (f.GetType().Assembly Is GetType(MainForm2).Assembly) = ofProgram).ToList()
+        End Function
 
         Public Sub New()
             AddHandler Application.ThreadException, _h
             AddHandler _t.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(b) b.Modal).ToList()
-                                        If Inspect IsNot Nothing AndAlso f.GetType().Assembly Is GetType(MainForm2).Assembly Then
-                                            _t.Stop()
-                                            Try
-                                                Inspect(f)
-                                            Catch ex As Exception
-                                                Errors.Add(ex)
-                                            End Try
-                                            Inspected += 1
-                                            f.Close()
-                                            _t.Start()
-                                            Continue For
-                                        End If
+                                    For Each f As Form In Modals(True)
+                                        If Inspect Is Nothing OrElse _busy Then Continue For
+                                        _busy = True
+                                        Try
+                                            Inspect(f)
+                                        Catch ex As Exception
+                                            Errors.Add(ex)
+                                        End Try
+                                        Inspected += 1
+                                        f.Close()
+                                        _busy = False
+                                    Next
+                                End Sub
+            AddHandler _b.Tick, Sub()
+                                    For Each f As Form In Modals(False)
                                         Boxes.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)))
                                         f.Close()
                                     Next
                                 End Sub
+            _b.Start()
             _t.Start()
             Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jsp")
             DatabaseSchema.CreateDatabase(path)
@@ -66,6 +75,7 @@ Public Class AccountingWindowsTests
             Main.Dispose()
             RemoveHandler Application.ThreadException, _h
             _t.Dispose()
+            _b.Dispose()
             AppContext.Codes = Nothing
             AppUtilities.ResetCurrentFile()
         End Sub
@@ -142,6 +152,29 @@ Public Class AccountingWindowsTests
             f.AddButton2.PerformClick()
             Assert.Equal(1, s.Inspected)
             s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Reports hub: the chosen report is shown and handed to Export to Excel, which names it as its source
+    ' and, the report not yet built, refuses to export.
+    <Fact>
+    Public Sub TheChosenReportIsHandedToTheExportOptions()
+        Using s As New Session
+            Dim f = DirectCast(s.Open("OpenProductList"), AttendanceReportForm2)
+            f.LayoutOption1.Checked = True
+            f.BuildButton.PerformClick()
+            Assert.True(f.ButtonFlowPanel.Visible)
+            Assert.Equal(EmbeddedStrings.ReadString(77229), f.NoteLabel.Text)
+            s.Inspect = Sub(d)
+                            Dim o = DirectCast(d, ExportOptionsForm)
+                            Assert.IsType(Of PhoneContactType)(o.Report)
+                            Assert.Equal(StringTable.GetString(106691) & o.Report.Caption, o.DataSourceLabel.Text)
+                            o.ExportButton.PerformClick()
+                        End Sub
+            f.AddContactButton.PerformClick()
+            Assert.Equal(1, s.Inspected)
+            Assert.Equal({"S106881: S106741"}, s.Boxes)
+            Assert.Empty(s.Errors)
         End Using
     End Sub
 End Class
