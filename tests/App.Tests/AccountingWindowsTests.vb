@@ -15,6 +15,7 @@ Public Class AccountingWindowsTests
         Public Inspect As Action(Of Form)
         Public Inspected As Integer
         Private _busy As Boolean
+        Private _state As Boolean()
         Private ReadOnly _h As Threading.ThreadExceptionEventHandler = Sub(s, e) Errors.Add(e.Exception)
         Private ReadOnly _t As New Timer With {.Interval = 200}, _b As New Timer With {.Interval = 150}
 
@@ -54,6 +55,7 @@ Public Class AccountingWindowsTests
             AppContext.Codes = New Dispatcher With {.IsLoaded = True, .ItemCount = 1, .StartDate = #9/1/2026#, .EndDate = #6/30/2027#}
             AppContext.CurrentUser3 = Permissions.Create("Teacher", "", path, False)
             GetType(MainForm2).GetField("_isInitialized", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, False)
+            _state = {AppContext.RememberUser, AppContext.IsStarted, AppContext.ShowWarnings}
             Main.Show()
         End Sub
 
@@ -72,7 +74,11 @@ Public Class AccountingWindowsTests
             Application.DoEvents()
             Dispatcher.RemoveDataChangedHandler(AddressOf Main.RefreshAllViews)
             DataFile.RemoveRecentFilesHandler(AddressOf Main.RefreshAndInvalidate)
+            DatabaseSourceForm.UnregisterOpenWindow(Main)
             Main.Dispose()
+            MainForm2.Instance = Nothing
+            AppContext.RememberUser = _state(0) : AppContext.IsStarted = _state(1) : AppContext.ShowWarnings = _state(2)
+            AppContext.CurrentUser3 = Nothing
             RemoveHandler Application.ThreadException, _h
             _t.Dispose()
             _b.Dispose()
