@@ -62,7 +62,7 @@ Public Class AccountingWindowsTests
         Public Function Open(opener As String) As Form
             GetType(MainForm2).GetMethod(opener, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, Nothing)
             Application.DoEvents()
-            Return Main.MdiChildren.Last()
+            Return Main.MdiChildren.LastOrDefault()
         End Function
 
         Public Sub AssertNothingRaised()
@@ -181,6 +181,20 @@ Public Class AccountingWindowsTests
             Assert.Equal(1, s.Inspected)
             Assert.Equal({"S106881: S106741"}, s.Boxes)
             Assert.Empty(s.Errors)
+        End Using
+    End Sub
+
+    ' Without the write right only the reports hub opens from the Accounting page; Alt+Shift+V opens the attendance roster.
+    <Fact>
+    Public Sub AccountingCommandsNeedTheWriteRight()
+        Using s As New Session
+            AppContext.CurrentUser3.Level = AccessChecker.AccessLevel.ViewList
+            For Each opener In {"OpenInvoiceEntry", "OpenOrderEntry", "OpenCategoryList", "OpenSupplierList", "OpenStockLevels", "OpenProductList"}
+                s.Open(opener)
+            Next
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s.Main, {New KeyEventArgs(Keys.V Or Keys.Alt Or Keys.Shift)})
+            Assert.Equal({"AttendanceReportForm2", "AttendanceReportForm"}, s.Main.MdiChildren.Select(Function(c) c.GetType().Name))
+            s.AssertNothingRaised()
         End Using
     End Sub
 End Class
