@@ -1,0 +1,200 @@
+Imports System.Reflection
+Imports App
+Imports Attendance
+
+' The Accounting page's windows, opened by MainForm2's openers on a new file with a school year and a user.
+Public Class AccountingWindowsTests
+    ' The shown main window (its start-up block marked done: the licence gate refuses here) and what the windows raise.
+    Private Class Session
+        Implements IDisposable
+        Public ReadOnly Main As New MainForm2
+        Public ReadOnly Errors As New List(Of Exception)
+        Public ReadOnly Cs As String
+        Public ReadOnly Boxes As New List(Of String)
+        ' Looks at a dialog of the program the window opens, before it is closed.
+        Public Inspect As Action(Of Form)
+        Public Inspected As Integer
+        Private _busy As Boolean
+        Private _state As Boolean()
+        Private ReadOnly _h As Threading.ThreadExceptionEventHandler = Sub(s, e) Errors.Add(e.Exception)
+        Private ReadOnly _t As New Timer With {.Interval = 200}, _b As New Timer With {.Interval = 150}
+
+        ' The modal windows open: the program's own dialogs, or the message boxes.
+        Private Shared Function Modals(ofProgram As Boolean) As List(Of Form)
+            Return Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso (f.GetType().Assembly Is GetType(MainForm2).Assembly) = ofProgram).ToList()
+        End Function
+
+        Public Sub New()
+            AddHandler Application.ThreadException, _h
+            AddHandler _t.Tick, Sub()
+                                    For Each f As Form In Modals(True)
+                                        If Inspect Is Nothing OrElse _busy Then Continue For
+                                        _busy = True
+                                        Try
+                                            Inspect(f)
+                                        Catch ex As Exception
+                                            Errors.Add(ex)
+                                        End Try
+                                        Inspected += 1
+                                        f.Close()
+                                        _busy = False
+                                    Next
+                                End Sub
+            AddHandler _b.Tick, Sub()
+                                    For Each f As Form In Modals(False)
+                                        Boxes.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)))
+                                        f.Close()
+                                    Next
+                                End Sub
+            _b.Start()
+            _t.Start()
+            Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jsp")
+            DatabaseSchema.CreateDatabase(path)
+            Assert.Equal("", AppUtilities.ImportFile(path))
+            Cs = AppContext.AppDatabase.Connection
+            AppContext.Codes = New Dispatcher With {.IsLoaded = True, .ItemCount = 1, .StartDate = #9/1/2026#, .EndDate = #6/30/2027#}
+            AppContext.CurrentUser3 = Permissions.Create("Teacher", "", path, False)
+            GetType(MainForm2).GetField("_isInitialized", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, False)
+            _state = {AppContext.RememberUser, AppContext.IsStarted, AppContext.ShowWarnings}
+            Main.Show()
+        End Sub
+
+        Public Function Open(opener As String) As Form
+            GetType(MainForm2).GetMethod(opener, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, Nothing)
+            Application.DoEvents()
+            Return Main.MdiChildren.LastOrDefault()
+        End Function
+
+        Public Sub AssertNothingRaised()
+            Assert.True(Errors.Count + Boxes.Count = 0, String.Join(vbLf, Errors.Select(Function(e) e.ToString()).Concat(Boxes)))
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            For Each c In Main.MdiChildren : c.Close() : Next
+            Application.DoEvents()
+            Dispatcher.RemoveDataChangedHandler(AddressOf Main.RefreshAllViews)
+            DataFile.RemoveRecentFilesHandler(AddressOf Main.RefreshAndInvalidate)
+            DatabaseSourceForm.UnregisterOpenWindow(Main)
+            Main.Dispose()
+            MainForm2.Instance = Nothing
+            AppContext.RememberUser = _state(0) : AppContext.IsStarted = _state(1) : AppContext.ShowWarnings = _state(2)
+            AppContext.CurrentUser3 = Nothing
+            RemoveHandler Application.ThreadException, _h
+            _t.Dispose()
+            _b.Dispose()
+            AppContext.Codes = Nothing
+            AppUtilities.ResetCurrentFile()
+        End Sub
+    End Class
+
+    ' Deposits: the finalised batches are listed by year and month, each with its number, bookings and total.
+    <Fact>
+    Public Sub FinalisedDepositBatchesAreListedByYearAndMonth()
+        Using s As New Session
+            Dim batch As New BatchFormSelection With {.BatchType = 2, .Kind = Booking.ReportKind.Deposit, .IssueDate = #3/8/2027#, .IsCompleted = True}
+            batch.Bookings.AddItem(New Booking With {.Amount = 50D, .CheckNumber = "1001"})
+            batch.Bookings.AddItem(New Booking With {.Amount = 70D, .CheckNumber = "1002"})
+            batch.VoidCheck(s.Cs)
+            Dim f = DirectCast(s.Open("OpenInvoiceEntry"), DepositBatchForm)
+            f.Refresh()
+            Assert.Equal({2027}, f.SelectedList.Items.Cast(Of Integer))
+            Assert.Equal(3, Assert.Single(f.AvailableList.Items.Cast(Of Object)).Month)
+            Dim g = f.SelectionGrid
+            Assert.Equal(2, g.Rows.Count)
+            Assert.Equal(batch.Number + 10000, g(1, "S29489"))
+            Assert.Equal(2, g(1, "S29544"))
+            Assert.Equal(120D, g(1, "S25624"))
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Teachers' annual pay: the teachers started by the chosen year are offered, and Add all puts them on the report's list.
+    <Fact>
+    Public Sub TheYearsTeachersAreAddedToTheAnnualPayList()
+        Using s As New Session
+            Call New Teacher With {.FirstName = "Ann", .LastName = "Lee", .StartDate = #9/1/2020#}.Save(s.Cs)
+            Call New Teacher With {.FirstName = "Tom", .LastName = "Ray", .StartDate = New Date(Today.Year + 1, 1, 5)}.Save(s.Cs)
+            Dim f = DirectCast(s.Open("OpenCategoryList"), TeacherAnnualPayForm)
+            f.AddAllButton.PerformClick()
+            Application.DoEvents()
+            Dim row As C1.Win.C1FlexGrid.Row = Assert.Single(f.TeacherListGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row))
+            Dim ann = DirectCast(row.UserData, Teacher)
+            Assert.Equal("Ann", ann.FirstName)
+            Assert.Equal(ann.TeacherName, f.TeacherListGrid(row.Index, "S11280"))
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Teacher pay: the file's pay periods are listed by year, newest first, and by month, the latest month chosen.
+    ' (The month's periods grid stays empty: DateRangeHelpers.ParseMonthName compares with hidden strings.)
+    <Fact>
+    Public Sub TeacherPayListsThePayPeriodsByYearAndMonth()
+        Using s As New Session
+            DataLayerTests.Insert("x""" & AppContext.AppDatabase.FilePath & """", "INSERT INTO PayPeriod (E27190, E27209, E6095) VALUES ('2026-12-16', '2026-12-31', 1), ('2027-02-01', '2027-02-28', 2), ('2027-03-01', '2027-03-15', 3), ('2027-03-16', '2027-03-31', 4)")
+            Dim f = DirectCast(s.Open("OpenOrderEntry"), AttendanceForm)
+            Assert.Equal({2027, 2026}, f.SelectionListBox.Items.Cast(Of Integer))
+            Assert.Equal({#2/1/2027#, #3/1/2027#}.Select(Function(d) d.ToString("MMMM")), f.ItemsListBox.Items.Cast(Of String))
+            Assert.Equal(1, f.ItemsListBox.SelectedIndex)
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Payroll report, opened from Teacher pay: it lists the periods handed on by year, month and period; a picked period is the filter.
+    <Fact>
+    Public Sub PayrollReportListsThePeriodsOfTeacherPay()
+        Using s As New Session
+            DataLayerTests.Insert("x""" & AppContext.AppDatabase.FilePath & """", "INSERT INTO PayPeriod (E27190, E27209, E6095) VALUES ('2027-02-01', '2027-02-28', 1), ('2027-03-01', '2027-03-15', 2), ('2027-03-16', '2027-03-31', 3)")
+            Dim f = DirectCast(s.Open("OpenOrderEntry"), AttendanceForm)
+            s.Inspect = Sub(d)
+                            Dim r = DirectCast(d, ReportForm)
+                            Assert.Equal({2027}, r.TargetList.Items.Cast(Of Integer))
+                            Assert.Equal({#2/1/2027#, #3/1/2027#}, r.SourceList.Items.Cast(Of Date))
+                            Dim g = r.GridView
+                            Assert.Equal(3, g.Rows.Count)
+                            Assert.Equal(#3/16/2027#, DirectCast(g.Rows(2).UserData, DataExporter).StartDate)
+                            g.Row = 2
+                            Assert.Same(g.Rows(2).UserData, r.Filter)
+                        End Sub
+            f.AddButton2.PerformClick()
+            Assert.Equal(1, s.Inspected)
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Reports hub: the chosen report is shown and handed to Export to Excel, which names it as its source
+    ' and, the report not yet built, refuses to export.
+    <Fact>
+    Public Sub TheChosenReportIsHandedToTheExportOptions()
+        Using s As New Session
+            Dim f = DirectCast(s.Open("OpenProductList"), AttendanceReportForm2)
+            f.LayoutOption1.Checked = True
+            f.BuildButton.PerformClick()
+            Assert.True(f.ButtonFlowPanel.Visible)
+            Assert.Equal(EmbeddedStrings.ReadString(77229), f.NoteLabel.Text)
+            s.Inspect = Sub(d)
+                            Dim o = DirectCast(d, ExportOptionsForm)
+                            Assert.IsType(Of PhoneContactType)(o.Report)
+                            Assert.Equal(StringTable.GetString(106691) & o.Report.Caption, o.DataSourceLabel.Text)
+                            o.ExportButton.PerformClick()
+                        End Sub
+            f.AddContactButton.PerformClick()
+            Assert.Equal(1, s.Inspected)
+            Assert.Equal({"S106881: S106741"}, s.Boxes)
+            Assert.Empty(s.Errors)
+        End Using
+    End Sub
+
+    ' Without the write right only the reports hub opens from the Accounting page; Alt+Shift+V opens the attendance roster.
+    <Fact>
+    Public Sub AccountingCommandsNeedTheWriteRight()
+        Using s As New Session
+            AppContext.CurrentUser3.Level = AccessChecker.AccessLevel.ViewList
+            For Each opener In {"OpenInvoiceEntry", "OpenOrderEntry", "OpenCategoryList", "OpenSupplierList", "OpenStockLevels", "OpenProductList"}
+                s.Open(opener)
+            Next
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s.Main, {New KeyEventArgs(Keys.V Or Keys.Alt Or Keys.Shift)})
+            Assert.Equal({"AttendanceReportForm2", "AttendanceReportForm"}, s.Main.MdiChildren.Select(Function(c) c.GetType().Name))
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+End Class
