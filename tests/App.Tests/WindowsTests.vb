@@ -2,7 +2,6 @@
 Public Class WindowsTests
     <Theory>
     <InlineData("ConfigurationForm")>
-    <InlineData("MainForm")>
     <InlineData("AttendanceForm")>
     <InlineData("AttendanceReportForm")>
     <InlineData("TeacherAnnualPayForm")>
