@@ -4,6 +4,13 @@ Public Class BookCopy
 
     Private _amount As Decimal
     Public Property WeekdayIndex As Integer
+        Get
+            Return DayIndex
+        End Get
+        Set(ByVal value As Integer)
+            DayIndex = value
+        End Set
+    End Property
     Public Property IsDirectDiscount As Boolean
     Public Property IsFullPayment As Boolean
     Public Property Amount(Optional ByVal a0 As Object = Nothing) As Decimal Implements ScheduleItem.Amount
@@ -144,10 +151,32 @@ Public Class BookCopy
     Public Property Day As Integer
     Public Property DayCode As Integer Implements ScheduleItem.DayCode
     Public Property DayIndex As Integer
-    Public Property DayName As String
+    Public ReadOnly Property DayName As String
+        Get
+            Return AppContext.DayNames(DayIndex)
+        End Get
+    End Property
     Public Property DayOfWeek As Integer
+        Get
+            Return DayIndex
+        End Get
+        Set(ByVal value As Integer)
+            DayIndex = value
+        End Set
+    End Property
     Public Property DayOfWeekIndex As Integer
-    Public Property DayOfWeekName As String
+        Get
+            Return DayIndex
+        End Get
+        Set(ByVal value As Integer)
+            DayIndex = value
+        End Set
+    End Property
+    Public ReadOnly Property DayOfWeekName As String
+        Get
+            Return DayName
+        End Get
+    End Property
     Public Property DefaultCost As Decimal
     Public Property DefaultPrice As Decimal
     Public Sub Delete(ByVal connection As Object)
@@ -197,6 +226,13 @@ Public Class BookCopy
     Public Property EndMinutes As Integer
     Public Property EndPeriod As Integer Implements ScheduleItem.EndPeriod
     Public Property EndSlot As Integer Implements ScheduleItem.EndSlot
+        Get
+            Return CommonHelpers.TimeToSlot(EndTime())
+        End Get
+        Set(ByVal value As Integer)
+            EndTime() = CommonHelpers.SlotToDateTime(CByte(value))
+        End Set
+    End Property
     Private _endTime As Date
     Public Property EndTime(Optional ByVal a0 As Object = Nothing) As Date
         Get
@@ -220,6 +256,13 @@ Public Class BookCopy
     End Property
     Public Property FinishSlot As Integer
     Public Property FinishTime As Date
+        Get
+            Return EndTime()
+        End Get
+        Set(ByVal value As Date)
+            EndTime() = value
+        End Set
+    End Property
     Public Property Flags As Global.App.AttendanceStatus.AttendanceFlag
     Public Property Format As Object Implements ScheduleItem.Format
     Public Function GetAssignment(ByVal student As Object) As Assignment
@@ -362,7 +405,18 @@ Public Class BookCopy
         End Set
     End Property
     Public Property LessonDay As Integer
-    Public Property LessonDayName As String
+        Get
+            Return DayIndex
+        End Get
+        Set(ByVal value As Integer)
+            DayIndex = value
+        End Set
+    End Property
+    Public ReadOnly Property LessonDayName As String
+        Get
+            Return DayName
+        End Get
+    End Property
     Public Property LessonId As Integer
     Private _lessonPrice As Decimal
     Public Property LessonPrice(Optional ByVal a0 As Object = Nothing) As Decimal
@@ -374,6 +428,13 @@ Public Class BookCopy
         End Set
     End Property
     Public Property LessonTime As Date
+        Get
+            Return StartTime()
+        End Get
+        Set(ByVal value As Date)
+            StartTime() = value
+        End Set
+    End Property
     Public Property Level As Integer
     Public Property Mark As String
     Public Property MaxStudents As Integer
@@ -493,6 +554,13 @@ Public Class BookCopy
     Public Property Shift As Object
     Public Property ShowCost As Boolean
     Public Property Slot As Byte Implements ScheduleItem.Slot
+        Get
+            Return CByte(StartSlot)
+        End Get
+        Set(ByVal value As Byte)
+            StartSlot = value
+        End Set
+    End Property
     Public Property SlotCount As Integer
     Public Property StartCol As Integer
     Private _startDate As Date
@@ -508,6 +576,13 @@ Public Class BookCopy
     Public Property StartMinutes As Integer
     Public Property StartPeriod As Integer Implements ScheduleItem.StartPeriod
     Public Property StartSlot As Integer Implements ScheduleItem.StartSlot
+        Get
+            Return CommonHelpers.TimeToSlot(StartTime())
+        End Get
+        Set(ByVal value As Integer)
+            StartTime() = CommonHelpers.SlotToDateTime(CByte(value))
+        End Set
+    End Property
     Private _startTime As Date
     Public Property StartTime(Optional ByVal a0 As Object = Nothing) As Date Implements ScheduleItem.StartTime
         Get
@@ -542,6 +617,13 @@ Public Class BookCopy
     Public Property StudentList As Object
     Public Property StudentName As String
     Public Property Studio As Object
+        Get
+            Return Category
+        End Get
+        Set(ByVal value As Object)
+            Category = value
+        End Set
+    End Property
     Public Property StudioID As Integer Implements ScheduleItem.StudioID
     Private _subject As String
     Public Property Subject(Optional ByVal a0 As Object = Nothing) As String
@@ -560,8 +642,22 @@ Public Class BookCopy
     Public Property TeacherPrice As Decimal
     Public Property TermId As Integer
     Public Property TimeFinish As Date Implements ScheduleItem.TimeFinish
+        Get
+            Return EndTime()
+        End Get
+        Set(ByVal value As Date)
+            EndTime() = value
+        End Set
+    End Property
     Public Property TimeSlot As Integer
     Public Property TimeStart As Date Implements ScheduleItem.TimeStart
+        Get
+            Return StartTime()
+        End Get
+        Set(ByVal value As Date)
+            StartTime() = value
+        End Set
+    End Property
     Public Property Title As String
     Public Sub Update(ByVal connection As Object)
         Save(connection)
@@ -641,6 +737,13 @@ Public Class BookCopy
     Public Property update_by As Object
     Public Property weekofMonth As Object
     Public Property LessonWeekday As Integer
+        Get
+            Return DayIndex
+        End Get
+        Set(ByVal value As Integer)
+            DayIndex = value
+        End Set
+    End Property
     Public Property BeginDate(Optional ByVal a0 As Object = Nothing) As Date
         Get
             Return StartDate
