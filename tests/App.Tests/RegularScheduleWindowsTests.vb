@@ -166,14 +166,15 @@ Public Class RegularScheduleWindowsTests
         Dim teachers = OpenFile(errors)
         Try
             Dim tom As New Student With {.FirstName = "Tom", .LastName = "Lee"}
-            Dim booking As New ResultRecord With {.Teacher = teachers.FindByName("Ann Smith"), .Studio = New Category With {.Name = "Room A"}, .Student = tom, .Enrolment = tom, .StartSlot = 36, .EndSlot = 38, .IsLoaded = True, .Instrument = New Department With {.Description = "Cello"}}
+            Dim booking As New ResultRecord With {.Teacher = teachers.FindByName("Ann Smith"), .Studio = New Category With {.Name = "Room A"}, .Student = tom, .Enrolment = tom, .DayIndex = 1, .StartSlot = 36, .EndSlot = 38, .IsLoaded = True, .Instrument = New Department With {.Description = "Cello"}}
             Dim owner As New MainForm
             Using boxes As New Boxes, f As New LessonBookingForm3
                 f._currentBooking = booking
                 f.SetBookingStore(owner)
                 f.Show()
                 Application.DoEvents()
-                Assert.Equal({"Room A", "Ann Smith", "Tom Lee"}, {f.LabelStudio.Text, f.LabelTeacher.Text, f.LabelStudent.Text})
+                Assert.Equal({"Room A", "Ann Smith", "Tom Lee", "Tuesday"}, {f.LabelStudio.Text, f.LabelTeacher.Text, f.LabelStudent.Text, f.LabelDayOfWeek.Text})
+                Assert.Equal(#9:00:00 AM#.TimeOfDay, f.UcLessonStartTime1.StartTime.TimeOfDay)
                 Assert.Empty(boxes.Texts)
             End Using
             Using parent As New Form, boxes As New Boxes, f As New LessonBookingForm2
@@ -183,7 +184,7 @@ Public Class RegularScheduleWindowsTests
                 f.Show(parent)
                 Application.DoEvents()
                 Assert.Empty(boxes.Texts)
-                Assert.Equal({"Ann Smith", "Room A", "Cello", "Tom Lee"}, {f.LabelSTeacher.Text, f.LabelSStudio.Text, f.LabelSInstrument.Text, f.LabelTitle.Text})
+                Assert.Equal({"Ann Smith", "Room A", "Cello", "Tom Lee", "Tuesday", #9:00:00 AM#.ToShortTimeString, #9:30:00 AM#.ToShortTimeString}, {f.LabelSTeacher.Text, f.LabelSStudio.Text, f.LabelSInstrument.Text, f.LabelTitle.Text, f.LabelSDay.Text, f.LabelSStartTime.Text, f.LabelSFinishTime.Text})
                 Assert.Equal(parent.Right - f.Width - 30, f.Left)
             End Using
             Assert.Empty(errors)
@@ -192,7 +193,7 @@ Public Class RegularScheduleWindowsTests
         End Try
     End Sub
 
-    ' Create a group class in a teacher's free slot (MainForm.EditCell): the new class is shown with its title and teacher.
+    ' Create a group class in a teacher's free slot (MainForm.EditCell): the new class is shown with its title, teacher, studio, weekday and time.
     <Fact>
     Public Sub ANewGroupClassIsShownForEditing()
         Dim errors As New List(Of Exception)
@@ -205,7 +206,8 @@ Public Class RegularScheduleWindowsTests
                 f.SetLessonCallbacks(AddressOf owner.FindConflict, AddressOf owner.TryApplyChange)
                 f.Show()
                 Application.DoEvents()
-                Assert.Equal({"Choir", "Ann Smith"}, {f.TextBoxClassTitle.Text, f.LabelTeacher.Text})
+                Assert.Equal({"Choir", "Ann Smith", "Room A", "Tuesday"}, {f.TextBoxClassTitle.Text, f.LabelTeacher.Text, f.LabelStudio.Text, f.LabelDayOfWeek.Text})
+                Assert.Equal(#9:00:00 AM#.TimeOfDay, f.UcLessonStartTime1.StartTime.TimeOfDay)
             End Using
             Assert.Empty(errors)
         Finally
