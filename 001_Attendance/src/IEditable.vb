@@ -1,5 +1,5 @@
 ' The edit state of a record: new, changed, deleted, and the end of an edit.
-Public Interface IEditable(Of T)
+Public Interface IEditable(Of In T)
     ReadOnly Property IsNew As Boolean
     ReadOnly Property IsModified As Boolean
     ReadOnly Property IsDeleted As Boolean

@@ -1,3 +1,3 @@
 Public Class Assignment2
-    Inherits EditableMark(Of Assignment2)
+    Inherits ClassRoster
 End Class

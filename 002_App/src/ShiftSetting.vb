@@ -5,4 +5,8 @@ Public Class ShiftSetting
     Public Sub AddItem(ByVal item As Object)
         Add(item)
     End Sub
+
+    Public Function ActiveEnrollments() As List(Of Object)
+        Return FindAll(Function(e) e.IsActive)
+    End Function
 End Class

@@ -212,4 +212,37 @@ Public Class RegularScheduleWindowsTests
             CloseFile()
         End Try
     End Sub
+
+    ' The student list of a group class (GroupClassEditForm's button): LessonStudentsForm lists the group's students.
+    <Fact>
+    Public Sub TheStudentListOfAGroupClassListsItsStudents()
+        Dim errors As New List(Of Exception)
+        Dim teachers = OpenFile(errors)
+        Try
+            Dim students As New ShiftSetting From {New ChildItem(New Student With {.FirstName = "Tom", .LastName = "Lee"}), New ChildItem(New Student With {.FirstName = "Mia", .LastName = "Lee"})}
+            Dim listed As String = Nothing
+            Using boxes As New Boxes, f As New GroupClassEditForm, t As New Timer With {.Interval = 100}
+                AddHandler t.Tick, Sub()
+                                       Dim d = Application.OpenForms.OfType(Of LessonStudentsForm).FirstOrDefault()
+                                       If d Is Nothing Then Return
+                                       listed = String.Join(",", d.SelectedStudentsGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) CStr(r(0))))
+                                       d.Close()
+                                   End Sub
+                f._groupModel = New Assignment2 With {.Teacher = teachers.FindByName("Ann Smith"), .DayOfWeek = 1, .StartDate = #3/2/2027#, .EndDate = #6/29/2027#, .StartTime = #10:00:00 AM#, .EndTime = #11:00:00 AM#, .Price = 20D, .Cost = 10D, .Title = "Choir", .MaxStudents = 8, .Enrollments = students}
+                Assignment2.IsNameUnique = True
+                AppContext.AppDatabase.DataCache.typeLoader = New ChangeEventArgs(AppContext.AppDatabase.Connection)
+                f.Show()
+                Application.DoEvents()
+                t.Start()
+                f.ButtonStudentList.PerformClick()
+                Assert.Empty(boxes.Texts)
+                Assert.Equal("2 students", f.LabelStudents.Text)
+            End Using
+            Assert.Equal("Tom Lee,Mia Lee", listed)
+            Assert.Empty(errors)
+        Finally
+            Assignment2.IsNameUnique = False
+            CloseFile()
+        End Try
+    End Sub
 End Class
