@@ -614,7 +614,7 @@ Public Class BookCopy
     Public Property StatusText As String
     Public Property Student As Object Implements ScheduleItem.Student
     Public Property StudentID As Integer Implements ScheduleItem.StudentID
-    Public Property StudentList As Object
+    Public Overridable Property StudentList As Object
     Public Property StudentName As String
     Public Property Studio As Object
         Get

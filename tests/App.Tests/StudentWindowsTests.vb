@@ -80,7 +80,7 @@ Public Class StudentWindowsTests
             Next
             Dim boxes As New List(Of String), names As New List(Of String), canOpen As Boolean
             Dim err = Modal(Of App.StudentSelectionForm)(
-                Sub() Call New App.StudentSelectionForm With {._dataSource = New App.Assignment2 With {.StudentList = list}}.ShowDialog(),
+                Sub() Call New App.StudentSelectionForm With {._dataSource = New App.Assignment2 With {.Enrollments = list}}.ShowDialog(),
                 Sub(f)
                     For r = 0 To f.SelectedStudentsGrid.Rows.Count - 1
                         names.Add(CStr(f.SelectedStudentsGrid(r, 0)).Trim())
