@@ -1,5 +1,5 @@
 Public Class ResultRecord
-    Inherits EditableMark(Of ResultRecord)
+    Inherits AttendanceCell
 
     Public Property cStudent As Object
     Public Property cSupervisor As Object
