@@ -2,7 +2,7 @@ Public Class ConflictCheck
     Public Enum ConflictResult
         None = 0
         Ok = 1
-        Success = 2
+        Success = None
         Warning = 3
         Conflict = 4
         ConflictExists = 5
