@@ -139,6 +139,21 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
+    ' Teacher pay, File > New: the dialog offers the period after the last one, and on OK it is listed under its month.
+    <Fact>
+    Public Sub ANewPayPeriodIsListedUnderItsMonth()
+        Using s As New Session
+            DataLayerTests.Insert("x""" & AppContext.AppDatabase.FilePath & """", "INSERT INTO PayPeriod (E27190, E27209, E6095) VALUES ('2090-03-16', '2090-03-31', 1)")
+            Dim f = DirectCast(s.Open("OpenOrderEntry"), AttendanceForm)
+            s.Inspect = Sub(d) d.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+            f.NewMenuItem.PerformClick()
+            Assert.Equal(1, s.Inspected)
+            Assert.Equal({#3/1/2090#, #4/1/2090#}.Select(Function(d) d.ToString("MMMM")), f.ItemsListBox.Items.Cast(Of String))
+            Assert.Equal(1, f.ItemsListBox.SelectedIndex)
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
     ' Payroll report, opened from Teacher pay: it lists the periods handed on by year, month and period; a picked period is the filter.
     <Fact>
     Public Sub PayrollReportListsThePeriodsOfTeacherPay()
