@@ -1,6 +1,6 @@
 ' Student and family windows opened as the program opens them.
 Public Class StudentWindowsTests
-    ' Opens a dialog through open(); once a form of type T is up, act runs on it and it is closed. Other dialogs (boxes) are closed and their titles kept.
+    ' Opens a dialog through open(); once a form of type T is up, act runs on it and it is closed. Message boxes are closed and their titles kept.
     Private Shared Function Modal(Of T As Form)(open As Action, act As Action(Of T), titles As List(Of String)) As Exception
         Dim err As Exception = Nothing, done As Boolean
         Dim h As Threading.ThreadExceptionEventHandler = Sub(o, e) err = e.Exception
@@ -8,7 +8,7 @@ Public Class StudentWindowsTests
         Using tm As New Timer With {.Interval = 200}, boxes As New Timer With {.Interval = 200}
             AddHandler boxes.Tick, Sub()
                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                           If f.Modal AndAlso TypeOf f IsNot T Then titles.Add(f.Text) : f.Close()
+                                           If f.Modal AndAlso f.GetType().Assembly IsNot GetType(T).Assembly Then titles.Add(f.Text) : f.Close()
                                        Next
                                    End Sub
             AddHandler tm.Tick, Sub()
@@ -146,6 +146,45 @@ Public Class StudentWindowsTests
             Assert.Contains("Tom Lee|Cello|" & 40D.ToString("$ #,##0.00"), rows)
             Assert.Contains("Mia Lee||", rows)
             Assert.Equal("1 Item", count)
+        Finally
+            App.AppContext.Codes = Nothing
+            App.AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
+
+    ' Rentals: Add on the student's row opens the rental dialog; the rental it saves is listed with its instrument and total, and Edit changes it.
+    <Fact>
+    Public Sub ARentalAddedAndEditedThroughTheDialogIsListed()
+        Dim cs = Loaded("Tom Lee")
+        App.AppContext.Codes = New App.Dispatcher
+        Try
+            Dim tom = New App.AttendanceService(cs).GetItem(0)
+            Call New App.RentalItem With {.Student = tom, .Sport = "Cello", .RentalDate = #3/5/2027#, .Total = 40D}.SaveItem(cs)
+            Dim ctl = Function(d As Form, n As String) DirectCast(GetType(App.RentalEditDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d), Control)
+            Dim setTo = Function(sport As String, total As Decimal) Sub(d As App.RentalEditDialog)
+                                                                        ctl(d, "_sport").Text = sport
+                                                                        DirectCast(ctl(d, "_total"), NumericUpDown).Value = total
+                                                                        DirectCast(d.AcceptButton, Button).PerformClick()
+                                                                    End Sub
+            Dim boxes As New List(Of String), rows As New List(Of String), count As String = Nothing
+            Dim err = Modal(Of App.StudentRentalsForm)(
+                Sub() Call New App.StudentRentalsForm With {.Settings = tom.Family, .SelectedStudent = tom, .AddOnLoad = False}.ShowDialog(),
+                Sub(f)
+                    Dim g = f.C1FlexGridStudentList
+                    Dim pick = Sub(sport As String) g.Row = Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g(r, "Instrument")) = sport)
+                    pick("Cello")
+                    Assert.Null(Modal(Of App.RentalEditDialog)(Sub() f.ButtonAddRental.PerformClick(), setTo("Violin", 25D), boxes))
+                    pick("Violin")
+                    Assert.Null(Modal(Of App.RentalEditDialog)(Sub() f.ButtonEditRental.PerformClick(), setTo("Viola", 30D), boxes))
+                    For r = 1 To g.Rows.Count - 1
+                        rows.Add(g(r, "StudentName") & "|" & g(r, "Instrument") & "|" & g(r, "Total"))
+                    Next
+                    count = f.LabelRentalCount.Text
+                End Sub, boxes)
+            Assert.Null(err)
+            Assert.Empty(boxes)
+            Assert.Equal({"Tom Lee|Cello|" & 40D.ToString("$ #,##0.00"), "|Viola|" & 30D.ToString("$ #,##0.00")}, rows)
+            Assert.Equal("2 Items", count)
         Finally
             App.AppContext.Codes = Nothing
             App.AppUtilities.ResetCurrentFile()
