@@ -47,4 +47,52 @@ Public Class FormsTests
             App.DataFile.SaveRecentFiles(recent)
         End Try
     End Sub
+    ' File > New database: DatabaseSourceForm asks where (SaveFileDialog) and for the admin password, then opens the new file.
+    <Fact>
+    Public Sub NewDatabaseBecomesTheSessionWithTheGivenPassword()
+        Dim db As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jsp")
+        Dim recent As New ArrayList(App.DataFile.LoadRecentFiles())
+        Dim ticks As Integer = 0
+        Dim driver As New Timer With {.Interval = 200}
+        AddHandler driver.Tick, Sub()
+                                    ticks += 1
+                                    Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal)
+                                    If top Is Nothing OrElse TypeOf top Is App.DatabaseSourceForm AndAlso ticks < 100 Then Return
+                                    Dim pw = TryCast(top, App.PasswordChangeForm)
+                                    Dim name = AllControls(top).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                    If pw IsNot Nothing Then
+                                        pw.TextBoxNewPassword1.Text = "s3cret" : pw.TextBoxNewPassword2.Text = "s3cret"
+                                        pw.BeginInvoke(New Action(AddressOf pw.ButtonSetPassword.PerformClick))
+                                    ElseIf name IsNot Nothing AndAlso top.AcceptButton IsNot Nothing Then
+                                        name.Text = db
+                                        top.AcceptButton.PerformClick()
+                                    Else
+                                        top.Close()
+                                    End If
+                                End Sub
+        Dim errors As New List(Of Exception)
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(o, e) errors.Add(e.Exception)
+        AddHandler Application.ThreadException, onError
+        Try
+            driver.Start()
+            Using f As New App.DatabaseSourceForm With {.CreateNewRequested = True}
+                Assert.Equal(DialogResult.OK, f.ShowDialog())
+            End Using
+            Assert.Empty(errors)
+            Assert.True(IO.File.Exists(db))
+            Assert.True(App.AppContext.IsConnected)
+            Assert.Equal(db, App.AppContext.AppDatabase.FilePath)
+            Assert.Equal(db, App.AppContext.RecentFiles(0))
+            Assert.NotNull(App.AccessChecker.Login("Admin", "s3cret", db, False))
+        Finally
+            driver.Dispose()
+            RemoveHandler Application.ThreadException, onError
+            App.AppUtilities.ResetCurrentFile()
+            App.DataFile.SaveRecentFiles(recent)
+        End Try
+    End Sub
+
+    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
 End Class
