@@ -1,6 +1,6 @@
 ' The weekly lessons (slots) of the term, by weekday.
 Public Class DetailBinder
-    Inherits List(Of ResultRecord)
+    Inherits ReportList(Of ResultRecord)
 
     Private _connection As String
     Private _term As Object
@@ -47,30 +47,4 @@ Public Class DetailBinder
         Next
         Return count
     End Function
-
-    ' What the report forms hand over: the chart, the selection, the batch, the service and the teachers.
-    Public Property Source As Object
-    Public Property Selection As Object
-    Public Property Service As Object
-    Public Property Teachers As Object
-
-    Public Sub Attach(ByVal source As Object)
-        Me.Source = source
-    End Sub
-
-    Public Sub ApplySelection(ByVal selection As Object)
-        Me.Selection = selection
-    End Sub
-
-    Public Sub Bind(ByVal source As Object)
-        Me.Source = source
-    End Sub
-
-    Public Sub SetService(ByVal service As Object)
-        Me.Service = service
-    End Sub
-
-    Public Sub SetTeachers(ByVal teachers As Object)
-        Me.Teachers = teachers
-    End Sub
 End Class

@@ -1,6 +1,6 @@
 ' The day's group totals and records of the term.
 Public Class DetailRecordSet
-    Inherits List(Of Object)
+    Inherits ReportList(Of Object)
 
     Private _connection As String
 
@@ -39,31 +39,5 @@ Public Class DetailRecordSet
 
     Public Sub SortByTimeLessonStarts()
         Sort(Function(a, b) Date.Compare(a.StartTime, b.StartTime))
-    End Sub
-
-    ' What the report forms hand over: the chart, the selection, the batch, the service and the teachers.
-    Public Property Source As Object
-    Public Property Selection As Object
-    Public Property Service As Object
-    Public Property Teachers As Object
-
-    Public Sub Attach(ByVal source As Object)
-        Me.Source = source
-    End Sub
-
-    Public Sub ApplySelection(ByVal selection As Object)
-        Me.Selection = selection
-    End Sub
-
-    Public Sub Bind(ByVal source As Object)
-        Me.Source = source
-    End Sub
-
-    Public Sub SetService(ByVal service As Object)
-        Me.Service = service
-    End Sub
-
-    Public Sub SetTeachers(ByVal teachers As Object)
-        Me.Teachers = teachers
     End Sub
 End Class
