@@ -1,3 +1,3 @@
 Public Class AttendanceCell
-    Inherits EditableMark(Of AttendanceCell)
+    Inherits AttendanceMark
 End Class

@@ -1,5 +1,5 @@
 Public Class ClassRoster
-    Inherits EditableMark(Of ClassRoster)
+    Inherits AttendanceMark
 
     ' A group's student list is its enrollments.
     Public Overrides Property StudentList As Object

@@ -1,5 +1,5 @@
 Public Class ContainerItem
-    Inherits EditableLesson(Of ContainerItem)
+    Inherits LessonRecord
 
     Public Sub New()
     End Sub

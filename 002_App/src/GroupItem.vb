@@ -1,5 +1,5 @@
 Public Class GroupItem
-    Inherits EditableLesson(Of GroupItem)
+    Inherits LessonRecord
 
     ' The group lesson item of an attendance record, put into the day's schedule.
     Public Shared Function CreateGroupItem(ByVal record As AttendanceRecord, ByVal day As AttendanceStatus) As GroupItem
