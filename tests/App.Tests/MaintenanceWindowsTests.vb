@@ -3,24 +3,6 @@ Imports App
 
 ' Maintenance windows of the main menu: the dialogs through MainForm2's own commands, the MDI lists on their own.
 Public Class MaintenanceWindowsTests
-    ' Closes the modal boxes shown meanwhile and keeps their texts.
-    Private Class BoxCloser
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly _t As New Timer With {.Interval = 200}
-        Public Sub New()
-            AddHandler _t.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If f.Modal AndAlso f.GetType().Name = "MessageBoxForm" Then Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))) : f.Close()
-                                    Next
-                                End Sub
-            _t.Start()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _t.Dispose()
-        End Sub
-    End Class
-
     ' A main window with a new file open and a full user logged in.
     Private Shared Function OpenMain(ByRef cs As String) As MainForm2
         cs = DataLayerTests.NewDatabase()
@@ -94,7 +76,7 @@ Public Class MaintenanceWindowsTests
         Dim main = OpenMain(cs)
         Try
             Call New Teacher With {.FirstName = "Ann", .LastName = "Lee"}.Save(cs)
-            Using boxes As New BoxCloser, f As New TeacherSelectForm2
+            Using boxes As New MessageBoxes, f As New TeacherSelectForm2
                 Show(f)
                 Assert.Empty(boxes.Texts)
                 Dim rows = f.TeacherSelect.TeacherGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) TypeOf r.UserData Is Teacher)
@@ -113,7 +95,7 @@ Public Class MaintenanceWindowsTests
             Dim u = Permissions.Create("Anna Berg", "anna", cs.Split(""""c)(1), False)
             u.FirstName = "Anna" : u.LastName = "Berg"
             u.Save(cs.Split(""""c)(1))
-            Using boxes As New BoxCloser, f As New StaffListForm
+            Using boxes As New MessageBoxes, f As New StaffListForm
                 Show(f)
                 Assert.Empty(boxes.Texts)
                 Dim rows = f.StaffGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) TypeOf r.UserData Is AccessChecker)
@@ -134,7 +116,7 @@ Public Class MaintenanceWindowsTests
         Dim path = cs.Split(""""c)(1)
         Try
             Call Permissions.Create("Anna Berg", "anna", path, False).Save(path)
-            Using boxes As New BoxCloser, f As New StaffListForm
+            Using boxes As New MessageBoxes, f As New StaffListForm
                 Show(f)
                 f.StaffGrid.Row = 1
                 Assert.True(f.SecurityGroup.Visible)
@@ -162,7 +144,7 @@ Public Class MaintenanceWindowsTests
             MainForm._defaultInstance = Nothing
             AttendanceForm3._activeInstance = Nothing
             Dim names As String() = Nothing
-            Using boxes As New BoxCloser
+            Using boxes As New MessageBoxes
                 Run(main, "ShowLoginDialog", Sub(f)
                                                  Dim g = DirectCast(f, SchoolTermForm).C1FlexGridSchoolTerms
                                                  names = g.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) r.UserData IsNot Nothing).Select(Function(r) CStr(r(1))).ToArray()
@@ -186,7 +168,7 @@ Public Class MaintenanceWindowsTests
             MainForm._defaultInstance = Nothing
             AttendanceForm3._activeInstance = Nothing
             Dim accepted As Boolean = True, endCell As Object = Nothing
-            Using boxes As New BoxCloser
+            Using boxes As New MessageBoxes
                 Run(main, "ShowLoginDialog", Sub(f)
                                                  Dim g = DirectCast(f, SchoolTermForm).C1FlexGridSchoolTerms
                                                  g.StartEditing(2, 3)
@@ -213,7 +195,7 @@ Public Class MaintenanceWindowsTests
             Dim u = Permissions.Create("Anna Berg", "anna", path, False)
             u.Password = "secret"
             u.Save(path)
-            Using boxes As New BoxCloser
+            Using boxes As New MessageBoxes
                 Run(main, "EditCompanySettings", Sub(f)
                                                      Dim l = DirectCast(f, LoginForm)
                                                      l.TextBoxUserId.Text = "anna"
@@ -236,7 +218,7 @@ Public Class MaintenanceWindowsTests
         Try
             Dim id = InsertYear(cs, "2026/27", #9/1/2026#, #6/30/2027#)
             main.InitializeSession()
-            Using boxes As New BoxCloser
+            Using boxes As New MessageBoxes
                 Run(main, "ShowDocumentDialog", Sub(f)
                                                     Dim g = DirectCast(f, SchoolYearSelectForm).YearGrid
                                                     g.Size = New Drawing.Size(400, 200) ' the designer's layout is in the absent resources

@@ -4,30 +4,6 @@ Imports Attendance
 ' The windows the regular (weekly) schedule opens, each opened as its opener does, under Xvfb.
 ' (MainForm itself stops in Load on hidden SQL E31223E31317 in PageItemCollection.Populate.)
 Public Class RegularScheduleWindowsTests
-    ' Answers the message boxes shown while a test runs (Yes where asked, else closes them) and keeps their texts.
-    Private Class Boxes
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly _t As New Timer With {.Interval = 200}
-        Public Sub New()
-            AddHandler _t.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If Not f.Modal OrElse f.GetType().Name <> "MessageBoxForm" Then Continue For
-                                        Texts.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                                        Dim yes = All(f).OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Yes")
-                                        If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
-                                    Next
-                                End Sub
-            _t.Start()
-        End Sub
-        Private Shared Function All(c As Control) As IEnumerable(Of Control)
-            Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
-        End Function
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _t.Dispose()
-        End Sub
-    End Class
-
     Private Class Sink
         Implements Dialogs.IDialogSink
         Public Chosen As New List(Of Teacher)
@@ -107,7 +83,7 @@ Public Class RegularScheduleWindowsTests
             sheets.AddItem(day)
             AppContext.AppDatabase.DataCache.Calendar = sheets
             Dim block As New IExclusion With {.Teacher = bo, .StudioId = 3, .DayOfWeek = DayOfWeek.Tuesday, .StartSlot = 36, .FinishSlot = 40}
-            Using boxes As New Boxes, f As New LessonEditForm
+            Using boxes As New MessageBoxes(True), f As New LessonEditForm
                 f._lesson = block
                 f._studio = New Category With {.Name = "Room A"}
                 f._teacherFilter = teachers
@@ -168,7 +144,7 @@ Public Class RegularScheduleWindowsTests
             Dim tom As New Student With {.FirstName = "Tom", .LastName = "Lee"}
             Dim booking As New ResultRecord With {.Teacher = teachers.FindByName("Ann Smith"), .Studio = New Category With {.Name = "Room A"}, .Student = tom, .Enrolment = tom, .DayIndex = 1, .StartSlot = 36, .EndSlot = 38, .IsLoaded = True, .Instrument = New Department With {.Description = "Cello"}}
             Dim owner As New MainForm
-            Using boxes As New Boxes, f As New LessonBookingForm3
+            Using boxes As New MessageBoxes(True), f As New LessonBookingForm3
                 f._currentBooking = booking
                 f.SetBookingStore(owner)
                 f.Show()
@@ -177,7 +153,7 @@ Public Class RegularScheduleWindowsTests
                 Assert.Equal(#9:00:00 AM#.TimeOfDay, f.UcLessonStartTime1.StartTime.TimeOfDay)
                 Assert.Empty(boxes.Texts)
             End Using
-            Using parent As New Form, boxes As New Boxes, f As New LessonBookingForm2
+            Using parent As New Form, boxes As New MessageBoxes(True), f As New LessonBookingForm2
                 parent.Show()
                 f.SetPresenter(owner)
                 f._booking = booking
@@ -223,7 +199,7 @@ Public Class RegularScheduleWindowsTests
         Try
             Dim students As New ShiftSetting From {New ChildItem(New Student With {.FirstName = "Tom", .LastName = "Lee"}), New ChildItem(New Student With {.FirstName = "Mia", .LastName = "Lee"})}
             Dim listed As String = Nothing
-            Using boxes As New Boxes, f As New GroupClassEditForm, t As New Timer With {.Interval = 100}
+            Using boxes As New MessageBoxes(True), f As New GroupClassEditForm, t As New Timer With {.Interval = 100}
                 AddHandler t.Tick, Sub()
                                        Dim d = Application.OpenForms.OfType(Of LessonStudentsForm).FirstOrDefault()
                                        If d Is Nothing Then Return

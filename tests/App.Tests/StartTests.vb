@@ -11,24 +11,6 @@ Public Class StartTests
         GetType(App.MainForm2).GetMethod("SwitchDatabase", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {file})
     End Sub
 
-    ' Closes the message boxes the code shows while the test runs; counts them.
-    Private Class BoxCloser
-        Implements IDisposable
-        Public Closed As Integer
-        Private ReadOnly _t As New Timer With {.Interval = 200}
-        Public Sub New()
-            AddHandler _t.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If f.Modal Then f.Close() : Closed += 1
-                                    Next
-                                End Sub
-            _t.Start()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _t.Dispose()
-        End Sub
-    End Class
-
     <Fact>
     Public Sub OpeningAFileSetsTheSessionAndTitle()
         Dim db = NewFile()
@@ -48,12 +30,12 @@ Public Class StartTests
     <Fact>
     Public Sub AFailedOpenKeepsThePreviousDatabase()
         Dim db = NewFile()
-        Using f As New App.MainForm2, boxes As New BoxCloser
+        Using f As New App.MainForm2, boxes As New MessageBoxes
             Try
                 Switch(f, db)
                 Dim before = App.AppContext.AppDatabase
                 Switch(f, db & ".missing")
-                Assert.Equal(1, boxes.Closed)
+                Assert.Equal(1, boxes.Texts.Count)
                 Assert.Same(before, App.AppContext.AppDatabase)
                 Assert.True(App.AppContext.HasDatabase)
             Finally
@@ -68,7 +50,7 @@ Public Class StartTests
         Dim u = App.Permissions.Create("Teacher", "anna", db, False)
         u.Password = "right"
         u.Save(db)
-        Using f As New App.LoginForm, boxes As New BoxCloser
+        Using f As New App.LoginForm, boxes As New MessageBoxes
             f._account = New App.AppStartup(db)
             f.Show()
             f.TextBoxUserId.Text = "anna"
@@ -77,7 +59,7 @@ Public Class StartTests
                 f.ButtonLogIn.PerformClick()
                 Assert.Null(f._loadedUser)
             Next
-            Assert.Equal(3, boxes.Closed)
+            Assert.Equal(3, boxes.Texts.Count)
             Assert.Equal(DialogResult.Abort, f.DialogResult)
         End Using
     End Sub
