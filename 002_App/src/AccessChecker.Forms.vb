@@ -21,7 +21,7 @@ Partial Friend Class AccessChecker
 
     Public Shared Function GetCurrent(ByVal connection As String) As AccessChecker
         If AppContext.CurrentUser Is Nothing Then Return Nothing
-        Using cn = Open(FileOf(connection))
+        Using cn = Open(BillingStore.FileOf(connection))
             Return Find(cn, AppContext.CurrentUser.UserID)
         End Using
     End Function
@@ -32,6 +32,6 @@ Partial Friend Class AccessChecker
     End Function
 
     Public Sub CopyTitleToChildren(ByVal connection As String)
-        Save(FileOf(connection))
+        Save(BillingStore.FileOf(connection))
     End Sub
 End Class

@@ -6,7 +6,7 @@ Partial Friend Class AccessChecker
     ' Every user of the file of a connection string.
     Public Shared Function LoadAll(ByVal connection As String) As List(Of AccessChecker)
         Dim list As New List(Of AccessChecker)
-        Using cn = Open(FileOf(connection))
+        Using cn = Open(BillingStore.FileOf(connection))
             Dim ids As New List(Of String)
             Using cmd As New SqliteCommand("SELECT UserID FROM AppUsers ORDER BY UserID", cn), r = cmd.ExecuteReader()
                 While r.Read()

@@ -123,15 +123,7 @@ Friend Class AccessChecker
     End Sub
 
     Private Shared Function Open(ByVal dbName As String) As SqliteConnection
-        Dim b As New SqliteConnectionStringBuilder()
-        b.DataSource = dbName
-        b.FailIfMissing = True
-        Dim cn As New SqliteConnection(b.ConnectionString)
-        cn.Open()
-        Using cmd As New SqliteCommand("CREATE TABLE IF NOT EXISTS AppUsers (StaffId INTEGER PRIMARY KEY, UserID TEXT UNIQUE, Password TEXT, DisplayName TEXT, Level INT, Rights INT, FirstName TEXT, LastName TEXT, EmailAddress TEXT, Notation TEXT, IsActive BIT)", cn)
-            cmd.ExecuteNonQuery()
-        End Using
-        Return cn
+        Return BillingStore.OpenFile(dbName, "CREATE TABLE IF NOT EXISTS AppUsers (StaffId INTEGER PRIMARY KEY, UserID TEXT UNIQUE, Password TEXT, DisplayName TEXT, Level INT, Rights INT, FirstName TEXT, LastName TEXT, EmailAddress TEXT, Notation TEXT, IsActive BIT)", True)
     End Function
 
     Private Shared Function Find(ByVal cn As SqliteConnection, ByVal userId As String) As Permissions
@@ -196,19 +188,12 @@ Friend Class AccessChecker
         _saved = State
     End Sub
 
-    ' The file of a connection string ("...;Data Source=file").
-    Private Shared Function FileOf(ByVal connection As String) As String
-        Dim b As New Data.Common.DbConnectionStringBuilder()
-        b.ConnectionString = connection
-        Return CStr(b("Data Source"))
-    End Function
-
     Public Sub SaveToStaffRS(ByVal connection As String)
-        Save(FileOf(connection))
+        Save(BillingStore.FileOf(connection))
     End Sub
 
     Public Shared Function IsNameAvailable(ByVal name As String, ByVal staffId As Integer, ByVal connection As String) As Boolean
-        Using cn = Open(FileOf(connection))
+        Using cn = Open(BillingStore.FileOf(connection))
             Dim u = Find(cn, name)
             Return u Is Nothing OrElse u.StaffId = staffId
         End Using

@@ -10,12 +10,21 @@ Friend Module BillingStore
         "CREATE TABLE IF NOT EXISTS BillBatch (Id INTEGER PRIMARY KEY, BatchType INT, Kind INT, AccountId INT, Status INT, Scope INT, IssueDate DATETIME, StartDate DATETIME, EndDate DATETIME, Notes TEXT, IsPrinted BIT, IsClosed BIT, IsCompleted BIT)"
 
     Friend Function Open(ByVal connection As String) As SqliteConnection
+        Return OpenFile(FileOf(connection), Schema)
+    End Function
+
+    ' The file of a connection string ("...;Data Source=file").
+    Friend Function FileOf(ByVal connection As String) As String
         Dim b As New Data.Common.DbConnectionStringBuilder()
         b.ConnectionString = connection
-        Dim path As String = CStr(If(b.ContainsKey("Data Source"), b("Data Source"), connection))
-        Dim cn As New SqliteConnection(New SqliteConnectionStringBuilder With {.DataSource = path}.ConnectionString)
+        Return CStr(If(b.ContainsKey("Data Source"), b("Data Source"), connection))
+    End Function
+
+    ' The school file at path, with the given tables made where they are missing.
+    Friend Function OpenFile(ByVal path As String, ByVal tables As String, Optional ByVal mustExist As Boolean = False) As SqliteConnection
+        Dim cn As New SqliteConnection(New SqliteConnectionStringBuilder With {.DataSource = path, .FailIfMissing = mustExist}.ConnectionString)
         cn.Open()
-        Using cmd As New SqliteCommand(Schema, cn)
+        Using cmd As New SqliteCommand(tables, cn)
             cmd.ExecuteNonQuery()
         End Using
         Return cn
