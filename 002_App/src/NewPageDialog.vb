@@ -11,7 +11,8 @@ Friend Class NewPageDialog
     Private ReadOnly _end As New DateTimePicker With {.Dock = DockStyle.Top}
 
     Public Sub New()
-        Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom}
+        Dim ok As New Button With {.Text = "OK", .Dock = DockStyle.Bottom}
+        AddHandler ok.Click, AddressOf OnOkClick
         Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Dock = DockStyle.Bottom}
         Controls.AddRange(New Control() {_end, _start, ok, cancel})
         AcceptButton = ok
@@ -38,10 +39,10 @@ Friend Class NewPageDialog
         MyBase.OnLoad(e)
     End Sub
 
-    Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
-        If DialogResult = DialogResult.OK Then
-            NewPeriod = New DataExporter With {.StartDate = _start.Value.Date, .EndDate = _end.Value.Date}
-        End If
-        MyBase.OnFormClosing(e)
+    ' The period is stored before it is handed back; OK is returned only after a successful save.
+    Private Sub OnOkClick(ByVal sender As Object, ByVal e As EventArgs)
+        NewPeriod = New DataExporter With {.StartDate = _start.Value.Date, .EndDate = _end.Value.Date}
+        NewPeriod.Save(AppContext.AppDatabase.Connection)
+        DialogResult = DialogResult.OK
     End Sub
 End Class
