@@ -26,11 +26,7 @@ Partial Friend Class ReportBuilder
         Dim allIncluded As Boolean = True
         For Each p As DataExporter In Items
             Dim statement As RecordCollection2 = p.Statement
-            Try
-                If statement Is Nothing Then statement = New RecordCollection2(Company.Connection, p.Id22)
-            Catch ex As Exception
-                Return Nothing
-            End Try
+            If statement Is Nothing Then statement = New RecordCollection2(Company.Connection, p.Id22)
             Dim counted As New List(Of Integer)
             For Each r As CallSchedule In statement
                 Dim teacher As Teacher = Columns.FindById(r.TypeID)
