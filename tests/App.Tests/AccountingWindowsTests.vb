@@ -139,22 +139,27 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
-    ' Teacher pay, File > New: the dialog offers the period after the last one, and on OK it is listed under its month.
+    ' Teacher pay, File > New: the dialog offers the period after the last one and stores it on OK. The insert
+    ' (PayPeriod.Save) is hidden SQL 60141, so OK stops with error 60646 and the file keeps only the old period.
     <Fact>
-    Public Sub ANewPayPeriodIsListedUnderItsMonth()
+    Public Sub ANewPayPeriodIsStoredOrStopsOnHiddenSql()
         Using s As New Session
             DataLayerTests.Insert("x""" & AppContext.AppDatabase.FilePath & """", "INSERT INTO PayPeriod (E27190, E27209, E6095) VALUES ('2090-03-16', '2090-03-31', 1)")
             Dim f = DirectCast(s.Open("OpenOrderEntry"), AttendanceForm)
-            s.Inspect = Sub(d) d.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+            s.Inspect = Sub(d)
+                            Assert.Equal(#4/1/2090#, d.Controls.OfType(Of DateTimePicker).Last().Value.Date)
+                            DirectCast(d.AcceptButton, Button).PerformClick()
+                        End Sub
             f.NewMenuItem.PerformClick()
             Assert.Equal(1, s.Inspected)
-            Assert.Equal({#3/1/2090#, #4/1/2090#}.Select(Function(d) d.ToString("MMMM")), f.ItemsListBox.Items.Cast(Of String))
-            Assert.Equal(1, f.ItemsListBox.SelectedIndex)
-            s.AssertNothingRaised()
+            Assert.StartsWith("E60646", Assert.Single(s.Errors).Message)
+            Assert.Empty(s.Boxes)
+            Assert.Single(New PayPeriodCollection(s.Cs))
         End Using
     End Sub
 
     ' Payroll report, opened from Teacher pay: it lists the periods handed on by year, month and period; a picked period is the filter.
+    ' Its Custom + Detail report reads the period's statement, hidden SQL 59445: the stop (error 58925) is raised, no "nothing to report" box.
     <Fact>
     Public Sub PayrollReportListsThePeriodsOfTeacherPay()
         Using s As New Session
@@ -169,10 +174,14 @@ Public Class AccountingWindowsTests
                             Assert.Equal(#3/16/2027#, DirectCast(g.Rows(2).UserData, DataExporter).StartDate)
                             g.Row = 2
                             Assert.Same(g.Rows(2).UserData, r.Filter)
+                            r.CustomRadio.Checked = True
+                            r.DetailRadio.Checked = True
+                            r.SearchButton.PerformClick()
                         End Sub
             f.AddButton2.PerformClick()
             Assert.Equal(1, s.Inspected)
-            s.AssertNothingRaised()
+            Assert.StartsWith("E58925", Assert.Single(s.Errors).Message)
+            Assert.Empty(s.Boxes)
         End Using
     End Sub
 
