@@ -383,6 +383,7 @@ Partial Public Class MainForm2
                 If Not (status = 1) And Not (status = 2) And Not (status = 5) Then
                     MsgBox(StringTable.GetString(144022), MsgBoxStyle.OkOnly)
                     Application.Exit()
+                    Return
                 End If
 
                 If status = 4 Then
