@@ -40,7 +40,10 @@ Friend Class WindowManager
         Next
     End Sub
 
+    ' The main window rebuilds its recent-files drop-down; DataFile's handlers then repaint.
     Public Sub RefreshRecentFiles()
+        Dim main As MainForm2 = TryCast(MainForm, MainForm2)
+        If main IsNot Nothing Then main.RefreshRecentFiles()
         DataFile.RaiseRecentFilesChanged()
     End Sub
 End Class
