@@ -13,6 +13,8 @@ Partial Public Class MainForm2
 
         ' Llamada necesaria para el diseñador.
         InitializeComponent()
+        ' The side-bar toggle sits only in the C1 WindowMenu, which no control hosts: View shows it.
+        IndexMenuItem.DropDownItems.Add(FilterCommand.CreateMenuItem())
     End Sub
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.

@@ -203,6 +203,11 @@ Partial Public Class MainForm2
 		Me.MainToolStrip.Visible = AboutMenuItem.Checked
 	End Sub
 
+	Private Sub OnStatusBarToggleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles LogMenuItem.Click
+		' Status-bar visibility follows the menu item's checked state.
+		Me.StatusBar.Visible = LogMenuItem.Checked
+	End Sub
+
 	Private Sub OnCascadeWindowsClick(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshMenuItem.Click
 		LayoutMdi(MdiLayout.Cascade)
 	End Sub

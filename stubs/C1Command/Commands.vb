@@ -121,6 +121,15 @@ Namespace C1.Win.C1Command
             If onToolBar Then Return New ToolStripButton()
             Return New ToolStripMenuItem()
         End Function
+
+        ' An item for a menu strip of the program's own: a click runs the command, and the item shows its state.
+        Public Function CreateMenuItem() As ToolStripMenuItem
+            Dim link As New C1CommandLink With {.Command = Me}
+            link.Item = CreateItem(False)
+            AddHandler link.Item.Click, AddressOf link.OnItemClick
+            link.Refresh()
+            Return DirectCast(link.Item, ToolStripMenuItem)
+        End Function
     End Class
 
     Public Class C1CommandMenu
