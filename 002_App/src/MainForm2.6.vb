@@ -120,6 +120,7 @@ Partial Public Class MainForm2
         f.DatabaseLocation = AppContext.AppDatabase
         f._selectedText = dlg.FileName
         f.ShowDialog(Me)
+        f.DatabaseLocation = Nothing ' the closed window no longer follows the file's progress
         If f._hasFailed Then MsgBox(f._lastError.Message, MsgBoxStyle.Critical)
     End Sub
 
