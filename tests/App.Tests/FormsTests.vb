@@ -1,21 +1,93 @@
 Imports System.IO
+Imports System.Reflection
 
-' File > Backup database: LoaderForm copies the open file through DataFile and closes itself.
+' The main window's File and View commands. File > Backup database: LoaderForm copies the open file through DataFile and closes itself.
 Public Class FormsTests
+    ' The main window shown with its start-up block marked done (the licence gate refuses here). While a command runs, a
+    ' file dialog is answered with SavePath and the password dialog with "s3cret"; message boxes are closed (MessageBoxes).
+    Private Class ShownMain
+        Implements IDisposable
+        Public ReadOnly Main As New App.MainForm2
+        Public ReadOnly Errors As New List(Of Exception)
+        Public SavePath As String
+        Private ReadOnly _recent As New ArrayList(App.DataFile.LoadRecentFiles())
+        Private ReadOnly _h As Threading.ThreadExceptionEventHandler = Sub(s, e) Errors.Add(e.Exception)
+        Private ReadOnly _t As New Timer With {.Interval = 200}
+
+        Public Sub New()
+            AddHandler Application.ThreadException, _h
+            AddHandler _t.Tick, Sub()
+                                    Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal)
+                                    If top Is Nothing Then Return
+                                    Dim pw = TryCast(top, App.PasswordChangeForm)
+                                    Dim name = AllControls(top).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                    If pw IsNot Nothing Then
+                                        pw.TextBoxNewPassword1.Text = "s3cret" : pw.TextBoxNewPassword2.Text = "s3cret"
+                                        pw.BeginInvoke(New Action(AddressOf pw.ButtonSetPassword.PerformClick))
+                                    ElseIf name IsNot Nothing AndAlso top.AcceptButton IsNot Nothing Then
+                                        name.Text = SavePath
+                                        top.AcceptButton.PerformClick()
+                                    End If
+                                End Sub
+            _t.Start()
+            GetType(App.MainForm2).GetField("_isInitialized", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, False)
+            Main.Show()
+        End Sub
+
+        ' A menu item of the main window, by its field's name.
+        Public Function Item(name As String) As ToolStripItem
+            Return DirectCast(GetType(App.MainForm2).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main), ToolStripItem)
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _t.Dispose()
+            RemoveHandler Application.ThreadException, _h
+            App.Dispatcher.RemoveDataChangedHandler(AddressOf Main.RefreshAllViews)
+            App.DataFile.RemoveRecentFilesHandler(AddressOf Main.RefreshAndInvalidate)
+            App.DatabaseSourceForm.UnregisterOpenWindow(Main)
+            Main.Dispose()
+            App.MainForm2.Instance = Nothing
+            App.AppContext.CurrentUser3 = Nothing
+            App.AppUtilities.ResetCurrentFile()
+            App.DataFile.SaveRecentFiles(_recent)
+        End Sub
+    End Class
+
+    ' Three backups in one run each write a whole copy: the closed LoaderForms no longer follow the file's progress.
     <Fact>
     Public Sub BackupCopiesTheOpenDatabaseFile()
         Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim db As String = Path.Combine(dir, "school.jsp")
         Attendance.DatabaseSchema.CreateDatabase(db)
-        Dim file As New App.AppStartup(db)
-        file.BackupPath = Path.Combine(dir, "backup.jsp")
-        Using f As New App.LoaderForm
-            f.DatabaseLocation = file
-            f.ShowDialog()
-            Assert.False(f._hasFailed)
+        Using s As New ShownMain, boxes As New MessageBoxes
+            Assert.Equal("", App.AppUtilities.ImportFile(db))
+            For i = 1 To 3
+                s.SavePath = Path.Combine(dir, "backup" & i & ".jsp")
+                s.Item("HelpTopicsMenuItem").PerformClick()
+                Assert.Equal(IO.File.ReadAllBytes(db), IO.File.ReadAllBytes(s.SavePath))
+            Next
+            Assert.Empty(boxes.Texts)
+            Assert.Empty(s.Errors)
         End Using
-        Assert.Equal(IO.File.ReadAllBytes(db), IO.File.ReadAllBytes(file.BackupPath))
+    End Sub
+
+    ' View: the status-bar item hides and shows the status bar; the side-bar item (FilterCommand) toggles the side bar and its tick.
+    <Fact>
+    Public Sub ViewTogglesTheStatusBarAndTheSideBar()
+        Using s As New ShownMain
+            Dim statusBar = s.Item("LogMenuItem")
+            statusBar.PerformClick()
+            Assert.False(s.Main.StatusBar.Visible)
+            statusBar.PerformClick()
+            Assert.True(s.Main.StatusBar.Visible)
+            Dim sideBar = DirectCast(s.Item("IndexMenuItem"), ToolStripMenuItem).DropDownItems.OfType(Of ToolStripMenuItem).Last()
+            Dim shown = s.Main.SideOutBar.Visible
+            sideBar.PerformClick()
+            Assert.Equal(Not shown, s.Main.SideOutBar.Visible)
+            Assert.Equal(Not shown, sideBar.Checked)
+            Assert.Empty(s.Errors)
+        End Using
     End Sub
 
     <Fact>
@@ -47,49 +119,21 @@ Public Class FormsTests
             App.DataFile.SaveRecentFiles(recent)
         End Try
     End Sub
-    ' File > New database: DatabaseSourceForm asks where (SaveFileDialog) and for the admin password, then opens the new file.
+    ' File > New database: DatabaseSourceForm asks where (SaveFileDialog) and for the admin password, then opens the new file,
+    ' which heads the main window's recent-files drop-down.
     <Fact>
     Public Sub NewDatabaseBecomesTheSessionWithTheGivenPassword()
         Dim db As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".jsp")
-        Dim recent As New ArrayList(App.DataFile.LoadRecentFiles())
-        Dim ticks As Integer = 0
-        Dim driver As New Timer With {.Interval = 200}
-        AddHandler driver.Tick, Sub()
-                                    ticks += 1
-                                    Dim top = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal)
-                                    If top Is Nothing OrElse TypeOf top Is App.DatabaseSourceForm AndAlso ticks < 100 Then Return
-                                    Dim pw = TryCast(top, App.PasswordChangeForm)
-                                    Dim name = AllControls(top).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                    If pw IsNot Nothing Then
-                                        pw.TextBoxNewPassword1.Text = "s3cret" : pw.TextBoxNewPassword2.Text = "s3cret"
-                                        pw.BeginInvoke(New Action(AddressOf pw.ButtonSetPassword.PerformClick))
-                                    ElseIf name IsNot Nothing AndAlso top.AcceptButton IsNot Nothing Then
-                                        name.Text = db
-                                        top.AcceptButton.PerformClick()
-                                    Else
-                                        top.Close()
-                                    End If
-                                End Sub
-        Dim errors As New List(Of Exception)
-        Dim onError As Threading.ThreadExceptionEventHandler = Sub(o, e) errors.Add(e.Exception)
-        AddHandler Application.ThreadException, onError
-        Try
-            driver.Start()
-            Using f As New App.DatabaseSourceForm With {.CreateNewRequested = True}
-                Assert.Equal(DialogResult.OK, f.ShowDialog())
-            End Using
-            Assert.Empty(errors)
+        Using s As New ShownMain With {.SavePath = db}, boxes As New MessageBoxes
+            s.Item("HelpMenuItem").PerformClick()
+            Assert.Empty(s.Errors)
             Assert.True(IO.File.Exists(db))
             Assert.True(App.AppContext.IsConnected)
             Assert.Equal(db, App.AppContext.AppDatabase.FilePath)
             Assert.Equal(db, App.AppContext.RecentFiles(0))
+            Assert.Equal(db, DirectCast(s.Item("ToolbarDropDownButton"), ToolStripDropDownButton).DropDownItems(0).Text)
             Assert.NotNull(App.AccessChecker.Login("Admin", "s3cret", db, False))
-        Finally
-            driver.Dispose()
-            RemoveHandler Application.ThreadException, onError
-            App.AppUtilities.ResetCurrentFile()
-            App.DataFile.SaveRecentFiles(recent)
-        End Try
+        End Using
     End Sub
 
     Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
