@@ -120,6 +120,7 @@ Partial Public Class MainForm2
         f.DatabaseLocation = AppContext.AppDatabase
         f._selectedText = dlg.FileName
         f.ShowDialog(Me)
+        f.DatabaseLocation = Nothing ' the closed window no longer follows the file's progress
         If f._hasFailed Then MsgBox(f._lastError.Message, MsgBoxStyle.Critical)
     End Sub
 
@@ -383,6 +384,7 @@ Partial Public Class MainForm2
                 If Not (status = 1) And Not (status = 2) And Not (status = 5) Then
                     MsgBox(StringTable.GetString(144022), MsgBoxStyle.OkOnly)
                     Application.Exit()
+                    Return
                 End If
 
                 If status = 4 Then
