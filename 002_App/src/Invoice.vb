@@ -170,7 +170,7 @@ Partial Public Class Invoice
 
     Public ReadOnly Property FirstTotal As Decimal
         Get
-            Return LiveLines.Sum(Function(e) e.UnitPrice)
+            Return LiveLines.Sum(Function(e) e.Tax1)
         End Get
     End Property
 
@@ -182,7 +182,7 @@ Partial Public Class Invoice
 
     Public ReadOnly Property Total As Decimal
         Get
-            Return LiveLines.Sum(Function(e) e.LineTotal)
+            Return LiveLines.Sum(Function(e) e.Amount)
         End Get
     End Property
 
@@ -239,12 +239,12 @@ Partial Public Class Invoice
     Friend Function BalanceOf(ByVal line As LedgerEntry) As Decimal
         Dim left As Decimal = ActualFee
         For Each e In LiveLines()
-            Dim due As Decimal = e.LineTotal
+            Dim due As Decimal = e.Amount
             Dim covered As Decimal = Math.Max(0D, Math.Min(due, left))
             left -= covered
             If e Is line Then Return due - covered
         Next
-        Return line.LineTotal
+        Return line.Amount
     End Function
 
     Public Function GetStatusCode() As Integer

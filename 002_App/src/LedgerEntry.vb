@@ -1,4 +1,5 @@
-' One line of an invoice: a charge for a student, its quantity, its two taxes and its total.
+' One line of an invoice: a charge for a student, the price of one, its quantity, its two rates and
+' what the line comes to.
 Public Class LedgerEntry
     Inherits BillingRecord(Of LedgerEntry)
 
@@ -25,7 +26,8 @@ Public Class LedgerEntry
 
     Public EntryType As ChargeType
     Public EntryDate As Date
-    Public Amount As Decimal
+    ' The price of one lesson, book, month or fee; the quantity multiplies it.
+    Public UnitPrice As Decimal
     Public Quantity As Byte = 1
     Public Student As Object
     Public Meeting As Object
@@ -101,31 +103,44 @@ Public Class LedgerEntry
         End Get
     End Property
 
-    ' Amount before taxes: the unit amount times the quantity.
+    ' The line before its rates: the price of one times the quantity.
     Public ReadOnly Property Fee As Decimal
         Get
-            Return Amount * Quantity
+            Return Math.Round(UnitPrice * Quantity, 2)
         End Get
     End Property
 
-    ' The first tax on the line.
-    Public ReadOnly Property UnitPrice As Decimal
+    ' The first tax on the line (the editor's and the invoice's first tax total).
+    Public ReadOnly Property Tax1 As Decimal
         Get
             Return If(IsTax1, Math.Round(Fee * Tax1Rate, 2), 0D)
         End Get
     End Property
 
-    ' The second tax on the line (a discount when its rate is negative).
+    ' The line's discount: its second rate on the fee, below zero where the rate is (the account's discounts).
     Public ReadOnly Property Discount As Decimal
         Get
             Return If(IsTax2, Math.Round(Fee * Tax2Rate, 2), 0D)
         End Get
     End Property
 
-    Public ReadOnly Property LineTotal As Decimal
+    ' What the line comes to: its fee with its tax and discount; a note comes to nothing. The editor
+    ' totals it and the invoice bills it. Setting it keeps the quantity and rates and prices one to
+    ' match: FeeSummaryForm sets 40 on a new line of one, then a quantity of 2, and the line comes to 80.
+    Public Property Amount As Decimal
         Get
             If EntryType = ChargeType.Note Then Return 0D
-            Return Fee + UnitPrice + Discount
+            Return Fee + Tax1 + Discount
+        End Get
+        Set(ByVal value As Decimal)
+            Dim perOne As Decimal = Math.Max(1, CInt(Quantity)) * (1D + If(IsTax1, Tax1Rate, 0D) + If(IsTax2, Tax2Rate, 0D))
+            UnitPrice = If(perOne = 0D, value, value / perOne)
+        End Set
+    End Property
+
+    Public ReadOnly Property LineTotal As Decimal
+        Get
+            Return Amount
         End Get
     End Property
 
@@ -155,30 +170,33 @@ Public Class LedgerEntry
         End Set
     End Property
 
+    ' LessonForm's price of a lesson.
     Public Property Price As Decimal
         Get
-            Return Amount
+            Return UnitPrice
         End Get
         Set(ByVal value As Decimal)
-            Amount = value
+            UnitPrice = value
         End Set
     End Property
 
+    ' StudentBillingForm's rate of one lesson, book or rental.
     Public Property cCurrentRate As Decimal
         Get
-            Return Amount
+            Return UnitPrice
         End Get
         Set(ByVal value As Decimal)
-            Amount = value
+            UnitPrice = value
         End Set
     End Property
 
+    ' PrepaidBillingForm's rate cell: its multiplier goes in Duration, and the line comes to both.
     Public Property TotalAmount As Decimal
         Get
-            Return Amount
+            Return UnitPrice
         End Get
         Set(ByVal value As Decimal)
-            Amount = value
+            UnitPrice = value
         End Set
     End Property
 
@@ -267,8 +285,8 @@ Public Class LedgerEntry
         End If
         Dim flags As Integer = If(HasMisc, 1, 0) Or If(IsYearly, 2, 0) Or If(IsMultiSpan, 4, 0) Or If(IsGroupLesson, 8, 0) Or If(IsFixed, 16, 0) Or If(IsAttended, 32, 0) Or If(AutoRemind, 64, 0) Or If(AutoInvoice, 128, 0)
         Saved(BillingStore.Save(connection, "BillLine", _id,
-            {"InvoiceId", "AccountId", "StudentId", "EntryType", "EntryDate", "Amount", "Quantity", "IsTax1", "IsTax2", "Tax1Rate", "Tax2Rate", "Flags"},
-            {invoiceId, AccountId, StudentId, CInt(EntryType), EntryDate, Amount, CInt(Quantity), IsTax1, IsTax2, Tax1Rate, Tax2Rate, flags}))
+            {"InvoiceId", "AccountId", "StudentId", "EntryType", "EntryDate", "UnitPrice", "Quantity", "IsTax1", "IsTax2", "Tax1Rate", "Tax2Rate", "Flags"},
+            {invoiceId, AccountId, StudentId, CInt(EntryType), EntryDate, UnitPrice, CInt(Quantity), IsTax1, IsTax2, Tax1Rate, Tax2Rate, flags}))
     End Sub
 
     Friend Shared Function FromRow(ByVal row As Dictionary(Of String, Object)) As LedgerEntry
@@ -278,7 +296,7 @@ Public Class LedgerEntry
             ._accountId = CInt(If(row("AccountId"), 0)) : ._studentId = CInt(If(row("StudentId"), 0))
             .EntryType = CType(CInt(If(row("EntryType"), 0)), ChargeType)
             .EntryDate = CDate(If(row("EntryDate"), Date.MinValue))
-            .Amount = CDec(If(row("Amount"), 0))
+            .UnitPrice = CDec(If(row("UnitPrice"), 0))
             .Quantity = CByte(If(row("Quantity"), 1))
             .IsTax1 = CBool(If(row("IsTax1"), False)) : .IsTax2 = CBool(If(row("IsTax2"), False))
             .Tax1Rate = CDec(If(row("Tax1Rate"), 0)) : .Tax2Rate = CDec(If(row("Tax2Rate"), 0))
