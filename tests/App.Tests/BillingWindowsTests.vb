@@ -86,20 +86,31 @@ Public Class BillingWindowsTests
         Return tom
     End Function
 
-    ' Billing > Edit transaction: the editor shows the invoice's line and the payment made on it.
+    ' Billing > Edit transaction: the editor shows the invoice's line (two lessons at 40.00 come to 80.00)
+    ' and the cheque paid on it; the payment it proposes is the balance the family's billing window shows.
     <Fact>
-    Public Sub TheTransactionEditorShowsTheInvoicesLinesAndPayments()
+    Public Sub TheTransactionEditorProposesTheBalanceTheBillingWindowShows()
         Run(Sub()
                 Dim family = BilledFamily(NewFile())
-                Dim inv = family.Transactions()(0)
-                Using f As New DateRangeForm With {.IsReadOnly = False, .Connection = family, .CurrentTransaction = inv}
+                Dim proposed As Decimal = 0
+                _onModal = Sub(m) proposed = CDec(DirectCast(m, PaymentForm).PaymentAmount.Value)
+                Using f As New DateRangeForm With {.IsReadOnly = False, .Connection = family, .CurrentTransaction = family.Transactions()(0)}
                     f.Show()
                     Application.DoEvents()
                     Assert.Equal(2, f.DetailGrid.Rows.Count)
-                    Assert.Equal(40D, DirectCast(f.DetailGrid.Rows(1).UserData, LedgerEntry).Amount)
-                    Assert.Equal(2, CInt(f.DetailGrid(1, "S22028")))
+                    Assert.Equal(2, CInt(f.DetailGrid(1, "S23415")))
+                    Assert.Equal(40D, CDec(f.DetailGrid(1, "S23432")))
+                    Assert.Equal(80D, CDec(f.DetailGrid(1, "S23454")))
                     Assert.Equal(2, f.ChargeGrid.Rows.Count)
                     Assert.Equal(50D, CDec(f.ChargeGrid(1, "S23473")))
+                    GetType(DateRangeForm).GetMethod("AddSchedule", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                    f.Close()
+                End Using
+                Using f As New BillingForm With {.Settings = family}
+                    f.Show()
+                    Application.DoEvents()
+                    Assert.Equal(30D, DirectCast(f.EntryGrid.Rows(1).UserData, Invoice).Balance)
+                    Assert.Equal(30D, proposed)
                     f.Close()
                 End Using
             End Sub)
