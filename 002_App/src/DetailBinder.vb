@@ -10,8 +10,12 @@ Public Class DetailBinder
         _term = term
     End Sub
 
+    ' Each student of the student lists handed in (the student database's, the schedule print's) gets its lessons.
     Public Sub Fill(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
         Setup(connection, term)
+        For Each s As Student In sources.OfType(Of AttendanceService)().SelectMany(Function(l) l)
+            s.LoadAssignments(connection, term, Nothing, Nothing, Nothing)
+        Next
     End Sub
 
     ' The lessons of the term.
