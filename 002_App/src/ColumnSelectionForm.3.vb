@@ -31,8 +31,6 @@ Partial Public Class ColumnSelectionForm
     Friend WithEvents ResultLabelFour As System.Windows.Forms.Label
     Friend WithEvents PreviousButtonTwo As System.Windows.Forms.Button
     Friend WithEvents PreviousButtonThree As System.Windows.Forms.Button
-    Friend WithEvents SelectFileButton As System.Windows.Forms.Button
-    Friend WithEvents OptionCheckBox As System.Windows.Forms.CheckBox
 
     Private Sub HandleBackClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonThree.Click, PreviousButtonTwo.Click, PreviousButtonThree.Click
         ' Any value other than 1 steps back one page, so this goes back a single page.
@@ -153,7 +151,7 @@ Partial Public Class ColumnSelectionForm
 
     End Sub
 
-    Private Sub HandleBrowseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectFileButton.Click
+    Private Sub HandleBrowseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOne.Click
         BrowseForFile()
 
     End Sub
@@ -243,7 +241,7 @@ Partial Public Class ColumnSelectionForm
 
     End Function
 
-    Private Sub HandleRowChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionCheckBox.CheckedChanged
+    Private Sub HandleRowChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxOne.CheckedChanged
         If Not _isImportRunning Then
             Exit Sub
         End If

@@ -33,7 +33,7 @@ Public Class StudentWindowsTests
         Return If(err, If(done, Nothing, New Exception(GetType(T).Name & " was not shown")))
     End Function
 
-    Private Shared Function Loaded(ParamArray names As String()) As String
+    Friend Shared Function Loaded(ParamArray names As String()) As String
         Dim cs = DataLayerTests.NewDatabase()
         For Each name In names
             Dim p = name.Split(" "c)
@@ -64,6 +64,22 @@ Public Class StudentWindowsTests
                 End Sub, boxes)
             Assert.Null(err)
             Assert.Empty(boxes)
+        Finally
+            App.AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
+
+    ' File > Import: the browse button runs the import's file dialog code, which stops on its hidden file filter (S87489).
+    <Fact>
+    Public Sub TheImportsBrowseButtonOpensItsFileDialog()
+        Loaded("Tom Lee")
+        Try
+            Using f As New App.ColumnSelectionForm
+                f.Show()
+                Dim ex = Assert.Throws(Of ArgumentException)(Sub() f.ButtonOne.PerformClick())
+                Assert.Contains("BrowseForFile", ex.StackTrace)
+                Assert.Contains("set_Filter", ex.StackTrace)
+            End Using
         Finally
             App.AppUtilities.ResetCurrentFile()
         End Try
