@@ -269,6 +269,7 @@ Partial Public Class EmailDistributionForm
         Call ResetFontControls()
 
         Call LoadAttachmentList()
+        If OriginalPages Is Nothing Then LoadFamilyPages()
 
 
         If OriginalPages IsNot Nothing Then

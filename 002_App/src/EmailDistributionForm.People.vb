@@ -1,5 +1,15 @@
 ' The recipient list and the end of a sending run.
 Partial Public Class EmailDistributionForm
+    ' Opened by itself (from the tool bar), the window's recipients are the file's families.
+    Private Sub LoadFamilyPages()
+        InitializeDataObjects()
+        ConnectPageController()
+        OriginalPages = New ItemCollection
+        For Each family As Account In _pageBinding
+            OriginalPages.Add(New MailItem With {.Group = family, .Title = family.DisplayName})
+        Next
+    End Sub
+
     Private Sub ShowOriginalPages()
         With DataGrid
             .Cols.Count = 4 : .Rows.Count = 1

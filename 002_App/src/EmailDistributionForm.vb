@@ -119,8 +119,8 @@ Partial Public Class EmailDistributionForm
     Private _contact As PageStore
     Private _pageBinding As ChangedFamilies
     Private _family As DocumentInfo
-    Private _gridSource As AccountKey
-    Private _daySelection As BranchKey
+    Private _gridSource As TeacherCollection
+    Private _daySelection As ChangeEventArgs
     Private _mergeEngine As ReportFilter
     Friend _sendStage As SendStage
     Private _isPreviewing As Boolean = False

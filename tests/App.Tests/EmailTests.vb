@@ -1,7 +1,26 @@
 Imports System.Diagnostics
 
-' E-mail distribution: a family's message goes to the server the open file's mail settings name.
+' E-mail distribution: opened by itself it lists the file's families; a family's message goes to the server the open file's mail settings name.
 Public Class EmailTests
+    ' Opened from the tool bar (no recipients handed in), the window lists the families of the file's students.
+    <Fact>
+    Public Sub OpenedByItselfTheWindowListsTheFilesFamilies()
+        StudentWindowsTests.Loaded("Tom Lee", "Mia Lee", "Ann Cho")
+        App.AppContext.Codes = New App.Dispatcher With {.Id = 1, .IsLoaded = True, .ItemCount = 1}
+        Try
+            Using f As New App.EmailDistributionForm
+                f.Show()
+                Dim families = f.DataGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) TryCast(r.UserData, App.MailItem)).Where(Function(m) m IsNot Nothing).Select(Function(m) m.Group).ToList()
+                Assert.Equal(2, families.Distinct().Count())
+                Assert.All(families, Sub(g) Assert.IsType(Of Attendance.Account)(g))
+                Assert.Equal(2, f.Pages.Count)
+            End Using
+        Finally
+            App.AppContext.Codes = Nothing
+            App.AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AFamilysMessageGoesToTheServerTheMailSettingsName()
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
