@@ -87,7 +87,7 @@ Partial Class EmailDistributionForm
             ' VB "/" divides as floating point, and CInt rounds the result.
             ProgressIndicator.Value = CInt(_currentPageIndex * 100 / _totalRecipients)
             StatusLabel2.Text = String.Format(_defaultGreeting, _currentPageIndex, Pages.Count)
-            SendNextMessage()
+            BeginInvoke(New MethodInvoker(AddressOf SendNextMessage))
         End If
     End Sub
 

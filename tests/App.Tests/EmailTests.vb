@@ -1,6 +1,6 @@
 Imports System.Diagnostics
 
-' E-mail distribution: opened by itself it lists the file's families; a family's message goes to the server the open file's mail settings name.
+' E-mail distribution: opened by itself it lists the file's families; each family's message goes to the server the open file's mail settings name.
 Public Class EmailTests
     ' Opened from the tool bar (no recipients handed in), the window lists the families of the file's students.
     <Fact>
@@ -21,8 +21,9 @@ Public Class EmailTests
         End Try
     End Sub
 
+    ' Two families' messages both reach the server: each send starts after the previous one has completed.
     <Fact>
-    Public Sub AFamilysMessageGoesToTheServerTheMailSettingsName()
+    Public Sub EachFamilysMessageGoesToTheServerTheMailSettingsName()
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
         Dim port = DirectCast(probe.LocalEndpoint, Net.IPEndPoint).Port
@@ -42,9 +43,9 @@ Public Class EmailTests
                 .SmtpServer.Value = "127.0.0.1" : .Port.Value = port : .IsApproved.Value = False
                 .UserName.Value = "office" : .Password.Value = "secret" : .EmailAddress.Value = "office@school.test"
             End With
-            Dim item As New App.MailItem With {.Group = New Attendance.Account With {.Name = "Lee", .Email = "lee@family.test"}}
+            Dim items = {"lee", "cho"}.Select(Function(n) New App.MailItem With {.Group = New Attendance.Account With {.Name = n, .Email = n & "@family.test"}}).ToList()
             Using f As New App.EmailDistributionForm
-                f.OriginalPages = New Attendance.ItemCollection From {item}
+                f.OriginalPages = New Attendance.ItemCollection From {items(0), items(1)}
                 f.Show()
                 f.SubjectTextBox.Text = "Recital on Sunday"
                 Dim until = Now.AddSeconds(10)
@@ -59,14 +60,15 @@ Public Class EmailTests
                 Loop While Now < until
                 f.PrimaryButton.PerformClick()
                 until = Now.AddSeconds(20)
-                While Now < until AndAlso (item.Status = App.MailItem.SendStage.Pending OrElse item.Status = App.MailItem.SendStage.Sending)
+                While Now < until AndAlso items.Any(Function(i) i.Status = App.MailItem.SendStage.Pending OrElse i.Status = App.MailItem.SendStage.Sending)
                     Application.DoEvents()
                 End While
             End Using
-            Assert.Equal(App.MailItem.SendStage.Sent, item.Status)
+            Assert.All(items, Sub(i) Assert.Equal(App.MailItem.SendStage.Sent, i.Status))
             Threading.Thread.Sleep(500)
             SyncLock received
                 Assert.Contains("lee@family.test", received.ToString())
+                Assert.Contains("cho@family.test", received.ToString())
                 Assert.Contains("Recital on Sunday", received.ToString())
             End SyncLock
         Finally
