@@ -38,7 +38,6 @@ Friend Class SessionCache
     Public GridBinder As Object
     Public GridSource As Object
     Public GroupBookings As Object
-    Public GroupLoader As Object
     Public Guardian As Object
     Public History As Object
     Public HolidayCalendar As Object
@@ -97,6 +96,17 @@ Friend Class SessionCache
         End Get
         Set(ByVal value As Object)
             SchoolYears = value
+        End Set
+    End Property
+
+    ' The teacher lookups the pay, schedule and lesson windows (and the teacher editor) keep are
+    ' the file's teacher list the teacher windows show.
+    Public Property GroupLoader As Object
+        Get
+            Return Teachers
+        End Get
+        Set(ByVal value As Object)
+            Teachers = value
         End Set
     End Property
 
