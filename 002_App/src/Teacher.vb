@@ -392,9 +392,12 @@ Public Class Teacher
         MarkClean()
     End Sub
 
+    ' The teacher windows list the open file's teachers from its cache, so a deleted teacher
+    ' leaves that list too.
     Public Sub Delete(ByVal connection As String)
         MarkDeleted()
         Save(connection)
+        If AppContext.AppDatabase IsNot Nothing Then TryCast(AppContext.AppDatabase.DataCache.Teachers, TeacherCollection)?.Remove(Me)
     End Sub
 
     ' Whether a table of the file has rows naming this teacher.

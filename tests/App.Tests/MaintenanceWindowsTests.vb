@@ -70,17 +70,23 @@ Public Class MaintenanceWindowsTests
         AppUtilities.ResetCurrentFile()
     End Sub
 
+    ' Teacher maintenance lists the file's teachers; one deleted (answered Yes) leaves the list.
     <Fact>
-    Public Sub TeacherMaintenanceListsTheTeachersOfTheFile()
+    Public Sub TeacherMaintenanceListsTheTeachersOfTheFileAndDropsADeletedOne()
         Dim cs As String = Nothing
         Dim main = OpenMain(cs)
         Try
             Call New Teacher With {.FirstName = "Ann", .LastName = "Lee"}.Save(cs)
-            Using boxes As New MessageBoxes, f As New TeacherSelectForm2
+            Using boxes As New MessageBoxes(answerYes:=True), f As New TeacherSelectForm2
                 Show(f)
                 Assert.Empty(boxes.Texts)
                 Dim rows = f.TeacherSelect.TeacherGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) TypeOf r.UserData Is Teacher)
                 Assert.Equal("Lee", DirectCast(rows.Single().UserData, Teacher).LastName)
+                f.TeacherSelect.SelectedTeacher = DirectCast(rows.Single().UserData, Teacher)
+                f.ButtonDeleteTeacher.PerformClick()
+                Assert.Single(boxes.Texts)
+                Assert.Empty(rows)
+                f.Close()
             End Using
         Finally
             Close(main)
