@@ -14,6 +14,7 @@ Namespace C1.Win.C1FlexGrid
             If e.Button <> MouseButtons.Left Then Return
             If AllowAddNew AndAlso ht.Row < 0 AndAlso e.Y + _vs.Value - _rowY(_rows.Count) < _rows.DefaultSize AndAlso e.Y + _vs.Value >= _rowY(_rows.Count) Then
                 AddNewRow()
+                _mouseRow = HitTest(e.X, e.Y).Row ' the mouse is now over the row just added
                 Return
             End If
             If ht.Type = HitTestTypeEnum.ColumnHeader AndAlso AllowSorting <> AllowSortingEnum.None AndAlso ht.Column >= _cols.Fixed Then
@@ -170,8 +171,10 @@ Namespace C1.Win.C1FlexGrid
             RaiseEvent BeforeAddRow(Me, e)
             If e.Cancel Then Return
             Dim nr = _rows.Add()
-            RaiseEvent AfterAddRow(Me, New RowColEventArgs(nr.Index, c))
+            ' The cursor moves onto the new row first (BeforeRowColChange still hands the cell being
+            ' left), so AfterAddRow runs with the new row current and what it sets stays.
             [Select](nr.Index, c)
+            RaiseEvent AfterAddRow(Me, New RowColEventArgs(nr.Index, c))
         End Sub
 
         Private Function CanEdit(r As Integer, c As Integer) As Boolean

@@ -93,8 +93,9 @@ Public Class MaintenanceWindowsTests
         End Try
     End Sub
 
+    ' The staff window lists the file's users; a user typed into the grid's new row is saved.
     <Fact>
-    Public Sub StaffListShowsTheStaffOfTheFile()
+    Public Sub StaffListShowsTheStaffOfTheFileAndSavesAUserTypedIntoTheNewRow()
         Dim cs As String = Nothing
         Dim main = OpenMain(cs)
         Try
@@ -106,10 +107,18 @@ Public Class MaintenanceWindowsTests
                 Assert.Empty(boxes.Texts)
                 Dim rows = f.StaffGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) TypeOf r.UserData Is AccessChecker)
                 Assert.Equal("Berg", rows.Single()(StringTable.GetString(14679)))
+                Dim g = f.StaffGrid
+                g.Size = New Drawing.Size(400, 200) ' the designer's layout is in the absent resources
+                Dim y = Enumerable.Range(1, g.Height).First(Function(py) g.HitTest(30, py).Row < 0)
+                GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 30, y, 0)})
+                g.StartEditing(g.Row, g.Cols(StringTable.GetString(227478)).Index)
+                g.Editor.Text = "bob"
+                Assert.True(g.FinishEditing())
                 f.Close()
                 Assert.Empty(boxes.Texts)
                 Assert.Null(StaffListForm.ActiveInstance)
             End Using
+            Assert.NotNull(AccessChecker.Login("bob", "", cs.Split(""""c)(1), False))
         Finally
             Close(main)
         End Try
