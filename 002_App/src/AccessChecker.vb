@@ -1,9 +1,10 @@
 Imports Mono.Data.Sqlite
 
-' The rights a command asks of the user.
+' The rights a command asks of the user. The main window enables the commands that ask Write by
+' the View right and those that ask Admin by the Edit right (MainForm2.Refresh2): they are those rights.
 Friend Enum AccessRight
-    Write
-    Admin
+    Write = AccessChecker.AccessRight.View
+    Admin = AccessChecker.AccessRight.Edit
 End Enum
 
 ' A user of a database file: login, password and rights. Permissions is the same class.
@@ -25,8 +26,9 @@ Friend Class AccessChecker
     <Flags()> Friend Enum AccessRight
         Basic = 0
         Read = 1
-        View = 2
-        Edit = 4
+        ' Viewing is the staff window's daily financial box, editing its school structure box.
+        View = ViewModifyDailyFinancialData
+        Edit = ModifySchoolStructure
         Some = 8
         Export = 16
         Finance = 32
@@ -223,8 +225,7 @@ Friend Class AccessChecker
     End Function
 
     Public Shared Function HasAccess(ByVal user As AccessChecker, ByVal right As Global.App.AccessRight) As Boolean
-        If right = Global.App.AccessRight.Admin Then Return HasAccess(user, AccessLevel.Full)
-        Return HasAccess(user, AccessLevel.Edit)
+        Return HasRight(user, CType(right, AccessRight))
     End Function
 
     Public Shared Function HasRight(ByVal user As AccessChecker, ByVal right As AccessRight) As Boolean

@@ -204,6 +204,7 @@ Public Class AccountingWindowsTests
     Public Sub AccountingCommandsNeedTheWriteRight()
         Using s As New Session
             AppContext.CurrentUser3.Level = AccessChecker.AccessLevel.ViewList
+            AppContext.CurrentUser3.Rights = AccessChecker.AccessRight.Basic
             For Each opener In {"OpenInvoiceEntry", "OpenOrderEntry", "OpenCategoryList", "OpenSupplierList", "OpenStockLevels", "OpenProductList"}
                 s.Open(opener)
             Next

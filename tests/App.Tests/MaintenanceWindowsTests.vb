@@ -124,6 +124,32 @@ Public Class MaintenanceWindowsTests
         End Try
     End Sub
 
+    ' A user's rights are the boxes ticked for it in the staff window: school structure opens the staff window (Admin),
+    ' and without daily financials the teachers' annual pay (Write) is refused.
+    <Fact>
+    Public Sub TheRightsTickedInTheStaffWindowDecideWhatTheUserOpens()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Dim path = cs.Split(""""c)(1)
+        Try
+            Call New AccessChecker With {.UserID = "anna"}.Save(path)
+            Using boxes As New MessageBoxes, f As New StaffListForm
+                Show(f)
+                f.StaffGrid.Select(1, f.StaffGrid.Cols(StringTable.GetString(227478)).Index)
+                f.ModifySchoolStructureCheck.Checked = True
+                f.StaffGrid.Row = -1
+                f.Close()
+                Assert.Empty(boxes.Texts)
+            End Using
+            AppContext.CurrentUser3 = AccessChecker.Login("anna", "", path, False)
+            Run(main, "OpenCategoryList")
+            Run(main, "OpenReportList")
+            Assert.Equal({"StaffListForm"}, main.MdiChildren.Select(Function(c) c.GetType().Name))
+        Finally
+            Close(main)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AStaffPasswordIsSavedOnlyWhenLongEnoughAndConfirmed()
         Dim cs As String = Nothing
