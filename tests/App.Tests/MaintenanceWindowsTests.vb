@@ -70,25 +70,32 @@ Public Class MaintenanceWindowsTests
         AppUtilities.ResetCurrentFile()
     End Sub
 
+    ' Teacher maintenance lists the file's teachers; one deleted (answered Yes) leaves the list.
     <Fact>
-    Public Sub TeacherMaintenanceListsTheTeachersOfTheFile()
+    Public Sub TeacherMaintenanceListsTheTeachersOfTheFileAndDropsADeletedOne()
         Dim cs As String = Nothing
         Dim main = OpenMain(cs)
         Try
             Call New Teacher With {.FirstName = "Ann", .LastName = "Lee"}.Save(cs)
-            Using boxes As New MessageBoxes, f As New TeacherSelectForm2
+            Using boxes As New MessageBoxes(answerYes:=True), f As New TeacherSelectForm2
                 Show(f)
                 Assert.Empty(boxes.Texts)
                 Dim rows = f.TeacherSelect.TeacherGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) TypeOf r.UserData Is Teacher)
                 Assert.Equal("Lee", DirectCast(rows.Single().UserData, Teacher).LastName)
+                f.TeacherSelect.SelectedTeacher = DirectCast(rows.Single().UserData, Teacher)
+                f.ButtonDeleteTeacher.PerformClick()
+                Assert.Single(boxes.Texts)
+                Assert.Empty(rows)
+                f.Close()
             End Using
         Finally
             Close(main)
         End Try
     End Sub
 
+    ' The staff window lists the file's users; a user typed into the grid's new row is saved.
     <Fact>
-    Public Sub StaffListShowsTheStaffOfTheFile()
+    Public Sub StaffListShowsTheStaffOfTheFileAndSavesAUserTypedIntoTheNewRow()
         Dim cs As String = Nothing
         Dim main = OpenMain(cs)
         Try
@@ -100,10 +107,44 @@ Public Class MaintenanceWindowsTests
                 Assert.Empty(boxes.Texts)
                 Dim rows = f.StaffGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Where(Function(r) TypeOf r.UserData Is AccessChecker)
                 Assert.Equal("Berg", rows.Single()(StringTable.GetString(14679)))
+                Dim g = f.StaffGrid
+                g.Size = New Drawing.Size(400, 200) ' the designer's layout is in the absent resources
+                Dim y = Enumerable.Range(1, g.Height).First(Function(py) g.HitTest(30, py).Row < 0)
+                GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 30, y, 0)})
+                g.StartEditing(g.Row, g.Cols(StringTable.GetString(227478)).Index)
+                g.Editor.Text = "bob"
+                Assert.True(g.FinishEditing())
                 f.Close()
                 Assert.Empty(boxes.Texts)
                 Assert.Null(StaffListForm.ActiveInstance)
             End Using
+            Assert.NotNull(AccessChecker.Login("bob", "", cs.Split(""""c)(1), False))
+        Finally
+            Close(main)
+        End Try
+    End Sub
+
+    ' A user's rights are the boxes ticked for it in the staff window: school structure opens the staff window (Admin),
+    ' and without daily financials the teachers' annual pay (Write) is refused.
+    <Fact>
+    Public Sub TheRightsTickedInTheStaffWindowDecideWhatTheUserOpens()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Dim path = cs.Split(""""c)(1)
+        Try
+            Call New AccessChecker With {.UserID = "anna"}.Save(path)
+            Using boxes As New MessageBoxes, f As New StaffListForm
+                Show(f)
+                f.StaffGrid.Select(1, f.StaffGrid.Cols(StringTable.GetString(227478)).Index)
+                f.ModifySchoolStructureCheck.Checked = True
+                f.StaffGrid.Row = -1
+                f.Close()
+                Assert.Empty(boxes.Texts)
+            End Using
+            AppContext.CurrentUser3 = AccessChecker.Login("anna", "", path, False)
+            Run(main, "OpenCategoryList")
+            Run(main, "OpenReportList")
+            Assert.Equal({"StaffListForm"}, main.MdiChildren.Select(Function(c) c.GetType().Name))
         Finally
             Close(main)
         End Try
