@@ -1,5 +1,8 @@
 ' Plain stand-in for ComponentOne's C1Report (fields, sections, data source; Render lists them in a C1PrintDocument), written from the program's calls.
+' Load reads a layout file of the program's own plain form: <Reports><Report Name= RecordSource=><Field Name= Section=>
+' (a field holding a <Report> is a subreport). A record source is read from the school file named by ConnectionString.
 Imports System.Data
+Imports System.Xml.Linq
 Imports Doc = C1.C1PrintDocument
 
 Namespace C1.Win.C1Report
@@ -19,25 +22,21 @@ Namespace C1.Win.C1Report
     Public Delegate Sub ReportEventHandler(sender As Object, e As ReportEventArgs)
 
     Public Class Field
-        Friend Name As String, Sub1 As C1Report
+        Friend Name As String
         Public Property Text As String = ""
         Public Property Visible As Boolean = True
         Public Property Picture As Object
-        Public ReadOnly Property Subreport As C1Report
-            Get
-                If Sub1 Is Nothing Then Sub1 = New C1Report
-                Return Sub1
-            End Get
-        End Property
+        ' The report a subreport field holds; Nothing for other fields.
+        Public Property Subreport As C1Report
     End Class
 
-    ' Fields come from the (absent) report definition; each name the program uses is kept in first-use order.
+    ' The fields of the loaded report, in the layout file's order.
     Public Class FieldCollection
         Friend ReadOnly List As New List(Of Field)
         Default Public ReadOnly Property Item(name As String) As Field
             Get
                 Dim f = List.Find(Function(x) String.Equals(x.Name, name, StringComparison.OrdinalIgnoreCase))
-                If f Is Nothing Then f = New Field With {.Name = name} : List.Add(f)
+                If f Is Nothing Then Throw New ArgumentException("The report has no field named " & name)
                 Return f
             End Get
         End Property
@@ -84,11 +83,24 @@ Namespace C1.Win.C1Report
             End Get
         End Property
 
-        ' A new definition: fields, sections and data source set before are dropped.
+        ' A new definition, the report of that name in the layout file: fields, sections and data source set before are dropped.
         Public Sub Load(fileName As String, reportName As String)
-            ReportDefinition = IO.File.ReadAllText(fileName)
+            Dim report = XDocument.Parse(IO.File.ReadAllText(fileName)).Root.Elements("Report").FirstOrDefault(Function(r) r.Attribute("Name")?.Value = reportName)
+            If report Is Nothing Then Throw New ArgumentException("The layout file " & fileName & " holds no report named " & reportName)
+            ReportDefinition = report.ToString()
             Me.ReportName = reportName
-            _Fields = New FieldCollection : _Sections = New SectionCollection : _DataSource = New ReportDataSource
+            Define(report)
+        End Sub
+
+        Private Sub Define(report As XElement)
+            _Fields = New FieldCollection : _Sections = New SectionCollection
+            _DataSource = New ReportDataSource With {.RecordSource = If(report.Attribute("RecordSource")?.Value, "")}
+            For Each e In report.Elements("Field")
+                Dim f As New Field With {.Name = e.Attribute("Name").Value}
+                Fields.List.Add(f)
+                If e.Attribute("Section") IsNot Nothing Then Sections([Enum].Parse(GetType(SectionTypeEnum), e.Attribute("Section").Value)).Fields.List.Add(f)
+                If e.Element("Report") IsNot Nothing Then f.Subreport = New C1Report : f.Subreport.Define(e.Element("Report"))
+            Next
         End Sub
 
         Public Sub Render()
@@ -108,10 +120,10 @@ Namespace C1.Win.C1Report
             RaiseEvent EndReport(Me, EventArgs.Empty)
         End Sub
 
-        ' Visible field texts and pictures, subreports in place, then the records as a table.
+        ' Visible field texts and pictures outside the page header, subreports in place, then the records as a table.
         Private Sub Emit(d As Doc.C1PrintDocument)
             For Each f In Fields.List
-                If Not f.Visible Then Continue For
+                If Not f.Visible OrElse Sections(SectionTypeEnum.PageHeader).Fields.List.Contains(f) Then Continue For
                 If f.Text <> "" Then d.RenderBlockText(f.Text)
                 If TypeOf f.Picture Is Image Then
                     Dim t As New Doc.RenderTable(d)
@@ -119,9 +131,10 @@ Namespace C1.Win.C1Report
                     t.Body.Rows(0).Height = CType(f.Picture, Image).Height
                     d.RenderBlock(t)
                 End If
-                If f.Sub1 IsNot Nothing Then f.Sub1.Emit(d)
+                If f.Subreport IsNot Nothing Then f.Subreport.Emit(d)
             Next
             Dim dv = If(TypeOf DataSource.Recordset Is DataTable, CType(DataSource.Recordset, DataTable).DefaultView, TryCast(DataSource.Recordset, DataView))
+            If DataSource.Recordset Is Nothing AndAlso DataSource.RecordSource <> "" AndAlso DataSource.ConnectionString <> "" Then dv = Query().DefaultView
             If dv Is Nothing Then Return
             If DataSource.Filter <> "" Then dv = New DataView(dv.ToTable(), DataSource.Filter, "", DataViewRowState.CurrentRows)
             Dim tbl As New Doc.RenderTable(d)
@@ -134,6 +147,16 @@ Namespace C1.Win.C1Report
             Next
             d.RenderBlock(tbl)
         End Sub
+
+        ' The record source's rows, read from the SQLite file that the connection string's Data Source names.
+        Private Function Query() As DataTable
+            Dim cs As New Common.DbConnectionStringBuilder With {.ConnectionString = DataSource.ConnectionString}
+            Dim t As New DataTable
+            Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & CStr(cs("Data Source")))
+                Call New Mono.Data.Sqlite.SqliteDataAdapter(DataSource.RecordSource, cn).Fill(t)
+            End Using
+            Return t
+        End Function
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
         End Sub
