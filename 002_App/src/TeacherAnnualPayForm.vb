@@ -11,7 +11,7 @@ Public Class TeacherAnnualPayForm
     Private Sub ProduceReport()
         Dim preview As PrintPreviewForm = New PrintPreviewForm()
         'Filter by teacher id using the grids contents
-        Dim teacherIds As String = "'-999'" ' default to no teachers to report if the report is run by accident with no teachers selected
+        Dim teacherIds As String = "'-999'," ' default to no teachers to report if the report is run by accident with no teachers selected
         For Each gridRow As C1.Win.C1FlexGrid.Row In TeacherListGrid.Rows
             Dim rowTeacher As Teacher = TryCast(gridRow.UserData, Teacher)
             If rowTeacher Is Nothing Then
@@ -19,9 +19,9 @@ Public Class TeacherAnnualPayForm
             End If
             ' Single quotes in the staff id are doubled before it goes into the filter text. Rows
             ' without a Teacher in UserData are skipped above.
-            teacherIds = teacherIds & Replace(CStr(rowTeacher.StaffId), "'", "''") & "',"
+            teacherIds = teacherIds & "'" & Replace(CStr(rowTeacher.StaffId), "'", "''") & "',"
         Next
-        teacherIds = teacherIds + "'-999'"
+        teacherIds = teacherIds + "'-999')"
 
         ' The definition is reloaded on every run. All field, data source and filter settings
         ' below must come after this call, or the load would replace them.
