@@ -108,9 +108,10 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
-    ' Teachers' annual pay: the teachers started by the chosen year are offered, and Add all puts them on the report's list.
+    ' Teachers' annual pay: the teachers started by the chosen year are offered, and Add all puts them on the report's list;
+    ' Produce previews the listed teachers' record (layout Reports\_Ed-21AnnualPayRecordReport.xml, read from the file).
     <Fact>
-    Public Sub TheYearsTeachersAreAddedToTheAnnualPayList()
+    Public Sub TheYearsTeachersAreAddedToTheAnnualPayRecord()
         Using s As New Session
             Call New Teacher With {.FirstName = "Ann", .LastName = "Lee", .StartDate = #9/1/2020#}.Save(s.Cs)
             Call New Teacher With {.FirstName = "Tom", .LastName = "Ray", .StartDate = New Date(Today.Year + 1, 1, 5)}.Save(s.Cs)
@@ -121,6 +122,11 @@ Public Class AccountingWindowsTests
             Dim ann = DirectCast(row.UserData, Teacher)
             Assert.Equal("Ann", ann.FirstName)
             Assert.Equal(ann.TeacherName, f.TeacherListGrid(row.Index, "S11280"))
+            Dim shown = ""
+            s.Inspect = Sub(d) shown = BillingWindowsTests.DocumentText(DirectCast(d, PrintPreviewForm).PrintPreview.Document)
+            f.ProduceReportButton.PerformClick()
+            Assert.Contains("(Ann) Tj", shown)
+            Assert.DoesNotContain("(Tom) Tj", shown)
             s.AssertNothingRaised()
         End Using
     End Sub
@@ -196,6 +202,20 @@ Public Class AccountingWindowsTests
             Assert.Equal(1, s.Inspected)
             Assert.Equal({"S106881: S106741"}, s.Boxes)
             Assert.Empty(s.Errors)
+        End Using
+    End Sub
+
+    ' Monthly attendance summary: its template (layout Reports\rosterAttendanceList.xml) is the report the window asks for, with the
+    ' title field it sets; a report the file lacks is refused. (Generate reaches the template only once the month's days hold lessons.)
+    <Fact>
+    Public Sub TheMonthlySummaryTemplateIsTheShippedRosterReport()
+        Using f As New AttendanceReportForm
+            Dim loadTemplate = Sub(name As String) GetType(AttendanceReportForm).GetMethod("LoadTemplate", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {name})
+            loadTemplate("Attendance Roster List")
+            Assert.Equal("Attendance Roster List", f.C1Report1.ReportName)
+            Assert.NotNull(f.C1Report1.Fields("Label1"))
+            Dim refused = Assert.Throws(Of TargetInvocationException)(Sub() loadTemplate("Attendance Roster"))
+            Assert.IsType(Of ArgumentException)(refused.InnerException)
         End Using
     End Sub
 

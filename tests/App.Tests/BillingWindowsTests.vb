@@ -227,4 +227,32 @@ Public Class BillingWindowsTests
                 End Using
             End Sub)
     End Sub
+
+    ' The text of a preview's document, as its PDF export writes it.
+    Friend Shared Function DocumentText(doc As Object) As String
+        Dim pdf = IO.Path.GetTempFileName()
+        DirectCast(doc, C1.C1PrintDocument.C1PrintDocument).ExportToPDF(pdf, False)
+        Return IO.File.ReadAllText(pdf)
+    End Function
+
+    ' Billing > Print, "All" with preview: the course list (layout Forms\BSSCourseList.XML) shows the family's selected student and its invoice's lines.
+    <Fact>
+    Public Sub TheCourseListPreviewShowsTheFamilysStudentAndLessons()
+        Run(Sub()
+                Dim family = BilledFamily(NewFile())
+                Dim tom = AddStudent(family)
+                tom.Status = Student.EnrollmentStatus.Selected
+                Dim shown = ""
+                _onModal = Sub(m) shown &= If(TypeOf m Is PrintPreviewForm, DocumentText(DirectCast(m, PrintPreviewForm).PrintPreview.Document), m.Text)
+                Using f As New TransactionPrintForm With {.CurrentAccount = family}
+                    f.Show()
+                    f.RadioButtonAll.Checked = True
+                    f.CheckBoxPrintPreview.Checked = True
+                    f.ButtonPrint.PerformClick()
+                    f.Close()
+                End Using
+                Assert.Contains("(" & tom.FullName & ") Tj", shown)
+                Assert.Contains("(" & family.Transactions()(0).GetCourseName() & ") Tj", shown)
+            End Sub)
+    End Sub
 End Class
