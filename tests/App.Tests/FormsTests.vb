@@ -48,6 +48,7 @@ Public Class FormsTests
             Main.Dispose()
             App.MainForm2.Instance = Nothing
             App.AppContext.CurrentUser3 = Nothing
+            App.AppContext.RememberUser = False ' set by the main window's Load until a login
             App.AppUtilities.ResetCurrentFile()
             App.DataFile.SaveRecentFiles(_recent)
         End Sub
