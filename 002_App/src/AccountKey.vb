@@ -1,8 +1,8 @@
-' A list the session's schedule caches hold; it keeps the file it was opened on.
+' The teachers under the schedule windows' name (TeacherCollection, as AttendanceForm3 and the schedule print hold them).
 Partial Friend Class AccountKey
-    Private ReadOnly _connection As String
+    Inherits TeacherCollection
 
     Public Sub New(ByVal connection As String, ByVal limit As Integer)
-        _connection = connection
+        MyBase.New(connection, limit)
     End Sub
 End Class

@@ -366,15 +366,10 @@ Public Class BookCopy
     Public Property IsLoaded As Boolean
     Public Property IsLocked As Boolean
     Public Property IsMarked As Boolean
-    Private Shared _isNameUnique As Boolean
-    Public Shared Property IsNameUnique(Optional ByVal a0 As Object = Nothing, Optional ByVal a1 As Object = Nothing, Optional ByVal a2 As Object = Nothing, Optional ByVal a3 As Object = Nothing) As Boolean
-        Get
-            Return _isNameUnique
-        End Get
-        Set(ByVal value As Boolean)
-            _isNameUnique = value
-        End Set
-    End Property
+    ' Whether no other group class of the term in the file has the name (the data layer's class nodes).
+    Public Shared Function IsNameUnique(ByVal connection As Object, ByVal termId As Object, ByVal name As Object, ByVal id As Object) As Boolean
+        Return HierarchyNode.IsCodeAvailable(CStr(connection), CInt(termId), CStr(name), CInt(id))
+    End Function
     Public Property IsNewLesson As Boolean
     Private _isNewStudent As Boolean
     Public Property IsNewStudent(Optional ByVal a0 As Object = Nothing) As Boolean
@@ -527,14 +522,82 @@ Public Class BookCopy
         End Set
     End Property
     Public Property RowKey As String
-    ' The lesson's attendance is kept in its record, written by the data layer.
+    ' The lesson is kept in its data-layer record: a day's lesson in its attendance record; a lesson
+    ' booked for a term in a class node (HierarchyNode) for a group class, in a booking (Attachment)
+    ' for a private lesson.
     Public Sub Save(ByVal connection As Object)
+        If Record Is Nothing AndAlso CodeId > 0 Then Record = If(TypeOf Me Is ClassRoster, CObj(New HierarchyNode), New Attachment)
+        Dim deleted As Boolean = TypeOf Me Is LessonRecord AndAlso DirectCast(Me, LessonRecord).IsDeleted
+        If TypeOf Record Is HierarchyNode Then SaveClass(DirectCast(Record, HierarchyNode), deleted, CStr(connection))
+        If TypeOf Record Is Attachment Then SaveBooking(DirectCast(Record, Attachment), deleted, CStr(connection))
         Dim rec As AttendanceRecord = TryCast(Record, AttendanceRecord)
         If rec Is Nothing Then Return
         rec.StartSlot = StartSlot
         rec.CategoryId = CategoryId
         rec.IsLocked = IsLocked
         rec.SaveToDatabase(CStr(connection))
+    End Sub
+    Private Sub SaveClass(ByVal node As HierarchyNode, ByVal deleted As Boolean, ByVal connection As String)
+        node.Position = CodeId
+        node.Label = Title
+        node.Sequence = IdOf(Teacher, TeacherID)
+        node.Rank = CByte(DayIndex)
+        node.Slot = CByte(StartSlot)
+        node.EndSlot = CByte(EndSlot)
+        node.ValidFrom = StartDate
+        node.ValidTo = EndDate
+        If deleted Then node.MarkDeleted()
+        node.SaveTree(connection)
+    End Sub
+    Private Sub SaveBooking(ByVal booking As Attachment, ByVal deleted As Boolean, ByVal connection As String)
+        booking.JobID = CodeId
+        booking.VendorID = IdOf(Teacher, TeacherID)
+        booking.InventoryItemID = IdOf(Student, StudentID)
+        booking.JobForID = IdOf(Studio, StudioID)
+        booking.EmployeeID = IdOf(Instrument, 0)
+        booking.Priority = CByte(DayIndex)
+        booking.StartSlot = CByte(StartSlot)
+        booking.EndSlot = CByte(EndSlot)
+        booking.EstimatedArrivalDate = StartDate
+        booking.EstimatedReturnDate = EndDate
+        booking.Price = Price
+        booking.Fee = Cost
+        booking.Sold = Confirmed
+        If deleted Then booking.MarkDeleted()
+        booking.Save(connection)
+    End Sub
+    ' The id of the lesson's student, teacher, studio or instrument (the id kept on the lesson where it has none).
+    Private Shared Function IdOf(ByVal item As Object, ByVal id As Integer) As Integer
+        Return If(item Is Nothing, id, CInt(item.Id))
+    End Function
+    ' A term's private lesson from its booking, and a term's group class from its class node, with
+    ' the student, teacher, studio and instrument found in the lists the schedule windows hand on.
+    Friend Shared Function FromBooking(ByVal booking As Attachment, ByVal lists() As Object) As ResultRecord
+        Dim lesson As New ResultRecord With {.Record = booking, .CodeId = booking.JobID, .DayIndex = booking.Priority, .StartSlot = booking.StartSlot, .EndSlot = booking.EndSlot}
+        lesson.StartDate = booking.EstimatedArrivalDate
+        lesson.EndDate = booking.EstimatedReturnDate
+        lesson.Price = booking.Price
+        lesson.Cost = booking.Fee
+        lesson.Confirmed = booking.Sold
+        lesson.Link(booking.InventoryItemID, booking.VendorID, booking.JobForID, booking.EmployeeID, lists)
+        Return lesson
+    End Function
+    Friend Shared Function FromClass(ByVal node As HierarchyNode, ByVal lists() As Object) As Assignment2
+        Dim group As New Assignment2 With {.Record = node, .CodeId = node.Position, .Title = node.Label, .DayIndex = node.Rank, .StartSlot = node.Slot, .EndSlot = node.EndSlot}
+        group.StartDate = node.ValidFrom
+        group.EndDate = node.ValidTo
+        group.Link(0, node.Sequence, 0, 0, lists)
+        Return group
+    End Function
+    Private Sub Link(ByVal studentId As Integer, ByVal teacherId As Integer, ByVal studioId As Integer, ByVal instrumentId As Integer, ByVal lists() As Object)
+        Me.StudentID = studentId
+        Me.TeacherID = teacherId
+        Me.StudioID = studioId
+        If lists.Length < 4 Then Return
+        Student = lists(0).FindById(studentId)
+        Teacher = lists(1).FindById(teacherId)
+        Studio = lists(2).FindById(studioId)
+        Instrument = lists(3).GetItem(instrumentId)
     End Sub
     Public Property Schedule As Object
     Public Property Section As Object
@@ -641,6 +704,13 @@ Public Class BookCopy
     Public Property TeacherName As String
     Public Property TeacherPrice As Decimal
     Public Property TermId As Integer
+        Get
+            Return CodeId
+        End Get
+        Set(ByVal value As Integer)
+            CodeId = value
+        End Set
+    End Property
     Public Property TimeFinish As Date Implements ScheduleItem.TimeFinish
         Get
             Return EndTime()

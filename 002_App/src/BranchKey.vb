@@ -1,11 +1,8 @@
-' A list the session's schedule caches hold; it keeps the file it was opened on.
+' The instruments under the schedule windows' name (ChangeEventArgs, as AttendanceForm3 and the schedule print hold them).
 Friend Class BranchKey
-    Private ReadOnly _connection As String
-
-    Public Sub New()
-    End Sub
+    Inherits ChangeEventArgs
 
     Public Sub New(ByVal connection As String)
-        _connection = connection
+        MyBase.New(connection)
     End Sub
 End Class

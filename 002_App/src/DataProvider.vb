@@ -1,10 +1,8 @@
-' A list the session's schedule caches hold; it keeps the file it was opened on.
+' The studios (categories) under the schedule windows' name (CategoryList, as AttendanceForm3 and the schedule print hold them).
 Friend Class DataProvider
     Inherits CategoryList
-    Private ReadOnly _connection As String
 
     Public Sub New(ByVal connection As String, ByVal limit As Integer)
         MyBase.New(connection, limit)
-        _connection = connection
     End Sub
 End Class

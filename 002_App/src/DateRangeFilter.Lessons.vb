@@ -1,12 +1,16 @@
-' Lessons kept for a date range (group bookings, a month's lessons): the same list as ConflictingLessons.
+' The term's private lessons under the regular and daily schedules' and the monthly report's name (DetailBinder, as AttendanceForm3 holds it).
 Partial Friend Class DateRangeFilter
-    Inherits ConflictingLessons
+    Inherits DetailBinder
 
-    Public Sub Fill(ByVal connection As String, ParamArray ByVal sources() As Object)
-        Initialize(connection)
+    Public Overloads Sub Bind(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
+        Setup(connection, term, sources)
     End Sub
 
-    Public Sub Bind(ByVal connection As String, ParamArray ByVal sources() As Object)
-        Initialize(connection)
+    Public Function ToEntries(ByVal term As Object) As List(Of ResultRecord)
+        Return GetEntries(term)
+    End Function
+
+    Public Sub AddItem(ByVal lesson As ResultRecord)
+        If Not Contains(lesson) Then Add(lesson)
     End Sub
 End Class

@@ -2,16 +2,18 @@
 Public Class DetailBinder
     Inherits ReportList(Of ResultRecord)
 
-    Private _connection As String
-    Private _term As Object
-
+    ' The term's private lessons as the data layer keeps them (its bookings of the term), each
+    ' joined to its student, teacher, studio and instrument in the lists handed on in that order.
     Public Sub Setup(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
-        _connection = connection
-        _term = term
+        Clear()
+        If term Is Nothing Then Return
+        For Each booking As Attachment In New ReservationList(connection, term.Id)
+            Add(BookCopy.FromBooking(booking, sources))
+        Next
     End Sub
 
     Public Sub Fill(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
-        Setup(connection, term)
+        Setup(connection, term, sources)
     End Sub
 
     ' The lessons of the term.

@@ -1,19 +1,23 @@
-' The day's group totals and records of the term.
+' The term's group classes (with the records the windows add to them).
 Public Class DetailRecordSet
     Inherits ReportList(Of Object)
 
-    Private _connection As String
-
-    Public Sub Prepare(ByVal connection As String, ParamArray ByVal sources() As Object)
-        _connection = connection
+    ' The term's group classes as the data layer keeps them (its class nodes of the term), each
+    ' joined to its teacher in the lists handed on (students, teachers, studios, instruments).
+    Public Sub Prepare(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
+        Clear()
+        If term Is Nothing Then Return
+        For Each node As HierarchyNode In New PeriodCollection(connection, term.Id)
+            Add(BookCopy.FromClass(node, sources))
+        Next
     End Sub
 
-    Public Sub Fill(ByVal connection As String, ParamArray ByVal sources() As Object)
-        Prepare(connection)
+    Public Sub Fill(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
+        Prepare(connection, term, sources)
     End Sub
 
-    Public Sub Populate(ByVal connection As String, ParamArray ByVal sources() As Object)
-        Prepare(connection)
+    Public Sub Populate(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
+        Prepare(connection, term, sources)
     End Sub
 
     ' The records of the term (records with no dates count for every term).

@@ -1,8 +1,6 @@
-' The lesson layout the teachers are shown against.
+' The instruments the schedule windows attach to their teachers (the lesson dialogs list a teacher's instruments).
 Partial Public Class TeacherCollection
-    Friend Property Layout As ChangeEventArgs
-
-    Public Sub Attach(ByVal layout As Object)
-        Me.Layout = layout
+    Public Sub Attach(ByVal instruments As Object)
+        SetPageSource(instruments)
     End Sub
 End Class

@@ -17,7 +17,7 @@ Public Class RegularScheduleWindowsTests
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
         DatabaseSchema.CreateDatabase(path)
         Assert.Equal("", AppUtilities.ImportFile(path))
-        AppContext.Codes = New Dispatcher With {.IsLoaded = True, .ItemCount = 1, .StartDate = #3/1/2027#, .EndDate = #6/30/2027#}
+        AppContext.Codes = New Dispatcher With {.Id = 1, .IsLoaded = True, .ItemCount = 1, .StartDate = #3/1/2027#, .EndDate = #6/30/2027#}
         _errors = errors
         AddHandler Application.ThreadException, AddressOf OnError
         Dim cs = AppContext.AppDatabase.Connection
@@ -191,35 +191,87 @@ Public Class RegularScheduleWindowsTests
         End Try
     End Sub
 
-    ' The student list of a group class (GroupClassEditForm's button): LessonStudentsForm lists the group's students.
+    ' The student list of a group class (what GroupClassEditForm's button opens): LessonStudentsForm lists the group's students.
     <Fact>
     Public Sub TheStudentListOfAGroupClassListsItsStudents()
         Dim errors As New List(Of Exception)
         Dim teachers = OpenFile(errors)
         Try
             Dim students As New ShiftSetting From {New ChildItem(New Student With {.FirstName = "Tom", .LastName = "Lee"}), New ChildItem(New Student With {.FirstName = "Mia", .LastName = "Lee"})}
-            Dim listed As String = Nothing
-            Using boxes As New MessageBoxes(True), f As New GroupClassEditForm, t As New Timer With {.Interval = 100}
-                AddHandler t.Tick, Sub()
-                                       Dim d = Application.OpenForms.OfType(Of LessonStudentsForm).FirstOrDefault()
-                                       If d Is Nothing Then Return
-                                       listed = String.Join(",", d.SelectedStudentsGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) CStr(r(0))))
-                                       d.Close()
-                                   End Sub
-                f._groupModel = New Assignment2 With {.Teacher = teachers.FindByName("Ann Smith"), .DayOfWeek = 1, .StartDate = #3/2/2027#, .EndDate = #6/29/2027#, .StartTime = #10:00:00 AM#, .EndTime = #11:00:00 AM#, .Price = 20D, .Cost = 10D, .Title = "Choir", .MaxStudents = 8, .Enrollments = students}
-                Assignment2.IsNameUnique = True
-                AppContext.AppDatabase.DataCache.typeLoader = New ChangeEventArgs(AppContext.AppDatabase.Connection)
+            AppContext.AppDatabase.DataCache.typeLoader = New ChangeEventArgs(AppContext.AppDatabase.Connection)
+            Using boxes As New MessageBoxes(True), f As New LessonStudentsForm
+                f.GroupClass = New Assignment2 With {.Teacher = teachers.FindByName("Ann Smith"), .DayOfWeek = 1, .StartDate = #3/2/2027#, .EndDate = #6/29/2027#, .StartTime = #10:00:00 AM#, .EndTime = #11:00:00 AM#, .Title = "Choir", .MaxStudents = 8, .Enrollments = students}
                 f.Show()
                 Application.DoEvents()
-                t.Start()
-                f.ButtonStudentList.PerformClick()
+                Assert.Equal("Tom Lee,Mia Lee", String.Join(",", f.SelectedStudentsGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(r) CStr(r(0)))))
                 Assert.Empty(boxes.Texts)
-                Assert.Equal("2 students", f.LabelStudents.Text)
             End Using
-            Assert.Equal("Tom Lee,Mia Lee", listed)
             Assert.Empty(errors)
         Finally
-            Assignment2.IsNameUnique = False
+            CloseFile()
+        End Try
+    End Sub
+
+    ' A group class's name is checked against the term's group classes in the file (the data layer's class nodes,
+    ' HierarchyNode.IsCodeAvailable) before its student list opens: that query is a hidden string, and its failure answers "taken".
+    <Fact>
+    Public Sub AGroupNameIsCheckedAgainstTheFilesGroupClasses()
+        Dim errors As New List(Of Exception)
+        Dim teachers = OpenFile(errors)
+        Try
+            Using boxes As New MessageBoxes(True), f As New GroupClassEditForm
+                f._groupModel = New Assignment2 With {.Teacher = teachers.FindByName("Ann Smith"), .DayOfWeek = 1, .StartDate = #3/2/2027#, .EndDate = #6/29/2027#, .StartTime = #10:00:00 AM#, .EndTime = #11:00:00 AM#, .Price = 20D, .Cost = 10D, .Title = "Strings"}
+                f.Show()
+                Application.DoEvents()
+                f.ButtonStudentList.PerformClick()
+                Assert.Equal({"The group Strings already exists" & vbCrLf & "Please enter another Group Name."}, boxes.Texts)
+            End Using
+            Assert.False(Assignment2.IsNameUnique(AppContext.AppDatabase.Connection, 1, "Strings", 0))
+            Assert.Empty(errors)
+        Finally
+            CloseFile()
+        End Try
+    End Sub
+
+    ' A private lesson booked for the term (the save MainForm.TryApplyChange runs) is written as the data layer's booking;
+    ' the schedule's booking list (DateRangeFilter, MainForm's GroupBookings) reads the term's bookings through ReservationList, whose SQL is hidden.
+    <Fact>
+    Public Sub ABookedLessonIsWrittenAsTheTermsBookingWhichTheScheduleListReadsBehindHiddenSql()
+        Dim errors As New List(Of Exception)
+        Dim teachers = OpenFile(errors)
+        Try
+            Dim cs = AppContext.AppDatabase.Connection
+            Dim tom As New Student With {.FirstName = "Tom", .LastName = "Lee"}
+            tom.Save(cs)
+            Dim ann = teachers.FindByName("Ann Smith")
+            Dim booking As New ResultRecord With {.TermId = AppContext.Codes.Id, .Teacher = ann, .Student = tom, .DayOfWeek = 1, .StartSlot = 36, .EndSlot = 38}
+            booking.Save(cs)
+            Dim row = Assert.Single(PeopleStore.Query(cs, "SELECT JobID, VendorID, InventoryItemID, Priority, StartSlot, EndSlot FROM Attachment").Rows.Cast(Of Data.DataRow))
+            Assert.Equal({1, ann.Id, tom.Id, 1, 36, 38}, row.ItemArray.Select(Function(v) CInt(v)))
+            Dim halt = Assert.ThrowsAny(Of Exception)(Sub() Call New DateRangeFilter().Fill(cs, AppContext.Codes, New AttendanceService(cs), teachers, Nothing, Nothing))
+            Assert.Contains("E35271" & AppContext.Codes.Id, halt.Message)
+            Assert.Empty(errors)
+        Finally
+            CloseFile()
+        End Try
+    End Sub
+
+    ' A group class of the term is saved as the data layer's class node (the save MainForm.TryApplyChange runs) and the schedule's
+    ' group class list (ConflictingLessons, MainForm's SecondaryPages) reads the term's class nodes: both queries are hidden strings.
+    <Fact>
+    Public Sub AGroupClassIsSavedAndListedAsTheTermsClassNodesBehindHiddenSql()
+        Dim errors As New List(Of Exception)
+        Dim teachers = OpenFile(errors)
+        Try
+            Dim cs = AppContext.AppDatabase.Connection
+            Using boxes As New MessageBoxes
+                Call New Assignment2 With {.CodeId = AppContext.Codes.Id, .Title = "Choir", .Teacher = teachers.FindByName("Ann Smith"), .DayOfWeek = 1, .StartSlot = 36, .EndSlot = 40}.Commit(cs)
+                Assert.Contains("E33462", Assert.Single(boxes.Texts))
+            End Using
+            Dim halt = Assert.ThrowsAny(Of Exception)(Sub() Call New ConflictingLessons().Populate(cs, AppContext.Codes, New AttendanceService(cs), teachers, Nothing, Nothing))
+            Assert.Contains("E35431E35271" & AppContext.Codes.Id, halt.Message)
+            Assert.Empty(errors)
+        Finally
             CloseFile()
         End Try
     End Sub
