@@ -1,4 +1,4 @@
-' The teachers' availability blocks of the open file (the cache IExclusion.Save writes to).
+' The teachers' availability blocks of the open file's term.
 Friend Class EntryRepository
     Inherits List(Of IExclusion)
 
@@ -6,12 +6,14 @@ Friend Class EntryRepository
         If Not Contains(block) Then Add(block)
     End Sub
 
+    ' The term's blocks as the file holds them, each with its teacher from the list.
     Public Sub LoadForCode(ByVal connection As String, ByVal codes As Dispatcher, ByVal teachers As TeacherCollection)
-        RemoveAll(Function(b) b.IsDeleted)
+        Clear()
+        If codes IsNot Nothing Then AddRange(IExclusion.LoadAll(connection, codes.Id, teachers))
     End Sub
 
     Public Sub LoadExclusions(ByVal connection As String, ByVal numbers As Dispatcher, ByVal binder As Object)
-        RemoveAll(Function(b) b.IsDeleted)
+        LoadForCode(connection, numbers, binder)
     End Sub
 
     ' Points each block at the teacher of the same id in the reloaded list.

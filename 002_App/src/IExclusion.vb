@@ -1,4 +1,8 @@
+' A teacher's availability block: a studio's slots on a weekday of a term, kept in the file's Availability table.
 Public Class IExclusion
+    Private Const Table As String = "CREATE TABLE IF NOT EXISTS Availability (Id INTEGER PRIMARY KEY AUTOINCREMENT, CodeId INTEGER, TeacherId INTEGER, CategoryId INTEGER, DayOfWeek INTEGER, StartSlot INTEGER, EndSlot INTEGER)"
+    Private Const Columns As String = "CodeId, TeacherId, CategoryId, DayOfWeek, StartSlot, EndSlot"
+
     Public Property AvaibaleFinishTime As Date
     Public Property AvaibaleStartTime As Date
     Public Function AvailabilityLessonCount(ByVal key As Object) As Integer
@@ -13,6 +17,13 @@ Public Class IExclusion
         Return item.StartSlot < FinishSlot AndAlso item.EndSlot > StartSlot
     End Function
     Public Property Day As Integer
+        Get
+            Return DayOfWeek
+        End Get
+        Set(ByVal value As Integer)
+            DayOfWeek = value
+        End Set
+    End Property
     Public Property DayOfWeek As Integer
     Public Sub Delete()
         IsDeleted = True
@@ -22,11 +33,17 @@ Public Class IExclusion
         Return GetDefaultTeacherId(connection, time, codeId, studioId, slot)
     End Function
     Public Property FinishSlot As Integer
-    ' The teacher whose block covers the studio, weekday and slot of the time, else 0.
+        Get
+            Return EndSlot
+        End Get
+        Set(ByVal value As Integer)
+            EndSlot = value
+        End Set
+    End Property
+    ' The teacher whose block of the term in the file covers the studio, weekday and slot of the time, else 0.
     Public Shared Function GetDefaultTeacherId(ByVal connection As Object, ByVal time As Date, ByVal codeId As Object, ByVal studioId As Integer, ByVal slot As Integer) As Integer
-        Dim block As IExclusion = FindBlock(time, studioId, slot)
-        If block Is Nothing OrElse block.Teacher Is Nothing Then Return 0
-        Return block.Teacher.Id
+        Dim block As IExclusion = LoadAll(CStr(connection), CInt(codeId), Nothing).Find(Function(b) b.StudioId = studioId AndAlso b.DayOfWeek = CInt(time.DayOfWeek) AndAlso slot >= b.StartSlot AndAlso slot < b.FinishSlot)
+        Return If(block Is Nothing, 0, block.TeacherId)
     End Function
     ' The lessons of the opened day sheets this block covers.
     Public Function GetLessonCount(ByVal connection As Object) As Integer
@@ -52,38 +69,46 @@ Public Class IExclusion
     Public Sub Reload(ByVal connection As Object)
         IsDeleted = False
     End Sub
-    ' Blocks live in the file's cache of exclusions.
+    ' Writes the block to the file (a deleted block is removed from it).
     Public Sub Save(ByVal connection As Object)
-        Dim list As IList = CachedBlocks()
-        If list Is Nothing Then Return
+        PeopleStore.Execute(CStr(connection), Table)
+        If Teacher IsNot Nothing Then TeacherId = Teacher.Id
+        Dim values() As Object = {CodeId, TeacherId, CategoryId, DayOfWeek, StartSlot, EndSlot}
         If IsDeleted Then
-            list.Remove(Me)
-        ElseIf Not list.Contains(Me) Then
-            list.Add(Me)
+            If Id > 0 Then PeopleStore.Execute(CStr(connection), "DELETE FROM Availability WHERE Id = ?", Id)
+        ElseIf Id <= 0 Then
+            Id = PeopleStore.Execute(CStr(connection), "INSERT INTO Availability (" & Columns & ") VALUES (?, ?, ?, ?, ?, ?)", values)
+        Else
+            PeopleStore.Execute(CStr(connection), "UPDATE Availability SET " & Columns.Replace(",", " = ?,") & " = ? WHERE Id = ?", values.Concat({Id}).ToArray())
         End If
         IsNew = False
     End Sub
+
+    ' The term's blocks in the file, each with its teacher from the list (when one is given).
+    Public Shared Function LoadAll(ByVal connection As String, ByVal codeId As Integer, ByVal teachers As TeacherCollection) As List(Of IExclusion)
+        PeopleStore.Execute(connection, Table)
+        Dim list As New List(Of IExclusion)
+        For Each row As DataRow In PeopleStore.Query(connection, "SELECT Id, " & Columns & " FROM Availability WHERE CodeId = ?", codeId).Rows
+            Dim b As New IExclusion With {.Id = PeopleStore.Number(row("Id")), .CodeId = codeId, .TeacherId = PeopleStore.Number(row("TeacherId")), .CategoryId = PeopleStore.Number(row("CategoryId")), .DayOfWeek = PeopleStore.Number(row("DayOfWeek")), .StartSlot = PeopleStore.Number(row("StartSlot")), .EndSlot = PeopleStore.Number(row("EndSlot"))}
+            If teachers IsNot Nothing Then b.Teacher = teachers.FindById(b.TeacherId)
+            list.Add(b)
+        Next
+        Return list
+    End Function
     Public Property SpotDetails As Object
     Public Property StartSlot As Integer
     Public Property StudioId As Integer
+        Get
+            Return CategoryId
+        End Get
+        Set(ByVal value As Integer)
+            CategoryId = value
+        End Set
+    End Property
     Public Property Teacher As Object
+    Public Property TeacherId As Integer
     Public Property dateDayNumber As Integer
     Public Property daynumberInGrid As Object
     Public Property odsItem As Object
     Public Property weekofMonth As Object
-
-    Private Shared Function CachedBlocks() As IList
-        If AppContext.AppDatabase Is Nothing Then Return Nothing
-        Return TryCast(AppContext.AppDatabase.DataCache.Exclusions, IList)
-    End Function
-
-    Private Shared Function FindBlock(ByVal time As Date, ByVal studioId As Integer, ByVal slot As Integer) As IExclusion
-        Dim list As IList = CachedBlocks()
-        If list Is Nothing Then Return Nothing
-        For Each block As Object In list
-            Dim b As IExclusion = TryCast(block, IExclusion)
-            If b IsNot Nothing AndAlso b.StudioId = studioId AndAlso b.DayOfWeek = CInt(time.DayOfWeek) AndAlso slot >= b.StartSlot AndAlso slot < b.FinishSlot Then Return b
-        Next
-        Return Nothing
-    End Function
 End Class

@@ -48,10 +48,9 @@ Public Class DailyWindowsTests
         Return New TeacherCollection(AppContext.AppDatabase.Connection, -1)
     End Function
 
-    ' A teacher's availability block (weekday, slots 36-48) in the weekly schedule's list.
+    ' A teacher's availability block (weekday, slots 36-48) saved to the file.
     Private Shared Sub Available(t As Teacher, studio As Attendance.Category)
-        Cache.Exclusions = New EntryRepository
-        Call New IExclusion With {.StudioId = studio.Id, .DayOfWeek = 1, .StartSlot = 36, .FinishSlot = 48, .Teacher = t}.Save(Nothing)
+        Call New IExclusion With {.StudioId = studio.Id, .DayOfWeek = 1, .StartSlot = 36, .FinishSlot = 48, .Teacher = t}.Save(AppContext.AppDatabase.Connection)
     End Sub
 
     Private Shared Sub OnShown(f As Form, look As Action)
@@ -194,15 +193,17 @@ Public Class DailyWindowsTests
         Assert.Equal({"Al Berg has existing periods. Clear the overlapping periods of Al Berg first. Saving cannot continue."}, _boxes)
     End Sub
 
+    ' Teacher availability (TeacherScheduleForm's new spot): the dialog writes the block to the file, and the window's list
+    ' (EntryRepository.LoadForCode, as TeacherScheduleForm loads it) reads the term's blocks back with their teachers.
     <Fact>
     Public Sub DefiningASpotSavesTheTeachersAvailabilityForThatDayAndSlots()
-        Dim spots As EntryRepository = Nothing
+        Dim spots As New EntryRepository
         OnFile(Sub()
-                   spots = New EntryRepository
-                   Cache.Exclusions = spots
+                   AppContext.Codes.Id = 1
+                   Dim teachers = SavedTeachers("Jo Bach")
                    Using schedule As New TeacherScheduleForm, f As New LessonEditDialog
                        f._isNewRecord = True
-                       f._currentTeacher = New Teacher With {.Name = "Jo Bach"}
+                       f._currentTeacher = teachers(0)
                        f._lessonIndex = 40
                        f._recordVersion = 44
                        f._selectedOwner = New Attendance.Category
@@ -211,9 +212,24 @@ Public Class DailyWindowsTests
                        AddHandler f.Shown, Sub() f.DialogResult = DialogResult.OK
                        f.ShowDialog()
                    End Using
+                   spots.LoadForCode(AppContext.AppDatabase.Connection, AppContext.Codes, New TeacherCollection(AppContext.AppDatabase.Connection, -1))
                End Sub)
         Dim spot = Assert.Single(spots)
         Assert.Equal({40, 44, 2}, {spot.StartSlot, spot.EndSlot, spot.DayOfWeek})
         Assert.Equal("Jo Bach", spot.Teacher.FullName)
+    End Sub
+
+    ' A day's sheet (the daily schedule's Save, through CalendarModel): its lessons are written by the data layer's attendance
+    ' records and a date's sheet is looked up among its day records; both queries are hidden strings. (What a sheet loads for
+    ' its day, AttendanceStatus.New, is another issue's.)
+    <Fact>
+    Public Sub ADaysSheetIsSavedAndLookedUpThroughTheDataLayerBehindHiddenSql()
+        OnFile(Sub()
+                   Dim cs = AppContext.AppDatabase.Connection
+                   Dim day As New AttendanceStatus(cs, #3/15/2027#)
+                   day.Add(GroupItem.CreateGroupItem(New Attendance.AttendanceRecord, day))
+                   Assert.Contains("E19949", Assert.ThrowsAny(Of Exception)(Sub() Call New CalendarModel().Save(day, cs)).Message)
+                   Assert.Equal("E15206", Assert.ThrowsAny(Of Exception)(Function() CalendarModel.IsNewDate(cs, day.ScheduleDate)).Message)
+               End Sub)
     End Sub
 End Class
