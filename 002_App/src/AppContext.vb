@@ -77,7 +77,7 @@ Partial Friend Class AppContext
 
     ' Settings and records of the open file, loaded by the data layer.
     Public Shared Settings As Object = New BillingContext
-    Public Shared Options As Object
+    Public Shared Options As Object = New LessonOptions
     Public Shared Current As Object = New BillingContext
     Public Shared CurrentUser2 As Object
     ' The holidays window reads the selected school year under this name.

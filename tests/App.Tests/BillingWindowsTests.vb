@@ -156,7 +156,7 @@ Public Class BillingWindowsTests
             End Sub)
     End Sub
 
-    ' Transaction > Add lesson: the family's one student is chosen, priced at its lesson rate, and the months of the term are offered.
+    ' Transaction > Add lesson: the family's one student is chosen, priced at its lesson rate, and the months of the term are offered; Save adds the line.
     <Fact>
     Public Sub TheAddLessonWindowOffersTheStudentAtItsRateAndTheTermsMonths()
         Run(Sub()
@@ -172,7 +172,11 @@ Public Class BillingWindowsTests
                         Assert.Equal(30D, CDec(f.PriceEdit.Value))
                         Assert.Equal(10, f.MonthListGrid.Rows.Count - 1)
                         Assert.Equal(#9/1/2026#, f.MonthListGrid.Rows(1).UserData)
-                        f.Close()
+                        f.MonthListGrid.Row = 1
+                        Dim before = editor.DetailGrid.Rows.Count
+                        f.ButtonSaveClose.PerformClick()
+                        Assert.Equal(before + 1, editor.DetailGrid.Rows.Count)
+                        Assert.True(f.IsDisposed)
                     End Using
                     editor.Close()
                 End Using
