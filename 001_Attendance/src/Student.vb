@@ -70,7 +70,13 @@ Public Class Student
     Public Assignments As Object
     Public Schedules As Object
     Public Entries As Object
-    Public Attendance As Object
+
+    ' The student's attendance: the lessons it takes, its Assignments (StudentListForm counts their minutes).
+    Public ReadOnly Property Attendance As Object
+        Get
+            Return Assignments
+        End Get
+    End Property
 
     Public Sub New()
         _isNew2 = True

@@ -20,6 +20,11 @@ Public Class StudentLessons
         Return If(running Is Nothing, 0D, running.LessonRate())
     End Function
 
+    ' The minutes of the student's lessons (of those not yet ended when activeOnly is True).
+    Public Function MinuteTaken(ByVal activeOnly As Boolean) As Integer
+        Return Enumerable.Sum(Me, Function(l) If(Not activeOnly OrElse IsRunning(l), CInt((l.EndTime() - l.StartTime()).TotalMinutes), 0))
+    End Function
+
     Private Shared Function IsRunning(ByVal l As BookCopy) As Boolean
         Return l.EndDate() = Date.MinValue OrElse l.EndDate() >= Today
     End Function

@@ -1,4 +1,4 @@
-' The family lessons grid of the daily schedule's billing and entry windows.
+' The family lessons grid of the daily schedule's billing and entry windows, and the family's students with lessons.
 Public Class DailyTests
     <Fact>
     Public Sub AFamilysLessonsFillTheGridInDayOrderAndAStudentWithoutLessonsGetsOneRow()
@@ -25,6 +25,21 @@ Public Class DailyTests
             Assert.Equal("Bach", grid.Rows(2)("Lastnames"))
             Assert.Equal("NO VIOLIN", grid.Rows(3)("DataJoin"))
             Assert.Equal(1, grid.Row)
+        End Using
+    End Sub
+
+    ' The students an administrator's invoice save asks about (StudentListForm): the family's students with lesson minutes taken.
+    <Fact>
+    Public Sub TheInvoiceSaveListsTheFamilysStudentsThatTakeLessons()
+        Dim family As New Attendance.Account()
+        Dim tom As New Attendance.Student With {.FirstName = "Tom", .Assignments = New App.StudentLessons From {New App.ResultRecord With {.StartTime = #9:00:00 AM#, .EndTime = #9:30:00 AM#}}}
+        family.AddStudent(tom)
+        family.AddStudent(New Attendance.Student With {.FirstName = "Mia", .Assignments = New App.StudentLessons})
+        Using f As New App.StudentListForm With {._roster = family}
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(2, f.StudentGrid.Rows.Count)
+            Assert.Same(tom, f.StudentGrid.Rows(1).UserData)
         End Using
     End Sub
 End Class
