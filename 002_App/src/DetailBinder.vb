@@ -34,9 +34,11 @@ Public Class DetailBinder
         Return result
     End Function
 
-    ' Gives the lessons of a studio's day and slot span in the day sheets already opened to another teacher.
+    ' Gives the availability block of lessonId in the file, and the lessons of its studio, day and slot span in the day
+    ' sheets already opened, to another teacher.
     Public Shared Function ChangeTeacher(ByVal connection As String, ByVal teacherId As Integer, ByVal lessonId As Integer, ByVal day As Integer, ByVal studioId As Integer, ByVal startSlot As Integer, ByVal finishSlot As Integer) As Integer
         Dim count As Integer
+        IExclusion.SetTeacher(connection, lessonId, teacherId)
         Dim sheets As CalendarModel = TryCast(AppContext.AppDatabase.DataCache.Calendar, CalendarModel)
         If sheets Is Nothing Then Return 0
         For Each sheet As AttendanceStatus In sheets

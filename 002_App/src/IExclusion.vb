@@ -66,8 +66,22 @@ Public Class IExclusion
     Public Property IsDeleted As Boolean
     Public Property IsNew As Boolean
     Public Property OwnerId As Integer
+    ' Reads the block's row back from the file (a block not stored yet keeps what it holds).
     Public Sub Reload(ByVal connection As Object)
         IsDeleted = False
+        Dim stored As IExclusion = LoadAll(CStr(connection), CodeId, Nothing).Find(Function(b) b.Id = Id)
+        If stored Is Nothing Then Return
+        TeacherId = stored.TeacherId
+        CategoryId = stored.CategoryId
+        DayOfWeek = stored.DayOfWeek
+        StartSlot = stored.StartSlot
+        EndSlot = stored.EndSlot
+    End Sub
+
+    ' Gives the stored block of the id another teacher.
+    Public Shared Sub SetTeacher(ByVal connection As String, ByVal id As Integer, ByVal teacherId As Integer)
+        PeopleStore.Execute(connection, Table)
+        PeopleStore.Execute(connection, "UPDATE Availability SET TeacherId = ? WHERE Id = ?", teacherId, id)
     End Sub
     ' Writes the block to the file (a deleted block is removed from it).
     Public Sub Save(ByVal connection As Object)

@@ -69,7 +69,7 @@ Public Class RegularScheduleWindowsTests
         End Try
     End Sub
 
-    ' Change the teacher of an availability block: the block and the opened day's lessons in it go to the new teacher.
+    ' Change the teacher of an availability block: the block (in the file too) and the opened day's lessons in it go to the new teacher.
     <Fact>
     Public Sub ABlocksTeacherIsReplacedWithItsLessons()
         Dim errors As New List(Of Exception)
@@ -83,6 +83,7 @@ Public Class RegularScheduleWindowsTests
             sheets.AddItem(day)
             AppContext.AppDatabase.DataCache.Calendar = sheets
             Dim block As New IExclusion With {.Teacher = bo, .StudioId = 3, .DayOfWeek = DayOfWeek.Tuesday, .StartSlot = 36, .FinishSlot = 40}
+            block.Save(AppContext.AppDatabase.Connection)
             Using boxes As New MessageBoxes(True), f As New LessonEditForm
                 f._lesson = block
                 f._studio = New Category With {.Name = "Room A"}
@@ -98,6 +99,7 @@ Public Class RegularScheduleWindowsTests
             End Using
             Assert.Same(ann, block.Teacher)
             Assert.Equal(ann.Id, lesson.TeacherID)
+            Assert.Same(ann, Assert.Single(IExclusion.LoadAll(AppContext.AppDatabase.Connection, 0, teachers)).Teacher)
             Assert.Empty(errors)
         Finally
             CloseFile()
