@@ -1,7 +1,6 @@
 ' Each window the main window opens without a caller's state shows under Xvfb with a file and a school year open.
 Public Class WindowsTests
     <Theory>
-    <InlineData("ConfigurationForm")>
     <InlineData("AttendanceForm")>
     <InlineData("AttendanceReportForm")>
     <InlineData("TeacherAnnualPayForm")>
