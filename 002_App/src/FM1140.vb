@@ -120,8 +120,9 @@ Partial Public Class ConfigurationForm
     End Sub
 
     Private Sub OnFormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
-        ' The shared Instance is cleared so a closed form is not reused.
+        ' The shared Instance is cleared so a closed form is not reused, and a term change no longer reloads it.
         Instance = Nothing
+        Dispatcher.Unregister(New Dispatcher.DataChangedHandler(AddressOf SaveAndReset))
     End Sub
 
     Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
