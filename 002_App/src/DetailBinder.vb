@@ -2,17 +2,19 @@
 Public Class DetailBinder
     Inherits ReportList(Of ResultRecord)
 
-    Private _connection As String
-    Private _term As Object
-
+    ' The term's private lessons as the data layer keeps them (its bookings of the term), each
+    ' joined to its student, teacher, studio and instrument in the lists handed on in that order.
     Public Sub Setup(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
-        _connection = connection
-        _term = term
+        Clear()
+        If term Is Nothing Then Return
+        For Each booking As Attachment In New ReservationList(connection, term.Id)
+            Add(BookCopy.FromBooking(booking, sources))
+        Next
     End Sub
 
     ' Each student of the student lists handed in (the student database's, the schedule print's) gets its lessons.
     Public Sub Fill(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
-        Setup(connection, term)
+        Setup(connection, term, sources)
         For Each s As Student In sources.OfType(Of AttendanceService)().SelectMany(Function(l) l)
             s.LoadAssignments(connection, term, Nothing, Nothing, Nothing)
         Next
@@ -36,9 +38,11 @@ Public Class DetailBinder
         Return result
     End Function
 
-    ' Gives the lessons of a studio's day and slot span in the day sheets already opened to another teacher.
+    ' Gives the availability block of lessonId in the file, and the lessons of its studio, day and slot span in the day
+    ' sheets already opened, to another teacher.
     Public Shared Function ChangeTeacher(ByVal connection As String, ByVal teacherId As Integer, ByVal lessonId As Integer, ByVal day As Integer, ByVal studioId As Integer, ByVal startSlot As Integer, ByVal finishSlot As Integer) As Integer
         Dim count As Integer
+        IExclusion.SetTeacher(connection, lessonId, teacherId)
         Dim sheets As CalendarModel = TryCast(AppContext.AppDatabase.DataCache.Calendar, CalendarModel)
         If sheets Is Nothing Then Return 0
         For Each sheet As AttendanceStatus In sheets
