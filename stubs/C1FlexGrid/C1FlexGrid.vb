@@ -339,15 +339,32 @@ Namespace C1.Win.C1FlexGrid
             End Set
         End Property
 
+        ' Writes the grid's cells to a workbook through NPOI (.xls as Excel 97, else .xlsx): the text shown with
+        ' AsDisplayed, else the values, numbers, dates and booleans as such.
         Public Sub SaveExcel(fileName As String, sheetName As String, flags As FileFlags)
-            Using w As New IO.StreamWriter(fileName)
-                For r = 0 To _rows.Count - 1
-                    Dim cells(_cols.Count - 1) As String
-                    For c = 0 To _cols.Count - 1
-                        cells(c) = If((flags And FileFlags.AsDisplayed) <> 0, GetDataDisplay(r, c), Convert.ToString(GetData(r, c)))
-                    Next
-                    w.WriteLine(String.Join(ControlChars.Tab, cells))
+            Dim book As NPOI.SS.UserModel.IWorkbook = If(IO.Path.GetExtension(fileName).ToLowerInvariant() = ".xls", New NPOI.HSSF.UserModel.HSSFWorkbook(), CType(New NPOI.XSSF.UserModel.XSSFWorkbook(), NPOI.SS.UserModel.IWorkbook))
+            Dim sheet = book.CreateSheet(NPOI.SS.Util.WorkbookUtil.CreateSafeSheetName(sheetName))
+            Dim dateStyle = book.CreateCellStyle()
+            dateStyle.DataFormat = book.CreateDataFormat().GetFormat("yyyy-mm-dd hh:mm")
+            For r = 0 To _rows.Count - 1
+                Dim row = sheet.CreateRow(r)
+                For c = 0 To _cols.Count - 1
+                    Dim v = If((flags And FileFlags.AsDisplayed) <> 0, GetDataDisplay(r, c), GetData(r, c))
+                    If v Is Nothing OrElse IsDBNull(v) OrElse v.Equals("") Then Continue For
+                    Dim cell = row.CreateCell(c)
+                    If TypeOf v Is Boolean Then
+                        cell.SetCellValue(CBool(v))
+                    ElseIf TypeOf v Is Date Then
+                        cell.SetCellValue(CDate(v)) : cell.CellStyle = dateStyle
+                    ElseIf TypeOf v Is String OrElse TypeOf v Is Char OrElse Not IsNumeric(v) Then
+                        cell.SetCellValue(v.ToString())
+                    Else
+                        cell.SetCellValue(CDbl(v))
+                    End If
                 Next
+            Next
+            Using fs As New IO.FileStream(fileName, IO.FileMode.Create, IO.FileAccess.Write)
+                book.Write(fs)
             End Using
         End Sub
 

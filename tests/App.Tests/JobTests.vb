@@ -86,7 +86,7 @@ Public Class JobTests
     End Sub
 
     ' File > Import teachers: a workbook's rows become teachers of the open file; a name on file or too short is refused.
-    ' (The export side, ExportOptionsForm and the grids' SaveExcel callers, is still out of the build: the workbook is written here.)
+    ' The workbook is one a grid's SaveExcel wrote, as the program's exports do.
     <Fact>
     Public Sub TeachersAreImportedFromAWorkbook()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
@@ -96,16 +96,16 @@ Public Class JobTests
             Dim cs = AppContext.AppDatabase.Connection
             Call New Teacher With {.FirstName = "Ann", .LastName = "Smith"}.Save(cs)
             Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
-            Dim book As New C1.C1Excel.C1XLBook
-            Dim sheet = book.Sheets.Add()
-            sheet.Name = "Staff"
             Dim rows = {({"Name", "Phone"}), ({"Carla Diaz", "5550101"}), ({"Ann Smith", "5550102"}), ({"Bo", "5550103"})}
-            For r = 0 To rows.Length - 1
-                For c = 0 To 1
-                    sheet(r, c).Value = rows(r)(c)
+            Using grid As New C1.Win.C1FlexGrid.C1FlexGrid
+                grid.Rows.Count = 4 : grid.Cols.Count = 2 : grid.Cols.Fixed = 0
+                For r = 0 To rows.Length - 1
+                    For c = 0 To 1
+                        grid(r, c) = rows(r)(c)
+                    Next
                 Next
-            Next
-            book.Save(file)
+                grid.SaveExcel(file, "Staff", C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
+            End Using
 
             Assert.Contains("Staff", WorkbookImporter.GetSheetNames(file).Cast(Of String))
             Dim table = WorkbookImporter.LoadSheetTable(file, "Staff")
