@@ -155,7 +155,7 @@ Partial Public Class DepositBatchForm
         ResetView()
     End Sub
 
-    Private Sub ExportItems(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExportItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExportButton.Click
         ExportExcel()
     End Sub
 
