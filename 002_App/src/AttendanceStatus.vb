@@ -121,12 +121,25 @@ Public Class AttendanceStatus
     Public Sub New()
     End Sub
 
-    ' A day's schedule: the lessons and attendance records of scheduleDate.
+    ' A day's schedule: the lessons and attendance records of scheduleDate, loaded through the data layer's
+    ' sheet of the day (AttendanceRecord4 and its entry collections), the lookups among sources resolving them.
+    ' A group lesson's record gives a group item, any other entry a term item; each entry is a record of the day.
     Public Sub New(ByVal connection As String, ByVal scheduleDate As Date, ParamArray ByVal sources() As Object)
         _connection = connection
         Me.ScheduleDate = scheduleDate.Date
         State = LoadState.Normal
+        If String.IsNullOrEmpty(connection) Then Return
+        Dim lookups = If(sources, New Object() {})
+        Sheet = New AttendanceRecord4(connection, Me.ScheduleDate, lookups.OfType(Of ChargeLookup).FirstOrDefault(), lookups.OfType(Of PageItemCollection).FirstOrDefault(), lookups.OfType(Of PageCollection).FirstOrDefault(), lookups.OfType(Of NodeCollection).FirstOrDefault())
+        For Each entry As IRecordBase In Sheet.Entries
+            Dim record As AttendanceRecord = TryCast(entry, AttendanceRecord)
+            Items.Add(If(record IsNot Nothing, GroupItem.CreateGroupItem(record, Me), New ContainerItem(entry, Me) With {.Record = entry}))
+            AddRecord(entry)
+        Next
     End Sub
+
+    ' The data layer's sheet of the day the lessons were loaded from (Nothing for a day of no file).
+    Public ReadOnly Property Sheet As AttendanceRecord4
 
     Public Shared Function Load(ByVal connection As String, ByVal codes As Object, ByVal scheduleDate As Date, ParamArray ByVal sources() As Object) As AttendanceStatus
         Return New AttendanceStatus(connection, scheduleDate, sources)
