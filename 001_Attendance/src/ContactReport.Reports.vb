@@ -43,6 +43,20 @@ Partial Public Class ContactReport
         End Set
     End Property
 
+    Private ReadOnly _captions As New Dictionary(Of RequestField, String)
+
+    ' The caption the reports window shows over a filter value (empty when the report names none).
+    Public Overloads Property Caption(ByVal field As RequestField) As String
+        Get
+            Dim text As String = ""
+            _captions.TryGetValue(field, text)
+            Return text
+        End Get
+        Set(ByVal value As String)
+            _captions(field) = value
+        End Set
+    End Property
+
     Public Property Fields As Integer
     Public Property Parts As RequestPart
     Public Property Actions As Integer

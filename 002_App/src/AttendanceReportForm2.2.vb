@@ -258,6 +258,7 @@ Partial Public Class AttendanceReportForm2
                     currentDate = currentDate.AddDays(1)
                 Loop
                 .Calendar = _entryList
+                .AttendanceRecords = _entryList.Sheets()
             End If
 
             ' The record is filled only after the calendar is built, because the fill uses the day

@@ -10,6 +10,15 @@ Public Class CalendarModel
         Return Find(Function(s) s.ScheduleDate = day.Date)
     End Function
 
+    ' The data layer's sheets of the loaded days, as its reports read them (AttendanceRecords).
+    Public Function Sheets() As DocumentCollection
+        Dim result As New DocumentCollection
+        For Each status As AttendanceStatus In Me
+            If status.Sheet IsNot Nothing Then result.AddUnique(status.Sheet)
+        Next
+        Return result
+    End Function
+
     Public Function GetStatus(ByVal day As Date) As AttendanceStatus
         Return FindByDate(day)
     End Function
