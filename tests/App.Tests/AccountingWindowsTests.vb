@@ -199,6 +199,87 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
+    ' Reports hub: each report builds through its data-layer report from the file: the week's and the month's day
+    ' sheets and the chosen day's sheet (their SQL hidden, none holds a lesson), the file's class types; the pay
+    ' period's report stops on its hidden SQL and says so.
+    <Fact>
+    Public Sub EachReportOfTheHubBuildsFromTheFile()
+        Using s As New Session
+            DataLayerTests.Insert("x""" & AppContext.AppDatabase.FilePath & """", "INSERT INTO tblClassTypes (IDLITSTerm, E11510) VALUES (1, 'Piano'), (1, 'Choir')")
+            AppContext.ShowWarnings = True
+            Dim f = DirectCast(s.Open("OpenProductList"), AttendanceReportForm2)
+            Dim context = GetType(AttendanceReportForm2).GetField("_context", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim build = Function(choice As RadioButton) As ContactReport
+                            f.SectionTabs.SelectedTab = f.LayoutTab
+                            For Each r In {f.LayoutOption1, f.LayoutOption2, f.SmallRadioButton, f.LargeRadioButton, f.MediumRadioButton, f.OtherRadioButton}
+                                r.Checked = r Is choice
+                            Next
+                            f.BuildButton.PerformClick()
+                            f.SaveButton.PerformClick()
+                            Return DirectCast(context.GetValue(f), ContactReport)
+                        End Function
+            f.StartDatePicker.Value = #3/15/2027#
+            Dim week = Assert.IsType(Of PhoneContactType)(build(f.LayoutOption1))
+            Assert.Equal(Enumerable.Range(0, 8).Select(Function(d) #3/15/2027#.AddDays(d)), DirectCast(week.Calendar, CalendarModel).Select(Function(d) d.ScheduleDate))
+            Assert.Equal(8, week.AttendanceRecords.Count)
+            Assert.Empty(week.Items)
+            Assert.IsType(Of LockedState)(build(f.LayoutOption2))
+            Assert.Empty(Assert.IsType(Of FaxContactType)(build(f.SmallRadioButton)).Items)
+            f.MonthPicker.Value = #2/10/2027#
+            Assert.Equal(28, Assert.IsType(Of MobileContactType)(build(f.LargeRadioButton)).AttendanceRecords.Count)
+            Assert.False(f.ErrorLabel.Visible)
+            Assert.IsType(Of PagerContactType)(build(f.MediumRadioButton))
+            Assert.True(f.ErrorLabel.Visible)
+            Assert.Equal(StringTable.GetString(218055), f.ErrorLabel.Text)
+            Dim types = Assert.IsType(Of OtherContactType)(build(f.OtherRadioButton))
+            Assert.Equal({"Piano", "Choir"}, CType(types.Items, IEnumerable).Cast(Of ContactRecord2).Select(Function(t) t.Title))
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Monthly attendance summary: each day of the month is loaded through the data layer's sheet of the day, whose
+    ' SQL is hidden (README): no day holds a lesson, so Generate shows nothing.
+    <Fact>
+    Public Sub TheSummaryLoadsEachDayThroughItsSheet()
+        Using s As New Session
+            Dim day As New AttendanceStatus(s.Cs, #3/15/2027#)
+            Assert.NotNull(day.Sheet)
+            Assert.Empty(day.Items)
+            Dim f = DirectCast(s.Open("OpenTaxRates"), AttendanceReportForm)
+            s.Inspect = Sub(preview) preview.Tag = Nothing
+            f.DateTimePickerMonth.Value = #3/1/2027#
+            f.ButtonGenerateList.PerformClick()
+            Assert.Equal(0, s.Inspected)
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Deposits: Export saves the batch's grid as a workbook where the save dialog points.
+    <Fact>
+    Public Sub TheDepositsAreExportedToAWorkbook()
+        Using s As New Session
+            Dim f = DirectCast(s.Open("OpenInvoiceEntry"), DepositBatchForm)
+            Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
+            f.SaveDialog.FileName = file
+            ' The save dialog is answered OK, the session's box closer held meanwhile.
+            Dim closer = DirectCast(GetType(Session).GetField("_b", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(s), Timer)
+            closer.Stop()
+            Using accept As New Timer With {.Interval = 50}
+                AddHandler accept.Tick, Sub()
+                                            Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal AndAlso o.GetType().Assembly Is GetType(Form).Assembly)
+                                            If d Is Nothing Then Return
+                                            GetType(FileDialog).GetMethod("OnFileOk", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.SaveDialog, {New ComponentModel.CancelEventArgs()})
+                                            d.Close()
+                                        End Sub
+                accept.Start()
+                f.ExportButton.PerformClick()
+            End Using
+            closer.Start()
+            Assert.Equal({"c50cf16b199c7e541bbacef89780873"}, WorkbookImporter.GetSheetNames(file).Cast(Of String))
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
     ' Without the write right only the reports hub opens from the Accounting page; Alt+Shift+V opens the attendance roster.
     <Fact>
     Public Sub AccountingCommandsNeedTheWriteRight()
