@@ -2,12 +2,12 @@
 Public Class DetailBinder
     Inherits ReportList(Of ResultRecord)
 
-    ' The term's private lessons as the data layer keeps them (its bookings of the term), each
+    ' The term's (a Dispatcher's or an id's) private lessons as the data layer keeps them (its bookings of the term), each
     ' joined to its student, teacher, studio and instrument in the lists handed on in that order.
     Public Sub Setup(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
         Clear()
         If term Is Nothing Then Return
-        For Each booking As Attachment In New ReservationList(connection, term.Id)
+        For Each booking As Attachment In New ReservationList(connection, If(TypeOf term Is Integer, term, term.Id))
             Add(BookCopy.FromBooking(booking, sources))
         Next
     End Sub

@@ -7,7 +7,7 @@ Public Class DetailRecordSet
     Public Sub Prepare(ByVal connection As String, ByVal term As Object, ParamArray ByVal sources() As Object)
         Clear()
         If term Is Nothing Then Return
-        For Each node As HierarchyNode In New PeriodCollection(connection, term.Id)
+        For Each node As HierarchyNode In New PeriodCollection(connection, If(TypeOf term Is Integer, term, term.Id))
             Add(BookCopy.FromClass(node, sources))
         Next
     End Sub

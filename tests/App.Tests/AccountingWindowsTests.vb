@@ -309,6 +309,20 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
+    ' Side bar > Payment manager and Post-dated cheques, with a school year of id 1: each window's Load reads the term's
+    ' private lessons by that id and stops on the bookings' hidden SQL (README), not on reading the id as a term.
+    <Fact>
+    Public Sub PaymentManagerAndPostDatedChequesLoadTheTermsLessons()
+        Using s As New Session
+            AppContext.Codes.Id = 1
+            Assert.IsType(Of PaymentListForm)(s.Open("OpenSupplierList"))
+            Assert.IsType(Of ExportForm)(s.Open("OpenStockLevels"))
+            Assert.Equal(2, s.Errors.Count)
+            Assert.All(s.Errors, Sub(e) Assert.Contains("E38695E352711E38756", e.Message))
+            Assert.Empty(s.Boxes)
+        End Using
+    End Sub
+
     ' Without the write right only the reports hub opens from the Accounting page; Alt+Shift+V opens the attendance roster.
     <Fact>
     Public Sub AccountingCommandsNeedTheWriteRight()
