@@ -9,6 +9,11 @@ Public Class PrintableRichTextBox
         ByVal wp As Integer, ByRef lp As FormatRange) As IntPtr
     End Function
 
+    <DllImport("USER32.DLL", EntryPoint:="SendMessage", CharSet:=CharSet.Auto)> _
+    Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer, _
+        ByVal wp As Integer, ByVal lp As IntPtr) As IntPtr
+    End Function
+
     Private Const EM_FORMATRANGE As Integer = 1081
     Private Const WM_USER As Integer = 1024
 
@@ -64,7 +69,7 @@ Public Class PrintableRichTextBox
         Dim wParam As Integer = 1
 
         SendMessage(Me.Handle, PrintableRichTextBox.EM_FORMATRANGE, wParam, fmt)
-        SendMessage(Me.Handle, PrintableRichTextBox.EM_FORMATRANGE, 0, Nothing)
+        SendMessage(Me.Handle, PrintableRichTextBox.EM_FORMATRANGE, 0, IntPtr.Zero)
 
         g.ReleaseHdc(hdc)
 
