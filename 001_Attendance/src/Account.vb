@@ -1080,7 +1080,7 @@ Partial Public Class Account
             Dim dtDue As Date
             If m_Account.Queries.HasPendingEntry() Then Return False
 
-            recent = From rec In m_Account.Entries Where CType(rec, IRankedItem).Active(Nothing) And rec.IsActive And DirectCast(rec, Attachment).IsSettled(Nothing) Select rec
+            recent = From rec In m_Account.Entries Where CType(rec, IRankedItem).Active(Nothing) AndAlso rec.IsActive AndAlso TypeOf rec Is Attachment AndAlso DirectCast(rec, Attachment).IsSettled(Nothing) Select rec
             iCount = recent.Count()
             If iCount <= 0 Then Return False
 
@@ -1149,7 +1149,7 @@ Partial Public Class Account
 
         Public Function CountMatching(Optional ByVal bActive As Boolean = True) As Integer
             If m_Account.Entries Is Nothing Then Return 0
-            Dim iCount As Integer = (From rec In m_Account.Entries Where CType(rec, IRankedItem).Active(Nothing)).Count()
+            Dim iCount As Integer = (From rec In m_Account.Entries Where CType(rec, IRankedItem).Active(Nothing) = bActive).Count()
             Return iCount
         End Function
 
@@ -1210,7 +1210,7 @@ Partial Public Class Account
             filtered = From rec In m_Account.Entries Where rec.Level = Priority.Low And rec.IsActive = bActive
             bFound = False
             dtMonthStart = DateSerial(StartDate.Year, StartDate.Month, 1)
-            Do While dtCurrent > dtMonthStart
+            Do While dtCurrent >= dtMonthStart
                 iWeekday = DatePart(DateInterval.Weekday, dtCurrent, FirstDayOfWeek.Monday) - 1
                 For Each item In filtered
                     ' This checks against the item's end date, not its start date as
@@ -1220,7 +1220,7 @@ Partial Public Class Account
                         Exit Do
                     End If
                 Next
-                dtCurrent = dtCurrent.AddDays(-1)
+                If dtCurrent > dtMonthStart Then dtCurrent = dtCurrent.AddDays(-1) Else Exit Do
             Loop
             If bFound Then
                 Return dtCurrent
