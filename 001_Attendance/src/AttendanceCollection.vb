@@ -215,12 +215,12 @@ Public Class AttendanceCollection
             itemMonth = DateSerial(itemMonth.Year, itemMonth.Month, 1)
             If currentMonth <> itemMonth Then
                 ' A month change adds through the base AddUnique, which skips the name check
-                ' below; items in the same month go through the name check against the whole
-                ' collection, not just that month.
+                ' below; items in the same month go through the name check against the items of
+                ' that month only.
                 DirectCast(monthlyStudentItems, BaseCollection(Of AttendanceRecord)).AddUnique(item)
                 currentMonth = itemMonth
             Else
-                monthlyStudentItems.AddUnique(item)
+                If Not HasNameInMonth(monthlyStudentItems, item, itemMonth) Then DirectCast(monthlyStudentItems, BaseCollection(Of AttendanceRecord)).AddUnique(item)
             End If
         Next
         For Each item As AttendanceRecord In monthlyStudentItems
@@ -276,7 +276,7 @@ Public Class AttendanceCollection
                 DirectCast(monthlyStudentItems, BaseCollection(Of AttendanceRecord)).AddUnique(item)
                 currentMonth = itemMonth
             Else
-                monthlyStudentItems.AddUnique(item)
+                If Not HasNameInMonth(monthlyStudentItems, item, itemMonth) Then DirectCast(monthlyStudentItems, BaseCollection(Of AttendanceRecord)).AddUnique(item)
             End If
         Next
         For Each item As AttendanceRecord In monthlyStudentItems
@@ -302,6 +302,14 @@ Public Class AttendanceCollection
         Next
         MyBase.AddUnique(record)
     End Sub
+
+    Private Shared Function HasNameInMonth(ByVal items As AttendanceCollection, ByVal record As AttendanceRecord, ByVal month As Date) As Boolean
+        For Each item As AttendanceRecord In items
+            Dim itemDate As Date = item.Session.Date
+            If DateSerial(itemDate.Year, itemDate.Month, 1) = month AndAlso String.Compare(item.StudentName, record.StudentName) = 0 Then Return True
+        Next
+        Return False
+    End Function
 
     Public Function SortItems() As AttendanceCollection
         Dim comparer As IComparer(Of AttendanceRecord) = New ItemKeyComparer()
