@@ -491,6 +491,7 @@ Partial Public Class AttendanceRecord
             Return _isLocked
         End Get
         Set(ByVal value As Boolean)
+            If _isLocked <> value Then _isDirty2 = True
             _isLocked = value
         End Set
     End Property
@@ -501,6 +502,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Boolean)
             _isExcused = value
+            _isDirty2 = True
         End Set
     End Property
 
@@ -579,10 +581,11 @@ Partial Public Class AttendanceRecord
 
     Public Property DurationMinutes As Byte Implements IRecordBase.DurationMinutes
         Get
-            Return CByte((_endPeriod - _startPeriod) * 15)
+            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(_endPeriod) - CInt(_startPeriod)) * 15)))
         End Get
         Set(ByVal value As Byte)
             _endPeriod = _startPeriod + CByte(Math.Truncate(value / 15))
+            _isDirty2 = True
         End Set
     End Property
 
