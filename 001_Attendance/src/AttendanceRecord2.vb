@@ -871,8 +871,8 @@ Partial Public Class AttendanceRecord2
                     .Group = firstGroup
                     .Lane = firstGroup.Id22
 
-                    .Group = secondGroup
-                    .Lane = secondGroup.Id22
+                    .IRecordBase_Group = secondGroup
+                    .IRecordBase_Lane = secondGroup.Id22
 
                 Case SessionType.Attended
                     If attended Is Nothing Then
@@ -1083,7 +1083,8 @@ Partial Public Class AttendanceRecord2
     End Function
 
     ''' <summary>
-    ''' Points every session entry whose Lane equals this record's Lane at this record's Group. It
+    ''' Points every session entry whose Lane equals this record's Lane at the group held through
+    ''' IRecordBase.Group. It
     ''' requires Kind SpecialReplace, a Group and a positive Lane. IsAttached and NeedsReview are
     ''' reset before the Lane and entries checks.
     ''' </summary>
@@ -1101,9 +1102,9 @@ Partial Public Class AttendanceRecord2
         End If
 
         Dim schID As Integer = Me.Lane
-        Dim mtID As Integer = Me.Lane
+        Dim mtID As Integer = Me.IRecordBase_Lane
         Dim originalscheduleforthismeeting As PhoneCallRecord = Me.Group
-        Dim theschedule As PhoneCallRecord = Me.Group
+        Dim theschedule As PhoneCallRecord = Me.IRecordBase_Group
         Me.IsAttached = False
         Me.NeedsReview = False
         If schID <= 0 OrElse mtID <= 0 Then Exit Sub
