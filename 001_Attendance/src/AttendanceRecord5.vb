@@ -518,6 +518,7 @@ Partial Public Class AttendanceRecord5
             ' becomes 3 slots and reads back as 45. The end slot is always computed from the
             ' current start slot, so set StartSlot or StartTime before Duration.
             Me._endSlot = Me._startSlot + CByte(Math.Truncate(value / 15))
+            Me._isDirty2 = True
         End Set
     End Property
 
