@@ -385,7 +385,7 @@ Public Class AttendanceReport3
             Dim column As Integer = Me.FindDateColumn(lessonDate, headerRow)
             Dim isChanged As Boolean = lesson.CurrentStudent.State = AttendanceRecord4.RecordState.Changed
 
-            If column > 0 Then
+            If column >= 0 Then
                 column += firstWeekColumn
                 ' A changed record shows its own mark in place of the caption. Otherwise a value
                 ' of 255 leaves the cell blank, and CByte throws for values outside 0 to 255.
