@@ -412,6 +412,8 @@ Partial Public Class CachedPage
 
         ' Nothing to write unless the record is new, changed or marked for deletion.
         If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        ' A deleted record that is no longer dirty was removed by an earlier Save.
+        If _isDeleted And Not _isDirty2 Then Exit Sub
 
         conn = New OleDbConnection(connectionString)
         sql = ""
