@@ -77,6 +77,7 @@ Public Class Category
 
             'Mark the object as unitialised
             _exists = False
+            Throw
 
         Finally
 
@@ -177,6 +178,11 @@ Public Class Category
             Exit Sub
         End If
 
+        'A new object that has been deleted was never written, so there is nothing to remove
+        If _isDeleted And _isNew2 Then
+            Exit Sub
+        End If
+
         Dim command As OleDb.OleDbCommand
         Dim connection As New OleDb.OleDbConnection(connectionString)
 
@@ -198,7 +204,7 @@ Public Class Category
             connection.Open()
 
 
-            ' Deletion is tested first, so a deleted object is removed even if it is also new or
+            ' Deletion is tested first, so a deleted object is removed even if it is also
             ' changed.
             If _isDeleted Then
 
