@@ -182,12 +182,12 @@ Partial Public Class ContactRecord2
 
             ' These flags are cleared only after every column has been read; clearing them after
             ' the Code and Reference setters stops a freshly loaded record from looking changed.
-            ' If any read throws, the method returns before this point, so the fields read so far
-            ' keep their values and the flags stay as they were.
+            ' If any read throws, the exception is passed on to the caller before this point, so
+            ' the flags stay as they were.
             _isNew2 = False
             _isDirty2 = False
         Catch ex As Exception
-            Return
+            Throw
         End Try
 
     End Sub
