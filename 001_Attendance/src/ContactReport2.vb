@@ -280,7 +280,7 @@ Public Class ContactReport2
 
 				If EndIndex >= StartIndex Then
 
-					Dim Replacable As String = NewDocumentContent.Substring(StartIndex, EndIndex - StartIndex + 1)
+					Dim Replacable As String = NewDocumentContent.Substring(StartIndex, EndIndex - StartIndex + 3)
 					Dim Replacement As String = ConvertHoursRegionToHoursText(Replacable)
 
 					' Replace swaps every identical copy of the region at once, so repeated
@@ -318,7 +318,7 @@ Public Class ContactReport2
 
 				If EndIndex >= StartIndex Then
 
-					Dim Replacable As String = NewDocumentContent.Substring(StartIndex, EndIndex - StartIndex + 1)
+					Dim Replacable As String = NewDocumentContent.Substring(StartIndex, EndIndex - StartIndex + 3)
 					Dim Replacement As String = ConvertTherapietGroupRegionToTherapietGroupText(Replacable)
 
 					NewDocumentContent = NewDocumentContent.Replace(Replacable, Replacement)
@@ -352,7 +352,7 @@ Public Class ContactReport2
 
 				If EndIndex >= StartIndex Then
 
-					Dim Replacable As String = NewDocumentContent.Substring(StartIndex, EndIndex - StartIndex + 1)
+					Dim Replacable As String = NewDocumentContent.Substring(StartIndex, EndIndex - StartIndex + 3)
 					Dim Replacement As String = ConvertTeilnehmerTableRegionToTeilnehmerTableText()
 
 					NewDocumentContent = NewDocumentContent.Replace(Replacable, Replacement)
@@ -386,7 +386,7 @@ Public Class ContactReport2
 
 				If EndIndex >= StartIndex Then
 
-					Dim Replacable As String = NewDocumentContent.Substring(StartIndex, EndIndex - StartIndex + 1)
+					Dim Replacable As String = NewDocumentContent.Substring(StartIndex, EndIndex - StartIndex + 3)
 					Dim Replacement As String = ConvertRemindersRegionToRemindersText()
 
 					NewDocumentContent = NewDocumentContent.Replace(Replacable, Replacement)
@@ -432,7 +432,7 @@ Public Class ContactReport2
 
 				If EndIndex >= StartIndex Then
 
-					Dim Replacable As String = DocumentContent.Substring(StartIndex, EndIndex - StartIndex + 1)
+					Dim Replacable As String = DocumentContent.Substring(StartIndex, EndIndex - StartIndex + 3)
 					Dim Replacement As String = DateValue.ToString(DateFormat)
 
 					DocumentContent = DocumentContent.Replace(Replacable, Replacement)
