@@ -69,8 +69,8 @@ Public Class DependencyCollection
         'Query all the items we need
         Dim pages =
         From item In Me
-                       Where TypeOf item Is AttendanceRecord5 Or
-                             TypeOf item Is Attachment And
+                       Where (TypeOf item Is AttendanceRecord5 Or
+                             TypeOf item Is Attachment) And
                              Not item.Parent Is Nothing
             Select item.Parent.Cache
 
