@@ -105,7 +105,7 @@ Public Class DocumentCollection
 
             If period > 0 Then filter = EmbeddedStrings.ReadString(8603) & period
 
-            Dim command As New OleDb.OleDbCommand(sql, connection)
+            Dim command As New OleDb.OleDbCommand(sql & filter, connection)
             Dim reader As OleDb.OleDbDataReader = Nothing
 
             reader = command.ExecuteReader()
