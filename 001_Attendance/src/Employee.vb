@@ -111,6 +111,7 @@ Public Class Page2
         End Get
         Set(ByVal value As Integer)
             m_index_id = value
+            _isDirty2 = True
         End Set
     End Property
 
@@ -135,9 +136,10 @@ Public Class Page2
             Return m_enum_type
         End Get
         Set(ByVal value As Status2)
-            ' This does not set the dirty flag, so a Status change on its own is skipped by Save.
+            ' This sets the dirty flag, so a Status change on its own is written by Save.
             ' The same holds for SortOrder.
             m_enum_type = value
+            _isDirty2 = True
         End Set
     End Property
 
@@ -289,10 +291,10 @@ Public Class Page2
         Dim conn As OleDbConnection = New OleDbConnection(connection_string)
         Try
             conn.Open()
-            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid<>" & CStr(obj.Id22)
+            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid=" & CStr(obj.Id22)
             Dim comm As OleDbCommand = New OleDbCommand(qry, conn)
             Dim count As Integer = CInt(comm.ExecuteScalar)
-            ' This is True only when no row has an indexid other than obj.Id22, which includes an
+            ' This is True only when no row has an indexid equal to obj.Id22, which includes an
             ' empty table. Errors return False.
             Return (count = 0)
         Catch ex As Exception
@@ -308,6 +310,8 @@ End Class
 
 Public Class PageCollection3
     Inherits JasperDataLayer.BaseCollection(Of Page2)
+
+    Private m_filter_column As String = "id"
 
 #Region " Constructors "
     Public Sub New()
@@ -325,10 +329,13 @@ Public Class PageCollection3
         ' A Nothing parent leaves the collection empty and never touches the database.
         If Parent Is Nothing Then Return
 
+        m_filter_column = "indexid"
         PopulateFromDB(connection_string, Parent.Id22)
 
-        ' Only the first loaded page gets the parent reference.
-        If Me.Count > 0 Then Me(0).SetParent(Parent)
+        ' Every loaded page gets the parent reference.
+        For Each child As Page2 In Me
+            child.SetParent(Parent)
+        Next
     End Sub
 #End Region
 
@@ -353,8 +360,8 @@ Public Class PageCollection3
             conn.Open()
 
             Dim qry As String = "SELECT * FROM employee"
-            ' The value filters on the id column. Zero or a negative value loads every row.
-            If SortOrder > 0 Then qry = qry & " WHERE id=" & CStr(SortOrder)
+            ' The value filters on the id column, or on indexid for a parent. Zero or a negative value loads every row.
+            If SortOrder > 0 Then qry = qry & " WHERE " & m_filter_column & "=" & CStr(SortOrder)
             ' This text is appended after the optional WHERE clause, so it must be SQL that can
             ' follow it.
             qry &= EmbeddedStrings.ReadString(13358)
