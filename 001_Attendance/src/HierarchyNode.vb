@@ -181,6 +181,7 @@ Partial Public Class HierarchyNode
     Public Sub SaveTree(ByVal connectionString As String)
         Save(connectionString)
         If IsDeleted2 Then Exit Sub
+        If _isNew2 OrElse _isDirty2 Then Exit Sub
         Dim deletedEntries As New CatalogEntryCollection
         If Children IsNot Nothing Then
             For Each entry As CachedPage In Children
