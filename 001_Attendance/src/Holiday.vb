@@ -51,6 +51,7 @@ Partial Public Class Entry
     Public Sub Save(ByVal connectionstring As String)
         ' A clean, stored, undeleted entry costs no connection.
         If _isDirty2 = False And _isNew2 = False And _isDeleted = False Then Exit Sub
+        If _isDeleted = True And mint_ID <= 0 Then Exit Sub
         Dim oConn As New OleDbConnection(connectionstring)
         Dim sql As String = ""
         Try
@@ -81,6 +82,7 @@ Partial Public Class Entry
                 If mint_ID <= 0 Then mint_ID = NewID
                 _isDirty2 = False
                 _isNew2 = False
+                _isDeleted = False
             Else
                 Throw New Exception("Concurrent Access Violation, please refresh and try again")
             End If
@@ -166,7 +168,7 @@ Public Class EntryCollection
             Dim ExtraWhere As String = ""
             Dim Q As String = "Select * from " & Entry.TABLE_NAME
             If EntryID > 0 Then
-                Q = Q & " Where id=" & EntryID
+                Q = Q & " Where " & Entry.TABLE_PREFIX & "month=" & EntryID
             End If
             Q = Q & EmbeddedStrings.ReadString(62080)
             Dim cmd As New OleDbCommand(Q, oConn)
