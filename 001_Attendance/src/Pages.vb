@@ -219,7 +219,7 @@ Public Class Page3
             End If
 
         Catch ex As Exception
-            mExists = False
+            Throw
         Finally
             If conn.State = ConnectionState.Open Then
                 conn.Close()
