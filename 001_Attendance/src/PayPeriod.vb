@@ -214,12 +214,14 @@ Public Class PayPeriod
         End If
         Me.PaidTotal = Decimal.Zero
         Dim tmpTotalAmount As Decimal = Decimal.Zero
+        Dim rcNodesPaid As New NodeCollection
         For Each r As CallSchedule In Me.Statement
             ' The period's schedule is pushed to each entry before recalculating. Every entry
-            ' is visited, including repeats of a node.
+            ' is visited, including repeats of a node, but each node's amount is added once.
             r.Schedule = Me.Schedule
             r.Calculate()
-            If r.Included Then
+            If r.Included AndAlso Not rcNodesPaid.Contains(r.Node) Then
+                rcNodesPaid.AddUnique(r.Node)
                 tmpTotalAmount += r.PeriodAmount
             End If
         Next
