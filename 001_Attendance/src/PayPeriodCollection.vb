@@ -180,12 +180,12 @@ Public Class PayPeriodCollection
 
             Dim nextGap As Long = 0
             If nextPeriod IsNot Nothing Then
-                nextGap = DateDiff(DateInterval.Day, nextPeriod.StartDate, TargetPayPeriod.EndDate)
+                nextGap = DateDiff(DateInterval.Day, TargetPayPeriod.EndDate, nextPeriod.StartDate)
             End If
 
             If nextGap = 0 Then
                 Return Nothing
-            ElseIf priorGap > 1 Then
+            ElseIf nextGap > 1 Then
                 Return nextPeriod
             Else
                 Return Nothing
