@@ -178,12 +178,12 @@ Public Class PeriodCollection
         Dim result As New PeriodCollection
         Dim firstDay As Date = DateSerial(year, month, 1)
         ' The month must be 1 to 12, or DaysInMonth throws. Nodes overlapping the month are kept.
-        ' lastDay is midnight at the start of the last day, so for February 2024 a node starting
-        ' 29 February 08:00 is left out.
-        Dim lastDay As Date = DateSerial(year, month, DateTime.DaysInMonth(year, month))
+        ' lastDay is midnight at the end of the last day, so for February 2024 a node starting
+        ' 29 February 08:00 is kept.
+        Dim lastDay As Date = DateSerial(year, month, DateTime.DaysInMonth(year, month)).AddDays(1)
         Dim node As HierarchyNode
         For Each node In Me
-            If node.StartDate <= lastDay And node.EndDate >= firstDay Then result.AddUnique(node)
+            If node.StartDate < lastDay And node.EndDate >= firstDay Then result.AddUnique(node)
         Next
         Return result
     End Function
