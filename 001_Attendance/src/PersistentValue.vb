@@ -150,6 +150,8 @@ Public Class PersistentValue(Of T)
 							iEnum = PayPeriodFrequencyEnum.TwoWeeks
 						ElseIf sEnum = EmbeddedStrings.ReadString(54824) Then
 							iEnum = PayPeriodFrequencyEnum.OnceWeek
+						ElseIf sEnum = EmbeddedStrings.ReadString(55123) Then
+							iEnum = PayPeriodFrequencyEnum.Custom
 						End If
 						sSQL &= EmbeddedStrings.ReadString(10901) & iEnum.ToString() & EmbeddedStrings.ReadString(54714) & SqlText(_comment) & EmbeddedStrings.ReadString(10283)
 					ElseIf TypeOf _val Is AttendanceStatusEnum Then
