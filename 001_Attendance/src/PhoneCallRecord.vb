@@ -288,8 +288,8 @@ Partial Public Class PhoneCallRecord
 
     Public Shared Function IsEmptyRecord(ByVal record As PhoneCallRecord) As Boolean
         With record
-            If Not TextSearch.HasMinimumLength(.PrimaryPhone, 2) Then Return False
-            If Not TextSearch.HasMinimumLength(.SecondaryPhone, 2) Then Return False
+            If TextSearch.HasMinimumLength(.PrimaryPhone, 2) Then Return False
+            If TextSearch.HasMinimumLength(.SecondaryPhone, 2) Then Return False
         End With
         Return True
     End Function
