@@ -153,6 +153,7 @@ Public Class RecordEntity
         End Get
         Set(ByVal Value As Decimal)
             _weight = Value * 100
+            _isDirty2 = True
         End Set
     End Property
 
@@ -197,7 +198,7 @@ Public Class RecordEntity
                 _updatedAt.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(5147) &
                 _version & EmbeddedStrings.ReadString(5127) &
                 CInt(_weight) & EmbeddedStrings.ReadString(5135) &
-                _title & EmbeddedStrings.ReadString(10283)
+                If(_title, "").Replace("'", "''") & EmbeddedStrings.ReadString(10283)
         ElseIf _isDirty2 Then
             ' Update
             sql = EmbeddedStrings.ReadString(10288) &
@@ -207,7 +208,7 @@ Public Class RecordEntity
                 _updatedAt.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(10450) &
                 _version & EmbeddedStrings.ReadString(10481) &
                 CInt(_weight) & EmbeddedStrings.ReadString(5574) &
-                _title & EmbeddedStrings.ReadString(10498) & _id
+                If(_title, "").Replace("'", "''") & EmbeddedStrings.ReadString(10498) & _id
         End If
 
             Dim command As New OleDbCommand(sql,
