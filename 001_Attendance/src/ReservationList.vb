@@ -191,9 +191,9 @@ Public Class ReservationList
         Dim LastDay, FirstDay As DateTime
         Dim Result As New ReservationList
         FirstDay = DateSerial(ForYear, ForMonth, 1)
-        ' DaysInMonth throws for a month outside 1–12. LastDay is midnight at the start of the
-        ' last day, so an arrival at 31 Jan 14:00 falls outside January.
-        LastDay = DateSerial(ForYear, ForMonth, DateTime.DaysInMonth(ForYear, ForMonth))
+        ' DaysInMonth throws for a month outside 1–12. LastDay is the final tick of the last
+        ' day, so an arrival at 31 Jan 14:00 falls inside January.
+        LastDay = DateSerial(ForYear, ForMonth, DateTime.DaysInMonth(ForYear, ForMonth)).AddDays(1).AddTicks(-1)
         For Each Entity In Me
             ' Overlap test: a record spanning any part of the month is kept, not only records that
             ' start in it.
