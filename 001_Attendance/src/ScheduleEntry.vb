@@ -187,7 +187,7 @@ Public Class ScheduleEntry
             Dim colRecords As New RecordCollection(strPath, SourceDB.Id22, -1, -1, -1)
             ' The target's linked records are removed first so the copies don't sit beside old
             ' ones. This delete stays in effect even if a copy below fails.
-            DeleteEntry(strPath, TargetDB.Id22)
+            If DeleteEntry(strPath, TargetDB.Id22) < 0 Then Return -1 ' failed
 
             For Each srcAttachment As Attachment In colReservations
                 Dim NewAttachment As New Attachment
@@ -235,9 +235,9 @@ Public Class ScheduleEntry
         Dim blnFound As Boolean = False
         Dim item As ChangeHandler
         For Each item In _subscribers
-            ' This compares delegate references. Two delegates made separately for the same method
-            ' are different objects, so both get added.
-            If item Is Sub1 Then
+            ' This compares delegate targets and methods. Two delegates made separately for the
+            ' same method compare equal, so only the first gets added.
+            If Object.Equals(item, Sub1) Then
                 blnFound = True
                 Exit For
             End If
