@@ -379,7 +379,7 @@ Public Class WeeklyAttendanceReport
                     ' All fields are set before Add because Add boxes a copy of the structure.
                     ' Assigning a field afterwards would not reach the stored tracker.
                     oNewLine = New RowTracker(Nothing)
-                    oNewLine.CellFilled(iSecLine) = True
+                    If iSecLine >= 0 Then oNewLine.CellFilled(iSecLine) = True
                     oNewLine.Source = oSectionDate
                     oLines.Add(oNewLine)
                 End If
@@ -406,7 +406,7 @@ Public Class WeeklyAttendanceReport
                     sText = oSectionDate.Caption
                     SectionForTeacher(iDay).Body.Cell(iRow, iSecLine + iTableCol).RenderText.Text = sText
 
-                    If sText Is EmbeddedStrings.ReadString(14796) Then
+                    If sText = EmbeddedStrings.ReadString(14796) Then
                         ' This caption uses the same font as the attended code in the legend.
                         SectionForTeacher(iDay).Body.Cell(iRow, iSecLine + iTableCol).StyleTableCell.Font = New Font("Arial Unicode MS", 8, FontStyle.Bold)
                     Else
