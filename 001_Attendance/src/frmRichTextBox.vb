@@ -50,13 +50,13 @@ Public Class RichTextConverter
         Dim styles As String = ""
         Dim extra As String = ""
         If font.Italic = True Then
-            styles += "\i0"
+            styles += "\i"
         End If
         If font.Bold = True Then
-            styles += "\b0"
+            styles += "\b"
         End If
         If font.Underline = True Then
-            styles += "\ul0"
+            styles += "\ul"
         End If
         result += styles
         Return result
@@ -78,6 +78,17 @@ Public Class RichTextConverter
         Return False
     End Function
 
+    Private Function AlignmentCode(ByVal align As HorizontalAlignment) As String
+        Select Case align
+            Case HorizontalAlignment.Center
+                Return "c"
+            Case HorizontalAlignment.Right
+                Return "r"
+            Case Else
+                Return "l"
+        End Select
+    End Function
+
     ' This method will render the rtf code.
     Private Function RenderRtf() As String
         Dim markup As String = "{"
@@ -93,12 +104,12 @@ Public Class RichTextConverter
             position = index
             textBox.Select(position, 1)
             If position = 0 Then
-                markup += "\pard\q" + textBox.SelectionAlignment.ToString + " "
+                markup += "\pard\q" + AlignmentCode(textBox.SelectionAlignment) + " "
                 alignment = textBox.SelectionAlignment
             Else
                 If textBox.SelectionAlignment <> alignment Then
                     markup += "\par"
-                    markup += "\pard\q" + textBox.SelectionAlignment.ToString + " "
+                    markup += "\pard\q" + AlignmentCode(textBox.SelectionAlignment) + " "
                     alignment = textBox.SelectionAlignment
                 End If
             End If
