@@ -41,7 +41,7 @@ Partial Public Class ReportForm
         ' The report binds to this view rather than the table, so this sort sets the print order.
         dv.Sort = ResourceStrings.GetString(14342)
         Try
-            Dim frmReportViewer As New PrintPreviewForm
+            Using frmReportViewer As New PrintPreviewForm
 
             Me.LoadReport(ResourceStrings.GetString(13667))
 
@@ -82,8 +82,9 @@ Partial Public Class ReportForm
                     Dim dr As DialogResult = frmReportViewer.ShowDialog()
                 End If
             Catch ex As Exception
-                MsgBox(ex.InnerException.Message)
+                MsgBox(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
             End Try
+            End Using
         Catch ex As Exception
             MsgBox(ResourceStrings.GetString(14132), MsgBoxStyle.Critical, ResourceStrings.GetString(14262))
             Me.ResetReport()
