@@ -97,6 +97,8 @@ Partial Public Class AttendanceForm
 					document.DayLists
 
 				If dayLists Is Nothing Then
+					.Redraw = True
+					_canEdit = True
 					Exit Sub
 				End If
 
@@ -112,8 +114,10 @@ Partial Public Class AttendanceForm
 						Continue For
 					End If
 
-					Dim firstEntry As PageDocument.DayEntry = _
-						DirectCast(dayList(0), PageDocument.DayEntry)
+					Dim firstEntry As PageDocument.DayEntry = Nothing
+					If dayList.Count > 0 AndAlso TypeOf dayList(0) Is PageDocument.DayEntry Then
+						firstEntry = DirectCast(dayList(0), PageDocument.DayEntry)
+					End If
 
 					For Each item As Object In dayList
 						If Not TypeOf item Is PageDocument _
@@ -371,7 +375,7 @@ Partial Public Class AttendanceForm
 		End If
 
 		Dim range As CellRange
-		For columnIndex As Integer = 0 To DetailGrid.Cols.Count
+		For columnIndex As Integer = 0 To DetailGrid.Cols.Count - 1
 			range = DetailGrid.GetCellRange(dateRow.Index, columnIndex)
 			If TypeOf range.UserData Is Date AndAlso CDate(range.UserData) = targetDate Then
 				Return columnIndex
@@ -400,8 +404,9 @@ Partial Public Class AttendanceForm
 	End Sub
 
 	Private Sub OnGridCellClick(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles DetailGrid.CellButtonClick
-		If TypeOf DetailGrid(e.Row, e.Col) Is LessonRecord Then
-			EditItem(CType(DetailGrid(e.Row, e.Col), LessonRecord))
+		Dim cellData As Object = DetailGrid.GetCellRange(e.Row, e.Col).UserData
+		If TypeOf cellData Is LessonRecord Then
+			EditItem(CType(cellData, LessonRecord))
 		End If
 	End Sub
 
