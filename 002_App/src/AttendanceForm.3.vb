@@ -7,12 +7,12 @@ Partial Public Class AttendanceForm
 #End Region
 
     ''' <summary>
-    ''' Runs on double-click, not on selection change. It reads the current cell's value, not its
-    ''' UserData, so the editor opens only when the cell value itself is a LessonRecord.
+    ''' Runs on double-click, not on selection change. It reads the current cell's UserData, so
+    ''' the editor opens only when the cell's UserData is a LessonRecord.
     ''' </summary>
     Private Sub OnGridSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DetailGrid.DoubleClick
-        If TypeOf DetailGrid(DetailGrid.Row, DetailGrid.Col) Is LessonRecord Then
-            Me.EditItem(DirectCast(DetailGrid(DetailGrid.Row, DetailGrid.Col), LessonRecord))
+        If TypeOf DetailGrid.GetCellRange(DetailGrid.Row, DetailGrid.Col).UserData Is LessonRecord Then
+            Me.EditItem(DirectCast(DetailGrid.GetCellRange(DetailGrid.Row, DetailGrid.Col).UserData, LessonRecord))
         End If
     End Sub
 
@@ -209,6 +209,7 @@ Partial Public Class AttendanceForm
             End If
         Catch ex As Exception
             MsgBox(StringTable.GetString(2284), MsgBoxStyle.Critical, StringTable.GetString(2482))
+            Return False
         End Try
         Me.ShowDetails(record)
         Me.UpdateSummaryLabels()
