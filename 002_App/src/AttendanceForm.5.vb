@@ -52,6 +52,7 @@ Partial Public Class AttendanceForm
         dialog._reportLayout = _teacherInfo
 
         Dim result = dialog.ShowDialog
+        dialog.Dispose()
     End Sub
 
     ''' <summary>
@@ -90,7 +91,7 @@ Partial Public Class AttendanceForm
     End Sub
 
     Private Sub AddNewPage()
-        Dim dialog As New NewPageDialog
+        Using dialog As New NewPageDialog
         dialog.PayPeriods = _payPeriodCollection
         dialog._payPeriodFrequency = _payPeriodFrequency
         dialog.IsNewEntry = True
@@ -105,6 +106,7 @@ Partial Public Class AttendanceForm
             LoadPayPeriods()
             LoadEmployeeGrid()
         End If
+        End Using
     End Sub
 
     Private Sub DeletePage()
@@ -168,6 +170,7 @@ Partial Public Class AttendanceForm
         Try
             _currentOrder.Save(AppContext.AppDatabase.Connection)
         Catch ex As Exception
+            _currentOrder.IsFinalized = False
             Dim result = MsgBox(StringTable.GetString(10419), MsgBoxStyle.Critical, StringTable.GetString(11134))
             Exit Sub
         End Try
