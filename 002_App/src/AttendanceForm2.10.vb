@@ -400,7 +400,7 @@ Partial Public Class AttendanceForm2
             Exit Sub
         End If
 
-        Dim swapForm As New ScheduleSwapForm
+        Using swapForm As New ScheduleSwapForm
         swapForm.Request = Attendance
 
         Dim currentSelectedRow As ResultRecord
@@ -420,6 +420,7 @@ Partial Public Class AttendanceForm2
         End If
 
         Dim result As DialogResult = swapForm.ShowDialog()
+        End Using
 
     End Sub
 
