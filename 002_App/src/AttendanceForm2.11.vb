@@ -68,7 +68,6 @@ Partial Public Class AttendanceForm2
             If CType(hr, ScheduleItem).ClassDay = ClassDay Then
 
                 CType(hr, ScheduleItem).Instructor = School_Calendar
-                CType(hr, ScheduleItem).ClassDay = PeriodId
 
             End If
         Next
