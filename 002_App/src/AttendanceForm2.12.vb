@@ -71,9 +71,9 @@ Partial Public Class AttendanceForm2
             Dim RowIntex As Byte = lc.LastDay
             Dim Emp As Category = lc.Employee
             Dim LastRowIndex As Integer = GetCategoryColumn(Emp)
+            If LastRowIndex <= 0 Then Return True
             ' An entry with a status goes one column further right than one without.
             If lc.AttendanceStatus(Nothing) <> AttendanceStatus.AttendanceStatusEnum.None Then LastRowIndex += 1
-            If LastRowIndex <= 0 Then Return True
             Dim CR As CellRange = Grid.GetCellRange(ColumIntex - 27, LastRowIndex, RowIntex - 28, LastRowIndex)
             CR.Data = lc
             ' Bit 1 of StatusFlags alone decides whether the cell is editable.
@@ -146,6 +146,7 @@ Partial Public Class AttendanceForm2
             CR.Style.ForeColor = CE.LeaveCategory.CellsLockedForeColor
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return False
         End Try
         Return True
     End Function
