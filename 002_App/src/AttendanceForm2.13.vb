@@ -20,6 +20,7 @@ Partial Public Class AttendanceForm2
         trnsfrstudclass.Category = item.Category
         trnsfrstudclass.Dt = Me.CurrentDate
         trnsfrstudclass.ShowDialog()
+        trnsfrstudclass.Dispose()
     End Sub
 
     Private Sub EditLesson(ByVal item As ScheduleItem)
@@ -43,6 +44,7 @@ Partial Public Class AttendanceForm2
         trnsfrstudclass.Category = prprt.Category
         trnsfrstudclass.Dt = Me.CurrentDate
         Dim result As DialogResult = trnsfrstudclass.ShowDialog()
+        trnsfrstudclass.Dispose()
     End Sub
 
     Private Sub CycleAttendanceMode()
@@ -144,7 +146,7 @@ Partial Public Class AttendanceForm2
                     ' Columns with the same Category instance must sit next to each other to count
                     ' as one group.
                     If Not hdr Is previousCategory Then
-                        SetCellCounts(coll.Index - q, t, cntclncls)
+                        SetCellCounts(GetCategoryColumn(previousCategory), t, cntclncls)
                         previousCategory = hdr
                         t = 0
                         q = 0
@@ -172,6 +174,7 @@ Partial Public Class AttendanceForm2
                 End If
             End If
         Next
+        SetCellCounts(GetCategoryColumn(previousCategory), t, cntclncls)
         g = Nothing
     End Sub
 
@@ -324,7 +327,7 @@ Partial Public Class AttendanceForm2
                 ' Periods act as half-open ranges, so lessons that only touch do not overlap. For
                 ' example, 2–4 and 4–6 do not overlap, while 2–5 and 4–6 do.
                 If less2.EndPeriod > less3.StartPeriod And less2.StartPeriod < less3.EndPeriod Then
-                    result = True
+                    res = True
                 End If
             Next
 
