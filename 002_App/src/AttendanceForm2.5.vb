@@ -296,7 +296,7 @@ Partial Public Class AttendanceForm2
                 iStatus = 2
             Case "ToolStripMenuItem4"
                 iStatus = 3
-            Case "ToolStripMenuItem43"
+            Case "ToolStripMenuItem2"
                 iStatus = 4
             Case "ToolStripMenuItem5"
                 iStatus = 5
