@@ -11,18 +11,18 @@ Partial Public Class AttendanceForm2
     ''' </summary>
     Private Sub ConfirmReset()
 
-        Dim warningResult As MsgBoxResult = MsgBox( _
-                         "Edit Data Dibatalkan. Record " & CurrentDate.ToString("dd/MM/yyyy") _
-                           & " Tidak berhasil dihapus !", _
-                          MsgBoxStyle.Exclamation, _
-                          "Halo, Ada Dimana?")
-
         If MsgBox("Hapus Semua Data ?", MsgBoxStyle.YesNo) = _
           MsgBoxResult.Yes Then
             If TryLoadDocument() Then
                 Dim doneResult As MsgBoxResult = MsgBox("Record " & CurrentDate.ToString("dd/MM/yyyy") & " berhasil dihapus !", MsgBoxStyle.OkOnly)
                 Dim status As AttendanceStatus = RefreshView()
             End If
+        Else
+            Dim warningResult As MsgBoxResult = MsgBox( _
+                             "Edit Data Dibatalkan. Record " & CurrentDate.ToString("dd/MM/yyyy") _
+                               & " Tidak berhasil dihapus !", _
+                              MsgBoxStyle.Exclamation, _
+                              "Halo, Ada Dimana?")
         End If
     End Sub
 
@@ -42,11 +42,11 @@ Partial Public Class AttendanceForm2
     ''' A locked attendance disables the edit menu item and deletes nothing.
     ''' </summary>
     Private Function TryRefreshGrid(Optional ByVal force As Boolean = False) As Boolean
+        If Attendance Is Nothing Then Return False
         If Attendance.IsLocked Then
             EditMenuItem2.Enabled = False
             Return False
         End If
-        If Attendance Is Nothing Then Return False
         Try
             Calendar.DeleteEntries(Attendance, _
                 AppContext.AppDatabase.Connection)
@@ -120,7 +120,7 @@ Partial Public Class AttendanceForm2
                     e.Graphics.DrawImage(AppContext.StatusIcons.Images(0), e.Bounds.X + e.Bounds.Width - AppContext.CellIcons.Images(5).Width - 1, e.Bounds.Y)
                     e.Handled = True
                 End If
-                If (CellStates(e.Row, e.Col) And 8) = 2 Then
+                If (CellStates(e.Row, e.Col) And 8) = 8 Then
                     e.DrawCell(C1.Win.C1FlexGrid.DrawCellFlags.Background)
                     _gradientBrush = New LinearGradientBrush(e.Bounds, _
                      e.Style.BackColor, Color.White, 45.0F)
@@ -172,6 +172,13 @@ Partial Public Class AttendanceForm2
         Dim entry = GetEntryAt( _
              row, col)
         If entry Is Nothing Then Exit Sub
+        If TypeOf entry Is ResultRecord Then
+            Dim resultEntry As ResultRecord = entry
+        ElseIf TypeOf entry Is GroupItem Then
+            Dim groupEntry As GroupItem = entry
+        Else
+            Exit Sub
+        End If
         Dim editor As New LessonMoveForm
         _cellEditor = editor
         With editor
@@ -184,13 +191,6 @@ Partial Public Class AttendanceForm2
             col) = CellStates(row, col) Or _
                  AttendanceStatus.AttendanceFlag.Editing
 
-        If TypeOf entry Is ResultRecord Then
-            Dim resultEntry As ResultRecord = entry
-        ElseIf TypeOf entry Is GroupItem Then
-            Dim groupEntry As GroupItem = entry
-        Else
-            Exit Sub
-        End If
         ' Records which cell CompleteCellEdit clears. The editor is modeless, so completion
         ' arrives later through that call.
         _pendingRow = row
@@ -310,6 +310,7 @@ Partial Public Class AttendanceForm2
             found = True
             If resultEntry.IsSubstitute Then
                 DetailPanel._currentTeacher = resultEntry.SubstituteTeacher
+                DetailPanel.LoadTeacher()
             Else
                 DetailPanel._currentTeacher = resultEntry.Teacher
                 DetailPanel.LoadTeacher()
