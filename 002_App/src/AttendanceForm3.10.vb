@@ -8,6 +8,7 @@ Partial Public Class AttendanceForm3
 
         If Context.IsLocked Then
             If MsgBox(StringTable.GetString(76675), MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                Grid.Redraw = True
                 Exit Sub
             End If
         End If
@@ -272,6 +273,7 @@ Partial Public Class AttendanceForm3
 
         Catch ex As Exception
             Dim mm = MsgBox(ex.Message)
+            Return False
         End Try
 
         Return True
