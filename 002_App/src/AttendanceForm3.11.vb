@@ -101,6 +101,7 @@ Partial Public Class AttendanceForm3
         lForm._isFirstLoad = True
         lForm._currentSchedule = Context
         lForm.ShowDialog()
+        lForm.Dispose()
 
     End Sub
 
@@ -150,7 +151,7 @@ Partial Public Class AttendanceForm3
         Return -1
     End Function
     Private Function GetColumnItem(ByVal col As Integer) As Category
-        If col > Grid.Cols.Count Then Return Nothing
+        If col >= Grid.Cols.Count Then Return Nothing
 
 
         Dim lRange = Grid.GetCellRange(0, col)
@@ -195,9 +196,9 @@ Partial Public Class AttendanceForm3
         With result
             If result Is Nothing Then Return Nothing
             Dim lRow = GetColumnIndex(.CategoryId)
-            ' Both StartSlot and EndSlot are checked here, whereas ClearItemCells and the
-            ' attendance check stop one slot before the end.
-            For lcol = .StartSlot To .EndSlot
+            ' EndSlot is exclusive here, as in ClearItemCells and the attendance check, which
+            ' stop one slot before the end.
+            For lcol = .StartSlot To .EndSlot - 1
                 ' The slot-derived index goes first and the category position second, the same
                 ' order ClearItemCells uses; slot 30 lands at index 3.
                 Dim cr = Grid.GetCellRange(lcol - 27, lRow)
