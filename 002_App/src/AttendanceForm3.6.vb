@@ -34,7 +34,7 @@ Partial Public Class AttendanceForm3
     Private Function SaveDocument(Optional ByVal silent As Boolean = False) As Boolean
         ' A locked context cannot be saved, and the menu item is disabled so the save is not
         ' offered again.
-        If Context.IsLocked Then
+        If Context IsNot Nothing AndAlso Context.IsLocked Then
             SaveMenuItem.Enabled = False
             Return False
         End If
@@ -88,7 +88,7 @@ Partial Public Class AttendanceForm3
                 End If
 
                 'formazott cella
-                If (_cellFlags(e.Row, e.Col) And 8) = 2 Then
+                If (_cellFlags(e.Row, e.Col) And 8) = 8 Then
                     e.DrawCell(DrawCellFlags.Background)
                     _gradientBrush = New Drawing2D.LinearGradientBrush( _
                           e.Bounds, _
@@ -136,6 +136,7 @@ Partial Public Class AttendanceForm3
         Dim item As ScheduleItem = GetItemAt(row, col)
 
         If item Is Nothing Then Exit Sub
+        If Not TypeOf item Is GroupItem Then Exit Sub
         Dim editor As New LessonMoveForm
 
         _commentForm = editor
@@ -164,8 +165,8 @@ Partial Public Class AttendanceForm3
 
     Friend Sub CloseCommentEditor(ByVal accepted As Boolean)
         If accepted Then
-            Dim AndNum As Byte = 253
-            ' 253 is binary 11111101, so this clears only the bit with value 2 and keeps every
+            Dim AndNum As Byte = 247
+            ' 247 is binary 11110111, so this clears only the bit with value 8 and keeps every
             ' other flag.
             _cellFlags(_commentRow, _commentCol) = _cellFlags(_commentRow, _commentCol) And AndNum
             _pendingItem = Nothing
@@ -218,6 +219,7 @@ Partial Public Class AttendanceForm3
         swapForm.InputTeacher = group.Teacher
         Dim result As DialogResult = swapForm.ShowDialog()
         If result = DialogResult.OK Then MergeCells(swapForm.SourceTeacher, swapForm.DestTeacher)
+        swapForm.Dispose()
     End Sub
 
     Private Sub MergeCells(ByVal sourceTeacher As Teacher, ByVal destTeacher As Teacher)
