@@ -200,7 +200,6 @@ Partial Public Class AttendanceForm3
         Dim detailsForm As LessonDetailsForm
         Dim selectedRow As Integer
         If Not Context.IsLocked Then
-            detailsForm = New LessonDetailsForm()
             selectedRow = Grid.Row
             selectedColumn = Grid.Col
             If Not (selectedRow > 0 And selectedColumn > 0 And selectedRow < Grid.Rows.Count And selectedColumn < Grid.Cols.Count) Then Exit Sub
@@ -210,6 +209,7 @@ Partial Public Class AttendanceForm3
             ' here.
             If range.Data IsNot Nothing Then Exit Sub
 
+            detailsForm = New LessonDetailsForm()
             detailsForm._lessonDate = CurrentDate
             ' Row 1 gives 28 and the last row, 66, gives 93, so every valid row fits in a Byte.
             ' The bounds check above keeps row 0 and out-of-range rows from reaching this
@@ -219,6 +219,7 @@ Partial Public Class AttendanceForm3
             detailsForm.SetService(Me)
             detailsForm._attendance = Context
             detailsForm.ShowDialog()
+            detailsForm.Dispose()
         End If
     End Sub
 
@@ -234,6 +235,7 @@ Partial Public Class AttendanceForm3
             infoForm.StudentSource = _selectedCell.Document.Source
             infoForm.InitialStudent = _selectedCell.Document
             Dim result As DialogResult = infoForm.ShowDialog(Me)
+            infoForm.Dispose()
         End If
     End Sub
 
@@ -248,6 +250,7 @@ Partial Public Class AttendanceForm3
                 Dim styled As Boolean = ApplyStyle(_selectedCell, DirectCast(Nothing, ResultRecord))
                 SaveItem(_selectedCell, Nothing)
             End If
+            studentsForm.Dispose()
         End If
     End Sub
 
@@ -283,7 +286,7 @@ Partial Public Class AttendanceForm3
                 hour = CInt(Math.Floor(index / 4) + 7)
                 ' The index only takes even values, so index Mod 4 is 0 or 2 and the minute is
                 ' only 0 or 30.
-                minute = index Mod 4 * 15
+                minute = (index Mod 4) * 15
                 minuteText = StringTable.GetString(75052)
                 If minute > 0 Then minuteText = CStr(minute)
                 ' Hours 13 to 23 become 1 to 11. Hour 12 is left as 12.
