@@ -58,7 +58,10 @@ Partial Public Class AttendanceForm3
                             Return
                         End If
                         userNames = _holidayCalendar.FindById(curEvent.TeacherId).Name
-                        userNames2 = _holidayCalendar.FindById(curEvent.SecondTeacherId).Name
+                        userNames2 = ""
+                        If curEvent.SecondTeacherId > 0 Then
+                            userNames2 = _holidayCalendar.FindById(curEvent.SecondTeacherId).Name
+                        End If
 
                         curRange.Data = userNames & StringTable.GetString(75474) & userNames2
                         ' Height 40 leaves room for the two teacher names shown in one cell.
