@@ -60,11 +60,12 @@ Partial Public Class AttendanceForm4
     ''' passes _monthState. Both open the report modally for the selected month.
     ''' </summary>
     Private Sub ShowStatusDialog(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles _printMonthCommand.Click
-        Dim reportForm As New MonthlyReportForm
-        reportForm._defaultDate = _selectedMonth
-        reportForm._options = Me.CaptionFormatter.SelectedTeacher
+        Using reportForm As New MonthlyReportForm
+            reportForm._defaultDate = _selectedMonth
+            reportForm._options = Me.CaptionFormatter.SelectedTeacher
 
-        reportForm.ShowDialog()
+            reportForm.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
@@ -119,11 +120,12 @@ Partial Public Class AttendanceForm4
     ''' Unlike the menu command, this passes _monthState, which can be Nothing.
     ''' </summary>
     Private Sub ShowItemDetailDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _printMonthButton.Click
-        Dim reportForm As New MonthlyReportForm
-        reportForm._defaultDate = _selectedMonth
-        reportForm._options = Me._monthState
+        Using reportForm As New MonthlyReportForm
+            reportForm._defaultDate = _selectedMonth
+            reportForm._options = Me._monthState
 
-        reportForm.ShowDialog()
+            reportForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub ReloadActiveView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _viewEditLessonButton.Click
