@@ -278,6 +278,7 @@ Partial Public Class AttendanceForm4
                 End If
             Catch ex As Exception
                 MsgBox(StringTable.GetString(2284), MsgBoxStyle.Critical, StringTable.GetString(2482))
+                Return False
             End Try
             ShowDetails(lesson)
             RefreshSummary()
