@@ -65,7 +65,7 @@ Partial Public Class AttendanceForm4
                 If amountLessons Is Nothing Then
                     row.Item(StringTable.GetString(4273)) = 0
                 Else
-                    row.Item(StringTable.GetString(4273)) = amountLessons.GetItems()
+                    row.Item(StringTable.GetString(4273)) = amountLessons.GetItems().Count
                 End If
 
                 Dim summary As String = ""
