@@ -62,7 +62,7 @@ Partial Public Class AttendanceForm4
             ' Disposed controls are skipped, so setting their properties cannot throw.
             If Not ctl.IsDisposed Then
                 If TypeOf ctl Is TextBox Then
-                    CType(ctl, TextBox).ReadOnly = _controls.CanEdit(ctl)
+                    CType(ctl, TextBox).ReadOnly = Not _controls.CanEdit(ctl)
                 Else
                     ctl.Enabled = _controls.CanEdit(ctl)
                 End If
