@@ -138,7 +138,7 @@ Public Class AttendanceReportForm
         Next
 
         Try
-            Dim _reportProgress As New PrintPreviewForm()
+            Using _reportProgress As New PrintPreviewForm()
 
             LoadTemplate("Attendance Roster List")
 
@@ -171,7 +171,11 @@ Public Class AttendanceReportForm
 
             Catch ex As Exception
                 MsgBox(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
+
+                FinishReportGenerateProgress()
             End Try
+
+            End Using
 
         Catch ex As Exception
             MsgBox("No Strata Info Report Template found, please make sure the report template file is exists on Report Template Directory", MsgBoxStyle.Critical, "Template Report Missing")
@@ -220,7 +224,7 @@ Public Class AttendanceReportForm
     Private Sub ProgressReportChange(ByVal pRecordChangeCount As Integer)
         If _recordCountAll > 0 Then
             ' The guard avoids dividing by zero. The value is a percentage: page 3 of 12 gives 25.
-            ProgressBarReports.Value = CInt(((pRecordChangeCount) * 100) / _recordCountAll)
+            ProgressBarReports.Value = Math.Min(ProgressBarReports.Maximum, CInt(((pRecordChangeCount) * 100) / _recordCountAll))
         End If
 
         LabelReportProgress.Text = String.Format(_reportProgressMessage, pRecordChangeCount, _recordCountAll)
