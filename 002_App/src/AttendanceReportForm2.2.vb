@@ -236,7 +236,7 @@ Partial Public Class AttendanceReportForm2
                     If TypeOf (weekValue) Is Date Then
                         startDate = CDate(weekValue)
                     End If
-                    endDate = startDate.AddDays(7)
+                    endDate = startDate.AddDays(6)
                 End If
 
                 Dim currentDate As Date = startDate
