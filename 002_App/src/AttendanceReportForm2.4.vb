@@ -70,7 +70,7 @@ Partial Public Class AttendanceReportForm2
             row("IsChecked") = True
 
             row.UserData = staff
-            Dim statusCell As CellRange = DataGrid.GetCellRange(row.Index, DetailGrid.Cols("Status").Index)
+            Dim statusCell As CellRange = DataGrid.GetCellRange(row.Index, DataGrid.Cols("Status").Index)
             statusCell.StyleNew.BackColor = System.Drawing.Color.LightBlue
             ' StyleNew on the line above creates the cell's own style, so Style is set here and
             ' the colour stays on this cell only.
@@ -176,7 +176,10 @@ Partial Public Class AttendanceReportForm2
                 ' Render errors are caught here, so the outer handler only sees failures while
                 ' loading the layout or setting fields.
                 AttendanceReport.Render()
-            Catch ex As Exception : MsgBox(ex.InnerException.Message)
+            Catch ex As Exception
+                MsgBox(If(ex.InnerException, ex).Message)
+                GenerateButton.Enabled = True
+                Me.ResetProgressPanel()
             End Try
         Catch ex As Exception
             MsgBox("Chưa khai báo cấu hình báo cáo !", MsgBoxStyle.Critical, "Thông báo hệ thống")
