@@ -99,6 +99,8 @@ Partial Public Class AttendanceReportForm2
                     Else
                         MsgBox(ex.Message)
                     End If
+                Finally
+                    ResetProgressPanel()
                 End Try
             Catch ex As Exception
                 Dim result As MsgBoxResult = MsgBox(StringTable.GetString(219361) & ex.Message, MsgBoxStyle.Critical, StringTable.GetString(14262))
