@@ -22,11 +22,11 @@ Partial Public Class AttendanceReportForm2
                 report = ContactReport.FromFile(filePath)
                 LoadReportData(report)
             Catch ex As Exception
+                report = Nothing
                 MsgBox(StringTable.GetString(219793), MsgBoxStyle.Critical, StringTable.GetString(220003))
             End Try
 
-            ' If FromFile failed, the current context and view stay as they were. If only
-            ' LoadReportData failed, report is already set and the steps below still run.
+            ' If FromFile or LoadReportData failed, the current context and view stay as they were.
             If report Is Nothing Then
                 Return
             End If
@@ -62,10 +62,18 @@ Partial Public Class AttendanceReportForm2
                         oldestName = fi.Name
                     End If
                 Else
-                    If DateTime.Compare(oldestDate, fi.LastWriteTime) > 0 Then
+                    If DateTime.Compare(oldestDate, fi.LastWriteTime) < 0 Then
                         recentFiles.Remove(oldestName)
+                        recentFiles.Add(fi.Name)
                         oldestDate = fi.LastWriteTime
                         oldestName = fi.Name
+                        For Each recentName As String In recentFiles
+                            Dim written As DateTime = File.GetLastWriteTime(Path.Combine(dataPath, recentName))
+                            If DateTime.Compare(oldestDate, written) > 0 Then
+                                oldestDate = written
+                                oldestName = recentName
+                            End If
+                        Next
                     End If
                 End If
             End If
