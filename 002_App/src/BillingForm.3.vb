@@ -107,10 +107,11 @@ Partial Public Class BillingForm
         If current <> 0 Then
             Me.Close()
         Else
-            Dim dialog As New EntryForm()
-            dialog.SelectedLesson = Me.Settings
-            dialog.IsModified = False
-            Dim result As DialogResult = dialog.ShowDialog(Me)
+            Using dialog As New EntryForm()
+                dialog.SelectedLesson = Me.Settings
+                dialog.IsModified = False
+                Dim result As DialogResult = dialog.ShowDialog(Me)
+            End Using
         End If
     End Sub
 
