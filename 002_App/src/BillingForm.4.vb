@@ -35,8 +35,8 @@ Partial Public Class BillingForm
                 Catch ex As Exception
                     MsgBox(ResourceStrings.GetString(40958), MsgBoxStyle.Critical, ResourceStrings.GetString(1743))
                     ' Bookings added for earlier rows stay in Settings.Bookings, and the grids
-                    ' are not refreshed for them.
-                    Exit Sub
+                    ' are refreshed for them.
+                    Exit For
                 End Try
 
             End If
@@ -65,16 +65,17 @@ Partial Public Class BillingForm
 
         If _bookingDraft Is Nothing Then Exit Sub
         If _bookingDraft.State Is Nothing Then
-            Dim mEditor As New PaymentForm()
-            mEditor.Owner = Me
-            mEditor._prefillRequested = False
-            mEditor._customer = Settings
-            mEditor._currentPayment = _bookingDraft
-            Dim mDialogResult As DialogResult = mEditor.ShowDialog(Me)
-            ' Only OK commits. Cancel leaves the draft uncommitted.
-            If mDialogResult = DialogResult.OK Then
-                CommitBooking(mEditor._currentPayment)
-            End If
+            Using mEditor As New PaymentForm()
+                mEditor.Owner = Me
+                mEditor._prefillRequested = False
+                mEditor._customer = Settings
+                mEditor._currentPayment = _bookingDraft
+                Dim mDialogResult As DialogResult = mEditor.ShowDialog(Me)
+                ' Only OK commits. Cancel leaves the draft uncommitted.
+                If mDialogResult = DialogResult.OK Then
+                    CommitBooking(mEditor._currentPayment)
+                End If
+            End Using
         Else
             _billingState = _bookingDraft.State
             EditBooking()
