@@ -36,6 +36,7 @@ Partial Public Class BillingForm
 				cellRange.StyleNew.BackColor = Color.Green
 				cellRange.StyleDisplay.ForeColor = Color.White
 			End If
+			newRow.Item(StringTable.GetString(23541)) = entry.Description
 			If entry.Scope = Contact.DepositMonthScope.Current Then
 				newRow.Item(StringTable.GetString(23541)) = entry.AccountName
 			ElseIf entry.Scope = Contact.DepositMonthScope.Previous Then
@@ -43,7 +44,6 @@ Partial Public Class BillingForm
 			End If
 			newRow.Item(StringTable.GetString(23473)) = entry.Amount.ToString(StringTable.GetString(2256))
 			newRow.Item(StringTable.GetString(23486)) = entry.Memo
-			newRow.Item(StringTable.GetString(23541)) = entry.Description
 			' A payment id with no loaded payment shows an empty cell. With no payment id, a fixed
 			' text is shown instead.
 			If entry.PaymentId > 0 Then
