@@ -27,7 +27,7 @@ Partial Public Class BillingForm
         ' This runs again on each broadcast change.
         FileOpenMenuItem.Enabled = Not AppContext.RememberUser
         AboutMenuItem.Enabled = Not AppContext.RememberUser
-        NameTextBox.ReadOnly = Not AppContext.RememberUser
+        NameTextBox.ReadOnly = AppContext.RememberUser
         ReloadMenuItem.Enabled = Not AppContext.RememberUser
         AddButton2.Enabled = Not AppContext.RememberUser
         BrowseButton.Enabled = Not AppContext.RememberUser
