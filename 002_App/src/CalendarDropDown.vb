@@ -263,6 +263,7 @@ Partial Public Class CalendarDropDown
         If curMonth < 1 Then
             curMonth = 12
             curYear = curYear - 1
+            TextBoxYear.Value = curYear
         End If
         setCalendar()
     End Sub
@@ -272,6 +273,7 @@ Partial Public Class CalendarDropDown
         If curMonth > 12 Then
             curMonth = 1
             curYear = curYear + 1
+            TextBoxYear.Value = curYear
         End If
         setCalendar()
     End Sub
