@@ -141,6 +141,7 @@ Partial Public Class ColumnSelectionForm
         ' The column-name map is dropped so no entries from the earlier choice remain.
         _columnIndexByName = Nothing
         PanelSix.Visible = False
+        _wizardPanels(_currentStep).Visible = False
         _wizardPanels(0).Visible = True
         Me.ResultPanel.Visible = False
         _currentStep = 0
@@ -191,9 +192,9 @@ Partial Public Class ColumnSelectionForm
             LabelTwentyOne.Text = StringTable.GetString(87815) & FileInfoVariable.Name
             LabelOne.BackColor = Color.White
             ButtonFive.Enabled = True
-            NavigatePage(1)
-
             ResetWizard()
+
+            NavigatePage(1)
         End If
 
         ' Placed 15 pixels after LabelTwentyOne's width as it stands once its text has been set.
