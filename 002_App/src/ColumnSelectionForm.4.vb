@@ -133,6 +133,7 @@ Partial Public Class ColumnSelectionForm
 
         If FlexGrid.Rows.Count <= 0 Then Return "" 'set default clear
         If nIdxColumn <= 0 Then Return "" 'set default clear
+        If nIdxColumn >= FlexGrid.Cols.Count Then Return "" 'set default clear
         Dim row As C1.Win.C1FlexGrid.Row = FlexGrid.Rows(0)
 
         Dim o As Object = row(nIdxColumn)
