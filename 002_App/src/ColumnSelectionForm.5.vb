@@ -42,6 +42,8 @@ Partial Public Class ColumnSelectionForm
 
                 Dim OBJ As Object
 
+                LinhaGrid = Nothing
+
                 OBJ = rowData("id")
 
 
