@@ -241,7 +241,7 @@ Module CommonHelpers
     Public Function MatchesPattern(s As String) As Boolean
 
         ' The pattern is anchored at both ends, so surrounding spaces make it fail.
-        Dim pattern As String = "^[\w-_\.]*[\w-_\.]\@[\w]\.+[\w]+[\w\.]*$"
+        Dim pattern As String = "^[\w-_\.]*[\w-_\.]\@[\w]+\.+[\w]+[\w\.]*$"
         Dim result As Text.RegularExpressions.Match = Regex.Match(s, pattern)
         Return result.Success
 
