@@ -28,7 +28,7 @@ Partial Public Class ConfigurationForm
     ''' </summary>
     Private Sub OnOptionCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstOptionRadio2.CheckedChanged, SecondOptionRadio2.CheckedChanged
         FirstOptionRadio2.Font = New System.Drawing.Font(FirstOptionRadio2.Font, System.Drawing.FontStyle.Regular)
-        SecondOptionRadio2.Font = New System.Drawing.Font(FirstOptionRadio2.Font, System.Drawing.FontStyle.Regular)
+        SecondOptionRadio2.Font = New System.Drawing.Font(SecondOptionRadio2.Font, System.Drawing.FontStyle.Regular)
 
         If FirstOptionRadio2.Checked Then
             FirstOptionRadio2.Font = New System.Drawing.Font(FirstOptionRadio2.Font, System.Drawing.FontStyle.Bold)
@@ -37,7 +37,7 @@ Partial Public Class ConfigurationForm
             If _isDirty Then PageTree.RefreshList()
 
         ElseIf SecondOptionRadio2.Checked Then
-            SecondOptionRadio2.Font = New System.Drawing.Font(FirstOptionRadio2.Font, System.Drawing.FontStyle.Bold)
+            SecondOptionRadio2.Font = New System.Drawing.Font(SecondOptionRadio2.Font, System.Drawing.FontStyle.Bold)
             PageTree.UseAdvancedSearch = True
             If _isDirty Then PageTree.RefreshList()
         End If
@@ -56,6 +56,7 @@ Partial Public Class ConfigurationForm
 
     Private Sub OnSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FifthOptionRadio.CheckedChanged
         If _isDirty = False Then Return
+        If Not CType(sender, RadioButton).Checked Then Return
         Dim optionControl As Control
         For Each optionControl In OptionsGroup.Controls
             optionControl.Font = New System.Drawing.Font(optionControl.Font, System.Drawing.FontStyle.Regular)
