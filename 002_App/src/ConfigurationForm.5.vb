@@ -12,6 +12,7 @@ Partial Public Class ConfigurationForm
         ' Holds the number of assignments, not an id. Navigation and the footer use it as the item
         ' count.
         _currentStudentId = _selectedPage.Assignments.Count
+        _activeTabIndex = 0
         If _currentStudentId > 0 Then bFound = True
         ' The detail panel stays hidden when the student has no assignments.
         Me.DetailPanel.Visible = bFound
