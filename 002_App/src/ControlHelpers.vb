@@ -56,8 +56,8 @@ Friend Module ControlHelpers
             richTextBox.Text = richTextBox.Text.Replace(ResourceStrings.GetString(144294), "")
             richTextBox.Text = richTextBox.Text.Replace(ResourceStrings.GetString(144299), "")
 
-            richTextBox.SelectionStart = markStart - 2
-            richTextBox.SelectionLength = markEnd - markStart
+            richTextBox.SelectionStart = markStart
+            richTextBox.SelectionLength = markEnd - markStart - ResourceStrings.GetString(144294).Length
             richTextBox.SelectionColor = Color.FromArgb(0, 102, 204)
         End If
     End Sub
