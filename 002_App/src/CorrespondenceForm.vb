@@ -15,10 +15,11 @@ Public Class CorrespondenceForm
     End Sub
 
     ''' <summary>
-    ''' KeyPreview lets the form see keys first. The key is not marked handled, so digits typed into
-    ''' the notes box also change the caller type.
+    ''' KeyPreview lets the form see keys first. Digits typed into the notes box are left to the
+    ''' notes box and do not change the caller type.
     ''' </summary>
     Private Sub AddMessageCall_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+        If TextBoxNotes.Focused Then Exit Sub
         Select Case e.KeyChar
             Case "1"c
                 ListBoxMessageType.SelectedIndex = 0
