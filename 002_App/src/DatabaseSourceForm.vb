@@ -257,13 +257,14 @@ Public Class DatabaseSourceForm
 
     ' Ask the user for the password of the new file.
     Private Function GetNewPassword(ByVal filePath As String) As String
-        Dim dialog As PasswordChangeForm = New PasswordChangeForm()
-        dialog._filePath = filePath
-        If dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Return dialog._confirmedPassword
-        Else
-            Return ""
-        End If
+        Using dialog As PasswordChangeForm = New PasswordChangeForm()
+            dialog._filePath = filePath
+            If dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Return dialog._confirmedPassword
+            Else
+                Return ""
+            End If
+        End Using
     End Function
 #End Region
 
