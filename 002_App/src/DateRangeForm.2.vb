@@ -59,13 +59,14 @@ Partial Public Class DateRangeForm
     End Sub
 
     Private Sub ConfirmExit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunButton.Click
-        ' The window closes only when a line was deleted and the user answers Yes.
+        ' The window closes when no line was deleted, or when the user answers Yes and the changes are saved.
         If _hasDeletedLine Then
             If MsgBox("Data has changed. Do you want to save changes?", MsgBoxStyle.YesNo, "NOT SAVED") = MsgBoxResult.Yes Then
-                ' The flag is cleared before Close.
-                _hasDeletedLine = False
-                Close()
+                ' Save clears the flag and closes the window only when the changes are written.
+                Save(True)
             End If
+        Else
+            Close()
         End If
     End Sub
     Private Sub OnRowColChanged(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles DetailGrid.BeforeEdit
@@ -80,15 +81,16 @@ Partial Public Class DateRangeForm
         Me._selectedEntry = TryCast(gridRow.UserData, LedgerEntry)
         Select Case col
             Case DetailGrid.Cols("AmountPaid").Index
-                ' Only Single or Decimal values pass. Double, Integer or text are rejected before
+                ' Only edited text that parses as a Decimal passes; anything else is rejected before
                 ' the range check.
-                If (TypeOf (gridRow("AmountPaid")) Is Single OrElse TypeOf (gridRow("AmountPaid")) Is Decimal) = False Then
+                Dim amountPaid As Decimal
+                If Decimal.TryParse(DetailGrid.Editor.Text, amountPaid) = False Then
                     MsgBox("Invalid Input", MsgBoxStyle.Critical, "INPUT")
                     ' Setting e.Cancel rejects the edit and leaves the cell value unchanged.
                     e.Cancel = True
                     Return
                 End If
-                Dim amountPaid As Decimal = gridRow("AmountPaid")
+
                 ' The bounds are inclusive: 1000 and -1000 pass, while 1000.01 and -1000.01 are
                 ' rejected.
                 If amountPaid > 1000.0 Or amountPaid < -1000 Then
@@ -97,14 +99,15 @@ Partial Public Class DateRangeForm
                     Return
                 End If
             Case DetailGrid.Cols("PercentPaid").Index
-                ' Only a Byte passes, which already limits the value to 0 through 255 and rules
-                ' out negatives.
-                If (TypeOf (gridRow("PercentPaid")) Is Byte) = False Then
+                ' Only edited text that parses as a Byte passes, which already limits the value to
+                ' 0 through 255 and rules out negatives.
+                Dim percent As Byte
+                If Byte.TryParse(DetailGrid.Editor.Text, percent) = False Then
                     Dim inputInput As MsgBoxResult = MsgBox("Invalid Input", MsgBoxStyle.Critical, "INPUT")
                     e.Cancel = True
                     Return
                 End If
-                Dim percent As Byte = gridRow("PercentPaid")
+
                 ' This narrows the Byte range to 0 through 100, so 100 passes and 101 fails.
                 If percent > 100 Then
                     Dim inputInput As MsgBoxResult = MsgBox("Invalid Input", MsgBoxStyle.Critical, "INPUT")
