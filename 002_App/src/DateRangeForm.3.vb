@@ -100,6 +100,7 @@ Partial Public Class DateRangeForm
         NewCommand.Enabled = False
         AddCommand.Enabled = False
         With AccountGrid
+            _selectedAccount = Nothing
             If .Row <= 0 Then Exit Sub
             _selectedAccount = TryCast(.Rows(.Row).UserData, Student)
             If Not _selectedAccount Is Nothing Then
