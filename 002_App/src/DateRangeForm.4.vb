@@ -159,6 +159,8 @@ Partial Public Class DateRangeForm
             d.IsRecorded = False
             d.IsPosted = False
             AddChargeRow(d, Nothing)
+            _originalCharges.AddItem(d)
+            RefreshTotals()
         End With
     End Sub
     Private Sub DeleteSchedule()
@@ -241,8 +243,8 @@ Partial Public Class DateRangeForm
         _currentFilter = New ChargeLineCollection
 
 
-        ' With no entries, _currentFilter stays empty and is never attached to _boundTransaction.
-        If _boundTransaction.Entries Is Nothing Then Return
+        ' With no entries, the empty _currentFilter is attached to _boundTransaction as is.
+        If _boundTransaction.Entries Is Nothing Then _boundTransaction.Entries = _currentFilter : Return
         ' Each line is cloned into a new collection, which then replaces the clone's entries, so
         ' line edits never reach the entries kept in _originalEntries.
         For Each c In _boundTransaction.Entries
