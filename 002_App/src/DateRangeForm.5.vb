@@ -193,6 +193,7 @@ Partial Public Class DateRangeForm
             If charge.Scope = Contact.DepositMonthScope.NotApplicable Then
                 row(StringTable.GetString(23499)) = ""
                 row(StringTable.GetString(23522)) = ""
+                _isInitialized = wasInitialized
                 Exit Sub
             Else
                 row(StringTable.GetString(23499)) = charge.DueDate.ToString(StringTable.GetString(13879))
