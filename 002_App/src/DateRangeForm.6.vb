@@ -21,6 +21,7 @@ Partial Public Class DateRangeForm
       Return False
     End If
 
+    _editCount = 0
     For Each row As C1.Win.C1FlexGrid.Row In DetailGrid.Rows
       ' Rows whose UserData is not a LedgerEntry are skipped and are not counted in _editCount.
       If row Is Nothing Then Continue For
@@ -249,7 +250,7 @@ Partial Public Class DateRangeForm
     If _hasDeletedLine And Not AppContext.ReadOnlyMode Then
       If Not MsgBox(StringTable.GetString(21686), MsgBoxStyle.YesNo, StringTable.GetString(21884)) = MsgBoxResult.Yes Then e.Cancel = True
     End If
-    ChangeBroadcaster.Unsubscribe(Me)
+    If Not e.Cancel Then ChangeBroadcaster.Unsubscribe(Me)
   End Sub
 
   Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
