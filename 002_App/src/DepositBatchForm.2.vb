@@ -236,6 +236,7 @@ Partial Public Class DepositBatchForm
         ItemGrid.Rows(Row).Item("intID") = "X"
         objCharge.CheckNumber = ""
         objCharge.Editable = False
+        ApplyCellStyle(Row, ItemGrid.Cols("intID").Index)
 
     End Sub
 
