@@ -41,7 +41,7 @@ Partial Public Class DepositBatchForm
                     cell.StyleNew.ForeColor = Color.Red
                 ElseIf cell.Data.ToString() = "Void" Then
                     cell.Data = "Active"
-                    cell.Style.ForeColor = Color.Green
+                    cell.StyleNew.ForeColor = Color.Green
                 End If
             End If
 
@@ -94,9 +94,10 @@ Partial Public Class DepositBatchForm
     End Sub
     Private Sub ExportExcel()
 
+        _exportAllowed = False
         SaveDialog.ShowDialog()
 
-        ' _exportAllowed is set in the FileOk handler. Nothing here clears it.
+        ' _exportAllowed is set in the FileOk handler. It is cleared above before each dialog.
         If _exportAllowed Then
 
             Dim fileName As String = SaveDialog.FileName
