@@ -89,10 +89,9 @@ Partial Public Class DepositBatchForm
                     Continue For
                 End If
 
-                ' This row carries the account details and is reused by the account's first
-                ' matching entry, so only later entries add rows.
-                Dim gridRow As Row = .Rows.Add
-                FillRow(gridRow, account)
+                ' The account's first matching entry adds the row that carries the account
+                ' details, so an account with no matching entry adds no rows.
+                Dim gridRow As Row = Nothing
                 Dim firstEntry As Boolean = True
 
                 'add the transactions under here
@@ -107,8 +106,9 @@ Partial Public Class DepositBatchForm
                     'only this kind
                     tr_ctr += 1
                     Dim note As String = ""
-                    If Not firstEntry Then
-                        gridRow = .Rows.Add()
+                    gridRow = .Rows.Add()
+                    If firstEntry Then
+                        FillRow(gridRow, account)
                     End If
 
                     ' The counter numbers accounts, not entries. With two entries for the first
@@ -161,7 +161,7 @@ Partial Public Class DepositBatchForm
                     firstEntry = False
                 Next
                 'new group
-                row_ctr += 1
+                If Not firstEntry Then row_ctr += 1
 
             Next
             ' Called after the fill so the count and total reflect the default ticks.
@@ -319,8 +319,7 @@ Partial Public Class DepositBatchForm
             Dim crg As C1.Win.C1FlexGrid.CellRange = ItemGrid.GetCellRange(r.Index, ItemGrid.Cols(StringTable.GetString(28284)).Index)
             Dim entry As Contact = _
                 TryCast(crg.UserData, Contact)
-            ' Rows with no entry in the amount cell are skipped. An example is an account row with
-            ' no entry of the current scope.
+            ' Rows with no entry in the amount cell are skipped.
             If entry Is Nothing Then
                 Continue For
             End If
