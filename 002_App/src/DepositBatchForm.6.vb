@@ -61,7 +61,7 @@ Partial Public Class DepositBatchForm
                 ''/ BODY DE LA GRILLA
                 ''/////////////////////////////
                 If rw.Index <= 0 Then Continue For
-                rt.Body.Rows.Add()
+                If rowCount > 0 Then rt.Body.Rows.Add()
                 pagoAct = CInt(rw.Item(StringTable.GetString(11216)))
 
                 ' Column 0 shows the number only where it differs from the previous row, so 5, 5,
@@ -138,6 +138,8 @@ Partial Public Class DepositBatchForm
         tt.PrintPreview.Document = _rdoc
 
         tt.ShowDialog()
+        tt.Dispose()
+        _rdoc.Dispose()
 
     End Sub
 
@@ -182,6 +184,7 @@ Partial Public Class DepositBatchForm
                 MsgBox(ex.Message)
             End If
         End Try
+        tt.Dispose()
 
 
 
@@ -266,9 +269,8 @@ Partial Public Class DepositBatchForm
         EndDateEdit.Value = Today
 
 
-        ' Start is set to the last day of the current month while end is today. On the 10th of a
-        ' 30-day month, start is the 30th and end is the 10th.
-        StartDateEdit.Value = DateSerial(Today.Year, Today.Month, DateTime.DaysInMonth(Today.Year, Today.Month))
+        ' Start is set to the first day of the current month while end is today.
+        StartDateEdit.Value = DateSerial(Today.Year, Today.Month, 1)
 
     End Sub
 
