@@ -25,6 +25,7 @@ Friend Module Dialogs
         frm.IsModified = openDetails
         frm.FirstParticipant = participant
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -43,6 +44,7 @@ Friend Module Dialogs
         frm.FirstParticipant = Nothing
         frm.IsNewStudent = isNew
         Dim result As DialogResult = frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Friend Sub ShowEmptyPrompt()
