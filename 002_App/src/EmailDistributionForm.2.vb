@@ -141,8 +141,10 @@ Partial Class EmailDistributionForm
 
     Private Sub HandleRadioChecked(sender As Object, e As EventArgs) Handles OptionRadioOne.CheckedChanged, OptionRadioTwo.CheckedChanged, OptionRadioThree.CheckedChanged, OptionRadioFour.CheckedChanged, OptionRadioFive.CheckedChanged, OptionRadioSix.CheckedChanged, OptionRadioSeven.CheckedChanged
         Dim radio As RadioButton
+        Dim oldFont As Font
         If TypeOf sender Is RadioButton Then
             radio = DirectCast(sender, RadioButton)
+            oldFont = radio.Font
             If radio.Checked Then
                 ' Builds the new font from the current one, keeping its family and size and
                 ' changing only the style.
@@ -150,6 +152,9 @@ Partial Class EmailDistributionForm
             Else
                 radio.Font = New Font(radio.Font, FontStyle.Regular)
             End If
+            ' The previous font is released only when it was the radio's own, not one
+            ' inherited from its parent or the default.
+            If oldFont IsNot Control.DefaultFont AndAlso (radio.Parent Is Nothing OrElse oldFont IsNot radio.Parent.Font) Then oldFont.Dispose()
         End If
     End Sub
 
