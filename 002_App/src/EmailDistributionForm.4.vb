@@ -94,7 +94,7 @@ Partial Public Class EmailDistributionForm
         BoldButton.Checked = (f.Style And FontStyle.Bold) = FontStyle.Bold
         ItalicButton.Checked = (f.Style And FontStyle.Italic) = FontStyle.Italic
         ToolStripOpenButton.Checked = (f.Style And FontStyle.Underline) = FontStyle.Underline
-        FontSizeBox.SelectedText = f.Size.ToString
+        FontSizeBox.Text = f.Size.ToString
         _isPreviewing = True
     End Sub
 
