@@ -146,11 +146,12 @@ Partial Public Class EntryForm
             Exit Sub
         End If
 
-        Dim rowIndex As Integer = Me.ItemGrid.Row
+        Dim rowIndex As Integer = Me.ItemsGrid.Row
         If Not ValidateBasics() Then
             MsgBox(StringTable.GetString(120265),  _
                    MsgBoxStyle.Critical, StringTable.GetString(120386))
             e.Cancel = True
+            Exit Sub
         End If
         ' The form is written back to the record only while the current row exists in the grid.
         ' Otherwise the move is cancelled.
@@ -219,9 +220,9 @@ Partial Public Class EntryForm
         If Not IsNumeric(ageText) Then
             Return
         End If
-        ' CByte accepts only 0 to 255, and only ages 1 to 129 change the birth date. Any other
+        ' Only ages 1 to 129 change the birth date. Any other
         ' numeric age still writes the form back to the record and the grid.
-        Dim age As Integer = CByte(ageText)
+        Dim age As Integer = CInt(ageText)
         If age > 0 And age < 130 Then
             ' Counts back whole years from today with the same month and day. For example, age 30
             ' gives today's date 30 years earlier, and 29 February becomes 28 February in a
