@@ -360,11 +360,15 @@ Partial Public Class EntryForm
             Dim Reg As Microsoft.Win32.RegistryKey
             ' CreateSubKey opens the key if it exists or creates it, building
             ' CurrentUser\company\product\MainWindowState.
-            Reg = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(My.Application.Info.CompanyName)
-            Reg = Reg.CreateSubKey(My.Application.Info.ProductName)
-            Reg = Reg.CreateSubKey("MainWindowState")
-            Reg.SetValue("MainWindowStateLeft", Me.Left)
-            Reg.SetValue("MainWindowStateTop", Me.Top)
+            Using companyKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(My.Application.Info.CompanyName)
+                Using productKey As Microsoft.Win32.RegistryKey = companyKey.CreateSubKey(My.Application.Info.ProductName)
+                    Reg = productKey.CreateSubKey("MainWindowState")
+                    Using Reg
+                        Reg.SetValue("MainWindowStateLeft", Me.Left)
+                        Reg.SetValue("MainWindowStateTop", Me.Top)
+                    End Using
+                End Using
+            End Using
 
         Catch ex As Exception
 
