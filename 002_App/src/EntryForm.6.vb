@@ -19,10 +19,14 @@ Partial Public Class EntryForm
         Try
             ' CreateSubKey opens each key or creates it when missing; any exception here is
             ' swallowed and the form keeps its current position.
-            kcu = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)).CreateSubKey(StringTable.GetString(123043)).CreateSubKey(StringTable.GetString(123056))
-            ' Baca kunci
-            Me.Left = kcu.GetValue(StringTable.GetString(123097))
-            Me.Top = kcu.GetValue(StringTable.GetString(123146))
+            Using k1 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)), k2 As Microsoft.Win32.RegistryKey = k1.CreateSubKey(StringTable.GetString(123043))
+                kcu = k2.CreateSubKey(StringTable.GetString(123056))
+                Using kcu
+                    ' Baca kunci
+                    Me.Left = kcu.GetValue(StringTable.GetString(123097))
+                    Me.Top = kcu.GetValue(StringTable.GetString(123146))
+                End Using
+            End Using
         Catch ex As Exception
         End Try
     End Sub
