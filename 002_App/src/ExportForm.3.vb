@@ -192,6 +192,8 @@ Partial Public Class ExportForm
             Try
                 oBatch = ColumnLayout.Create(_batchSelection, AppContext.Codes.ExportCode, _document, AppContext.CurrentUser, colChanges)
             Catch ex As Exception
+                MsgBox(StringTable.GetString(40642), MsgBoxStyle.Critical, StringTable.GetString(11134))
+                Exit Sub
             End Try
 
             Try
