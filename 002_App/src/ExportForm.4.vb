@@ -5,14 +5,15 @@ Partial Public Class ExportForm
   Inherits System.Windows.Forms.Form
 
   Private Sub RebuildGrid()
-    ' _isLoading works as a reentry guard. It is cleared before the fill and set again only at
-    ' the end, so an exception mid-fill leaves it False and every later call returns here.
+    ' _isLoading works as a reentry guard. It is cleared before the fill and set again at
+    ' the end, also when the fill throws, so later calls can rebuild again.
     If Not _isLoading Then Return
     If Not (_panelOpacity >= 0 And _panelOpacity <= 8) Then Return
     Dim IncludePayments As Boolean = RadioHoliday.Checked Or RadioFifteenth.Checked
     Dim IncludeBilings As Boolean = RadioTwelfth.Checked Or RadioFifteenth.Checked
     Dim IncludeQuotes As Boolean = RadioFourteenth.Checked Or RadioFifteenth.Checked
     _isLoading = False
+    Try
     With Grid
       .Redraw = False
       .Rows.Count = 1
@@ -310,7 +311,10 @@ gonx:
     FooterPanel.Visible = True
     SearchBox.Focus()
     ButtonPanel.Visible = True
-    _isLoading = True
+    Finally
+      Grid.Redraw = True
+      _isLoading = True
+    End Try
   End Sub
 
   Private Sub HandleFormLoad()
@@ -333,7 +337,7 @@ gonx:
     For Each r1 As Row In Grid.Rows
       ' Rows are matched by reference on UserData, and the first match is returned. Nothing
       ' means no row holds that object.
-      If r1.UserData Is _batchSelection Then Return r1
+      If r1.UserData Is cq Then Return r1
     Next
     Return Nothing
   End Function
