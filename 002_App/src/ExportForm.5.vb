@@ -155,14 +155,14 @@ Partial Class ExportForm
                         If bSingle Then aAccount.Invoices.SetFilter(aMode)
                         Try
                             aAccount.Invoices.Export(AppContext.AppDatabase.Connection)
+                            For Each aGridRow As C1.Win.C1FlexGrid.Row In .Rows
+                                If aGridRow.UserData Is aAccount Then ApplyRowStyle(aGridRow, PageStatus.Stopped)
+                            Next
                         Catch ex As Exception
                             ' A failed export of existing invoices is reported, and the batch goes
                             ' on to the next account.
                             MsgBox(StringTable.GetString(40642), MsgBoxStyle.Critical)
                         End Try
-                        For Each aGridRow As C1.Win.C1FlexGrid.Row In .Rows
-                            If aGridRow.UserData Is aAccount Then ApplyRowStyle(aGridRow, PageStatus.Stopped)
-                        Next
                     End If
                     aDone.AddItem(aAccount)
                 Next
