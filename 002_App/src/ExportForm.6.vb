@@ -165,6 +165,8 @@ Partial Public Class ExportForm
 		rptPrev.Text = rptDoc.DocumentName
 		rptPrev.PrintPreview.Document = rptDoc
 		Dim ret As DialogResult = rptPrev.ShowDialog()
+		rptPrev.Dispose()
+		rptDoc.Dispose()
 	End Sub
 
 	Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles ActionButton.Click
@@ -249,7 +251,7 @@ Partial Public Class ExportForm
 					If bln_CodeFound Or blnFilterCode = False Then
 
 					Else
-						bln_CodeFound = Not cCtlgReader.MatchesPhrases(str_Search_name, bln_FIlter_by_Captions)
+						bln_CodeFound = Not cCtlgReader.MatchesPhrases(str_Search_text, bln_FIlter_by_Captions)
 					End If
 
 					If bln_CodeFound Then
