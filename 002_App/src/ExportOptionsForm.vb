@@ -116,8 +116,8 @@ Public Class ExportOptionsForm
             rowIndex += 1
         End If
 
+        ExportColumnHeaders(sheet, rowIndex)
         If Me.IncludeFieldNamesCheckBox.Checked Then
-            ExportColumnHeaders(sheet, rowIndex)
             ' Example: with title and field names both checked, headers are in row 1 and the first
             ' contact is in row 2.
             rowIndex += 1
@@ -177,12 +177,13 @@ Public Class ExportOptionsForm
 
         'Current row
         Me.headerRow = row
+        If Not Me.IncludeFieldNamesCheckBox.Checked Then Me.headerRow = -1
 
         'Init
         Dim column As Integer = 0
 
         'Fixed column left
-        sheet(row, 0).Value = StringTable.GetString(106916)
+        If Me.headerRow >= 0 Then sheet(row, 0).Value = StringTable.GetString(106916)
         sheet.Columns(0).Width = 1500
 
         'Contact information
@@ -195,13 +196,15 @@ Public Class ExportOptionsForm
             Me.contactColumn = column
 
             'ColumnHeaders
-            sheet(row, column + 0).Value = StringTable.GetString(106931)
-            sheet(row, column + 1).Value = StringTable.GetString(106954)
-            sheet(row, column + 2).Value = StringTable.GetString(106977)
-            sheet(row, column + 3).Value = StringTable.GetString(106996)
-            sheet(row, column + 4).Value = StringTable.GetString(89462)
-            sheet(row, column + 5).Value = StringTable.GetString(107015)
-            sheet(row, column + 6).Value = StringTable.GetString(107032)
+            If Me.headerRow >= 0 Then
+                sheet(row, column + 0).Value = StringTable.GetString(106931)
+                sheet(row, column + 1).Value = StringTable.GetString(106954)
+                sheet(row, column + 2).Value = StringTable.GetString(106977)
+                sheet(row, column + 3).Value = StringTable.GetString(106996)
+                sheet(row, column + 4).Value = StringTable.GetString(89462)
+                sheet(row, column + 5).Value = StringTable.GetString(107015)
+                sheet(row, column + 6).Value = StringTable.GetString(107032)
+            End If
 
             'Increment current column
             column += 7
@@ -210,14 +213,14 @@ Public Class ExportOptionsForm
         'Emails
         If Me.IncludeEmailsCheckBox.Checked Then
             Me.emailColumn = column
-            sheet(row, column + 0).Value = StringTable.GetString(107055)
+            If Me.headerRow >= 0 Then sheet(row, column + 0).Value = StringTable.GetString(107055)
             column += 1
         End If
 
         'Students
         If Me.IncludeStudentsCheckBox.Checked Then
             Me.studentColumn = column
-            sheet(row, column + 0).Value = StringTable.GetString(107082)
+            If Me.headerRow >= 0 Then sheet(row, column + 0).Value = StringTable.GetString(107082)
             ' The students column is made wider than the default because it holds all student
             ' names in one cell.
             sheet.Columns(column + 0).Width = 3000
@@ -228,7 +231,7 @@ Public Class ExportOptionsForm
         Me.lessonStartColumn = column
 
         ' The header style applies to the whole row, including lesson headers added later.
-        sheet.Rows(row).Style = headerStyle
+        If Me.headerRow >= 0 Then sheet.Rows(row).Style = headerStyle
 
     End Sub
 
@@ -316,7 +319,7 @@ Public Class ExportOptionsForm
         With lesson
 
             'Add the header if needed
-            If Me.lessonNumber > Me.lastLessonHeader Then
+            If Me.lessonNumber > Me.lastLessonHeader AndAlso Me.headerRow >= 0 Then
                 ' Headers go into the row chosen by ExportColumnHeaders, not the current data row.
                 sheet(headerRow, Me.lessonColumn + 0).Value = StringTable.GetString(107103) & Me.lessonNumber.ToString
                 sheet(headerRow, Me.lessonColumn + 1).Value = StringTable.GetString(107120) & Me.lessonNumber.ToString
