@@ -81,7 +81,7 @@ Partial Public Class ConfigurationForm
                 ' Drop
             Else
                 If TypeOf ctrl Is System.Windows.Forms.TextBox Then
-                    CType(ctrl, System.Windows.Forms.TextBox).ReadOnly = _controlGroup.CanEdit(ctrl)
+                    CType(ctrl, System.Windows.Forms.TextBox).ReadOnly = Not _controlGroup.CanEdit(ctrl)
                 Else
                     ctrl.Enabled = _controlGroup.CanEdit(ctrl)
                 End If
