@@ -30,7 +30,7 @@ Public Class GridPanel
 
         ' Rows are sorted by DisplayName and Nothing entries are skipped. firstItem is the first
         ' item in sorted order.
-        For Each item In From d In list Order By d.DisplayName
+        For Each item In From d In list Where d IsNot Nothing Order By d.DisplayName
             If item Is Nothing Then Continue For
             If firstItem Is Nothing Then firstItem = item
 
@@ -112,11 +112,12 @@ Public Class GridPanel
                 If TypeOf (TheRow.UserData) Is Department AndAlso
                     DirectCast(TheRow.UserData, Department).InstrumentId =
                         value.InstrumentId Then
+                    Dim tChanged As Boolean = (Me.Grid.Row <> TheRow.Index)
                     Me.Grid.Row = TheRow.Index
                     ' Scrolls the grid so the selected row is shown at the top.
                     Me.Grid.TopRow = TheRow.Index
                     tFound = True
-                    RaiseEvent RowSelected()
+                    If Not tChanged OrElse Not Me.suspendToggle Then RaiseEvent RowSelected()
                     Exit For
                 End If
             Next
