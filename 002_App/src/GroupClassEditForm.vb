@@ -421,6 +421,7 @@ Partial Public Class GroupClassEditForm
         Me.SetGroupClass()
         ' Each enrollment is clamped into the group's date range; one starting a week before the
         ' group start is moved to the group start. Active enrollments are counted after the clamp.
+        If Not _groupClone.Enrollments Is Nothing Then
         For Each selObj In _groupClone.Enrollments
             If selObj.StartDate(Nothing) < _groupClone.StartDate(Nothing) Then
                 selObj.StartDate(Nothing) = _groupClone.StartDate(Nothing)
@@ -433,6 +434,7 @@ Partial Public Class GroupClassEditForm
                 StudentActive = StudentActive + 1
             End If
         Next
+        End If
         ' When this returns True the save is refused and the ValidateItem callback is never
         ' called.
         If RecordList.ValidateItem(AppContext.AppDatabase.Connection, _groupClone) Then
