@@ -26,8 +26,8 @@ Public Class HelpMessagePanel
                 ' This removes every tag pair, but only the first marked range is coloured.
                 Me.HelpMessageBox.Text = Me.HelpMessageBox.Text.Replace("</b>", "")
                 ' Select the text between the position where <b> was, and where </b> was.
-                Me.HelpMessageBox.SelectionStart = Math.Max(0, titleStart - 2)
-                Me.HelpMessageBox.SelectionLength = titleEnd - titleStart
+                Me.HelpMessageBox.SelectionStart = titleStart
+                Me.HelpMessageBox.SelectionLength = titleEnd - titleStart - 3
                 Me.HelpMessageBox.SelectionColor = Color.FromArgb(0, 102, 204)
             End If
             End If
