@@ -41,7 +41,7 @@ Public Class HolidaysForm
     Private Function AddRow(item As Entry) As C1.Win.C1FlexGrid.Row
         If item Is Nothing Then Return Nothing
         With Me.GridHolidays
-            Dim _row = .AddItem("    " + item.HolidayDate.ToString)
+            Dim _row = .AddItem(vbTab + item.HolidayDate.ToString)
             ' UserData ties the row to its Entry; SaveRow and DeleteRow rely on it.
             _row.UserData = item
             Return _row
@@ -54,6 +54,10 @@ Public Class HolidaysForm
         End If
 
         Dim _holiday As Entry = TryCast(row.UserData, Entry)
+        If Not IsDate(StringValue) Then
+            MsgBox("Invalid date.", MsgBoxStyle.Critical)
+            Return False
+        End If
         Dim temp_HolidayDate As DateTime = CDate(StringValue)
 
         If temp_HolidayDate.Year < 2005 Or temp_HolidayDate.Year > 2200 Then
@@ -217,7 +221,7 @@ Public Class HolidaysForm
         Me.Data_Set()
         Me.PayPeriodYear_Set()
         Me.Grid_Clear()
-        Me.LabelTitle.Text = AppContext.PayrollYear.LegacyYear & " Payroll Year Holidays"
+        If AppContext.PayrollYear IsNot Nothing Then Me.LabelTitle.Text = AppContext.PayrollYear.LegacyYear & " Payroll Year Holidays"
     End Sub
 
 End Class
