@@ -105,6 +105,7 @@ Partial Public Class InstrumentSelectorControl
     Friend Sub LoadInstruments()
 
         InstrumentGrid.Redraw = False
+        Try
         SetupGrid()
 
         InstrumentGroupList = AppContext.Session.ScheduleLists.InstrumentGroups
@@ -195,7 +196,9 @@ Partial Public Class InstrumentSelectorControl
             Next
 
         End If
-        InstrumentGrid.Redraw = True
+        Finally
+            InstrumentGrid.Redraw = True
+        End Try
 
     End Sub
 
@@ -204,6 +207,7 @@ Partial Public Class InstrumentSelectorControl
 
         ' Toggling a group row pushes its check state onto every instrument row below it, up to
         ' the next node row. Rows that are not groups are ignored.
+        If InstrumentGrid.RowSel < 0 Then Exit Sub
         Dim gridRow As C1.Win.C1FlexGrid.Row = InstrumentGrid.Rows(InstrumentGrid.RowSel)
         If TypeOf gridRow.UserData Is InstrumentGroup Then
             Dim selectedGroup As InstrumentGroup = TryCast(gridRow.UserData, InstrumentGroup)
