@@ -49,7 +49,7 @@ Partial Public Class LessonBookingForm
         NewStudentRadio.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
         ReturningStudentRadio.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
         oRadioButton = DirectCast(sender, System.Windows.Forms.RadioButton)
-        oRadioButton.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        oRadioButton.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
     End Sub
     Private Sub ButtonAddStudent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAddStudent.Click
         Dialogs.ShowEmptyPrompt()
@@ -336,6 +336,7 @@ Partial Public Class LessonBookingForm
             Catch ex
                 MsgBox("Error during post-confirmation. ", MsgBoxStyle.Critical, "Internal Error")
                 Me.Close()
+                Exit Sub
             End Try
             If AppContext.ShowWarnings Then MsgBox("Enrolment Saving is disabled in debug mode")
             ' The follow-up dialogs appear only for confirmed registrations. Cancelling either one
