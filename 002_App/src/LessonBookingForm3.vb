@@ -208,7 +208,7 @@ Public Class LessonBookingForm3
     Private Function CheckValidData() As Boolean
         ' This depends on LoadBooking having reached the instrument step. If LoadBooking exited
         ' early, objStudioRoomCollection is still Nothing.
-        If objStudioRoomCollection.SelectedInstrument Is Nothing Then
+        If objStudioRoomCollection Is Nothing OrElse objStudioRoomCollection.SelectedInstrument Is Nothing Then
             Dim iResult As Integer = MsgBox("No Teacher Active - Please choose another teacher / studio", MsgBoxStyle.Critical)
             Return False
         End If
@@ -365,13 +365,13 @@ Public Class LessonBookingForm3
             End If
 
             ' The edits are copied into the live record and committed before the owner applies
-            ' them. If applying fails, the reference is swapped back to the pre-edit clone.
+            ' them. If applying fails, the pre-edit values, edit state included, are copied back.
             ResultRecord.CopyValues(_currentBooking, objClonedNewProgramLegacy)
             CType(_currentBooking, IEditable(Of ResultRecord)).EndEdit()
             Dim bolSucess As Boolean = objOwner.TryApplyChange(_currentBooking, objClonedOldProgramLegacy)
 
             If Not bolSucess Then
-                _currentBooking = objClonedOldProgramLegacy
+                ResultRecord.CopyValues(_currentBooking, objClonedOldProgramLegacy)
             Else
                 ' The prompt appears only when the booking was unconfirmed at load and is
                 ' confirmed now.
