@@ -46,6 +46,9 @@ Friend Class LessonDetailsForm
             Throw New Exception("Missing Student Data")
         End If
         Dim cok As Boolean = SelectKey.SaveItem(vToStudent, Nothing)
+        If Not cok Then
+            Return
+        End If
         Me.Close()
     End Sub
 
@@ -86,7 +89,7 @@ Friend Class LessonDetailsForm
                     LabelSDay.Text = Format(_lessonDate, StringTable.GetString(79548))
                     If .Studio IsNot Nothing Then LabelSStudio.Text = .Studio.Code
                     LabelSInstrument.Text = .InstrumentName
-                    LabelSPrice.Text = Format(.LessonPrice(Nothing).ToString(), StringTable.GetString(79577))
+                    LabelSPrice.Text = Format(.LessonPrice(Nothing), StringTable.GetString(79577))
                     Me.LabelSCost.Text = Format(.LessonCost(Nothing), StringTable.GetString(79577))
                     vToStudent = cNewTeacherHours
                 End With
