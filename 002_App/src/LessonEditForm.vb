@@ -35,6 +35,8 @@ Partial Public Class LessonEditForm
 
 				' The new teacher is assigned before the save because ChangeTeacher reads its Id
 				' from the lesson.
+				Dim previousTeacher As Teacher = .Teacher
+				Dim teacherSaved As Boolean = False
 				.Teacher = selectedTeacher
 
 				Try
@@ -43,6 +45,8 @@ Partial Public Class LessonEditForm
 					   .Teacher.Id, .Id, _
 					   .Day, .StudioId, .StartSlot, _
 					   .FinishSlot)
+
+					teacherSaved = True
 
 					' Reloads the lesson from the database so its fields match what ChangeTeacher
 					' stored.
@@ -74,6 +78,8 @@ Partial Public Class LessonEditForm
 					 MsgBox(StringTable.GetString(232436), MsgBoxStyle.OkOnly)
 
 				Catch ex As Exception
+
+					If Not teacherSaved Then .Teacher = previousTeacher
 
 					Dim errorResult As MsgBoxResult = _
 					 MsgBox(StringTable.GetString(232656) & ex.Message, MsgBoxStyle.OkOnly)
