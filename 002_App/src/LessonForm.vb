@@ -268,6 +268,7 @@ Public Class LessonForm
                     End If
                 End If
             Next
+            PriceEdit.Value = .Price
         End With
         PopulateTotalPrice()
     End Sub
