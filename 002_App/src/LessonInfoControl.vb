@@ -173,7 +173,7 @@ Public Class LessonInfoControl
                 End If
                 ' --- Cancelation Request ---:
                 If loclessonobj.c7fded243f4e0ad759c97c1b62cd65ec4 IsNot Nothing Then
-                    Dim s As Char = "s"
+                    Dim s As String = "s"
                     ' Any count other than one appends s. For example, 2 gives "2", then the
                     ' resource text, then "s".
                     If loclessonobj.c7fded243f4e0ad759c97c1b62cd65ec4.Count = 1 Then s = ""
