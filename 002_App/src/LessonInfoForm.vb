@@ -20,7 +20,7 @@ Public Class LessonInfoForm
                 Me.currentStudent = TryCast(GridStudentList.Rows(k).UserData, Student)
             End If
         End If
-        Me.currentStudent = TryCast(GridStudentList.Rows(k).UserData, Student)
+        If k <= 0 Then Exit Sub
         LoadLessonHistoryInfo()
     End Sub
     Private Sub _RowColChange2(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridHistory.RowColChange
@@ -143,6 +143,7 @@ Public Class LessonInfoForm
             ' TeacherObj = Nothing and are then dropped by the filter below. Rows are ordered
             ' newest first.
             Dim sortByDateDESC = (From IDLesson In byDate Group Join je In list On CType(IDLesson, ScheduleItem).TeacherID Equals je.ID Into LessonTeacher = Group
+                                 Where IDLesson.Attendance IsNot Nothing
                                  Select IDLesson, TeacherObj = LessonTeacher.FirstOrDefault()).OrderByDescending(Function(r) r.IDLesson.Attendance.LessonDate)
             For Each abstractLessonViaDate In sortByDateDESC
                 ' Lessons with no attendance record or no cached teacher never appear in the
