@@ -9,6 +9,7 @@ Public Class LessonLengthPicker
     Dim _endTm As Date
     Dim _setTimeSlotMinute As Integer = 120
     Dim _initialSetup As Boolean = False
+    Dim _slotIndexBase As Integer = 2
 
     Public Property StartTime() As Date
         Get
@@ -88,6 +89,7 @@ Public Class LessonLengthPicker
         ' A slot of 120 gives entries for 30 to 120 minutes; slots under 45 minutes start the list
         ' at 15.
         If intFullLoopCount < 3 Then intLoopStart = 1
+        _slotIndexBase = intLoopStart
 
         For intUnit = intLoopStart To intFullLoopCount
 
@@ -111,10 +113,10 @@ Public Class LessonLengthPicker
                 IntTmp = LessonLengthComboBox.Items.Add(strFullLessonLengthText)
             End If
         Next intUnit
-        ' Index 0 stands for 30 minutes: 90 minutes selects index 4, and 100 minutes truncates to
-        ' index 4 too. Selecting raises SelectedIndexChanged, which resets LengthMinutes from the
-        ' index.
-        intFullLoopCount = CInt(Fix(_setDurationMinute / 15 - 2))
+        ' Index 0 stands for intLoopStart * 15 minutes: with a start of 2, 90 minutes selects index
+        ' 4, and 100 minutes truncates to index 4 too. Selecting raises SelectedIndexChanged, which
+        ' resets LengthMinutes from the index.
+        intFullLoopCount = CInt(Fix(_setDurationMinute / 15 - intLoopStart))
         If LessonLengthComboBox.Items.Count > 0 And intFullLoopCount < LessonLengthComboBox.Items.Count Then
             LessonLengthComboBox.SelectedIndex = intFullLoopCount
         End If
@@ -124,8 +126,8 @@ Public Class LessonLengthPicker
     End Sub
 
     Private Sub Process_End_Time_CHANGE(ByVal sender As Object, ByVal e As System.EventArgs) Handles LessonLengthComboBox.SelectedIndexChanged
-        ' Inverse of the index rule in RebuildSlots; no selection (-1) yields 15.
-        LengthMinutes = (LessonLengthComboBox.SelectedIndex + 2) * 15
+        ' Inverse of the index rule in RebuildSlots; no selection (-1) yields one step below the first entry.
+        LengthMinutes = (LessonLengthComboBox.SelectedIndex + _slotIndexBase) * 15
     End Sub
 
     Private Sub LessonLength_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
