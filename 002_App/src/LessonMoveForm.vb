@@ -42,6 +42,7 @@ Friend Class LessonMoveForm
         ' The chosen teacher comes back through Notify, not through the dialog result.
         L_Form.AttachSink(Me)
         Dim L_DialogResult As DialogResult = L_Form.ShowDialog(Me)
+        L_Form.Dispose()
     End Sub
 
     Private Sub ButtonSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
@@ -285,11 +286,12 @@ Friend Class LessonMoveForm
     ''' <remarks></remarks>
     Private Sub MoveSingleLesson()
 
+        Dim L_Undo As GroupItem = Nothing
         Try
             Dim L_GroupItem As GroupItem = TryCast(Me.Lesson, GroupItem)
             If L_GroupItem Is Nothing Then Return
             ' The clone is taken before any field changes, so a failed save can restore the item.
-            Dim L_Undo As GroupItem = L_GroupItem.Clone 'Save for undo
+            L_Undo = L_GroupItem.Clone 'Save for undo
 
 
             With L_GroupItem
@@ -324,9 +326,11 @@ Friend Class LessonMoveForm
                 Select Case L_Result
                     Case ConflictCheck.ConflictResult.BayNameChange
                         Dim L_msgboxResult As MsgBoxResult = MsgBox("This move would result in the change of the name of the lesson bay.", MsgBoxStyle.Critical)
+                        GroupItem.Restore(L_GroupItem, L_Undo)
                         Return
                     Case ConflictCheck.ConflictResult.MonthlyUpgrade
                         MsgBox("One Or More Students Have Already Upgraded to Pay monthly:- This move would result in the loss of reference checking.", MsgBoxStyle.Critical)
+                        GroupItem.Restore(L_GroupItem, L_Undo)
                         Return
                     Case ConflictCheck.ConflictResult.Warning
                         Dim L_msgboxResult As MsgBoxResult = MsgBox(StringTable.GetString(61015), MsgBoxStyle.Critical, StringTable.GetString(61173))
@@ -336,8 +340,13 @@ Friend Class LessonMoveForm
                         End If
                     Case Else
                         Dim L_msgboxResult As MsgBoxResult = MsgBox("The lesson is now in the past.", MsgBoxStyle.Critical)
+                        GroupItem.Restore(L_GroupItem, L_Undo)
                         Return
                 End Select
+                If L_Result <> ConflictCheck.ConflictResult.None Then
+                    GroupItem.Restore(L_GroupItem, L_Undo)
+                    Return
+                End If
             End If
 
             'Update Database
@@ -350,6 +359,7 @@ Friend Class LessonMoveForm
         Catch ex As Exception
             ' An error is shown, and the form still closes below.
             Dim L_msgboxResult As MsgBoxResult = MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            If L_Undo IsNot Nothing Then GroupItem.Restore(TryCast(Me.Lesson, GroupItem), L_Undo)
         End Try
 
         Me.Close()
@@ -397,12 +407,15 @@ Friend Class LessonMoveForm
             Select Case L_Result
                 Case ConflictCheck.ConflictResult.BayNameChange
                     Dim L_msgboxResult As MsgBoxResult = MsgBox("This move would result in the change of the name of the lesson bay.", MsgBoxStyle.Critical)
+                    AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
                     Return
                 Case ConflictCheck.ConflictResult.MonthlyUpgrade
                     Dim L_msgboxResult As MsgBoxResult = MsgBox("One Or More Students Have Already Upgraded to Pay monthly:- This move would result in the loss of reference checking.", MsgBoxStyle.Critical)
+                    AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
                     Return
                 Case ConflictCheck.ConflictResult.Warning
                     Dim L_msgboxResult As MsgBoxResult = MsgBox(StringTable.GetString(61015), MsgBoxStyle.Critical, StringTable.GetString(61173))
+                    AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
                     Return
                 Case ConflictCheck.ConflictResult.LeavesBay
                     If MsgBox("This student will not be" & " in the lesson bay in the new term." & ControlChars.CrLf & "These lessons will have to be removed from this bay on this day when the term takes effect." & ControlChars.CrLf & "Do you wish to remove the lesson from the bay?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -410,8 +423,13 @@ Friend Class LessonMoveForm
                     End If
                 Case Else
                     Dim L_msgboxResult As MsgBoxResult = MsgBox("The lesson is now in the past.", MsgBoxStyle.Critical)
+                    AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
                     Return
             End Select
+            If L_Result <> ConflictCheck.ConflictResult.None Then
+                AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
+                Return
+            End If
         End If
 
         Dim L_bool As Boolean = Me.ownerForm.SaveItem(L_AttendanceRecord, L_Undo)
@@ -477,7 +495,8 @@ Friend Class LessonMoveForm
                     Dim L_msgboxResult As MsgBoxResult = MsgBox(StringTable.GetString(61015), MsgBoxStyle.Critical, StringTable.GetString(61173))
                     Return
                 Case ConflictCheck.ConflictResult.LeavesBay
-                    Dim L_msgboxResult As MsgBoxResult = MsgBox("This student will not be" & " in the lesson bay in the new term." & ControlChars.CrLf & "These lessons will have to be removed from this bay on this day when the term takes effect." & ControlChars.CrLf & "Do you wish to remove the lesson from the bay?", MsgBoxStyle.Critical)
+                    Dim L_msgboxResult As MsgBoxResult = MsgBox("This student will not be" & " in the lesson bay in the new term." & ControlChars.CrLf & "These lessons will have to be removed from this bay on this day when the term takes effect." & ControlChars.CrLf & "Do you wish to remove the lesson from the bay?", MsgBoxStyle.YesNo)
+                    If L_msgboxResult <> MsgBoxResult.Yes Then Return
                 Case Else
                     Dim L_msgboxResult As MsgBoxResult = MsgBox("The lesson is now in the past.", MsgBoxStyle.Critical)
                     Return
