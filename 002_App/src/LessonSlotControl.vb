@@ -12,6 +12,8 @@ Public Class LessonSlotControl
         TeacherLabel.Text = ""
         StartTimeLabel.Text = ""
         FinishTimeLabel.Text = ""
+        MainInstrumentLabel.Text = ""
+        LessonCountLabel.Text = ""
     End Sub
     Friend Sub RefreshDisplay()
         ClearDisplay()
@@ -23,8 +25,8 @@ Public Class LessonSlotControl
                 TeacherLabel.Text = .SpotDetails.Teacher
                 MainInstrumentLabel.Text = .SpotDetails.MainInstrumentName()
             End If
-            StartTimeLabel.Text = Format(.AvaibaleStartTime, "HH:nn")
-            FinishTimeLabel.Text = Format(.AvaibaleFinishTime, "HH:nn")
+            StartTimeLabel.Text = Format(.AvaibaleStartTime, "HH:mm")
+            FinishTimeLabel.Text = Format(.AvaibaleFinishTime, "HH:mm")
             ' Zero or fewer lessons shows "BOS" on light yellow; a positive count shows the number
             ' on lime green, e.g. 3 shows "3".
             Dim LessonCount As Integer = .AvailabilityLessonCount(SelectionKey)
