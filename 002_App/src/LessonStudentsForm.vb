@@ -307,7 +307,7 @@ Public Class LessonStudentsForm
             Me.GroupPriceEdit.Value = lineitem.Price
             Me.GroupCostEdit.Value = lineitem.Cost
             If Not tempstudentarrangement.Student Is Nothing Then
-                Me.LessonDetailsGroupBox.Text = tempstudentarrangement.Student.DisplayName & StringTable.GetString(109932)
+                Me.GroupLessonDetailsGroupBox.Text = tempstudentarrangement.Student.DisplayName & StringTable.GetString(109932)
             End If
             ' IndexOf gives -1 when the status text is not among the entries
             ' FillAttendanceStatuses added, and -1 clears the selection. SaveCurrentEntry reads
@@ -473,7 +473,7 @@ Public Class LessonStudentsForm
         End If
         Dim temprow As C1.Win.C1FlexGrid.Row
         'add student to grid
-        If Me.SelectedStudentsGrid.Row > 0 Then
+        If Me.SelectedStudentsGrid.Row >= 0 Then
             temprow = SelectedStudentsGrid.AddItem("" & temp.DisplayName, Me.SelectedStudentsGrid.Row + 1) 'add student to grid, after the current row in the grid
         Else
             temprow = SelectedStudentsGrid.AddItem("" & temp.DisplayName, Me.SelectedStudentsGrid.Rows.Count) 'add student to grid, at the end of the grid
@@ -671,7 +671,7 @@ Public Class LessonStudentsForm
         Dim test As C1.Win.C1FlexGrid.HitTestInfo = StudentSelect.FlexGridStudentList.HitTest(e.X, e.Y)
 
         If test.Type = C1.Win.C1FlexGrid.HitTestTypeEnum.Cell Then
-            If TypeOf (StudentSelect.FlexGridStudentList.Rows(test.Row).UserData) Is Integer Then
+            If TypeOf (StudentSelect.FlexGridStudentList.Rows(test.Row).UserData) Is Student Then
                 Dim tempRow As Integer = test.Row
 
                 StudentSelect.FlexGridStudentList.Select(tempRow, 0, tempRow, 1, False)
@@ -830,11 +830,10 @@ Public Class LessonStudentsForm
             Dim temp As MsgBoxResult = MsgBox(StringTable.GetString(110847), MsgBoxStyle.Critical)
             Return False
         End If
-        ' Numeric text above 255 passes IsNumeric but makes CByte throw an OverflowException
-        ' instead of showing a message.
-        Dim tempmaxstudente As Byte = CByte(Me.MaxStudentsTextBox.Text)
+        ' The value is rounded as CByte rounds it and must fit in a Byte.
+        Dim tempmaxstudente As Double = Math.Round(CDbl(Me.MaxStudentsTextBox.Text))
         ' A workshop needs room for at least two students, so 0 and 1 are rejected.
-        If tempmaxstudente < 2 Then
+        If tempmaxstudente < 2 OrElse tempmaxstudente > 255 Then
             Dim temp As MsgBoxResult = MsgBox(StringTable.GetString(110938), MsgBoxStyle.Critical)
             Return False
         End If
