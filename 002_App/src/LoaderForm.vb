@@ -35,7 +35,7 @@ Public Class LoaderForm
 
             ' Exceptions are caught here, so RunWorkerCompleted never sees e.Error; callers read
             ' _hasFailed and _lastError instead.
-            If DatabaseLocation.InitializeDataBaseConnection Then
+            If DatabaseLocation.InitializeDataBaseConnection AndAlso Not Worker.CancellationPending Then
                 _loadSucceeded = True
             End If
 
@@ -58,8 +58,8 @@ Public Class LoaderForm
     End Sub
 
     Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CancelButton.Click
-        ' DoWork never checks CancellationPending, so initialization keeps running after the form
-        ' closes.
+        ' DoWork checks CancellationPending only after initialization, so initialization keeps running
+        ' after the form closes.
         Worker.CancelAsync()
         _loadSucceeded = False
 
@@ -96,11 +96,11 @@ Public Class LoaderForm
 
         If _selectedText IsNot Nothing AndAlso _selectedText.Length > 0 Then
             Me.LocationBox.Text = "Backing up database to  " & _selectedText & "....."
-            Me.LocationBox.SelectionStart = 8
+            Me.LocationBox.SelectionAlignment = HorizontalAlignment.Center
+            Me.LocationBox.SelectionStart = "Backing up database to  ".Length
             Me.LocationBox.SelectionLength = _selectedText.Length
             Me.LocationBox.SelectionFont = New Font("Microsoft Sans Serif", 9, FontStyle.Bold)
             Me.LocationBox.SelectionColor = System.Drawing.Color.Blue
-            Me.LocationBox.SelectionAlignment = HorizontalAlignment.Center
         End If
 
         RunBackgroundWorkerThread()
