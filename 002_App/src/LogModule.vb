@@ -30,8 +30,8 @@ Public Module LogModule
         Dim timeSt As String
         Dim dateSt As String
 
-        ' "hh" is a 12-hour clock with no AM/PM, so 14:05 and 02:05 both log as 02:05.
-        timeSt = Format(Now, "hh:mm")
+        ' "HH" is a 24-hour clock, so 14:05 and 02:05 log differently.
+        timeSt = Format(Now, "HH:mm")
         dateSt = Format(Today, "MMMM dd, yyyy")
 
         My.Application.Log.WriteEntry(CStr(_cnt) & ": " & dateSt & ": " & timeSt & ": " & logmessage, eventtype)
@@ -148,6 +148,8 @@ Public Module LogModule
             Catch Ex As Exception
                 'Error Failed to write to event log.
                 Return False
+            Finally
+                MyEventLog.Dispose()
             End Try
         End Function
     End Class
