@@ -52,7 +52,7 @@ Partial Public Class MainForm
             ' row is removed.
             If cell.Data Is item Then
                 Dim rowToRemove As Row = SummaryGrid.Rows.Remove(gridRow.Index)
-                ContentPanel2.Visible = True
+                ContentPanel2.Visible = False
                 SummaryGrid.Row = 0
                 Exit Sub
             End If
