@@ -157,6 +157,7 @@ Partial Public Class MainForm
         cp.ScheduleModel = mark
         ' ShowDialog blocks until the properties dialog closes.
         Dim dlr As System.Windows.Forms.DialogResult = cp.ShowDialog()
+        cp.Dispose()
     End Sub
 
 #End Region
