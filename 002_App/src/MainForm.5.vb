@@ -64,6 +64,7 @@ Partial Public Class MainForm
                         Me._gradientBrush.SetBlendTriangularShape(0.5F)
 
                         e.Graphics.FillRectangle(Me._gradientBrush, CType(e.Bounds, Rectangle))
+                        Me._gradientBrush.Dispose()
                         drawn = True
                     End If
                     If guideSelOwner = AppContext.CellHighlight.Polygon Then
@@ -88,6 +89,7 @@ Partial Public Class MainForm
                         brush.SurroundColors = colors
 
                         e.Graphics.FillRectangle(brush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+                        brush.Dispose()
 
                         drawn = True
                     End If
@@ -98,6 +100,7 @@ Partial Public Class MainForm
                                                             e.Style.BackColor)
 
                         e.Graphics.FillRectangle(Me._gridHatchBrush, CType(e.Bounds, Rectangle))
+                        Me._gridHatchBrush.Dispose()
                         drawn = True
                     End If
                 End If
