@@ -167,9 +167,9 @@ Partial Public Class MainForm
             With r
                 .Data = calItem
                 If TypeOf (calItem) Is ClassRoster Then
-                    .Style.ForeColor = Color.Black
+                    .StyleNew.ForeColor = Color.Black
                 End If
-                .Style.TextAlign = TextAlignEnum.LeftCenter
+                .StyleNew.TextAlign = TextAlignEnum.LeftCenter
                 .UserData = calItem.odsItem
 
             End With
