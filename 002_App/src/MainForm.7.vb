@@ -150,6 +150,7 @@ Partial Public Class MainForm
         reportForm._defaultDate = Today
         reportForm._options = CurrentPayload
         Dim result = reportForm.ShowDialog()
+        reportForm.Dispose()
     End Sub
 #End Region
 
@@ -168,6 +169,7 @@ Partial Public Class MainForm
 
             bookingForm.SetLessonService(Me)
             bookingForm.ShowDialog()
+            bookingForm.Dispose()
         End If
     End Sub
 
@@ -177,6 +179,7 @@ Partial Public Class MainForm
             bookingForm._currentBooking = CType(mark, ResultRecord)
             bookingForm.SetBookingStore(Me)
             Dim bookingResult As DialogResult = bookingForm.ShowDialog()
+            bookingForm.Dispose()
         ElseIf TypeOf mark Is Assignment2 Then
             Dim groupForm As New GroupClassEditForm
             groupForm._groupModel = CType(mark, Assignment2)
@@ -185,6 +188,7 @@ Partial Public Class MainForm
             ' The group form checks its edits through the same FindConflict rules as this screen.
             groupForm.SetLessonCallbacks(AddressOf FindConflict, AddressOf TryApplyChange)
             Dim groupResult As DialogResult = groupForm.ShowDialog()
+            groupForm.Dispose()
         End If
     End Sub
 
