@@ -23,7 +23,7 @@ Partial Public Class MainForm
 
             Dim entry As AttendanceMark = GetEntryInGrid(gridIndex, row, col)
 
-            Dim editForm As New GroupClassEditForm()
+            Using editForm As New GroupClassEditForm()
 
             If entry Is Nothing Then
                 Dim assignment As New Assignment2
@@ -73,6 +73,7 @@ Partial Public Class MainForm
                 ' An occupied cell opens its existing booking instead of a new group class.
                 Call EditBooking(entry)
             End If
+            End Using
         End If
     End Sub
 
@@ -195,8 +196,8 @@ Partial Public Class MainForm
         Dim bookingCount As Integer = bookingEntries.Count
         Dim groupCount As Integer = 0
 
-        ' Unlike the primary counts, secondary group entries are not filtered by teacher.
-        Dim groupEntries = (From entry In _entries Where entry.Kind = MarkKinds.Secondary.Lesson And entry.IsGroup = True)
+        ' As with the primary counts, secondary group entries are filtered by teacher.
+        Dim groupEntries = (From entry In _entries Where entry.Kind = MarkKinds.Secondary.Lesson And entry.IsGroup = True And entry.TeacherId = CurrentTeacherId)
         Dim groups As New DetailRecordSet
         For Each groupItem As Assignment2 In groupEntries
             groups.AddItem(groupItem)
