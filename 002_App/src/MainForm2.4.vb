@@ -36,9 +36,10 @@ Partial Public Class MainForm2
     End Sub
 
     Private Sub OnInfoMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles CropCommand.Click
-        Dim oFormLogEntry As New LogEntryForm()
-        Dim ioRes As DialogResult
-        ioRes = oFormLogEntry.ShowDialog()
+        Using oFormLogEntry As New LogEntryForm()
+            Dim ioRes As DialogResult
+            ioRes = oFormLogEntry.ShowDialog()
+        End Using
     End Sub
 
     Private Sub OnCheckLicenseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutMenuItem2.Click
