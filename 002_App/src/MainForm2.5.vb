@@ -4,6 +4,7 @@ Partial Public Class MainForm2
 	Private Sub ShowAboutBox()
 		Dim frm As ColumnSelectionForm = New ColumnSelectionForm()
 		frm.ShowDialog()
+		frm.Dispose()
 	End Sub
 
 #Region "Application Events"
@@ -55,6 +56,9 @@ Partial Public Class MainForm2
 			' The "/" operator yields a Double, so the centre can fall on a half pixel. For
 			' example, X=100 and Width=81 give 140.5.
 			G.DrawString(DrawText, F, B, CSng(e.Bounds.X + (e.Bounds.Width / 2)), CSng(e.Bounds.Y + (e.Bounds.Height / 2)), sf)
+			sbrush.Dispose()
+			F.Dispose()
+			sf.Dispose()
 			' The tooltip repeats the drawn text so it can still be read when the panel is too
 			' narrow.
 			e.Panel.ToolTipText = DrawText
@@ -71,6 +75,9 @@ Partial Public Class MainForm2
 				sf.Alignment = StringAlignment.Center
 				sf.LineAlignment = StringAlignment.Center
 				G.DrawString(DrawText, F, Brushes.Black, CSng(e.Bounds.X + (e.Bounds.Width / 2)), CSng(e.Bounds.Y + (e.Bounds.Height / 2)), sf)
+				sbrush.Dispose()
+				F.Dispose()
+				sf.Dispose()
 			End If
 		ElseIf Panel = (e.Panel Is StatusPanel3) Then
 			Dim Bkg As System.Drawing.Color = Color.DarkKhaki
@@ -89,6 +96,9 @@ Partial Public Class MainForm2
 			End If
 			' This text is left-aligned from the panel's left edge, unlike the centred panels.
 			G.DrawString(DrawText, F, Brushes.Black, e.Bounds.X, CSng(e.Bounds.Y + (e.Bounds.Height / 2)), sf)
+			sbrush.Dispose()
+			F.Dispose()
+			sf.Dispose()
 			If Not AppContext.AppDatabase Is Nothing Then
 				e.Panel.ToolTipText = AppContext.AppDatabase.UserLogin
 			End If
@@ -104,6 +114,9 @@ Partial Public Class MainForm2
 			DrawText = ""
 			If Not AppContext.Codes Is Nothing Then DrawText = StringTable.GetString(142654) + AppContext.Codes.UserID
 			G.DrawString(DrawText, F, Brushes.Black, CSng(e.Bounds.X + (e.Bounds.Width / 2)), CSng(e.Bounds.Y + (e.Bounds.Height / 2)), sf)
+			sbrush.Dispose()
+			F.Dispose()
+			sf.Dispose()
 		ElseIf Panel = (e.Panel Is StatusPanel6) Then
 			Dim F As Font = New Font(StringTable.GetString(1928), 10, FontStyle.Bold)
 			Dim sf As StringFormat = New StringFormat()
@@ -116,6 +129,9 @@ Partial Public Class MainForm2
 			DrawText = ""
 			If Not AppContext.CurrentUser3 Is Nothing Then DrawText = StringTable.GetString(142675) + AppContext.CurrentUser3.ProcessID
 			G.DrawString(DrawText, F, Brushes.Black, CSng(e.Bounds.X + (e.Bounds.Width / 2)), CSng(e.Bounds.Y + (e.Bounds.Height / 2)), sf)
+			sbrush.Dispose()
+			F.Dispose()
+			sf.Dispose()
 		End If
 	End Sub
 #End Region
