@@ -94,7 +94,7 @@ Partial Public Class MainForm2
             dbb = StringTable.GetString(143065)
         End If
 
-        ' Any failure to start the process is swallowed without a message.
+        ' Any failure to start the process is shown to the user in a message.
         Try
             Dim newProc As New Process
             newProc.StartInfo.Arguments = ""
@@ -102,7 +102,7 @@ Partial Public Class MainForm2
             newProc.StartInfo.WindowStyle = ProcessWindowStyle.Maximized
             Dim kx As Boolean = newProc.Start
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -228,6 +228,7 @@ Partial Public Class MainForm2
             answer = MsgBox(StringTable.GetString(143327), MsgBoxStyle.YesNo, StringTable.GetString(143467))
             If answer = MsgBoxResult.Yes Then
                 createNew = True
+                showSourceForm = True
             End If
             AppContext.AppDatabase = oldDatabase
             AppContext.CurrentUser3 = oldUser
