@@ -39,6 +39,7 @@ Partial Public Class MonthlyReportForm
             If TypeOf StartDateEdit.Value Is DateTime Then
             Else
                 MsgBox(StringTable.GetString(187515), MsgBoxStyle.OkOnly)
+                previewForm.Dispose()
                 Exit Sub
             End If
             Dim myDate1 As Date = CDate(StartDateEdit.Value)
@@ -46,6 +47,7 @@ Partial Public Class MonthlyReportForm
             ' run before any document is built.
             If Not (myDate1.Year <= 2100) Or Not (myDate1.Year >= 1995) Then
                 Dim _msgRes As MsgBoxResult = MsgBox(StringTable.GetString(187515), MsgBoxStyle.OkOnly)
+                previewForm.Dispose()
                 Exit Sub
             End If
             ' For a date in February of a leap year, this gives day 1 and day 29. DaysInMonth
@@ -74,9 +76,11 @@ Partial Public Class MonthlyReportForm
             ' An empty editor converts to the default date, year 1. That value is caught here, and
             ' the year check below would also reject it.
             If (from_date = Nothing) Then
+                previewForm.Dispose()
                 Exit Sub
             End If
             If (from_date.Year < 1995) Or (from_date.Year > 2100) Then
+                previewForm.Dispose()
                 Exit Sub
             End If
             ' Both week modes start from the same chosen date and overwrite the same two fields.
@@ -105,9 +109,11 @@ Partial Public Class MonthlyReportForm
         If AlternateEndDateCheckBox.Checked = True Then
             Dim from_date As Date = CDate(EndDateEdit.Value)
             If (from_date = Nothing) Then
+                previewForm.Dispose()
                 Exit Sub
             End If
             If (from_date.Year < 1995) Or (from_date.Year > 2100) Then
+                previewForm.Dispose()
                 Exit Sub
             End If
             _fromDate = from_date
@@ -135,11 +141,13 @@ Partial Public Class MonthlyReportForm
         Cursor = Windows.Forms.Cursors.WaitCursor
         For Each doc As C1.C1PrintDocument.C1PrintDocument In coll
             ' The first document becomes the preview's own document. Each later document
-            ' contributes only its page 1, added as a metafile.
+            ' contributes all of its pages, each added as a metafile.
             If count = 1 Then
                 previewForm.PrintPreview.Document = doc
             Else
-                previewForm.PrintPreview.Pages.AddPage(doc.PageAsMetafile(1, True))
+                For p As Integer = 1 To doc.PageCount
+                    previewForm.PrintPreview.Pages.AddPage(doc.PageAsMetafile(p, True))
+                Next
             End If
             count = count + 1
         Next
@@ -278,7 +286,7 @@ Partial Public Class MonthlyReportForm
 
             _dayTables(numberRow).Columns(0).Width = 70
             _dayTables(numberRow).Columns(1).Width = 120
-            _dayTables(numberRow).Columns(3).Width = 90
+            _dayTables(numberRow).Columns(2).Width = 90
             For i As Byte = 0 To 5
                 _dayTables(numberRow).Columns(i + startCols).Width = 40
             Next
