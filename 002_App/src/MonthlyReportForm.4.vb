@@ -190,14 +190,15 @@ Partial Public Class MonthlyReportForm
                     row.StyleTableCell.Font = New Font(FONT_NAME.S_GIOTRINH, 7, FontStyle.Regular)
 
                     Dim dt_col_index As Integer = 0
-                    ' Body rows take five grid columns from the data column on, into table columns
-                    ' 3 to 7. A cell whose Data is not a LessonRecord stays empty.
-                    For i As Integer = 0 To 4
+                    ' Body rows take six grid columns from the data column on, into table columns
+                    ' 3 to 8. A cell whose Data is not a LessonRecord stays empty.
+                    For i As Integer = 0 To 5
 
                         rg = .GetCellRange(r.Index, dt_col_index + _dataColumn.Index)
                         Dim obj = TryCast(rg.Data, LessonRecord)
                         If obj IsNot Nothing Then
                             bmp = rg.Image
+                            img = New C1.C1PrintDocument.RenderImage(_r)
                             img.Image = bmp
 
                             CType(row.Cell(title_customer + dt_col_index), C1.C1PrintDocument.DocumentElementWithRO).RenderObject = img
