@@ -25,7 +25,7 @@ Partial Public Class MonthlyReportForm
             Dim paidAmount As Decimal = 0
             Dim rowCommission As Decimal = 0
 
-            For weekIndex As Integer = 0 To 4
+            For weekIndex As Integer = 0 To 5
                 range = _grid.GetCellRange(gridRow.Index, _dataColumn.Index + weekIndex)
                 Dim cell As GroupItem = TryCast(range.UserData, GroupItem)
 
@@ -103,7 +103,7 @@ Partial Public Class MonthlyReportForm
         If Not (dayOfMonth > 0 And dayOfMonth < 32) Then Return -1
         Try
 
-            For weekIndex As Integer = 0 To 4
+            For weekIndex As Integer = 0 To 5
                 Dim range As C1.Win.C1FlexGrid.CellRange = _grid.GetCellRange(rowIndex, _dataColumn.Index + weekIndex)
                 ' If a UserData value cannot be converted, the Catch ends the whole search with
                 ' -1.
@@ -123,7 +123,7 @@ Partial Public Class MonthlyReportForm
             ' A group is the run of consecutive rows sharing the same row UserData. The result is
             ' the last row before the first one whose value exceeds maxValue, or startRow - 1 if
             ' startRow itself exceeds it.
-            Do While CInt(CType(_grid.Rows(currentRow), C1.Win.C1FlexGrid.Row).UserData) = groupKey
+            Do While currentRow < _grid.Rows.Count AndAlso CInt(CType(_grid.Rows(currentRow), C1.Win.C1FlexGrid.Row).UserData) = groupKey
                 Dim range As C1.Win.C1FlexGrid.CellRange = _grid.GetCellRange(currentRow, _grid.Cols(StringTable.GetString(1953)).Index)
                 If CByte(range.UserData) > maxValue Then Return currentRow - 1
                 currentRow += 1
