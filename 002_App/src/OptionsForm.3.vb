@@ -9,24 +9,28 @@ Partial Class OptionsForm
         Dim form As ItemGridForm = New ItemGridForm()
         form.Owner = Me
         form.ShowDialog()
+        form.Dispose()
     End Sub
 
     Private Sub ShowReportDialog(sender As Object, e As EventArgs) Handles CloseButton.Click
         Dim form As TeacherSelectForm2 = New TeacherSelectForm2()
         form.Owner = Me
         form.ShowDialog()
+        form.Dispose()
     End Sub
 
     Private Sub ShowConfirmDialog(sender As Object, e As EventArgs) Handles ApplyButton2.Click
         Dim form As StaffListForm = New StaffListForm()
         form.Owner = Me
         Dim result As DialogResult = form.ShowDialog()
+        form.Dispose()
     End Sub
 
     Private Sub ShowSearchDialog(sender As Object, e As EventArgs) Handles ResetButton.Click
         Dim form As SchoolTermForm = New SchoolTermForm()
         form.Owner = Me
         Dim result As DialogResult = form.ShowDialog()
+        form.Dispose()
     End Sub
 
     ''' <summary>
@@ -43,6 +47,7 @@ Partial Class OptionsForm
         Dim form As SchoolYearSelectForm = New SchoolYearSelectForm()
         form.Owner = Me
         Dim result As DialogResult = form.ShowDialog()
+        form.Dispose()
         ' Runs only after the modal school-year dialog has closed, so the main view repaints once
         ' that dialog is done.
         AppHost.AppForms.WindowManager.MainView.Invalidate()
