@@ -28,10 +28,11 @@ Partial Public Class OptionsForm
     End Sub
 
     Private Sub OpenEntryDialog(ByVal readOnlyMode As Boolean)
-        Dim dialog As New EntryDialog()
-        ' ReadOnlyMode is set before ShowDialog so it applies while the modal dialog is open.
-        dialog.ReadOnlyMode = readOnlyMode
-        dialog.ShowDialog()
+        Using dialog As New EntryDialog()
+            ' ReadOnlyMode is set before ShowDialog so it applies while the modal dialog is open.
+            dialog.ReadOnlyMode = readOnlyMode
+            dialog.ShowDialog()
+        End Using
     End Sub
 
     Private Sub OnRadioChanged(sender As Object, e As EventArgs) Handles SaveButton2.Click
