@@ -20,9 +20,10 @@ Partial Public Class OptionsForm
                , MsgBoxStyle.Critical, StringTable.GetString(166505))
             Exit Sub
         End If
-        ' Entitled is kept so it can be put back if the check refuses the change or the copy
+        ' Entitled and Title are kept so they can be put back if the check refuses the change or the copy
         ' throws.
         Dim oldCstrEntitled As String = _currentPage.Entitled
+        Dim oldCstrTitle As String = _currentPage.Title
         _currentPage.Entitled = NewCaption
         _currentPage.Title = CapTx
         ' A non-empty message means the copy was refused; Nothing or an empty string lets it go
@@ -32,6 +33,7 @@ Partial Public Class OptionsForm
             Dim resp As MsgBoxResult = MsgBox(msg, _
                 MsgBoxStyle.Information, StringTable.GetString(166550))
             _currentPage.Entitled = oldCstrEntitled
+            _currentPage.Title = oldCstrTitle
         Else
             Try
                 _currentPage.CopyTitleToChildren(AppContext.AppDatabase.BaseSt)
@@ -39,6 +41,7 @@ Partial Public Class OptionsForm
             Catch ex As Exception
                 MsgBox(StringTable.GetString(166684), MsgBoxStyle.Critical, StringTable.GetString(11134))
                 _currentPage.Entitled = oldCstrEntitled
+                _currentPage.Title = oldCstrTitle
             End Try
         End If
     End Sub
