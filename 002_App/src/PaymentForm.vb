@@ -6,6 +6,8 @@ Public Class PaymentForm
     Friend _currentPayment As Contact
     Friend _invoice As Invoice = Nothing
     Friend _initialAmount As Decimal
+    Private Shared ReadOnly _checkedRadioFont As New Font("Arial", 8.25!, FontStyle.Bold)
+    Private Shared ReadOnly _uncheckedRadioFont As New Font("Arial", 8.25!, FontStyle.Regular)
 
     ''' <summary>
     ''' Raised for both the radio that was cleared and the one that was checked, so each switch runs
@@ -15,9 +17,9 @@ Public Class PaymentForm
         Dim RD As RadioButton
         RD = sender
         If RD.Checked = True Then
-            RD.Font = New Font("Arial", 8.25!, FontStyle.Bold)
+            RD.Font = _checkedRadioFont
         Else
-            RD.Font = New Font("Arial", 8.25!, FontStyle.Regular)
+            RD.Font = _uncheckedRadioFont
         End If
         CreditCardGroup.Visible = CreditCardRadio.Checked
         ChequeReference.Visible = ChequeRadio.Checked
@@ -154,7 +156,7 @@ Public Class PaymentForm
     End Function
 
     ''' <summary>
-    ''' Order matters: entry checks, then the card number, then the customer save. Any failure
+    ''' Order matters: entry checks, then the card details, then the customer save. Any failure
     ''' returns before the payment fields are set, and the form stays open.
     ''' </summary>
     Private Sub Save()
@@ -163,9 +165,12 @@ Public Class PaymentForm
             Exit Sub
         End If
 
-        ' Only the card number is rechecked here. An empty card number passes.
+        ' The card number and expiry are rechecked here unless they still show the stored masked
+        ' values. Empty values pass.
+        Dim cardUnchanged As Boolean = Object.Equals(CardNumber.Value, Contact.GetMaskedCreditCardNumber(_customer.creditCardNumber))
+        Dim expiryUnchanged As Boolean = Object.Equals(ExpiryDate.Value, Contact.MaskExpiry(_customer.expiry))
         If CreditCardRadio.Checked = True Then
-            If Not ValidateCCNumber() = True Then
+            If (Not cardUnchanged AndAlso Not ValidateCCNumber()) OrElse (Not expiryUnchanged AndAlso Not ValidateCCExpiry()) Then
                 MsgBox(StringTable.GetString(1457), MsgBoxStyle.Critical, StringTable.GetString(1558))
                 Exit Sub
             End If
@@ -184,8 +189,8 @@ Public Class PaymentForm
                 ' These customer fields are assigned before the save is tried, so they keep the
                 ' new values even when the save below fails.
                 _customer.creditCardName = CardName.Text
-                _customer.creditCardNumber = CardNumber.Value
-                _customer.expiry = ExpiryDate.Value
+                If Not cardUnchanged Then _customer.creditCardNumber = CardNumber.Value
+                If Not expiryUnchanged Then _customer.expiry = ExpiryDate.Value
                 Try
                     ' If this throws, the dialog stays open without DialogResult.OK and the
                     ' payment keeps its previous values.
