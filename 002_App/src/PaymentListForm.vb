@@ -148,9 +148,10 @@ Public Class PaymentListForm
 
     Private Sub SaveCSV()
 
+        FileIsForSaving = False
         Dim dr As DialogResult = Me.SaveFileDialog1.ShowDialog()
 
-        If FileIsForSaving Then
+        If FileIsForSaving AndAlso dr = DialogResult.OK Then
 
             Dim filename As String = SaveFileDialog1.FileName
 
@@ -199,7 +200,7 @@ Public Class PaymentListForm
                 mark = account.Schedule.GetLastPayment(dayno)
                 If mark Is Nothing Then Continue For
                 newRow = .Rows.Add
-                newRow("Actual Paid Till") = mark.PaidTill.ToShortTimeString
+                newRow("Actual Paid Till") = mark.PaidTill.ToShortDateString
                 newRow.UserData = account
                 newRow("No.") = rowcount
                 If mark.Tutor IsNot Nothing Then newRow("Fee Obligated") = mark.Tutor.Name
@@ -266,7 +267,7 @@ Public Class PaymentListForm
                 mark = account.Schedule.GetLastPayment(dayno)
                 If mark Is Nothing Then Continue For
                 newRow = .Rows.Add
-                newRow("Actual Paid Till") = mark.PaidTill.ToShortTimeString
+                newRow("Actual Paid Till") = mark.PaidTill.ToShortDateString
                 newRow.UserData = account
                 newRow("No.") = rowcount
                 If mark.Tutor IsNot Nothing Then newRow("Fee Obligated") = mark.Tutor.Name
@@ -343,14 +344,14 @@ Public Class PaymentListForm
             For Each account As AppSettings In accounts
                 accountStatement = account.Statement
                 accountLayout = account.Layout
-                accountLayout.Apply(accountStatement)
+                If accountLayout IsNot Nothing Then accountLayout.Apply(accountStatement)
                 isActive = account.Enrollment.IsActive()
                 If Not isActive Then Continue For
 
                 status = ""
                 registrationDue = account.Schedule.IsRegistrationDue()
                 returning = account.Schedule.IsReturning()
-                reRegistration = registrationDue And Not returning
+                reRegistration = registrationDue And returning
                 If registrationDue Or reRegistration Then
                     paidCount = 0
                     Try
@@ -359,7 +360,9 @@ Public Class PaymentListForm
                         'inform the user that the registration payments could not be counted
                         status = "PLEASE DO A POPULATION ON THE ALL_STUDENT_CREDITS REPORT"
                     End Try
-                    If registrationDue Then
+                    If status.Length > 0 Then
+                        'keep the warning and list the account
+                    ElseIf registrationDue And Not reRegistration Then
                         status = "REGISTRATION FEE DUE"
                         ' When registration is due, fewer than 4 counted registration payments
                         ' keep the account off the list. Exactly 4 keep "REGISTRATION FEE DUE",
@@ -383,7 +386,7 @@ Public Class PaymentListForm
                 newRow = .Rows.Add
                 mark = account.Schedule.GetLastPayment()
                 If mark IsNot Nothing Then
-                    newRow("Actual Paid Till") = mark.PaidTill.ToShortTimeString
+                    newRow("Actual Paid Till") = mark.PaidTill.ToShortDateString
                     If mark.Tutor IsNot Nothing Then newRow("Fee Obligated") = mark.Tutor.Name
                 Else
                     newRow("Actual Paid Till") = "No payment"
