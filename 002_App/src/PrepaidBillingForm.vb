@@ -177,13 +177,14 @@ Public Class PrepaidBillingForm
 
                 'Bill count is more complicated - need to handle "Misc. charges
                 Dim MiscBillVal As Integer = 0
-                ' The Misc cell holds the lesson count followed by marker texts. Only the two
+                ' The Misc cell holds the lesson count followed by marker texts. Only the
                 ' markers below are removed. If any other text is left over, IsNumeric fails and
                 ' this row adds 0 to the lesson count.
                 Dim MiscString As String = Row(PrintBillCol.Misc).ToString
                 If Not MiscString Is Nothing AndAlso MiscString.Length > 0 Then
                     MiscString = MiscString.Replace(NUMBER_OF_MISC_ITEMS_TEXT, "")
                     MiscString = MiscString.Replace(LESSON_CHUNK_TEXT, "")
+                    MiscString = MiscString.Replace(HOLIDAY_MARKER_TEXT, "")
                 End If
                 If IsNumeric(MiscString) Then MiscBillVal = CInt(MiscString)
                 ' The multiplier is the month's lesson count for weekly charges and 1 otherwise.
@@ -281,6 +282,8 @@ Public Class PrepaidBillingForm
     '---------------------------------------------------------------------------------------------
     Private Sub SaveCloseButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveCloseButton.Click
 
+        If _promptOnSave AndAlso MsgBox(SAVEWARNINGMESSAGE, MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+
         ' Bills are saved before the form closes.
         SaveBills()
         Me.Close()
@@ -293,7 +296,6 @@ Public Class PrepaidBillingForm
 
 
         'Add line items for each of the prepaid months selected
-        If _promptOnSave Then _promptOnSave = MsgBox(SAVEWARNINGMESSAGE, MsgBoxStyle.YesNo) = MsgBoxResult.Yes
 
         Dim BillList As New ChargeLineCollection
 
