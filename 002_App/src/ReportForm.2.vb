@@ -57,12 +57,12 @@ Partial Public Class ReportForm
         ' RunButton. The two panels always end in opposite visibility states.
         Select Case True
             Case rb Is DetailRadio
-                SummaryPanel.Visible = rb.Checked
-                DetailPanel.Visible = Not SummaryPanel.Visible
-
-            Case rb Is SummaryRadio
                 DetailPanel.Visible = rb.Checked
                 SummaryPanel.Visible = Not DetailPanel.Visible
+
+            Case rb Is SummaryRadio
+                SummaryPanel.Visible = rb.Checked
+                DetailPanel.Visible = Not SummaryPanel.Visible
 
         End Select
         UpdateCancelState()
@@ -119,9 +119,9 @@ Partial Public Class ReportForm
         ' The layout file sits under the application's Report folder. reportName picks one report
         ' definition inside that file.
         Dim sDefaultLayoutPath As String = AppHost.Application2.Info.DirectoryPath & "\Report\설비Tag_Label.xml"
-        ' This path replaces the default rather than being joined to DirectoryPath, so it is
-        ' rooted at the current drive.
-        If AppContext.ShowWarnings Then sDefaultLayoutPath = "\Report\Location_Tag_Label.xml"
+        ' This path replaces the default and is also joined to DirectoryPath, so it sits in
+        ' the application folder.
+        If AppContext.ShowWarnings Then sDefaultLayoutPath = AppHost.Application2.Info.DirectoryPath & "\Report\Location_Tag_Label.xml"
         Report.Load(sDefaultLayoutPath, reportName)
     End Sub
 
