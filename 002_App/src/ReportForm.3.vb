@@ -84,8 +84,9 @@ Partial Public Class ReportForm
 
                 Dim e As MsgBoxResult
 
-                e = MsgBox(ex.InnerException.Message)
+                e = MsgBox(If(ex.InnerException, ex).Message)
             End Try
+            MyRptView.Dispose()
 
         Catch ex As Exception
             ' Handle the exception apropriately for your app.
