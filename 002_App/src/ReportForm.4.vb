@@ -185,6 +185,7 @@ Partial Public Class ReportForm
             preview._documents = report.PrintDocuments
             ' The preview is modal and owned by this form.
             preview.ShowDialog(Me)
+            preview.Dispose()
         End If
     End Sub
 #End Region
