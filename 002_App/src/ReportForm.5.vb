@@ -96,7 +96,9 @@ Partial Public Class ReportForm
                     Dim p As DialogResult = _preview.ShowDialog()
                 End If
             Catch ex As Exception
-                MsgBox(ex.InnerException.Message)
+                MsgBox(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
+            Finally
+                _preview.Dispose()
             End Try
         Catch ex As Exception
             ' Any failure while setting up or showing the report also resets it.
@@ -275,10 +277,10 @@ Partial Public Class ReportForm
         result = fs.ShowDialog
         If result = Windows.Forms.DialogResult.OK Then
 
-            Return fs.FileName
-        Else
-            Return ""
+            return_osout = fs.FileName
         End If
+        fs.Dispose()
+        Return return_osout
 
     End Function
 
