@@ -111,9 +111,9 @@ Public Class ScheduleSwapForm
 
         Dim teacherName As String = ""
         If sourceFound Then teacherName = SourceTeacher.FullName
-        ' When both teachers have PT records, the destination name replaces the source name, so
-        ' only one name is checked and shown.
-        If destFound Then teacherName = DestTeacher.FullName
+        ' When both teachers have PT records, the source name is checked first and the destination
+        ' name replaces it only if the source room is valid.
+        If destFound AndAlso Not (sourceFound AndAlso SelectionChecker.IsInvalid(teacherName, 1)) Then teacherName = DestTeacher.FullName
 
         If SelectionChecker.IsInvalid(teacherName, 1) Then
             MsgBox(String.Format("The above {0} has no room or room given is invalid. Saving cannot continue.", teacherName), MsgBoxStyle.Critical, "No Room/Invalid Room")
