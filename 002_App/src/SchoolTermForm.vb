@@ -355,7 +355,7 @@ Public Class SchoolTermForm
 
         With Me.C1FlexGridSchoolTerms
             If nColIndex = .Cols(StringTable.GetString(222289)).Index Then
-                s = CStr(GetCellValue(nRowIndex, StringTable.GetString(222289)))
+                s = strValue
                 If s Is Nothing OrElse s.Length < 2 Then
                     Return StringTable.GetString(222308)
                 End If
@@ -431,8 +431,9 @@ Public Class SchoolTermForm
     End Function
 
     ''' <summary>
-    ''' Reports an overlap when another term starts on or before endDate and ends after it, or
-    ''' starts before startDate and ends on or after it. The edited term is skipped by reference, so
+    ''' Reports an overlap when another term starts on or before endDate and ends after it,
+    ''' starts before startDate and ends on or after it, or lies wholly within startDate to endDate.
+    ''' The edited term is skipped by reference, so
     ''' it never clashes with its own stored dates.
     ''' </summary>
     Private Function HasOverlap(ByVal t As Dispatcher, ByVal startDate As Date, ByVal endDate As Date) As Boolean
@@ -446,6 +447,10 @@ Public Class SchoolTermForm
             End If
 
             If term.DateLastEffective < startDate And term.DateNextEffective >= startDate Then
+                Return True
+            End If
+
+            If term.DateLastEffective >= startDate And term.DateNextEffective <= endDate Then
                 Return True
             End If
 
@@ -616,6 +621,7 @@ Public Class SchoolTermForm
             Count = Dispatcher.CopyAppointmentsFromTo(AppContext.AppDatabase.SchoolId, TermFrom, TermTo)
 
         Catch ex As Exception
+            LogModule.ShowError(ex, True)
 
         Finally
             Me.Cursor = Windows.Forms.Cursors.Arrow
