@@ -160,6 +160,7 @@ Public Class SchoolYearSelectForm
                 Me.Close()
             Catch ex As Exception
             End Try
+            Exit Sub
         End If
 
         currentYear = AppContext.Codes
