@@ -123,7 +123,7 @@ Public Class StaffListForm
             ' The user name must be free in the database apart from this member's own staff id;
             ' e.Cancel keeps the editor open on a taken name.
             If (thisColumn = .Cols(StringTable.GetString(227478)).Index) Then
-                Dim editorText As String = .Editor.Text
+                Dim editorText As String = .Editor.Text.Trim
 
                 .Editor.Text = .Editor.Text.Trim
                 If (String.IsNullOrEmpty(editorText)) Then Exit Sub
