@@ -533,11 +533,13 @@ Public Class StudentBillingForm
             If e.Col = C1FlexGridLessonList.Cols(StringTable.GetString(41398)).Index Then
                 Dim tcRange As C1.Win.C1FlexGrid.CellRange = C1FlexGridLessonList.GetCellRange(e.Row, e.Col)
                 If TypeOf tcRange.Data IsNot Decimal Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
                 Dim tnUnits As Decimal = CType(tcRange.Data, Decimal)
                 If tnUnits < 0 Or tnUnits > 40 Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -545,6 +547,7 @@ Public Class StudentBillingForm
             If e.Col = C1FlexGridLessonList.Cols(StringTable.GetString(11216)).Index Then
                 Dim tcRange As C1.Win.C1FlexGrid.CellRange = C1FlexGridLessonList.GetCellRange(e.Row, e.Col)
                 If TypeOf tcRange.Data IsNot Integer And TypeOf tcRange.Data IsNot Short Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -552,6 +555,7 @@ Public Class StudentBillingForm
                 ' The cap of 10 also keeps units within the Byte range that CByte needs in
                 ' prDetermineClose.
                 If tnUnits < 0 Or tnUnits > 10 Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -570,11 +574,13 @@ Public Class StudentBillingForm
             If e.Col = C1FlexGridRentalList.Cols(StringTable.GetString(41398)).Index Then
                 Dim tcRange As C1.Win.C1FlexGrid.CellRange = C1FlexGridRentalList.GetCellRange(e.Row, e.Col)
                 If TypeOf tcRange.Data IsNot Decimal Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
                 Dim tnUnits As Decimal = CType(tcRange.Data, Decimal)
                 If tnUnits < 0 Or tnUnits > 80 Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -582,11 +588,13 @@ Public Class StudentBillingForm
             If e.Col = C1FlexGridRentalList.Cols(StringTable.GetString(11216)).Index Then
                 Dim tcRange As C1.Win.C1FlexGrid.CellRange = C1FlexGridRentalList.GetCellRange(e.Row, e.Col)
                 If TypeOf tcRange.Data IsNot Integer And TypeOf tcRange.Data IsNot Short Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
                 Dim tnUnits As Integer = CType(tcRange.Data, Integer)
                 If tnUnits < 0 Or tnUnits > 10 Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -618,11 +626,13 @@ Public Class StudentBillingForm
             If e.Col = C1FlexGridBookList.Cols(StringTable.GetString(41398)).Index Then
                 Dim tcRange As C1.Win.C1FlexGrid.CellRange = C1FlexGridBookList.GetCellRange(e.Row, e.Col)
                 If TypeOf tcRange.Data IsNot Decimal Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
                 Dim tnUnits As Decimal = CType(tcRange.Data, Decimal)
                 If tnUnits < 0 Or tnUnits > 80 Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -630,11 +640,13 @@ Public Class StudentBillingForm
             If e.Col = C1FlexGridBookList.Cols(StringTable.GetString(11216)).Index Then
                 Dim tcRange As C1.Win.C1FlexGrid.CellRange = C1FlexGridBookList.GetCellRange(e.Row, e.Col)
                 If TypeOf tcRange.Data IsNot Integer And TypeOf tcRange.Data IsNot Short Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
                 Dim tnUnits As Integer = CType(tcRange.Data, Integer)
                 If tnUnits < 0 Or tnUnits > 10 Then
+                    tcRange.Data = poOriginalData
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -680,6 +692,7 @@ Public Class StudentBillingForm
                 e.Cancel = True
             End If
         End If
+        poOriginalData = C1FlexGridLessonList.GetCellRange(e.Row, e.Col).Data
     End Sub
 
     Private Sub C1FlexGridRentalList_BeforeEdit(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles C1FlexGridRentalList.BeforeEdit
@@ -691,6 +704,7 @@ Public Class StudentBillingForm
                 e.Cancel = True
             End If
         End If
+        poOriginalData = C1FlexGridRentalList.GetCellRange(e.Row, e.Col).Data
     End Sub
 
 
