@@ -745,6 +745,7 @@ Partial Public Class StudentFamilySearchForm
         ' selected student's family.
         onewstudent.Family = oselectedstudent.Family
         If Not oselectedstudent.Family Is Nothing Then onewstudent.FamilyId = oselectedstudent.Family.Id
+        If Not oselectedstudent.Family Is Nothing Then oselectedstudent.Family.AddStudent(onewstudent)
         CreateStudent(onewrow, onewstudent, Color.LightGreen)
         CreateFamily(onewrow, onewstudent.Family)
 
@@ -792,6 +793,7 @@ Partial Public Class StudentFamilySearchForm
         If ostudent Is Nothing Then Exit Sub
 
         Dim ofamily As Account = ostudent.Family
+        Dim owasnew As Boolean = CType(ostudent, IEditable(Of Student)).IsNew
         Try
             ' The student is deleted in the store before its row is removed. If the save
             ' throws, the message is shown and the row stays in the grid.
@@ -805,6 +807,7 @@ Partial Public Class StudentFamilySearchForm
             End If
             ostudent.Family = Nothing
             ostudent = Nothing
+            If owasnew Then _isEditingNewRow = False
             StudentFamilyGrid.Rows.Remove(orow)
             DeleteStudentButton.Enabled = False
             AddFamilyMemberButton.Enabled = False
