@@ -209,6 +209,7 @@ Public Class StudentLessonControl
             f._dataSource = SelectedItem
 
             Dim bob = f.ShowDialog(Me.ParentForm)
+            f.Dispose()
 
         ElseIf TypeOf SelectedItem Is ResultRecord Then
 
@@ -218,6 +219,7 @@ Public Class StudentLessonControl
             Dim g As New BillingForm
             g.Settings = CType(SelectedItem, ScheduleItem).Student.Family
             Dim bob = g.ShowDialog(Me.ParentForm)
+            g.Dispose()
         End If
 
     End Sub
@@ -236,6 +238,7 @@ Public Class StudentLessonControl
 
 
         Dim bob = f.ShowDialog(Me)
+        f.Dispose()
 
     End Sub
 
