@@ -528,6 +528,8 @@ Public Class StudentListControl
                 .Redraw = True
             End With
         Catch ex As Exception
+            FlexGridStudentList.Redraw = True
+            LogModule.ShowError(ex, True)
         End Try
 
         ' Reapplies the current search text to the rebuilt rows and rewrites the count label set
@@ -669,6 +671,7 @@ Public Class StudentListControl
             If ucAdvancedSearch1.ComboBoxScheduleOptions.SelectedIndex = 1 Then 'schedule end_date
                 ib_Option2 = True
             End If
+            If ucAdvancedSearch1.ComboBoxScheduleOptions.SelectedIndex = 2 Then ib_SchedDate = True 'inactive dates are checked in MatchesStudentFilter
         Else
             ib_SchedDate = True
         End If
