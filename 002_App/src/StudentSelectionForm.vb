@@ -70,8 +70,8 @@ Public Class StudentSelectionForm
             ' UserData holds the Student that FillGrid stored. TryCast gives Nothing for a row
             ' without one, and that disables both buttons.
             theSelRowStudent = TryCast(SelectedStudentsGrid.Rows(theSelRowIndex).UserData, Student)
-            LaunchPaymentButton.Enabled = Not theSelRowStudent Is Nothing
-            LaunchProfileButton.Enabled = LaunchPaymentButton.Enabled
+            LaunchPaymentButton.Enabled = Not theSelRowStudent Is Nothing AndAlso AccessChecker.CanLaunch(AppContext.CurrentUser, AccessChecker.AccessRight.Read)
+            LaunchProfileButton.Enabled = Not theSelRowStudent Is Nothing
         End If
     End Sub
 
@@ -157,6 +157,7 @@ Public Class StudentSelectionForm
         theFamilyProfileView = New EntryForm
         theFamilyProfileView.SelectedLesson = theSelRowStudent.Family
         Dim dr As DialogResult = theFamilyProfileView.ShowDialog()
+        theFamilyProfileView.Dispose()
 
     End Sub
 
@@ -174,6 +175,7 @@ Public Class StudentSelectionForm
         theFamilyPaymentView = New BillingForm
         theFamilyPaymentView.Settings = theSelRowStudent.Family
         theFamilyPaymentView.ShowDialog()
+        theFamilyPaymentView.Dispose()
 
     End Sub
 
@@ -218,8 +220,8 @@ Public Class StudentSelectionForm
         SetAllGrades()
 
         FillGrid()
-        ' This must come after FillGrid, because selecting the first row there enables the payment
-        ' button whatever the user's access is.
+        ' This comes after FillGrid, which selects the first row and sets the buttons from
+        ' the selection.
         LaunchPaymentButton.Enabled = AccessChecker.CanLaunch(AppContext.CurrentUser, AccessChecker.AccessRight.Read)
         Refresh2()
         ' Subscribing last means Refresh2 cannot run before the grid and buttons are set up.
