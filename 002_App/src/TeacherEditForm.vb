@@ -433,7 +433,11 @@ Public Class TeacherEditForm : Implements ChangeBroadcaster.ISubscriber
                 s = Me.phonePrefix + s
             End If
             ' With prefix "613", "555-1234" is shown as "(613) 555-1234".
-            e.Text = "(" + Strings.Left(s, 3) + ") " + Mid(s, 4, 3) + "-" + Strings.Right(s, 4)
+            If s.Length = 7 Then
+                e.Text = Strings.Left(s, 3) + "-" + Strings.Right(s, 4)
+            Else
+                e.Text = "(" + Strings.Left(s, 3) + ") " + Mid(s, 4, 3) + "-" + Strings.Right(s, 4)
+            End If
             reentrant = False
         End With
 
