@@ -76,6 +76,7 @@ Public Class TeacherInfoControl
         ac._defaultDate = Today
         ac._options = Me._currentTeacher
         Dim response = ac.ShowDialog()
+        ac.Dispose()
     End Sub
 
     Private Sub TeacherInfoControl_Load(sender As Object, e As EventArgs) Handles MyBase.Load
