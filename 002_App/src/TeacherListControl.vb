@@ -246,6 +246,8 @@ Public Class TeacherListControl
             Try
                 Dim colSTName As Integer = .Cols.IndexOf("TeacherList_FullName")
                 Dim colSTBarCode As Integer = .Cols.IndexOf("TeacherList_EmployeeIDNumber")
+                Dim searchText As String = Me.SearchTextBox.Text.ToUpper()
+                If searchText = "SEARCH" Then searchText = ""
 
                 For Each d As Teacher In _teachers
                     ' With m_lastCheckBoxChanged still Nothing, or set to the All button, every
@@ -270,7 +272,11 @@ Public Class TeacherListControl
                     cr.UserData = d.BackColor
 
 
-                    m_DetailCount += 1
+                    If _MySelectedStudents.Contains(d.EmployeeID.ToString()) OrElse d.FilterByString(searchText) = False Then
+                        row.Visible = False
+                    Else
+                        m_DetailCount += 1
+                    End If
 
                 Next
 
@@ -289,8 +295,8 @@ Public Class TeacherListControl
             ' instead of ignoring it.
             IsRefreshed = True
 
-            ' A refresh rebuilds every row as visible and ignores the hidden teachers and the
-            ' search text until the next filter pass.
+            ' A refresh hides the hidden teachers and the rows that do not match the search
+            ' text, and leaves no row selected.
             .Row = -1
 
         End With
@@ -310,12 +316,15 @@ Public Class TeacherListControl
 
         ' Both the unchecked and the checked button raise this event. Only the checked one
         ' refreshes, so a switch costs one rebuild.
+        Dim oldFont As Font = mRadioButton.Font
         If mRadioButton.Checked = True Then
-            mRadioButton.Font = New Font(mRadioButton.Font, FontStyle.Bold)
+            mRadioButton.Font = New Font(oldFont, FontStyle.Bold)
+            If oldFont IsNot System.Windows.Forms.Control.DefaultFont AndAlso (mRadioButton.Parent Is Nothing OrElse oldFont IsNot mRadioButton.Parent.Font) Then oldFont.Dispose()
             m_lastCheckBoxChanged = mRadioButton
             RefreshGrid()
         Else
-            mRadioButton.Font = New Font(mRadioButton.Font, FontStyle.Regular)
+            mRadioButton.Font = New Font(oldFont, FontStyle.Regular)
+            If oldFont IsNot System.Windows.Forms.Control.DefaultFont AndAlso (mRadioButton.Parent Is Nothing OrElse oldFont IsNot mRadioButton.Parent.Font) Then oldFont.Dispose()
         End If
     End Sub
 
