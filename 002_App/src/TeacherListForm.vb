@@ -166,7 +166,8 @@ Public Class TeacherListForm
 
         If Me.C1FlexGridTeacherList.Cols(e.Col).DataType Is GetType(Color) Then
             Dim ColorBox As New ColorDialog
-            ColorBox.Color = CType(Me.C1FlexGridTeacherList(e.Row, e.Col), Color)
+            Dim ColorCell As C1.Win.C1FlexGrid.CellRange = Me.C1FlexGridTeacherList.GetCellRange(e.Row, e.Col)
+            If ColorCell.Style IsNot Nothing Then ColorBox.Color = ColorCell.Style.BackColor
             If ColorBox.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 ' The chosen colour is stored as the cell's back colour, which KeySearch reads
                 ' back.
@@ -174,6 +175,7 @@ Public Class TeacherListForm
                 cref.StyleNew.BackColor = ColorBox.Color
                 KeySearch(e.Row, e.Col)
             End If
+            ColorBox.Dispose()
         ElseIf Me.C1FlexGridTeacherList.Cols(e.Col).Name = StringTable.GetString(232074) Then
             Dim SelectedTeacher As Teacher = TryCast(GridRowHelpers.GetCurrentRowUserData(Me.C1FlexGridTeacherList), Teacher)
             If SelectedTeacher Is Nothing Then Exit Sub
@@ -182,9 +184,9 @@ Public Class TeacherListForm
             If Dlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 ' The new instrument list is stored on the teacher, and KeySearch saves it.
                 SelectedTeacher.Instruments = Dlg.SelectedInstruments
-                Dlg.Dispose()
                 KeySearch(e.Row, e.Col)
             End If
+            Dlg.Dispose()
         End If
     End Sub
 
@@ -319,6 +321,7 @@ Public Class TeacherListForm
                         CellRangeRef.Data = TeacherItem.HomePhone
                         ValueSetupfromClipboard = True
                         PhoneChanged = True
+                        PhoneNumberStr = TeacherItem.HomePhone
                     End If
                 Case .Cols(StringTable.GetString(124136)).Index
                     If TypeOf CellRangeRef.Data Is String Then
@@ -424,7 +427,7 @@ Public Class TeacherListForm
                 ' Rebuild so the row shows formatted phones, the instrument summary and the saved
                 ' colours.
                 BuildGridRow(ThisRow, TeacherItem)
-                ButtonAddNewTeacher.Enabled = True
+                ButtonAddNewTeacher.Enabled = IsCompletedNew OrElse Not isAddingNew
                 ButtonDeleteTeacher.Enabled = True
                 ' Only once a new teacher has saved is it added to Teachers and further adding
                 ' allowed again.
