@@ -374,6 +374,7 @@ Public Class TeacherScheduleForm
     dlg._scheduleOptions = m_teachers
     dlg.SetScheduleValidator(Me)
     Dim dr As DialogResult = dlg.ShowDialog()
+    dlg.Dispose()
     UcTeacherSelect1.ClearSelection()
   End Sub
 
@@ -403,6 +404,7 @@ Public Class TeacherScheduleForm
     dlg._initialDayOfWeek = m_activeTab
     dlg.SetScheduleValidator(Me)
     dr = dlg.ShowDialog()
+    dlg.Dispose()
     UcTeacherSelect1.ClearSelection()
   End Sub
 
@@ -417,7 +419,7 @@ Public Class TeacherScheduleForm
       With m_C1FlexGrid(i)
         redraw = .Redraw
         .Redraw = False
-        column = .Cols(2)
+        column = .Cols(Math.Min(2, .Cols.Count - 1))
         ' Only rows from 1 and columns from 1 are cleared, which keeps the header row and the time
         ' labels.
         range = .GetCellRange(1, 1, .Rows.Count - 1, .Cols.Count - 1)
@@ -524,6 +526,7 @@ Public Class TeacherScheduleForm
       lesson.Save(AppContext.AppDatabase.Connection)
     Catch ex As Exception
       ' If the save fails, neither m_entries nor the grid is touched.
+      MsgBox(ex.Message, MsgBoxStyle.OkOnly)
       Return False
     End Try
 
@@ -720,10 +723,13 @@ Public Class TeacherScheduleForm
       If m_C1FlexGrid(i) Is Nothing Then Exit For
 
       scrollPosition = m_C1FlexGrid(i).ScrollPosition
-      ' A grid at the origin writes nothing, so any value saved earlier stays stored.
+      ' A grid at the origin writes zeros, so any value saved earlier is replaced.
       If Not scrollPosition.IsEmpty Then
         WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77746) & CStr(i), m_C1FlexGrid(i).ScrollPosition.X)
         WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77761) & CStr(i), m_C1FlexGrid(i).ScrollPosition.Y)
+      Else
+        WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77746) & CStr(i), 0)
+        WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77761) & CStr(i), 0)
       End If
 
       scrollPosition.X = 0
