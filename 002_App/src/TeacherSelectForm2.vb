@@ -26,8 +26,9 @@ Public Class TeacherSelectForm2
 #Region "Form / Menu / Controls Events"
 
     Private Sub ButtonPrintTeacherList_Click(sender As Object, e As EventArgs) Handles ButtonPrintTeacherList.Click
-        Dim OptionsForm As New MonthlyReportForm()
-        OptionsForm.ShowDialog()
+        Using OptionsForm As New MonthlyReportForm()
+            OptionsForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub ButtonClose_Click(sender As Object, e As EventArgs) Handles ButtonClose.Click
@@ -121,13 +122,14 @@ Public Class TeacherSelectForm2
     End Sub
     Private Sub SwitchToRapidEntryMode()
 
-        Dim RapidEntryModeForm As New TeacherListForm()
+        Using RapidEntryModeForm As New TeacherListForm()
 
-        RapidEntryModeForm.Teachers = mTeachers
+            RapidEntryModeForm.Teachers = mTeachers
 
-        ' The quick-entry form works on the cached collection, so the grid is refreshed after it
-        ' closes.
-        RapidEntryModeForm.ShowDialog()
+            ' The quick-entry form works on the cached collection, so the grid is refreshed after it
+            ' closes.
+            RapidEntryModeForm.ShowDialog()
+        End Using
 
         TeacherSelect.RefreshGrid()
 
