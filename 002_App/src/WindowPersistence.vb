@@ -7,8 +7,9 @@ Friend Module WindowPersistence
     ''' <param name="t_Form">Ссылка на форму, информацию о положении и состоянии которой следует сохранить.</param>
     Public Sub SaveWindowState(ByRef t_Form As Form)
         Try
-            Dim g_RegKeyFormParams As RegistryKey = _
-                     Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)).CreateSubKey(StringTable.GetString(123043)).CreateSubKey(t_Form.Name)
+            Using g_RegKeyApp As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)), _
+                  g_RegKeyForms As RegistryKey = g_RegKeyApp.CreateSubKey(StringTable.GetString(123043)), _
+                  g_RegKeyFormParams As RegistryKey = g_RegKeyForms.CreateSubKey(t_Form.Name)
             Dim g_i As Byte
 
             Select Case t_Form.WindowState
@@ -32,6 +33,7 @@ Friend Module WindowPersistence
             g_RegKeyFormParams.SetValue(StringTable.GetString(189025), (t_Form.Top + 1).ToString)
             g_RegKeyFormParams.SetValue(StringTable.GetString(189044), (t_Form.Width + 1).ToString)
             g_RegKeyFormParams.SetValue(StringTable.GetString(189067), (t_Form.Height + 1).ToString)
+            End Using
 
         Catch ex As Exception
 
@@ -45,8 +47,9 @@ Friend Module WindowPersistence
     ''' <param name="t_Form">Ссылка на форму, информацию о положении и состоянии которой следует восстановить.</param>
     Public Sub RestoreWindowState(ByRef t_Form As Form)
         Try
-            Dim g_RegKeyFormParams As RegistryKey = _
-            Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)).CreateSubKey(StringTable.GetString(123043)).CreateSubKey(t_Form.Name)
+            Using g_RegKeyApp As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)), _
+                  g_RegKeyForms As RegistryKey = g_RegKeyApp.CreateSubKey(StringTable.GetString(123043)), _
+                  g_RegKeyFormParams As RegistryKey = g_RegKeyForms.CreateSubKey(t_Form.Name)
 
             ' A missing state value gives 0. It matches no case and leaves the window state as it
             ' is.
@@ -84,22 +87,22 @@ Friend Module WindowPersistence
             Dim nLeft As Integer = CInt(g_RegKeyFormParams.GetValue(StringTable.GetString(189004)))
             If (nLeft > 0) Then
 
-                t_Form.Left = nLeft
+                t_Form.Left = nLeft - 1
             End If
 
             Dim nTop As Integer = CInt(g_RegKeyFormParams.GetValue(StringTable.GetString(189025)))
             If (nTop > 0) Then
-                t_Form.Top = nTop
+                t_Form.Top = nTop - 1
             End If
 
             Dim nWidth As Integer = CInt(g_RegKeyFormParams.GetValue(StringTable.GetString(189044)))
             If (nWidth > 0) Then
-                t_Form.Width = nWidth
+                t_Form.Width = nWidth - 1
             End If
 
             Dim nHeight As Integer = CInt(g_RegKeyFormParams.GetValue(StringTable.GetString(189067)))
             If (nHeight > 0) Then
-                t_Form.Height = nHeight
+                t_Form.Height = nHeight - 1
             End If
 
             ' The minimum clamp runs after the stored size, so a stored size below MinimumSize is
@@ -119,6 +122,7 @@ Friend Module WindowPersistence
             If (t_Form.Height > t_Form.MaximumSize.Height) And (t_Form.MaximumSize.Height > 0) Then
                 t_Form.Height = t_Form.MaximumSize.Height
             End If
+            End Using
 
         Catch ex As Exception
         End Try
@@ -133,9 +137,11 @@ Friend Module WindowPersistence
     ''' <param name="oValue">Значение параметра.</param>
     Public Sub SaveSetting(ByVal sSectionKey As String, ByVal sParamName As String, ByVal oValue As Object)
         Try
-            Dim g_RegKeyParams As RegistryKey = _
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)).CreateSubKey(StringTable.GetString(81732)).CreateSubKey(sSectionKey)
+            Using g_RegKeyApp As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)), _
+                  g_RegKeySettings As RegistryKey = g_RegKeyApp.CreateSubKey(StringTable.GetString(81732)), _
+                  g_RegKeyParams As RegistryKey = g_RegKeySettings.CreateSubKey(sSectionKey)
             g_RegKeyParams.SetValue(sParamName, oValue)
+            End Using
         Catch ex As Exception
 
         End Try
@@ -151,9 +157,11 @@ Friend Module WindowPersistence
     Public Function LoadSetting(ByVal sSectionKey As String, ByVal sParamName As String) As Object
         Dim oResult As Object
         Try
-            Dim g_RegKeyParams As RegistryKey = _
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)).CreateSubKey(StringTable.GetString(81732)).CreateSubKey(sSectionKey)
+            Using g_RegKeyApp As RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringTable.GetString(81715)), _
+                  g_RegKeySettings As RegistryKey = g_RegKeyApp.CreateSubKey(StringTable.GetString(81732)), _
+                  g_RegKeyParams As RegistryKey = g_RegKeySettings.CreateSubKey(sSectionKey)
             oResult = g_RegKeyParams.GetValue(sParamName)
+            End Using
         Catch ex As Exception
             ' Callers get Nothing both for a missing value and for a registry error.
             oResult = Nothing
