@@ -406,11 +406,12 @@ Friend Module WorkbookImporter
             parsedAccount.AddStudent(parsedStudent)
             SetImportResult(row, True, "")
         Next
-        ' Save errors here return Nothing without logging, while rows keep the marks set in
+        ' Save errors here are logged and return Nothing, while rows keep the marks set in
         ' the loop.
         Try
             resultAccounts.SaveChanges(AppContext.AppDatabase.Connection, False)
         Catch ex As Exception
+            LogModule.ShowError(ex, True)
             Return Nothing
         End Try
         Return resultAccounts
@@ -612,6 +613,7 @@ Friend Module WorkbookImporter
         ' account column is set at 464 before the reload and unload checks, so rows rejected
         ' after that point are examined here too.
         Dim emptyAccounts As New BatchFormFilter
+        Dim keptAccounts As New BatchFormFilter
         For Each crow As DataRow In sheetTable.Rows
             Dim cvalue As Object = crow.Item(StringTable.GetString(88126))
             If Not TypeOf cvalue Is AppSettings Then Continue For
@@ -619,9 +621,12 @@ Friend Module WorkbookImporter
             If co.Students Is Nothing OrElse co.Students.Count <= 0 Then
                 SetImportResult(crow, False, StringTable.GetString(92492))
                 unloadCount -= 1
-                emptyAccounts.AddItem(co)
+                If existingAccounts.FindByName(co.Name) Is Nothing Then emptyAccounts.AddItem(co)
+            ElseIf resultAccounts.FindByName(co.Name) Is co AndAlso keptAccounts.FindByName(co.Name) Is Nothing Then
+                keptAccounts.AddItem(co)
             End If
         Next
+        resultAccounts = keptAccounts
 
 
         newCount -= emptyAccounts.Count
