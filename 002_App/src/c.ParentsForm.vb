@@ -50,6 +50,7 @@ Partial Class StudentRentalsForm
             ThisStudent = TryCast(CellRange.UserData, Student)
         Else
             CurrentRentalItem = Nothing
+            ThisStudent = Nothing
 
         End If
 
@@ -63,8 +64,8 @@ Partial Class StudentRentalsForm
 
 
         Else
-            ButtonEditRental.Enabled = True
-            ButtonDeleteRental.Enabled = True
+            ButtonEditRental.Enabled = Not AppContext.RememberUser
+            ButtonDeleteRental.Enabled = Not AppContext.RememberUser
             If CurrentRentalItem.Notes.Length > 0 Then
                 GroupBoxNotes.Visible = True
                 TextBoxNotes.Text = CurrentRentalItem.Notes
@@ -80,7 +81,7 @@ Partial Class StudentRentalsForm
             ButtonAddRental.Enabled = False
 
         Else
-            ButtonAddRental.Enabled = True
+            ButtonAddRental.Enabled = Not AppContext.RememberUser
 
 
         End If
@@ -252,6 +253,7 @@ Partial Class StudentRentalsForm
 
 
         End With 'sf
+        SF.Dispose()
     End Sub
 
     Private Sub EditRentalItem()
@@ -282,6 +284,7 @@ Partial Class StudentRentalsForm
 
 
         End With 'sf
+        SF.Dispose()
     End Sub
 
     Private Function DeleteStudentRental(ByVal thisStudentRoom As Student) As Boolean
@@ -364,6 +367,7 @@ Partial Class StudentRentalsForm
         If Records Is Nothing Then
             MsgBox("Aucun compte à afficher.", MsgBoxStyle.Critical)
             CurrentDialogResult = System.Windows.Forms.DialogResult.Abort
+            DialogResult = CurrentDialogResult
             ' Closing inside Load leaves the caller with the Abort result.
             Close()
         Else
