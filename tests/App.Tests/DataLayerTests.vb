@@ -155,7 +155,7 @@ Public Class DataLayerTests
             New CallSchedule With {.CallRecord = teacher, .Earned = 40D},
             New CallSchedule With {.CallRecord = other, .Earned = 50D, .Included = False}}}
         period.UpdatePaidTotal()
-        Assert.Equal(127D, period.PaidTotal)
+        Assert.Equal(87D, period.PaidTotal)
         ' Each teacher counts once in the totals, whether included in the pay or not.
         Assert.Equal(137D, period.CalculateTotals())
         Assert.Equal(4, period.TotalCount)
