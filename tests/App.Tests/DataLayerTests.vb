@@ -250,6 +250,17 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub ADeletedHolidayIsDeletedOnce()
+        Dim cs = NewDatabase()
+        Dim holiday As New Entry With {.Date = #7/1/2027#}
+        holiday.Save(cs)
+        holiday.MarkDeleted()
+        holiday.Save(cs)
+        holiday.Save(cs)
+        Assert.False(EntryCollection.HasEntryOn(cs, #7/1/2027#))
+    End Sub
+
+    <Fact>
     Public Sub HolidaysOnALessonsWeekdayAreCountedFromItsStart()
         Dim lesson As New Attachment With {.Rank = 0}
         lesson.ScheduledStart = #3/10/2027#
