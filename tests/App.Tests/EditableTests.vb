@@ -21,4 +21,22 @@ Public Class EditableTests
         Assert.Equal(40, rec.StartSlot)
         Assert.Equal(3, rec.CategoryId)
     End Sub
+
+    ' File > Save finalizes the sheet; when the save fails, the sheet stays open to edits and is not stored as final later.
+    <Fact>
+    Public Sub AFailedFinalizingSaveLeavesTheSheetNotFinal()
+        Dim sheet As New App.PageDocument
+        Dim previous = App.AppContext.AppDatabase
+        App.AppContext.AppDatabase = Nothing
+        Try
+            Using f As New App.AttendanceForm, boxes As New MessageBoxes
+                GetType(App.AttendanceForm).GetField("_currentOrder", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, sheet)
+                GetType(App.AttendanceForm).GetMethod("SaveSelectedPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
+                Assert.Single(boxes.Texts)
+            End Using
+        Finally
+            App.AppContext.AppDatabase = previous
+        End Try
+        Assert.False(sheet.IsFinalized)
+    End Sub
 End Class
