@@ -604,7 +604,7 @@ Partial Public Class LessonEditForm2
                 If .IsControlDisposed(ctrl) Then
                 Else
                     If TypeOf ctrl Is TextBox Then
-                        CType(ctrl, TextBox).ReadOnly = .CanEdit(ctrl)
+                        CType(ctrl, TextBox).ReadOnly = Not .CanEdit(ctrl)
                     Else
                         .SetControlEnabled(ctrl, ControlStates.CanEdit(ctrl))
                     End If
