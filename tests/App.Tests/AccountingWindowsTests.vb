@@ -249,8 +249,8 @@ Public Class AccountingWindowsTests
                         End Function
             f.StartDatePicker.Value = #3/15/2027#
             Dim week = Assert.IsType(Of PhoneContactType)(build(f.LayoutOption1))
-            Assert.Equal(Enumerable.Range(0, 8).Select(Function(d) #3/15/2027#.AddDays(d)), DirectCast(week.Calendar, CalendarModel).Select(Function(d) d.ScheduleDate))
-            Assert.Equal(8, week.AttendanceRecords.Count)
+            Assert.Equal(Enumerable.Range(0, 7).Select(Function(d) #3/15/2027#.AddDays(d)), DirectCast(week.Calendar, CalendarModel).Select(Function(d) d.ScheduleDate))
+            Assert.Equal(7, week.AttendanceRecords.Count)
             Assert.Empty(week.Items)
             Assert.IsType(Of LockedState)(build(f.LayoutOption2))
             Assert.Empty(Assert.IsType(Of FaxContactType)(build(f.SmallRadioButton)).Items)
