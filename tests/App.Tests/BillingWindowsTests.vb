@@ -75,6 +75,29 @@ Public Class BillingWindowsTests
                 End Using
             End Sub)
     End Sub
+    ' Family > Billing while a user is remembered: the name box is locked with the edit commands; otherwise it is editable.
+    <Fact>
+    Public Sub TheBillingWindowLocksTheNameBoxWhileAUserIsRemembered()
+        Dim remembered = AppContext.RememberUser
+        Run(Sub()
+                Dim family = BilledFamily(NewFile())
+                Try
+                    Using f As New BillingForm With {.Settings = family}
+                        AppContext.RememberUser = True
+                        f.Show()
+                        Application.DoEvents()
+                        Assert.True(f.NameTextBox.ReadOnly)
+                        Assert.False(f.AddButton2.Enabled)
+                        AppContext.RememberUser = False
+                        f.Refresh2()
+                        Assert.False(f.NameTextBox.ReadOnly)
+                        f.Close()
+                    End Using
+                Finally
+                    AppContext.RememberUser = remembered
+                End Try
+            End Sub)
+    End Sub
     ' The family's one student, with a fall lesson of 30.00 running since September.
     Private Shared Function AddStudent(family As Account) As Student
         Dim tom As New Student With {.FirstName = "Tom", .LastName = "Lee"}
