@@ -139,6 +139,20 @@ Public Class BillingWindowsTests
             End Sub)
     End Sub
 
+    ' Transaction > Exit: an editor in which nothing was changed closes at once.
+    <Fact>
+    Public Sub TheTransactionEditorClosesOnExitWhenNothingChanged()
+        Run(Sub()
+                Dim family = BilledFamily(NewFile())
+                Using f As New DateRangeForm With {.IsReadOnly = False, .Connection = family, .CurrentTransaction = family.Transactions()(0)}
+                    f.Show()
+                    Application.DoEvents()
+                    f.RunButton.PerformClick()
+                    Assert.True(f.IsDisposed)
+                End Using
+            End Sub)
+    End Sub
+
     ' Billing > New transaction: a new open invoice for the family; a line added for its one student
     ' is taxed as the file's tax settings say (first tax on and on by default, second off).
     <Fact>

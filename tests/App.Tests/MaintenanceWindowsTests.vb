@@ -175,6 +175,28 @@ Public Class MaintenanceWindowsTests
         End Try
     End Sub
 
+    ' A usual e-mail address typed into a staff member's row is accepted.
+    <Fact>
+    Public Sub AStaffEmailAddressIsAccepted()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Dim path = cs.Split(""""c)(1)
+        Try
+            Call Permissions.Create("Anna Berg", "anna", path, False).Save(path)
+            Using boxes As New MessageBoxes, f As New StaffListForm
+                Show(f)
+                Dim g = f.StaffGrid
+                g.StartEditing(1, g.Cols(StringTable.GetString(92583)).Index)
+                g.Editor.Text = "anna@school.org"
+                Assert.True(g.FinishEditing())
+                Assert.Empty(boxes.Texts)
+                f.Close()
+            End Using
+        Finally
+            Close(main)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SchoolTermsAreListedAndClosingWithoutAYearSelectsTheLatest()
         Dim cs As String = Nothing
