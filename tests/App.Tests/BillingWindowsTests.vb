@@ -280,6 +280,28 @@ Public Class BillingWindowsTests
             End Sub)
     End Sub
 
+    ' Transaction > Edit lesson line: the line of a student above another in the list keeps its own price, not the student's rate.
+    <Fact>
+    Public Sub ALessonLineOfAnEarlierStudentKeepsItsPrice()
+        Run(Sub()
+                Dim family = BilledFamily(NewFile())
+                Dim tom = AddStudent(family)
+                AddStudent(family).FirstName = "Mia"
+                Dim line As New LedgerEntry With {.EntryType = LedgerEntry.ChargeType.Lesson, .Student = tom, .EntryDate = #3/8/2027#, .LessonCount = 2, .Price = 25D}
+                Using editor As New DateRangeForm With {.IsReadOnly = False, .Connection = family, .CurrentTransaction = family.Transactions()(0)}
+                    editor.Show()
+                    Using f As New LessonForm With {._contactInfo = family, ._isUpdate = False, ._lessonEntry = line, ._lessonStore = editor}
+                        f.Show()
+                        Application.DoEvents()
+                        Assert.Same(tom, f.StudentListGrid.Rows(f.StudentListGrid.Row).UserData)
+                        Assert.Equal(25D, CDec(f.PriceEdit.Value))
+                        f.Close()
+                    End Using
+                    editor.Close()
+                End Using
+            End Sub)
+    End Sub
+
     ' The text of a preview's document, as its PDF export writes it.
     Friend Shared Function DocumentText(doc As Object) As String
         Dim pdf = IO.Path.GetTempFileName()
