@@ -250,6 +250,33 @@ Public Class MaintenanceWindowsTests
     End Sub
 
     <Fact>
+    Public Sub ATermWidenedOverAnotherWholeTermIsRefused()
+        Dim cs As String = Nothing
+        Dim main = OpenMain(cs)
+        Try
+            InsertYear(cs, "Summer", #7/5/2026#, #7/20/2026#)
+            InsertYear(cs, "2026/27", #9/1/2026#, #6/30/2027#)
+            MainForm._defaultInstance = Nothing
+            AttendanceForm3._activeInstance = Nothing
+            Dim accepted As Boolean = True
+            Using boxes As New MessageBoxes
+                Run(main, "ShowLoginDialog", Sub(f)
+                                                 Dim g = DirectCast(f, SchoolTermForm).C1FlexGridSchoolTerms
+                                                 Dim row = g.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().First(Function(r) r.UserData IsNot Nothing AndAlso CStr(r(1)) = "2026/27").Index
+                                                 g.StartEditing(row, 2)
+                                                 g.Editor.Text = "7/1/2026"
+                                                 accepted = g.FinishEditing()
+                                                 f.Close()
+                                             End Sub)
+                Assert.Equal({"S223071"}, boxes.Texts)
+            End Using
+            Assert.False(accepted)
+        Finally
+            Close(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoggingInFromTheMainWindowMakesTheUserCurrent()
         Dim cs As String = Nothing
         Dim main = OpenMain(cs)
