@@ -219,6 +219,24 @@ Public Class DailyWindowsTests
         Assert.Equal("Jo Bach", spot.Teacher.FullName)
     End Sub
 
+    ' Teacher availability's tile (TeacherScheduleForm's selected spot): the spot's hours and minutes and its lesson count,
+    ' all cleared once no spot is selected.
+    <Fact>
+    Public Sub TheSelectedSpotsTileShowsItsTimesAndClearsWithoutASpot()
+        Dim shown As String = ""
+        OnFile(Sub()
+                   Using tile As New LessonSlotControl
+                       tile._selectedSpot = New IExclusion With {.DayOfWeek = 1, .StartSlot = 36, .FinishSlot = 42, .AvaibaleStartTime = #9:05:00 AM#, .AvaibaleFinishTime = #10:30:00 AM#}
+                       tile.RefreshDisplay()
+                       shown = tile.StartTimeLabel.Text & "|" & tile.FinishTimeLabel.Text & "|" & tile.LessonCountLabel.Text
+                       tile._selectedSpot = Nothing
+                       tile.RefreshDisplay()
+                       shown &= "|" & tile.StartTimeLabel.Text & "|" & tile.LessonCountLabel.Text
+                   End Using
+               End Sub)
+        Assert.Equal("09:05|10:30|BOS||", shown)
+    End Sub
+
     ' A day's sheet (the daily schedule's Save, through CalendarModel): its lessons are written by the data layer's attendance
     ' records and a date's sheet is looked up among its day records; both queries are hidden strings. (What a sheet loads for
     ' its day, AttendanceStatus.New, is another issue's.)
