@@ -530,7 +530,7 @@ Public Class PaymentListForm
                 preview.PrintPreview.Document = C1Report1.Document
                 Dim result As DialogResult = preview.ShowDialog()
             Catch ex As Exception
-                MsgBox(ex.InnerException.Message)
+                MsgBox(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
             End Try
         Catch ex As Exception
             MsgBox("The report could not be created.", MsgBoxStyle.Critical, "Report")
