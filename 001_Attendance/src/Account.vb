@@ -36,7 +36,7 @@ Partial Public Class Account
     ''' </summary>
     Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
         Queries = New AccountQueries(Me)
         Statistics = New AccountStatistics(Me)
     End Sub
@@ -122,7 +122,7 @@ Partial Public Class Account
             ' The flags are cleared only after every column was read, so a record loaded this way
             ' saves only after an edit.
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
 
         Catch ex As Exception
             m_Valid = False
@@ -313,7 +313,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As String)
             m_FirstName = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -323,7 +323,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As String)
             m_LastName = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -339,7 +339,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As AccountTier)
             m_Tier = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -349,7 +349,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Boolean)
             m_IsActive = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -359,7 +359,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Date)
             m_OpenedOn = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -408,7 +408,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As String)
             m_Notes = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -418,7 +418,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Boolean)
             m_IsLocked = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -428,7 +428,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As AccountStatus)
             m_Status = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -476,7 +476,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Boolean)
             m_IsFlagged = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -486,7 +486,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Date)
             m_StartDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -496,7 +496,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Date)
             m_PeriodStart = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -506,7 +506,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Date)
             m_PeriodEnd = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -516,7 +516,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Boolean)
             m_IsPaid = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -526,7 +526,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As String)
             m_Reference = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -575,7 +575,7 @@ Partial Public Class Account
     Public Sub Save(ByVal DatabasePath As String)
         Dim intSQLAutoNum As Integer
         Dim iRetVal As Integer
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
 
         Dim dtDatabase As New System.Data.OleDb.OleDbConnection(DatabasePath)
         Dim pSequence As New System.Data.OleDb.OleDbParameter(EmbeddedStrings.ReadString(6131), System.Data.OleDb.OleDbType.Integer)
@@ -626,7 +626,7 @@ Partial Public Class Account
                 ' follow the placeholders in the insert text.
                 cmd.Parameters.AddRange(New OleDb.OleDbParameter() {pSequence, pFirstName, pLastName, pIsActive, pTier, pOpenedOn, pNotes, pIsLocked, pStatus, pIsFlagged, pStartDate, pPeriodStart, pPeriodEnd, pIsPaid, pReference})
                 CommandHelper.PrepareParameters(cmd.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sQuery = EmbeddedStrings.ReadString(41905)
                 cmd.CommandText = sQuery
                 ' This is the same order as the insert, with the key added last for the update's
@@ -646,7 +646,7 @@ Partial Public Class Account
             ' stay set so the save can be retried.
             If iRetVal = 1 Then
                 If m_PK <= 0 Then m_PK = intSQLAutoNum
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(42249))

@@ -34,7 +34,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     Public Sub New()
         MyBase.New()
         _isNew2 = True
-        _isDirty2 = False
+        _isModified = False
     End Sub
     Sub New(ByVal dr As IDataReader, Optional ByVal bAuxillaryTables As Boolean = False, Optional ByVal bAuxOnly As Boolean = False)
         Dim b As Byte
@@ -450,7 +450,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Integer)
             _revision = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Branch As PageCache
@@ -472,7 +472,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Date)
             _startDate.Date = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property EndDate As Date
@@ -481,7 +481,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Date)
             _endDate.Date = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Category As Grade
@@ -490,7 +490,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Grade)
             _category = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property CategoryName As String
@@ -527,7 +527,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As String)
             _label = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Note As String
@@ -536,7 +536,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As String)
             _note = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property IsClosed As Boolean
@@ -553,7 +553,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Boolean)
             _isLocked = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property IsPosted As Boolean
@@ -562,7 +562,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Boolean)
             _isPosted = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Reference As String
@@ -571,7 +571,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As String)
             _reference = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property OpenedOn As Date
@@ -580,7 +580,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Date)
             _openedOn.Date = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property ClosedOn As Date
@@ -589,7 +589,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Date)
             _closedOn.Date = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Amount As Decimal
@@ -598,7 +598,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Decimal)
             _amount = CInt(value * 10000)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Balance As Decimal
@@ -607,7 +607,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Decimal)
             _balance = CInt(value * 10000)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property TotalAmount As Decimal
@@ -638,7 +638,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Boolean)
             _isReviewed = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Memo As String
@@ -647,7 +647,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As String)
             _memo = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property ParentId As Integer
@@ -656,7 +656,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Integer)
             _parentId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Parent As Batch
@@ -670,7 +670,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
             Else
                 _parentId = value.Id22
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property Status As AccountStatus
@@ -726,7 +726,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
     End Property
     Public Sub SaveToDatabase(ByVal connectionString As String)
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim sql As String = ""
         Try
@@ -752,7 +752,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
                     CStr(_parentId) & EmbeddedStrings.ReadString(5127) &
                     CStr(_amount) & EmbeddedStrings.ReadString(5127) &
                     CStr(_balance) & EmbeddedStrings.ReadString(5159)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sql = EmbeddedStrings.ReadString(5164) & CStr(_sequence) &
                     EmbeddedStrings.ReadString(5257) & CStr(_revision) &
                     EmbeddedStrings.ReadString(5284) & CStr(_startDate.DayNumber) &
@@ -779,7 +779,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
             Dim newId As Integer = CInt(cmd.ExecuteScalar())
             If rows = 1 Then
                 If _id <= 0 Then _id = newId
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(5839))

@@ -34,7 +34,7 @@ Public Class Attachment
 
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal reader As IDataReader, Optional ByVal flag As Boolean = False)
@@ -76,7 +76,7 @@ Public Class Attachment
             ._started = copy._started : ._done = copy._done : ._jobFor = copy._jobFor
             ._inventoryItem = copy._inventoryItem : ._vendor = copy._vendor : ._employee = copy._employee
             .Level = copy.Level : .Urgency = copy.Urgency
-            ._id = id : ._isNew2 = isNew : ._isDirty2 = True
+            ._id = id : ._isNew2 = isNew : ._isModified = True
         End With
     End Sub
 
@@ -92,7 +92,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _jobId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -111,7 +111,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _jobForId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -149,7 +149,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _inventoryItemId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -178,7 +178,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _vendorId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -216,7 +216,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _employeeId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -254,7 +254,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Boolean)
             _sold = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -276,7 +276,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Boolean)
             _flagged = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -286,7 +286,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Byte)
             _priority = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -315,7 +315,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _itemCode = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -325,7 +325,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Date)
             _arrival = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -335,7 +335,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Date)
             _return = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -381,7 +381,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Boolean)
             _started = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -400,7 +400,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Boolean)
             _done = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -416,7 +416,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Decimal)
             _priceCents = CInt(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -426,7 +426,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Decimal)
             _feeCents = CInt(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -436,7 +436,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Byte)
             _startSlot = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -446,7 +446,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Byte)
             _endSlot = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -510,7 +510,7 @@ Public Class Attachment
     End Function
 
     Public Sub Save(ByVal connectionString As String)
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim cmd As New OleDbCommand()
         Try
@@ -539,7 +539,7 @@ Public Class Attachment
             cmd.CommandText = "SELECT @@IDENTITY"
             If _isNew2 Then _id = CInt(cmd.ExecuteScalar())
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Finally
             If conn.State = ConnectionState.Open Then conn.Close()
         End Try

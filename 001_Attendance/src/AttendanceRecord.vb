@@ -39,7 +39,7 @@ Partial Public Class AttendanceRecord
 
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal dr As IDataReader, Optional ByVal isClone As Boolean = False)
@@ -51,7 +51,7 @@ Partial Public Class AttendanceRecord
         Dim newEntry As AttendanceRecord3
 
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
 
         If node Is Nothing Then Exit Sub
 
@@ -139,7 +139,7 @@ Partial Public Class AttendanceRecord
             End If
 
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Catch ex As Exception
             _isValid = False
         End Try
@@ -295,7 +295,7 @@ Partial Public Class AttendanceRecord
             Else
                 _Sequence = value.Id22
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -305,7 +305,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As String)
             _studentName = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -326,7 +326,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As AttendanceRecord4.AttendanceStatusEnum)
             _status = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -356,7 +356,7 @@ Partial Public Class AttendanceRecord
             Else
                 _CourseId = -1
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -415,7 +415,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Decimal)
             _hours = CShort(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -430,7 +430,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Decimal)
             _rate = CShort(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -456,7 +456,7 @@ Partial Public Class AttendanceRecord
                     _levelMedium = False
                     _levelHigh = False
             End Select
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -482,7 +482,7 @@ Partial Public Class AttendanceRecord
                     _urgencyMedium = False
                     _urgencyHigh = False
             End Select
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -491,7 +491,7 @@ Partial Public Class AttendanceRecord
             Return _isLocked
         End Get
         Set(ByVal value As Boolean)
-            If _isLocked <> value Then _isDirty2 = True
+            If _isLocked <> value Then _isModified = True
             _isLocked = value
         End Set
     End Property
@@ -502,7 +502,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Boolean)
             _isExcused = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -535,7 +535,7 @@ Partial Public Class AttendanceRecord
             Else
                 _PageId = _page.Id22
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -545,7 +545,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Byte)
             _startPeriod = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -555,7 +555,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Date)
             _startPeriod = TextHelper.TimeToPeriod(value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -565,7 +565,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Byte)
             _endPeriod = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -575,7 +575,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Date)
             _endPeriod = TextHelper.TimeToPeriod(value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -585,7 +585,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Byte)
             _endPeriod = _startPeriod + CByte(Math.Truncate(value / 15))
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -617,7 +617,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Boolean)
             _isEnabled = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -627,7 +627,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As AttendanceRecord4.AttendanceFlags)
             _slot = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -658,7 +658,7 @@ Partial Public Class AttendanceRecord
         Dim command As OleDbCommand
         Dim newId As Integer, recordsAffected As Integer
 
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
 
         connection = New OleDbConnection(connectionString)
         sql = ""
@@ -687,7 +687,7 @@ Partial Public Class AttendanceRecord
                     EmbeddedStrings.ReadString(5127) & _isExcused &
                     EmbeddedStrings.ReadString(5127) & _isLocked &
                     EmbeddedStrings.ReadString(8028)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sql = EmbeddedStrings.ReadString(20421) & _Sequence &
                     EmbeddedStrings.ReadString(20506) & Replace(_studentName, "'", "''") &
                     EmbeddedStrings.ReadString(20533) & CByte(_status) &
@@ -716,7 +716,7 @@ Partial Public Class AttendanceRecord
 
             If recordsAffected = 1 Then
                 If _recordId <= 0 Then _recordId = newId
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(21005))

@@ -4,7 +4,7 @@ Imports System.Data.SqlServerCe
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' One attendance entry. Most setters set _isDirty2, which Save uses to decide whether to write.
+''' One attendance entry. Most setters set _isModified, which Save uses to decide whether to write.
 ''' Lane, Period, Version, Span, IsAttached, Attachment and DurationMinutes do not set it.
 ''' </summary>
 Partial Public Class AttendanceRecord2
@@ -29,7 +29,7 @@ Partial Public Class AttendanceRecord2
         Me._isAttached = False
         Me._isLoaded = True
         Me._isNew2 = True
-        Me._isDirty2 = True
+        Me._isModified = True
     End Sub
     Sub New(ByVal reader As System.Data.IDataReader, _
         Optional ByVal flag As Boolean = False)
@@ -184,9 +184,9 @@ Partial Public Class AttendanceRecord2
             If TypeOf reader(EmbeddedStrings.ReadString(23995)) Is Short Then Me._feeCents = CShort(reader(EmbeddedStrings.ReadString(23995)))
             If TypeOf reader(EmbeddedStrings.ReadString(24010)) Is Integer Then Me._spanId = CInt(reader(EmbeddedStrings.ReadString(24010)))
             ' These are cleared only after every column has been read, so a failed load keeps the
-            ' previous _isNew2 and _isDirty2.
+            ' previous _isNew2 and _isModified.
             Me._isNew2 = False
-            Me._isDirty2 = False
+            Me._isModified = False
         Catch ex As Exception
             Me._isLoaded = False
         End Try
@@ -211,7 +211,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._date = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _date As DateTime
@@ -249,7 +249,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As SessionType)
             Me._kind = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _kind As SessionType
@@ -267,7 +267,7 @@ Partial Public Class AttendanceRecord2
                     Me._version = Value.Id22
                 End If
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _room As Account
@@ -296,7 +296,7 @@ Partial Public Class AttendanceRecord2
                 Me._lane = Value.Id22
             End If
 
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _group As PhoneCallRecord
@@ -325,7 +325,7 @@ Partial Public Class AttendanceRecord2
                 Me._period = Value.Id22
             End If
 
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _teacher As Page3
@@ -337,7 +337,7 @@ Partial Public Class AttendanceRecord2
 
         Set(ByVal Value As Byte)
             Me._startSlot = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _startSlot As Byte
@@ -348,7 +348,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._startSlot = TextHelper.TimeToSlot(Value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -359,7 +359,7 @@ Partial Public Class AttendanceRecord2
 
         Set(ByVal Value As Byte)
             Me._endSlot = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _endSlot As Byte
@@ -374,7 +374,7 @@ Partial Public Class AttendanceRecord2
 
         Set(ByVal Value As Byte)
             ' Minutes are cut to whole slots: 50 gives 3 slots, which reads back as 45. This
-            ' setter leaves _isDirty2 unchanged.
+            ' setter leaves _isModified unchanged.
             Me._endSlot = CType(Me._startSlot + CByte(System.Math.Truncate(Value / 15)), Byte)
         End Set
     End Property
@@ -385,7 +385,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._endSlot = TextHelper.TimeToSlot(Value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -395,7 +395,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As Boolean)
             Me._needsReview = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -407,7 +407,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As Boolean)
             Me._isFixed = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -420,7 +420,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As Byte)
             Me._startSlot2 = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _startSlot2 As Byte
@@ -432,7 +432,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._startSlot2 = TextHelper.TimeToSlot(Value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -444,7 +444,7 @@ Partial Public Class AttendanceRecord2
 
         Set(ByVal Value As Byte)
             Me._endSlot2 = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _endSlot2 As Byte
@@ -456,7 +456,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._endSlot2 = TextHelper.TimeToSlot(Value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -483,7 +483,7 @@ Partial Public Class AttendanceRecord2
             Else
                 Me._period2 = Value.Id22
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _teacher2 As Page3
@@ -500,7 +500,7 @@ Partial Public Class AttendanceRecord2
             Else
                 Me._lane2 = Value.Id22
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _group2 As PhoneCallRecord
@@ -516,7 +516,7 @@ Partial Public Class AttendanceRecord2
             ' 327.67 or Convert.ToInt16 throws. A half cent rounds to the even cent: 12.345
             ' becomes 1234 and reads back as 12.34.
             Me._costCents = Convert.ToInt16(Value * 100)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -529,7 +529,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As Decimal)
             Me._feeCents = Convert.ToInt16(Value * 100)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _feeCents As Short
@@ -572,7 +572,7 @@ Partial Public Class AttendanceRecord2
                 Me._spanId = Value.Id22
             End If
 
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _subject As Category
@@ -635,7 +635,7 @@ Partial Public Class AttendanceRecord2
 
         ' Nothing is written unless the record is new, changed or marked deleted. A deleted record
         ' is removed even if it is also new or changed.
-        If Not (Me._isDirty2) And Not (Me._isNew2) And Not (Me._isDeleted) Then Exit Sub
+        If Not (Me._isModified) And Not (Me._isNew2) And Not (Me._isDeleted) Then Exit Sub
 
         Dim oledbConnection As New System.Data.OleDb.OleDbConnection(connectionString)
         Dim s As String = ""
@@ -672,7 +672,7 @@ Partial Public Class AttendanceRecord2
                             Me._spanId & EmbeddedStrings.ReadString(11476)
 
                 Else
-                    If Me._isDirty2 Then
+                    If Me._isModified Then
 
 
                         s = EmbeddedStrings.ReadString(24776) & Me._date.ToString(EmbeddedStrings.ReadString(9123)) & _
@@ -716,7 +716,7 @@ Partial Public Class AttendanceRecord2
                 If Me._id <= 0 Then
                     Me._id = lastid
                 End If
-                Me._isDirty2 = False
+                Me._isModified = False
                 Me._isNew2 = False
             Else
 
@@ -743,7 +743,7 @@ Partial Public Class AttendanceRecord2
     End Function
 
     Friend Sub ClearDirty()
-        Me._isDirty2 = False
+        Me._isModified = False
     End Sub
 
     Shared Sub CopyValues(ByVal target As AttendanceRecord2, ByVal source As AttendanceRecord2)

@@ -8,7 +8,7 @@ Public Class AttendanceRecord3
     ''' </summary>
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     ''' <summary>
@@ -18,14 +18,14 @@ Public Class AttendanceRecord3
     Public Sub New(ByVal pAccount As Account)
         Owner = pAccount
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     ''' <summary>
     ''' Fills the record from a database row. A column is copied only when its value has exactly the
     ''' expected type, so DBNull or another type leaves the field's default. The first exception
     ''' ends reading, and the remaining fields keep their defaults. Unlike the other constructors,
-    ''' this one does not touch _isNew2 or _isDirty2.
+    ''' this one does not touch _isNew2 or _isModified.
     ''' </summary>
     Public Sub New(ByVal reader As IDataReader, Optional ByVal bHasStatusFields As Boolean = False)
         Try
@@ -95,7 +95,7 @@ Public Class AttendanceRecord3
         End Get
         Set(ByVal Value As Integer)
             _studentId = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -114,7 +114,7 @@ Public Class AttendanceRecord3
             Else
                 _studentId = _enrollment.Id22
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -211,7 +211,7 @@ Public Class AttendanceRecord3
             Else
                 _SessionId = _owner.Id22
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -232,7 +232,7 @@ Public Class AttendanceRecord3
             ' 3.75 is stored as 375. CShort rounds half to even, so 1.005 becomes 100, not 101.
             ' Values above 327.67 or below -327.68 overflow the Short and throw.
             _mark = CShort(Value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -253,7 +253,7 @@ Public Class AttendanceRecord3
             ' Same hundredths storage as Mark: 0.5 is stored as 50, and the same Short range and
             ' rounding apply.
             _weight = CShort(Value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -273,7 +273,7 @@ Public Class AttendanceRecord3
         End Get
         Set(ByVal Value As AttendanceRecord4.AttendanceStatusEnum)
             _homeroomStatus = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -298,7 +298,7 @@ Public Class AttendanceRecord3
         End Get
         Set(ByVal Value As Boolean)
             _isConfirmed = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -308,7 +308,7 @@ Public Class AttendanceRecord3
         End Get
         Set(ByVal Value As AttendanceRecord4.AttendanceFlags)
             _markers = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -416,7 +416,7 @@ Public Class AttendanceRecord3
 #Region "Save"
     Public Sub Save(ByVal connection_string As String) Implements IAttendanceRecord.Save
         ' With nothing new, changed or deleted, no connection is opened.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
         Dim OleDbC As OleDb.OleDbConnection = New OleDb.OleDbConnection(connection_string)
         Dim cmd As String = ""
         Try
@@ -436,7 +436,7 @@ Public Class AttendanceRecord3
                 _isConfirmed & EmbeddedStrings.ReadString(5127) & _
                 _homeroomStatus & EmbeddedStrings.ReadString(5127) & _
                 _markers & EmbeddedStrings.ReadString(8028)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 cmd = EmbeddedStrings.ReadString(23020) & _studentId & _
                 EmbeddedStrings.ReadString(23109) & _SessionId & _
                 EmbeddedStrings.ReadString(23138) & _mark & _
@@ -463,7 +463,7 @@ Public Class AttendanceRecord3
                 ' Only a record without an id takes the returned value, so updates and deletes
                 ' keep their existing id.
                 If _id <= 0 Then _id = id
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(23316))

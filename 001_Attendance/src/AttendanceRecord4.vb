@@ -28,14 +28,14 @@ Public Class AttendanceRecord4
     Public Sub New()
         MyBase.New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
         m_IsLoaded = False
     End Sub
 
     Public Sub New(ByVal bLoaded As Boolean)
         MyBase.New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
         m_IsLoaded = bLoaded
     End Sub
 
@@ -219,7 +219,7 @@ Public Class AttendanceRecord4
             ' The record is marked clean and not new only when every read succeeded. A failure
             ' sets IsValid False and leaves these flags unchanged.
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Catch excp As Exception
             m_IsValid = False
         End Try
@@ -812,7 +812,7 @@ Public Class AttendanceRecord4
         End Get
         Set(ByVal Value As Integer)
             m_Period = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     '------------------------------------------------------------------------
@@ -822,7 +822,7 @@ Public Class AttendanceRecord4
         End Get
         Set(ByVal Value As DateTime)
             m_Date = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     '------------------------------------------------------------------------
@@ -886,7 +886,7 @@ Public Class AttendanceRecord4
 
     Public Sub SaveToDatabase(ByVal szConn As String)
         ' Nothing is written unless the record is dirty, new or marked deleted.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
         ' A record whose IsLoaded flag is set is never written. SyncWithDatabase clears the
         ' flag first for exactly this reason.
         If IsLoaded Then Return
@@ -915,7 +915,7 @@ Public Class AttendanceRecord4
                 sqlComm.CommandText = szSQL
                 sqlComm.Parameters.AddRange(New OleDbParameter() {paramPeriod, paramDate, paramState})
                 CommandHelper.DumpParameterInfo(sqlComm.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 szSQL = EmbeddedStrings.ReadString(15486)
                 sqlComm.CommandText = szSQL
                 sqlComm.Parameters.AddRange(New OleDbParameter() {paramPeriod, paramDate, paramState, paramID})
@@ -933,7 +933,7 @@ Public Class AttendanceRecord4
             ' database failure.
             If nAffected = 1 Then
                 If m_Id <= 0 Then m_Id = nLastId
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(15636))

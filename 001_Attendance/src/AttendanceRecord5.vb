@@ -54,7 +54,7 @@ Partial Public Class AttendanceRecord5
     Public Sub New()
         ' A new record starts as new and dirty, so its first save inserts it.
         Me._isNew2 = True
-        Me._isDirty2 = True
+        Me._isModified = True
     End Sub
 
     ''' <summary>
@@ -139,7 +139,7 @@ Partial Public Class AttendanceRecord5
             ' Only a read that finishes without an exception marks the record as stored and
             ' unchanged.
             Me._isNew2 = False
-            Me._isDirty2 = False
+            Me._isModified = False
         Catch ex As Exception
             Me._isValid = False
         End Try
@@ -256,7 +256,7 @@ Partial Public Class AttendanceRecord5
             Else
                 Me._Sequence = Me._student.Id22
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -266,7 +266,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As AttendanceRecord4.AttendanceStatusEnum)
             Me._status = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -296,7 +296,7 @@ Partial Public Class AttendanceRecord5
             Else
                 Me._Lane = -1
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -323,7 +323,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Decimal)
             Me._adjustment = Convert.ToInt16(value * 100)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -339,7 +339,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Decimal)
             Me._costAdjustment = Convert.ToInt16(value * 100)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -369,7 +369,7 @@ Partial Public Class AttendanceRecord5
                     Me._levelMedium = False
                     Me._levelHigh = False
             End Select
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -396,7 +396,7 @@ Partial Public Class AttendanceRecord5
                     Me._urgencyMedium = False
                     Me._urgencyHigh = False
             End Select
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -411,7 +411,7 @@ Partial Public Class AttendanceRecord5
             Else
                 Me._Version = -1
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -436,7 +436,7 @@ Partial Public Class AttendanceRecord5
             Else
                 Me._Span = -1
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -462,7 +462,7 @@ Partial Public Class AttendanceRecord5
             Else
                 Me._Period = Me._page.Id22
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -472,7 +472,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Byte)
             Me._startSlot = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -482,7 +482,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As DateTime)
             Me._startSlot = TextHelper.TimeToSlot(value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -492,7 +492,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Byte)
             Me._endSlot = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -502,7 +502,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As DateTime)
             Me._endSlot = TextHelper.TimeToSlot(value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -518,7 +518,7 @@ Partial Public Class AttendanceRecord5
             ' becomes 3 slots and reads back as 45. The end slot is always computed from the
             ' current start slot, so set StartSlot or StartTime before Duration.
             Me._endSlot = Me._startSlot + CByte(Math.Truncate(value / 15))
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -528,7 +528,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Boolean)
             Me._isEnabled = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -538,7 +538,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As AttendanceRecord4.AttendanceFlags)
             Me._flags = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -572,7 +572,7 @@ Partial Public Class AttendanceRecord5
 
         ' Returns without opening a connection when the record is neither dirty, new nor marked
         ' deleted.
-        If Not Me._isDirty2 And Not Me._isNew2 And Not Me._isDeleted Then Exit Sub
+        If Not Me._isModified And Not Me._isNew2 And Not Me._isDeleted Then Exit Sub
 
         pSequence = New OleDb.OleDbParameter(EmbeddedStrings.ReadString(17185), OleDb.OleDbType.Integer)
         pStatus = New OleDb.OleDbParameter(EmbeddedStrings.ReadString(17210), OleDb.OleDbType.UnsignedTinyInt)
@@ -627,7 +627,7 @@ Partial Public Class AttendanceRecord5
                 ' must match the order of the placeholders in the insert text.
                 cmd.Parameters.AddRange(New OleDb.OleDbParameter() {pSequence, pStatus, pLane, pAdjustment, pCostAdjustment, pLevelMedium, pLevelHigh, pUrgencyMedium, pUrgencyHigh, pVersion, pSpan, pPeriod, pStartSlot, pEndSlot, pEnabled, pFlags})
                 CommandHelper.PrepareParameters(cmd.Parameters)
-            ElseIf Me._isDirty2 Then
+            ElseIf Me._isModified Then
                 sql = EmbeddedStrings.ReadString(18120)
                 cmd.CommandText = sql
                 ' Same order as the insert, with the key added last for the update's condition.
@@ -646,7 +646,7 @@ Partial Public Class AttendanceRecord5
             ' was, so a later save tries the same statement again.
             If rowsAffected = 1 Then
                 If Me._id <= 0 Then Me._id = newId
-                Me._isDirty2 = False
+                Me._isModified = False
                 Me._isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(18612))

@@ -26,13 +26,13 @@ Partial Public Class CachedPage
     Public Sub New()
         ' A new record is both new and dirty, so its first Save inserts it.
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal acct As Account)
         Parent = acct
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     'Useful when you're mapping data from a DataReader i.e. no need to hit the database again
@@ -90,7 +90,7 @@ Partial Public Class CachedPage
         Set(ByVal value As Integer)
             ' Only the ID changes here. mOwner keeps whatever node it held before.
             mOwnerID = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -114,7 +114,7 @@ Partial Public Class CachedPage
             Else
                 mOwnerID = mOwner.Id22
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -124,7 +124,7 @@ Partial Public Class CachedPage
         End Get
         Set(ByVal value As Date)
             mStartDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -134,7 +134,7 @@ Partial Public Class CachedPage
         End Get
         Set(ByVal value As Date)
             mEndDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -161,7 +161,7 @@ Partial Public Class CachedPage
             Else
                 mParentID = mParent.Id22
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -183,7 +183,7 @@ Partial Public Class CachedPage
             ' ±327.67 make Convert.ToInt16 throw OverflowException. Finer fractions are rounded to
             ' nearest even, so 12.345 becomes 1234.
             mAmount = Convert.ToInt16(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -194,7 +194,7 @@ Partial Public Class CachedPage
         Set(ByVal value As Decimal)
             ' Same hundredths scaling and ±327.67 range as Amount.
             mAdjustment = Convert.ToInt16(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -209,7 +209,7 @@ Partial Public Class CachedPage
             Else
                 _CategoryID = mCategory.Id22
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -227,7 +227,7 @@ Partial Public Class CachedPage
         End Get
         Set(ByVal value As Boolean)
             mIncluded = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 #End Region
@@ -411,9 +411,9 @@ Partial Public Class CachedPage
         Dim newID, rowsAffected As Integer
 
         ' Nothing to write unless the record is new, changed or marked for deletion.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
         ' A deleted record that is no longer dirty was removed by an earlier Save.
-        If _isDeleted And Not _isDirty2 Then Exit Sub
+        If _isDeleted And Not _isModified Then Exit Sub
 
         conn = New OleDbConnection(connectionString)
         sql = ""
@@ -425,7 +425,7 @@ Partial Public Class CachedPage
                 sql = EmbeddedStrings.ReadString(35934) & mCachedPageID
             ElseIf _isNew2 Then
                 sql = EmbeddedStrings.ReadString(36023) & mOwnerID & EmbeddedStrings.ReadString(5135) & mStartDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(36271) & mEndDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(5154) & mParentID & EmbeddedStrings.ReadString(5127) & _CategoryID & EmbeddedStrings.ReadString(5127) & mAmount & EmbeddedStrings.ReadString(5127) & mAdjustment & EmbeddedStrings.ReadString(5127) & mIncluded & EmbeddedStrings.ReadString(8028)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sql = EmbeddedStrings.ReadString(36282) & mOwnerID & EmbeddedStrings.ReadString(36371) & mStartDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(10421) & mEndDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(36402) & mParentID & EmbeddedStrings.ReadString(36433) & _CategoryID & EmbeddedStrings.ReadString(23138) & mAmount & EmbeddedStrings.ReadString(23157) & mAdjustment & EmbeddedStrings.ReadString(36462) & mIncluded & EmbeddedStrings.ReadString(23287) & mCachedPageID
             End If
             cmd = New OleDbCommand(sql, conn)
@@ -438,7 +438,7 @@ Partial Public Class CachedPage
                 ' Only a record without a positive ID takes the returned value, so an update or
                 ' delete keeps its own ID.
                 If mCachedPageID <= 0 Then mCachedPageID = newID
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 ' Any row count other than one is treated as a failed save and reported below. The

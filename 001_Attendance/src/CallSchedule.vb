@@ -40,7 +40,7 @@ Public Class CallSchedule
 
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal reader As IDataReader, Optional ByVal flag As Boolean = False)
@@ -139,7 +139,7 @@ Public Class CallSchedule
     End Sub
 
     Public Sub Save(ByVal connectionString As String)
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim cmd As New OleDbCommand()
         Try
@@ -170,7 +170,7 @@ Public Class CallSchedule
             cmd.CommandText = "SELECT @@IDENTITY"
             If _isNew2 Then _id = CInt(cmd.ExecuteScalar())
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Finally
             If conn.State = ConnectionState.Open Then conn.Close()
         End Try

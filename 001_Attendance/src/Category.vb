@@ -14,7 +14,7 @@ Public Class Category
     Public Sub New()
         MyBase.New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal reader As IDataReader, _
@@ -101,7 +101,7 @@ Public Class Category
             'When we construct an object from values already present in the database, our state
             'can/should be treated as clean (as it matches already whats in the database)
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
 
         Catch ex As Exception
             _exists = False
@@ -127,7 +127,7 @@ Public Class Category
 
             ' The 25 here matches the length of the VarChar name parameter used in Save.
             _name = TextHelper.Truncate(value, 25)
-            _isDirty2 = True
+            _isModified = True
 
         End Set
     End Property
@@ -141,7 +141,7 @@ Public Class Category
             ' Setting the id directly leaves _parent unchanged, so Parent may still hold an object
             ' with a different Id22.
             _parentId = value
-            _isDirty2 = True
+            _isModified = True
 
 
         End Set
@@ -160,7 +160,7 @@ Public Class Category
                 ' Clearing the parent stores 0 as the parent id.
                 _parentId = 0
             End If
-            _isDirty2 = True
+            _isModified = True
 
         End Set
     End Property
@@ -174,7 +174,7 @@ Public Class Category
     Friend Sub Save(ByVal connectionString As String)
 
         'Only carry out a db update to this record if it has been changed since it was last read
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then
             Exit Sub
         End If
 
@@ -222,7 +222,7 @@ Public Class Category
                 command.Parameters.AddRange(New OleDb.OleDbParameter() {nameParameter, parentIdParameter})
                 CommandHelper.PrepareParameters(command.Parameters)
 
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
 
                 'Update the object within the database
                 sql = EmbeddedStrings.ReadString(30736)
@@ -250,7 +250,7 @@ Public Class Category
                 ' the write.
                 If _id <= 0 Then _id = newId
 
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(30866))

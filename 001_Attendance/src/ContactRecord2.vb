@@ -9,7 +9,7 @@ Partial Public Class ContactRecord2
     Public Sub New()
         ' A new object counts as changed as well as new.
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     ''' <summary>
@@ -185,7 +185,7 @@ Partial Public Class ContactRecord2
             ' If any read throws, the exception is passed on to the caller before this point, so
             ' the flags stay as they were.
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Catch ex As Exception
             Throw
         End Try
@@ -219,7 +219,7 @@ Partial Public Class ContactRecord2
             ' The value is cleaned before truncating to 10, so the limit applies to the cleaned
             ' text.
             _code = TextHelper.Truncate(TextHelper.CleanText(value), 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -229,12 +229,12 @@ Partial Public Class ContactRecord2
         End Get
         Set(ByVal value As String)
             _reference = TextHelper.Truncate(TextHelper.CleanText(value), 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
     Public Sub CheckFlags(ByVal connectionString As String)
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
     End Sub
 
 End Class

@@ -22,7 +22,7 @@ Public Class CacheEntry
     Public Sub New()
         MyBase.New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal reader As System.Data.IDataReader, Optional ByVal flag As Boolean = False)
@@ -73,7 +73,7 @@ Public Class CacheEntry
             If TypeOf reader.Item("Overtime") Is Boolean Then Me._enabled = reader.Item("Overtime")
 
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Catch ex As Exception
             _isValid = False
         End Try
@@ -98,7 +98,7 @@ Public Class CacheEntry
         End Get
         Set(ByVal value As Integer)
             Me._pageNumber = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -108,7 +108,7 @@ Public Class CacheEntry
         End Get
         Set(ByVal value As Date)
             Me._timestamp = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -118,7 +118,7 @@ Public Class CacheEntry
         End Get
         Set(ByVal value As EntryKind)
             Me._kind = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -128,7 +128,7 @@ Public Class CacheEntry
         End Get
         Set(ByVal value As Boolean)
             Me._enabled = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -144,7 +144,7 @@ Public Class CacheEntry
         ' Save does nothing unless the entry is new, changed or marked for deletion. Deletion is
         ' checked first, so a deleted entry is never inserted or updated, even when it is also new
         ' or dirty.
-        If _isDirty2 = False And _isNew2 = False And _isDeleted = False Then Exit Sub
+        If _isModified = False And _isNew2 = False And _isDeleted = False Then Exit Sub
 
         Dim connection As New OleDbConnection(connectionString)
         Dim command As OleDbCommand
@@ -171,7 +171,7 @@ Public Class CacheEntry
                         _enabled & _
                     ")"
 
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sql = _
                     "UPDATE tblPayGroups SET " & _
                         "[Hours] = " & _pageNumber & ", " & _
@@ -194,7 +194,7 @@ Public Class CacheEntry
             ' reaches the caller as an exception whose message starts with "Unable to Save: ".
             If rowsAffected = 1 Then
                 If Me._id <= 0 Then Me._id = newId
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception("Data was unable to be saved")

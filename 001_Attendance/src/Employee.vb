@@ -28,7 +28,7 @@ Public Class Page2
 #Region " Constructors "
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal dr As System.Data.IDataReader, Optional ByVal arg As Boolean = False)
@@ -83,7 +83,7 @@ Public Class Page2
             ' These flags are reached only if every column read succeeded. A missing column lands
             ' in the Catch and leaves IsValid False.
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Catch ex As Exception
             m_bvalid = False
         End Try
@@ -111,7 +111,7 @@ Public Class Page2
         End Get
         Set(ByVal value As Integer)
             m_index_id = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -127,7 +127,7 @@ Public Class Page2
         End Get
         Set(ByVal value As Date)
             m_userdate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -139,7 +139,7 @@ Public Class Page2
             ' This sets the dirty flag, so a Status change on its own is written by Save.
             ' The same holds for SortOrder.
             m_enum_type = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -164,7 +164,7 @@ Public Class Page2
         End Get
         Set(ByVal value As String)
             m_chr_type = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -180,7 +180,7 @@ Public Class Page2
 
         ' Save does nothing unless the page is dirty, new or deleted. Deletion is checked first
         ' and wins over the other two.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
 
         Dim conn As OleDbConnection = New OleDbConnection(connection_string)
         Dim index_id_param As OleDbParameter = New OleDbParameter("indexid", OleDbType.Integer)
@@ -215,7 +215,7 @@ Public Class Page2
                     ' match the placeholder order in the SQL.
                     command.Parameters.AddRange(New OleDbParameter() {index_id_param, userdate_param, enum_type_param, chr_type_param})
                     CommandHelper.PrepareParameters(command.Parameters)
-                ElseIf _isDirty2 Then
+                ElseIf _isModified Then
                     qry = "UPDATE employee SET " & _
                         "[indexid]=@indexid, " & _
                         "[userdate]=@userdate, " & _
@@ -242,7 +242,7 @@ Public Class Page2
             If affected_rows = 1 Then
                 'Once saved, there's no turning back.
                 If Not m_id > 0 Then m_id = newID
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception("No row affected in the database after saving.")

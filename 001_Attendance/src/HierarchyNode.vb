@@ -31,7 +31,7 @@ Partial Public Class HierarchyNode
         _isDirty = False
         _owner = Nothing
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
     Public Sub New(ByVal reader As System.Data.IDataReader, Optional ByVal useAlternateColumns As Boolean = False)
         _id = -1
@@ -181,7 +181,7 @@ Partial Public Class HierarchyNode
     Public Sub SaveTree(ByVal connectionString As String)
         Save(connectionString)
         If IsDeleted2 Then Exit Sub
-        If _isNew2 OrElse _isDirty2 Then Exit Sub
+        If _isNew2 OrElse _isModified Then Exit Sub
         Dim deletedEntries As New CatalogEntryCollection
         If Children IsNot Nothing Then
             For Each entry As CachedPage In Children
@@ -319,7 +319,7 @@ Partial Public Class HierarchyNode
             If _page Is Nothing Then _
                 _sequence = 0 Else _
                 _sequence = _page.Id22
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -329,7 +329,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Byte)
             _rank = newValue
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property Code() As String Implements IRankedItem.Code
@@ -343,7 +343,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Byte)
             _startSlot = newValue
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property StartDate() As Date Implements IRecordBase.StartTime
@@ -352,7 +352,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Date)
             _startSlot = TextHelper.TimeToSlot(newValue)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property StartDateText() As String
@@ -367,7 +367,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Byte)
             _endSlot = newValue
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property EndDate() As Date Implements IRecordBase.EndTime
@@ -376,7 +376,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Date)
             _endSlot = TextHelper.TimeToSlot(newValue)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property EndDateText() As String
@@ -398,7 +398,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Date)
             _validFrom = newValue
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property ValidTo( _
@@ -414,7 +414,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Date)
             _validTo = newValue
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Group() As PhoneCallRecord Implements IRecordBase.Group
@@ -426,7 +426,7 @@ Partial Public Class HierarchyNode
             If _group Is Nothing Then _
                 _depth = 0 Else _
                 _depth = _group.Id22
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property GroupName() As String
@@ -449,7 +449,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Decimal)
             _percentage = Convert.ToInt16(newValue * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -467,7 +467,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Decimal)
             _rate = Convert.ToInt16(newValue * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -490,7 +490,7 @@ Partial Public Class HierarchyNode
                     _isMediumLevel = False
                     _isHighLevel = False
             End Select
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Urgency() As Priority _
@@ -512,7 +512,7 @@ Partial Public Class HierarchyNode
                     _isMediumUrgency = False
                     _isHighUrgency = False
             End Select
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property IsLocked() As Boolean
@@ -576,7 +576,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Byte)
             _weight = newValue
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property IsActive( _
@@ -592,7 +592,7 @@ Partial Public Class HierarchyNode
         End Get
         Set(ByVal newValue As Boolean)
             _isActive = newValue
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property IsExcluded( _
@@ -682,7 +682,7 @@ Partial Public Class HierarchyNode
 
 #Region "Persistence"
     Private Sub Save(ByVal connectionString As String)
-        If (Not _isDirty2 And Not _isNew2 And Not _isDeleted) Then Exit Sub
+        If (Not _isModified And Not _isNew2 And Not _isDeleted) Then Exit Sub
 
         UpdateStoreIds()
 
@@ -789,7 +789,7 @@ Partial Public Class HierarchyNode
 
                 CommandHelper.ValidateParameters(command.Parameters)
 
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
 
                 sql = EmbeddedStrings.ReadString(34026)
                 ' Case 2: Update
@@ -827,7 +827,7 @@ Partial Public Class HierarchyNode
             Dim newId As Integer = command.ExecuteScalar
             If affectedRows = 1 Then
                 If Me._id <= 0 Then Me._id = newId
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 If Not IsDeleted2 Then _

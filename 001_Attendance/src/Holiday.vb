@@ -40,7 +40,7 @@ Partial Public Class Entry
     Public Sub New()
         MyBase.New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal dr As IDataReader, Optional ByVal AllFields As Boolean = False)
@@ -50,7 +50,7 @@ Partial Public Class Entry
 
     Public Sub Save(ByVal connectionstring As String)
         ' A clean, stored, undeleted entry costs no connection.
-        If _isDirty2 = False And _isNew2 = False And _isDeleted = False Then Exit Sub
+        If _isModified = False And _isNew2 = False And _isDeleted = False Then Exit Sub
         If _isDeleted = True And mint_ID <= 0 Then Exit Sub
         Dim oConn As New OleDbConnection(connectionstring)
         Dim sql As String = ""
@@ -60,7 +60,7 @@ Partial Public Class Entry
                 sql = "DELETE from " & TABLE_NAME & " Where " & TABLE_PREFIX & "ID=" & mint_ID
             ElseIf _isNew2 = True Then
                 sql = "INSERT into " & TABLE_NAME & " (" & TABLE_PREFIX & "month," & TABLE_PREFIX & "day) VALUES " & "(" & mint_month & ",@Day)"
-            ElseIf _isDirty2 = True Then
+            ElseIf _isModified = True Then
                 sql = "UPDATE " & TABLE_NAME & " SET " & TABLE_PREFIX & "month=" & mint_month & "," & TABLE_PREFIX & "day=@Day Where  (" & TABLE_PREFIX & "id=" & mint_ID & ")"
             End If
             Dim cmd As New OleDbCommand(sql, oConn)
@@ -80,7 +80,7 @@ Partial Public Class Entry
             ' as a concurrency error, and the Catch below wraps it with the save prefix.
             If RowsAffected = 1 Then
                 If mint_ID <= 0 Then mint_ID = NewID
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
                 _isDeleted = False
             Else
@@ -100,7 +100,7 @@ Partial Public Class Entry
             If TypeOf (dr(TABLE_PREFIX & "month")) Is Int32 Then mint_month = CType(dr(TABLE_PREFIX & "month"), Int32)
             If TypeOf (dr(TABLE_PREFIX & "day")) Is DateTime Then mdt_day = CType(dr(TABLE_PREFIX & "day"), DateTime)
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Catch ex As Exception
             mb_valid = False
         End Try
@@ -123,7 +123,7 @@ Partial Public Class Entry
         Set(value As Integer)
             mint_month = value
             ' Setting any value, even the same one, marks the entry dirty.
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -133,7 +133,7 @@ Partial Public Class Entry
         End Get
         Set(value As DateTime)
             mdt_day = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 

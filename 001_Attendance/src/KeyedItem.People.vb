@@ -9,7 +9,7 @@ Partial Public Class KeyedItem(Of cCloneableType)
 
     Private ReadOnly Property EditIsModified As Boolean Implements IEditable(Of cCloneableType).IsModified
         Get
-            Return _isDirty2
+            Return _isModified
         End Get
     End Property
 

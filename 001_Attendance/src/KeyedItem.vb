@@ -9,7 +9,7 @@ Imports System.ComponentModel
 Public MustInherit Class KeyedItem(Of cCloneableType)
     Implements ICloneable
 
-    Protected _isDirty2 As Boolean = False
+    Protected _isModified As Boolean = False
     ''' <summary>
     ''' Nothing in this class sets this True, so derived types must set it.
     ''' </summary>
@@ -39,18 +39,18 @@ Public MustInherit Class KeyedItem(Of cCloneableType)
     Public Sub MarkDeleted()
         _isDeleted = True
         ' A deletion counts as a pending change.
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub MarkDirty()
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     ''' <summary>
     ''' The deleted flag stays set.
     ''' </summary>
     Public Sub MarkClean()
-        _isDirty2 = False
+        _isModified = False
         _isNew2 = False
     End Sub
 
@@ -62,7 +62,7 @@ Public MustInherit Class KeyedItem(Of cCloneableType)
 
     Public ReadOnly Property IsDirty4 As Boolean
         Get
-            Return _isDirty2
+            Return _isModified
         End Get
     End Property
 

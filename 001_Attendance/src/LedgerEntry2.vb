@@ -75,7 +75,7 @@ Public Class LedgerEntry2
         MyBase.New()
         ' A fresh entry is new but not dirty, so its first save inserts.
         Me._isNew2 = True
-        Me._isDirty2 = False
+        Me._isModified = False
     End Sub
 
     ''' <summary>
@@ -307,7 +307,7 @@ Public Class LedgerEntry2
         Dim newId, rows As Integer
 
         ' Nothing is sent unless the entry is dirty, new or deleted.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
 
         pGroup = New OleDbParameter(EmbeddedStrings.ReadString(1518), OleDbType.Integer)
         pLink = New OleDbParameter(EmbeddedStrings.ReadString(1559), OleDbType.Integer)
@@ -348,7 +348,7 @@ Public Class LedgerEntry2
                 ' placeholders in the command text.
                 cmd.Parameters.AddRange(New OleDbParameter() {pGroup, pLink, pKind, pDate, pAmount, pQuantity, pTaxable, pDiscounted, pReversed})
                 CommandHelper.PrepareParameters(cmd.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sql = EmbeddedStrings.ReadString(2091)
                 cmd.CommandText = sql
                 ' Same order as the insert, with the id appended last for the update's key.
@@ -367,7 +367,7 @@ Public Class LedgerEntry2
                 ' Only an entry without a stored id (-1 or 0) takes the new id; an existing id is
                 ' never overwritten.
                 If _Id <= 0 Then _Id = newId
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(2432))
@@ -412,7 +412,7 @@ Public Class LedgerEntry2
         End Get
         Set(ByVal Value As Integer)
             _LinkId = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -434,7 +434,7 @@ Public Class LedgerEntry2
         End Get
         Set(ByVal Value As Multiplicity)
             _Kind = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -444,7 +444,7 @@ Public Class LedgerEntry2
         End Get
         Set(ByVal Value As Date)
             _Timestamp.Date = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -461,7 +461,7 @@ Public Class LedgerEntry2
         End Get
         Set(ByVal Value As Decimal)
             _Amount = CInt(Value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -481,7 +481,7 @@ Public Class LedgerEntry2
         End Get
         Set(ByVal Value As Byte)
             _Quantity = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -491,7 +491,7 @@ Public Class LedgerEntry2
         End Get
         Set(ByVal Value As Boolean)
             _Taxable = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -501,7 +501,7 @@ Public Class LedgerEntry2
         End Get
         Set(ByVal Value As Boolean)
             _Discounted = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -511,7 +511,7 @@ Public Class LedgerEntry2
         End Get
         Set(ByVal Value As Boolean)
             _Reversed = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -527,7 +527,7 @@ Public Class LedgerEntry2
             Else
                 _GroupId = 0
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 

@@ -84,7 +84,7 @@ Partial Public Class PageCache
     ''' </summary>
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
         ' Queries and Statistics are read-only fields, so every constructor must create them. Both
         ' keep a reference to this instance.
         Queries = New PageCacheValidator(Me)
@@ -184,7 +184,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As Boolean)
             _enabled = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property FirstName2() As String
@@ -193,7 +193,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _firstName2 = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property LastName2() As String
@@ -202,7 +202,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _lastName2 = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property SecondName() As String
@@ -211,7 +211,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _secondName = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property SecondLastName() As String
@@ -220,7 +220,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _secondLastName = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     ''' <summary>
@@ -248,7 +248,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _address1 = TextHelper.CleanText(Value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property Address1Line() As String
@@ -288,7 +288,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _address2 = TextHelper.CleanText(Value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property City() As String
@@ -297,7 +297,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _city = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property State() As String
@@ -306,7 +306,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _state = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Zip() As String
@@ -315,7 +315,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _zip = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Phone1() As String
@@ -324,7 +324,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _phone1 = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Phone2() As String
@@ -333,7 +333,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _phone2 = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property Phones() As String
@@ -347,7 +347,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _email1 = TextHelper.CleanText(Value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Email2() As String
@@ -356,7 +356,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _email2 = TextHelper.CleanText(Value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Web1() As String
@@ -365,7 +365,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _web1 = TextHelper.CleanText(Value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Fax1() As String
@@ -398,7 +398,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _note1 = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Note2() As String
@@ -407,7 +407,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _note2 = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property FirstName() As String Implements IContact.FirstName
@@ -419,7 +419,7 @@ Partial Public Class PageCache
             ' other text setters store Nothing as given.
             value = CStr(IIf(value Is Nothing, "", value))
             _firstName = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property LastName() As String Implements IContact.LastName
@@ -434,7 +434,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _lastName = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Address() As String
@@ -444,7 +444,7 @@ Partial Public Class PageCache
         Set(ByVal value As String)
             value = CStr(IIf(value Is Nothing, "", value))
             _address = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Postcode() As String
@@ -454,7 +454,7 @@ Partial Public Class PageCache
         Set(ByVal value As String)
             value = CStr(IIf(value Is Nothing, "", value))
             _postcode = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Company() As String
@@ -463,7 +463,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _company = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     ''' <summary>
@@ -491,7 +491,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As DateTime)
             _created = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Remarks() As String
@@ -501,7 +501,7 @@ Partial Public Class PageCache
         Set(ByVal value As String)
             value = CStr(IIf(value Is Nothing, "", value))
             _remarks = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Modified() As DateTime
@@ -510,7 +510,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As DateTime)
             _modified = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Expires() As DateTime
@@ -519,7 +519,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As DateTime)
             _expires = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Category() As String
@@ -528,7 +528,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _category = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Reference() As String
@@ -537,7 +537,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _reference = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Label() As String
@@ -546,7 +546,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _label = TextHelper.FormatCode(Value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Note() As String
@@ -555,7 +555,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _note = TextHelper.FormatCode(Value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Count() As Integer
@@ -564,7 +564,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As Integer)
             _count = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     ''' <summary>
@@ -674,7 +674,7 @@ Partial Public Class PageCache
             ' Clearing both flags last makes a freshly loaded record look unchanged. Save then
             ' does nothing until a setter marks it dirty.
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Catch ex As Exception
             _initialized = False
         End Try
@@ -1144,7 +1144,7 @@ Partial Public Class PageCache
         Dim intRecAffected As Integer
 
         ' Nothing is written unless the record is dirty, new or marked deleted.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
 
         Dim pFirstName2 As New OleDbParameter(EmbeddedStrings.ReadString(26713), OleDbType.VarChar, 25)
         Dim pLastName2 As New OleDbParameter(EmbeddedStrings.ReadString(26736), OleDbType.VarChar, 25)
@@ -1250,7 +1250,7 @@ Partial Public Class PageCache
                 ' a mismatch lands in the wrong column.
                 cmd.Parameters.AddRange(New OleDbParameter() {pFirstName2, pLastName2, pSecondName, pSecondLastName, pAddress1, pAddress2, pCity, pState, pZip, pPhone1, pPhone2, pEmail1, pEmail2, pWeb1, pCompany, pNote1, pNote2, pFirstName, pLastName, pPostcode, pAddress, pCreated, pRemarks, pModified, pExpires, pCategory, pEnabled, pReference, pLabel, pNote, pCount, pAuthor, pEditor, pFax1, pFax2, pFax3, pFlag1, pFlag2, pFlag3, pIsActive})
                 CommandHelper.NormalizeParameters(cmd.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 strSQL = EmbeddedStrings.ReadString(28325)
                 cmd.CommandText = strSQL
                 ' This is the same list as the insert, with pID added last. The update statement's
@@ -1272,7 +1272,7 @@ Partial Public Class PageCache
                 ' Only a record without a key takes the scalar result. On update or delete _id is
                 ' already positive and the result is ignored.
                 If _id <= 0 Then _id = intNewID
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(29309))

@@ -182,7 +182,7 @@ Public Class Page3
     ''' </summary>
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal row As IDataReader, Optional ByVal checkType As Boolean = False)
@@ -244,7 +244,7 @@ Public Class Page3
             End If
 
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
 
         Catch ex As Exception
             ' A failed read, such as a missing column, only clears Exists and leaves the new
@@ -308,7 +308,7 @@ Public Class Page3
             ' Cut to 20 characters to fit the VarChar(20) name parameter used in Save. The
             ' page is marked dirty even when the value is unchanged.
             mName = TextHelper.TrimString(value, 20)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -340,7 +340,7 @@ Public Class Page3
     Friend Sub Save(ByVal connectionString As String)
         ' Returns without touching the database when nothing is pending. The flags are plain
         ' booleans, so the non-short-circuit And is harmless.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then
             Return
         End If
 
@@ -366,7 +366,7 @@ Public Class Page3
                 cmd.CommandText = query
                 cmd.Parameters.AddRange(New OleDbParameter() {nameParam})
                 CommandHelper.PrepareParameters(cmd.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 query = EmbeddedStrings.ReadString(31670)
                 cmd.CommandText = query
                 ' OLE DB binds parameters by position, not name, so nameParam must come before
@@ -388,7 +388,7 @@ Public Class Page3
                 If mID <= 0 Then
                     mID = newId
                 End If
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(31808))

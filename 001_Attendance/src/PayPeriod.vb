@@ -41,7 +41,7 @@ Public Class PayPeriod
         MyBase.New()
 
         MyBase._isNew2 = True
-        MyBase._isDirty2 = True
+        MyBase._isModified = True
 
     End Sub
 
@@ -94,7 +94,7 @@ Public Class PayPeriod
             'The object is completely loaded at this point
             MyBase._isNew2 = False
             ' If any read throws, the exception is dropped and these flags are not reset.
-            MyBase._isDirty2 = False
+            MyBase._isModified = False
         Catch ex As Exception
 
         End Try
@@ -264,7 +264,7 @@ Public Class PayPeriod
     Public Sub Save(ByVal sConnectionString As String)
 
         ' Nothing is written unless the object is dirty, new or deleted.
-        If Not MyBase._isDirty2 And Not MyBase._isNew2 And Not MyBase._isDeleted Then Exit Sub
+        If Not MyBase._isModified And Not MyBase._isNew2 And Not MyBase._isDeleted Then Exit Sub
 
         'Create a connection object
         Dim cn As New OleDbConnection(sConnectionString)
@@ -302,7 +302,7 @@ Public Class PayPeriod
                 ' the placeholders in the insert text. The ID is left out because the database
                 ' assigns it.
                 cmd.Parameters.AddRange(New OleDbParameter() {pPeriodNumber, pStartDate, pEndDate, pIsFinalized, pDays})
-            ElseIf MyBase._isDirty2 Then
+            ElseIf MyBase._isModified Then
                 sql = EmbeddedStrings.ReadString(60343)
                 ' The ID comes last here, so its placeholder must be the last one in the
                 ' update text.
@@ -326,7 +326,7 @@ Public Class PayPeriod
                     ' construction, or 0), so updates keep their ID.
                     m_AccountID = newID
                 End If
-                MyBase._isDirty2 = False
+                MyBase._isModified = False
                 MyBase._isNew2 = False
             Else
                 'No Rows were modified

@@ -26,7 +26,7 @@ Public Class PersistentValue(Of T)
 		_comment = sdescr
 		_val = value
 		_isNew2 = True
-		_isDirty2 = True
+		_isModified = True
 	End Sub
 	''' <summary>
 	''' Several value columns are tried in turn, and the last one whose type matches T wins. A
@@ -69,7 +69,7 @@ Public Class PersistentValue(Of T)
 
 		' A loaded value starts clean, so Save does nothing until a property is set.
 		_isNew2 = False
-		_isDirty2 = False
+		_isModified = False
 	End Sub
 #End Region
 
@@ -96,7 +96,7 @@ Public Class PersistentValue(Of T)
 			_val = value
 
 			' Any assignment marks the item dirty, even if the value is unchanged.
-			_isDirty2 = True
+			_isModified = True
 		End Set
 	End Property
 	Friend Property ColumnName() As String
@@ -106,7 +106,7 @@ Public Class PersistentValue(Of T)
 		Set(ByVal value As String)
 			_comment = value
 
-			_isDirty2 = True
+			_isModified = True
 		End Set
 	End Property
 #End Region
@@ -116,7 +116,7 @@ Public Class PersistentValue(Of T)
 	Public Sub Save(ByVal connectstring As String)
 
 		' Nothing has changed, so the database is not opened at all.
-		If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then
+		If Not _isModified And Not _isNew2 And Not _isDeleted Then
 			Return
 		End If
 
@@ -172,7 +172,7 @@ Public Class PersistentValue(Of T)
 						End If
 						sSQL &= EmbeddedStrings.ReadString(10901) & iEnum.ToString() & EmbeddedStrings.ReadString(54714) & SqlText(_comment) & EmbeddedStrings.ReadString(10283)
 					End If
-				ElseIf _isDirty2 Then
+				ElseIf _isModified Then
 					sSQL = EmbeddedStrings.ReadString(54986)
 					If TypeOf _val Is Integer Then
 						sSQL &= EmbeddedStrings.ReadString(55035) & _val.ToString()
@@ -240,7 +240,7 @@ Public Class PersistentValue(Of T)
 					_id = id
 				End If
 
-				_isDirty2 = False
+				_isModified = False
 				_isNew2 = False
 			End If
 		Catch err As Exception

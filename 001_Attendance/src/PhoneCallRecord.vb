@@ -46,7 +46,7 @@ Partial Public Class PhoneCallRecord
         ' A new record starts both new and dirty, so SaveRecord inserts it even if no property was
         ' ever set.
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
         ' These defaults apply only to records built here. Loaded records with a missing date get
         ' 1980-01-01 instead, so code testing for "no date" must allow for both.
         _startDate = DateSerial(1990, 1, 1)
@@ -198,7 +198,7 @@ Partial Public Class PhoneCallRecord
             ' The flags are cleared only after every column is read. An exception part way through
             ' keeps the earlier fields and marks the record invalid.
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
 
         Catch ex As Exception
             _isValid = False
@@ -328,7 +328,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _primaryPhone = TextHelper.CropValue(value, 15)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -338,7 +338,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _secondaryPhone = TextHelper.CropValue(value, 15)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -356,7 +356,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Category)
             _selectedEntry = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -368,7 +368,7 @@ Partial Public Class PhoneCallRecord
             ' Normalized first and then cut to 10 characters, so the limit applies to the
             ' normalized text.
             regionCode = TextHelper.CropValue(TextHelper.NormalizeText(value), 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -378,7 +378,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _prefix = TextHelper.CropValue(TextHelper.NormalizeText(value), 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -388,7 +388,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _name = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -398,7 +398,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _title = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -408,7 +408,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _company = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -418,7 +418,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _address = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -428,7 +428,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _postcode = TextHelper.CropValue(value, 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -438,7 +438,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _city = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -452,7 +452,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             county = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -469,7 +469,7 @@ Partial Public Class PhoneCallRecord
         Set(ByVal value As String)
             ' Unlike the other text setters, this one does not crop the value.
             _lastName = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -485,7 +485,7 @@ Partial Public Class PhoneCallRecord
             If _contacts IsNot Nothing AndAlso _contacts.Count > 0 Then
                 _selectedEntry = _contacts(0)
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -495,7 +495,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _extension = TextHelper.CropValue(value, 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -505,7 +505,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _reference = TextHelper.CropValue(value, 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -515,7 +515,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Color)
             _foreColor = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -525,7 +525,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Color)
             _backColor = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -535,7 +535,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _note = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -546,7 +546,7 @@ Partial Public Class PhoneCallRecord
         Set(ByVal value As String)
             ' Cut to one character to fit the one-character flag parameter.
             _flag = TextHelper.CropValue(value, 1)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -560,7 +560,7 @@ Partial Public Class PhoneCallRecord
             ' Convert.ToInt16 rounds halves to even and throws OverflowException beyond the Short
             ' range. 0.125 is stored as 12, 0.135 as 14, and anything above 327.67 fails.
             discountPercent = System.Convert.ToInt16(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -571,7 +571,7 @@ Partial Public Class PhoneCallRecord
         Set(ByVal value As Decimal)
             ' Same hundredths encoding and rounding as Discount: 1.5 is stored as 150.
             _surcharge = System.Convert.ToInt16(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -581,7 +581,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As PhoneCallRecord.DialPriority)
             _priority = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -591,7 +591,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Date)
             _startDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -601,7 +601,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Date)
             _endDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -613,7 +613,7 @@ Partial Public Class PhoneCallRecord
 
     Public Sub SaveRecord(ByVal databasePathName As String)
         ' An unchanged record that is neither new nor deleted is not written at all.
-        If (Not _isDirty2) _
+        If (Not _isModified) _
             And (Not _isNew2) _
             And (Not _isDeleted) Then Return
         Dim connection As New OleDbConnection(databasePathName)
@@ -713,7 +713,7 @@ Partial Public Class PhoneCallRecord
                     entryIdsParam, foreColorParam, backColorParam, noteParam, flagParam, discountParam, surchargeParam, _
                     priorityParam, startDateParam, endDateParam})
                 CommandHelper.PrepareParameters(command.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
 
                 sql = EmbeddedStrings.ReadString(48841)
                 command.CommandText = sql
@@ -738,7 +738,7 @@ Partial Public Class PhoneCallRecord
             ' never cleared here.
             If nRows = 1 Then
                 If recordId <= 0 Then recordId = newID
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(49437))

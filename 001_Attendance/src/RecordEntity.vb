@@ -19,7 +19,7 @@ Public Class RecordEntity
 
     Sub New()
         _isNew2 = True
-        _isDirty2 = False
+        _isModified = False
     End Sub
     ''' <summary>
     ''' Dataload
@@ -92,7 +92,7 @@ Public Class RecordEntity
         End Get
         Set(ByVal Value As Integer)
             _pageCount = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -112,7 +112,7 @@ Public Class RecordEntity
         End Get
         Set(ByVal Value As Date)
             _createdAt = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -122,7 +122,7 @@ Public Class RecordEntity
         End Get
         Set(ByVal Value As Date)
             _updatedAt = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -132,7 +132,7 @@ Public Class RecordEntity
         End Get
         Set(ByVal Value As Integer)
             _version = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -143,7 +143,7 @@ Public Class RecordEntity
         Set(ByVal Value As Category)
             _owner = Value
             _version = If(_owner Is Nothing, 0, Value.Id22)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -153,7 +153,7 @@ Public Class RecordEntity
         End Get
         Set(ByVal Value As Decimal)
             _weight = Value * 100
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -163,7 +163,7 @@ Public Class RecordEntity
         End Get
         Set(ByVal Value As String)
             _title = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 #End Region
@@ -178,7 +178,7 @@ Public Class RecordEntity
 #Region "Metody bazy danych"
 
     Public Sub SaveToDatabase(ByVal connectionString As String)
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub ' do nothing
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub ' do nothing
 
         Dim connection As New OleDbConnection(connectionString)
         Dim sql As String = ""
@@ -199,7 +199,7 @@ Public Class RecordEntity
                 _version & EmbeddedStrings.ReadString(5127) &
                 CInt(_weight) & EmbeddedStrings.ReadString(5135) &
                 If(_title, "").Replace("'", "''") & EmbeddedStrings.ReadString(10283)
-        ElseIf _isDirty2 Then
+        ElseIf _isModified Then
             ' Update
             sql = EmbeddedStrings.ReadString(10288) &
                 _pageNumber & EmbeddedStrings.ReadString(10367) &
@@ -221,7 +221,7 @@ Public Class RecordEntity
             ' Jako udane uznajemy jeżeli tylko jeden wiersz odpowiedział
             If _id <= 0 Then _id = newId
 
-            _isDirty2 = False
+            _isModified = False
             _isNew2 = False
         Else
             Throw New Exception(EmbeddedStrings.ReadString(10529))

@@ -11,7 +11,7 @@ Public Class ReportEntry
 
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal reader As IDataReader, Optional ByVal flag As Boolean = False)
@@ -33,7 +33,7 @@ Public Class ReportEntry
         End Get
         Set(ByVal value As Integer)
             AnimalID = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -43,11 +43,11 @@ Public Class ReportEntry
         target.CollectionID = source.CollectionID
         target.IsAutoEdited = source.IsAutoEdited
         target.LinkedRecord = source.LinkedRecord
-        target._isDirty2 = True
+        target._isModified = True
     End Sub
 
     Public Sub Save(ByVal connectionString As String)
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim cmd As New OleDbCommand()
         Try
@@ -75,7 +75,7 @@ Public Class ReportEntry
             cmd.CommandText = "SELECT @@IDENTITY"
             If _isNew2 Then _id = CInt(cmd.ExecuteScalar())
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
         Finally
             If conn.State = ConnectionState.Open Then conn.Close()
         End Try

@@ -26,7 +26,7 @@ Public Class ScheduleEntry
     Public Sub New()
         ' New and dirty, so the first Save inserts.
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
     ''' <summary>
     ''' This form of constructor means you already have an open datareader to the table that you pass, and you have called reader.read() so you are on the correct record. Doesn't advance the reader.
@@ -100,7 +100,7 @@ Public Class ScheduleEntry
             ' Reached only when every column read succeeded. A read error leaves these flags as
             ' they were and marks the entry as not loaded.
             _isNew2 = False
-            _isDirty2 = False
+            _isModified = False
 
         Catch ex As Exception
             mblnExists = False
@@ -272,7 +272,7 @@ Public Class ScheduleEntry
 
     Public Sub Save(ByVal strPath As String)
         ' An unchanged, loaded entry skips the database entirely.
-        If (Not _isDirty2) And (Not _isNew2) And (Not _isDeleted) Then Return
+        If (Not _isModified) And (Not _isNew2) And (Not _isDeleted) Then Return
 
         Dim cnxOLEDB As OleDbConnection = New OleDbConnection(strPath)
         Dim prmDescription As New OleDbParameter(EmbeddedStrings.ReadString(38911), OleDbType.VarChar)
@@ -304,7 +304,7 @@ Public Class ScheduleEntry
                 ' placeholders in the insert statement.
                 cmdSQLCommand.Parameters.AddRange(New OleDbParameter() {prmDescription, prmStartDate, prmEndDate, prmIsFullDay, prmHolidayColor})
                 CommandHelper.PrepareParameters(cmdSQLCommand.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 strSQL = EmbeddedStrings.ReadString(39289)
                 cmdSQLCommand.CommandText = strSQL
                 ' The key goes last because the update statement takes it after the field values.
@@ -326,7 +326,7 @@ Public Class ScheduleEntry
                 ' A key of zero or less means unsaved, so a loaded key is never replaced by the
                 ' identity value.
                 If mintPKID <= 0 Then mintPKID = intIdentity
-                _isDirty2 = False
+                _isModified = False
                 _isNew2 = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(39489))
@@ -539,7 +539,7 @@ Public Class ScheduleEntry
             mstrDescription = TextHelper.FixString(value, 30)
             ' Every setter marks the entry dirty so the next Save writes it, even when the value
             ' is unchanged.
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property StartDate() As DateTime
@@ -548,7 +548,7 @@ Public Class ScheduleEntry
         End Get
         Set(ByVal value As DateTime)
             mdteStartDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property EndDate() As DateTime
@@ -557,7 +557,7 @@ Public Class ScheduleEntry
         End Get
         Set(ByVal value As DateTime)
             mdteEndDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property IsActive() As Boolean
@@ -566,7 +566,7 @@ Public Class ScheduleEntry
         End Get
         Set(ByVal value As Boolean)
             mblnIsFullDay = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property HighlightColor() As Color
@@ -575,7 +575,7 @@ Public Class ScheduleEntry
         End Get
         Set(ByVal value As Color)
             mcolHolidayColor = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 

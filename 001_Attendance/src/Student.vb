@@ -80,7 +80,7 @@ Public Class Student
 
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Private Sub New(ByVal row As DataRow)
@@ -300,7 +300,7 @@ Public Class Student
     End Function
 
     Public Sub Save(ByVal connection As String)
-        If Not _isDirty2 AndAlso Not _isNew2 AndAlso Not _isDeleted Then Exit Sub
+        If Not _isModified AndAlso Not _isNew2 AndAlso Not _isDeleted Then Exit Sub
         PeopleStore.Execute(connection, Table)
         If Family IsNot Nothing AndAlso Family.Id > 0 Then FamilyId = Family.Id
         If _isDeleted Then

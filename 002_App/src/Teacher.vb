@@ -56,7 +56,7 @@ Public Class Teacher
 
     Public Sub New()
         _isNew2 = True
-        _isDirty2 = True
+        _isModified = True
     End Sub
 
     Private Sub New(ByVal row As DataRow)
@@ -375,7 +375,7 @@ Public Class Teacher
     End Function
 
     Public Sub Save(ByVal connection As String)
-        If Not _isDirty2 AndAlso Not _isNew2 AndAlso Not _isDeleted Then Exit Sub
+        If Not _isModified AndAlso Not _isNew2 AndAlso Not _isDeleted Then Exit Sub
         PeopleStore.Execute(connection, Table)
         If _isDeleted Then
             If m_Id > 0 Then PeopleStore.Execute(connection, "DELETE FROM Teachers WHERE Id = ?", m_Id)
