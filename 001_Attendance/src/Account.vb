@@ -35,7 +35,7 @@ Partial Public Class Account
     ''' A new record is flagged as new and dirty, so the first Save inserts it.
     ''' </summary>
     Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
         Queries = New AccountQueries(Me)
         Statistics = New AccountStatistics(Me)
@@ -121,7 +121,7 @@ Partial Public Class Account
 
             ' The flags are cleared only after every column was read, so a record loaded this way
             ' saves only after an edit.
-            _isNew2 = False
+            _isNew = False
             _isModified = False
 
         Catch ex As Exception
@@ -575,7 +575,7 @@ Partial Public Class Account
     Public Sub Save(ByVal DatabasePath As String)
         Dim intSQLAutoNum As Integer
         Dim iRetVal As Integer
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
 
         Dim dtDatabase As New System.Data.OleDb.OleDbConnection(DatabasePath)
         Dim pSequence As New System.Data.OleDb.OleDbParameter(EmbeddedStrings.ReadString(6131), System.Data.OleDb.OleDbType.Integer)
@@ -619,7 +619,7 @@ Partial Public Class Account
             If _isDeleted Then
                 sQuery = EmbeddedStrings.ReadString(41504) & m_PK
                 cmd.CommandText = sQuery
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sQuery = EmbeddedStrings.ReadString(41571)
                 cmd.CommandText = sQuery
                 ' OLE DB parameters are matched by position, not by name, so this order must
@@ -647,7 +647,7 @@ Partial Public Class Account
             If iRetVal = 1 Then
                 If m_PK <= 0 Then m_PK = intSQLAutoNum
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(42249))
             End If

@@ -33,7 +33,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
 
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
+        _isNew = True
         _isModified = False
     End Sub
     Sub New(ByVal dr As IDataReader, Optional ByVal bAuxillaryTables As Boolean = False, Optional ByVal bAuxOnly As Boolean = False)
@@ -726,14 +726,14 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
     End Property
     Public Sub SaveToDatabase(ByVal connectionString As String)
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim sql As String = ""
         Try
             conn.Open()
             If _isDeleted Then
                 sql = EmbeddedStrings.ReadString(4458) & CStr(_id)
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = EmbeddedStrings.ReadString(4547) & CStr(_sequence) & EmbeddedStrings.ReadString(5127) &
                     CStr(_revision) & EmbeddedStrings.ReadString(5127) &
                     CStr(_startDate.DayNumber) & EmbeddedStrings.ReadString(5127) &
@@ -780,7 +780,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
             If rows = 1 Then
                 If _id <= 0 Then _id = newId
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(5839))
             End If

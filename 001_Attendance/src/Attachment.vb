@@ -33,7 +33,7 @@ Public Class Attachment
     Public Property LinkedSession As AttendanceRecord2
 
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -65,7 +65,7 @@ Public Class Attachment
     Public Shared Sub CopyFrom(ByVal target As Attachment, ByVal source As Attachment)
         If target Is Nothing Or source Is Nothing Then Exit Sub
         Dim id As Integer = target._id
-        Dim isNew As Boolean = target._isNew2
+        Dim isNew As Boolean = target._isNew
         Dim copy As Attachment = DirectCast(source.MemberwiseClone(), Attachment)
         With target
             ._jobId = copy._jobId : ._jobForId = copy._jobForId : ._inventoryItemId = copy._inventoryItemId
@@ -76,7 +76,7 @@ Public Class Attachment
             ._started = copy._started : ._done = copy._done : ._jobFor = copy._jobFor
             ._inventoryItem = copy._inventoryItem : ._vendor = copy._vendor : ._employee = copy._employee
             .Level = copy.Level : .Urgency = copy.Urgency
-            ._id = id : ._isNew2 = isNew : ._isModified = True
+            ._id = id : ._isNew = isNew : ._isModified = True
         End With
     End Sub
 
@@ -497,7 +497,7 @@ Public Class Attachment
 
     Public ReadOnly Property IsLoaded As Boolean Implements IRecordBase.IsLoaded
         Get
-            Return _isValid AndAlso Not _isNew2
+            Return _isValid AndAlso Not _isNew
         End Get
     End Property
 
@@ -510,7 +510,7 @@ Public Class Attachment
     End Function
 
     Public Sub Save(ByVal connectionString As String)
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim cmd As New OleDbCommand()
         Try
@@ -528,7 +528,7 @@ Public Class Attachment
                     p.Value = vals(i)
                     cmd.Parameters.Add(p)
                 Next
-                If _isNew2 Then
+                If _isNew Then
                     cmd.CommandText = "INSERT INTO Attachment (" & String.Join(", ", cols) & ") VALUES (" & String.Join(", ", Enumerable.Repeat("?", cols.Length)) & ")"
                 Else
                     cmd.CommandText = "UPDATE Attachment SET " & String.Join("=?, ", cols) & "=? WHERE ID=?"
@@ -537,8 +537,8 @@ Public Class Attachment
             End If
             If cmd.ExecuteNonQuery() <> 1 Then Throw New Exception("Attachment was not saved.")
             cmd.CommandText = "SELECT @@IDENTITY"
-            If _isNew2 Then _id = CInt(cmd.ExecuteScalar())
-            _isNew2 = False
+            If _isNew Then _id = CInt(cmd.ExecuteScalar())
+            _isNew = False
             _isModified = False
         Finally
             If conn.State = ConnectionState.Open Then conn.Close()

@@ -21,7 +21,7 @@ Partial Public Class AttendanceRecord
 
     Public ReadOnly Property IsLoaded As Boolean Implements IRecordBase.IsLoaded
         Get
-            Return _isValid AndAlso Not _isNew2
+            Return _isValid AndAlso Not _isNew
         End Get
     End Property
 

@@ -38,7 +38,7 @@ Partial Public Class AttendanceRecord
 #Region "Constructors"
 
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -50,7 +50,7 @@ Partial Public Class AttendanceRecord
         Dim entry As AttendanceRecord3
         Dim newEntry As AttendanceRecord3
 
-        _isNew2 = True
+        _isNew = True
         _isModified = True
 
         If node Is Nothing Then Exit Sub
@@ -138,7 +138,7 @@ Partial Public Class AttendanceRecord
                 End If
             End If
 
-            _isNew2 = False
+            _isNew = False
             _isModified = False
         Catch ex As Exception
             _isValid = False
@@ -658,7 +658,7 @@ Partial Public Class AttendanceRecord
         Dim command As OleDbCommand
         Dim newId As Integer, recordsAffected As Integer
 
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
 
         connection = New OleDbConnection(connectionString)
         sql = ""
@@ -668,7 +668,7 @@ Partial Public Class AttendanceRecord
 
             If _isDeleted Then
                 sql = EmbeddedStrings.ReadString(19868) & CStr(_recordId)
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = EmbeddedStrings.ReadString(19949) & _Sequence &
                     EmbeddedStrings.ReadString(5135) & Replace(_studentName, "'", "''") &
                     EmbeddedStrings.ReadString(5154) & CByte(_status) &
@@ -717,7 +717,7 @@ Partial Public Class AttendanceRecord
             If recordsAffected = 1 Then
                 If _recordId <= 0 Then _recordId = newId
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(21005))
             End If

@@ -28,7 +28,7 @@ Partial Public Class AttendanceRecord2
 
         Me._isAttached = False
         Me._isLoaded = True
-        Me._isNew2 = True
+        Me._isNew = True
         Me._isModified = True
     End Sub
     Sub New(ByVal reader As System.Data.IDataReader, _
@@ -184,8 +184,8 @@ Partial Public Class AttendanceRecord2
             If TypeOf reader(EmbeddedStrings.ReadString(23995)) Is Short Then Me._feeCents = CShort(reader(EmbeddedStrings.ReadString(23995)))
             If TypeOf reader(EmbeddedStrings.ReadString(24010)) Is Integer Then Me._spanId = CInt(reader(EmbeddedStrings.ReadString(24010)))
             ' These are cleared only after every column has been read, so a failed load keeps the
-            ' previous _isNew2 and _isModified.
-            Me._isNew2 = False
+            ' previous _isNew and _isModified.
+            Me._isNew = False
             Me._isModified = False
         Catch ex As Exception
             Me._isLoaded = False
@@ -635,7 +635,7 @@ Partial Public Class AttendanceRecord2
 
         ' Nothing is written unless the record is new, changed or marked deleted. A deleted record
         ' is removed even if it is also new or changed.
-        If Not (Me._isModified) And Not (Me._isNew2) And Not (Me._isDeleted) Then Exit Sub
+        If Not (Me._isModified) And Not (Me._isNew) And Not (Me._isDeleted) Then Exit Sub
 
         Dim oledbConnection As New System.Data.OleDb.OleDbConnection(connectionString)
         Dim s As String = ""
@@ -649,7 +649,7 @@ Partial Public Class AttendanceRecord2
 
             Else
 
-                If Me._isNew2 Then
+                If Me._isNew Then
                     ' Every value goes into the statement text. The date uses a fixed format
                     ' string, Booleans appear as True or False, and Cost and Fee are whole cents
                     ' widened to Integer.
@@ -717,7 +717,7 @@ Partial Public Class AttendanceRecord2
                     Me._id = lastid
                 End If
                 Me._isModified = False
-                Me._isNew2 = False
+                Me._isNew = False
             Else
 
             End If

@@ -7,7 +7,7 @@ Public Class AttendanceRecord3
     ''' A new record is marked both new and dirty so that the first Save inserts a row.
     ''' </summary>
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -17,7 +17,7 @@ Public Class AttendanceRecord3
     ''' </summary>
     Public Sub New(ByVal pAccount As Account)
         Owner = pAccount
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -25,7 +25,7 @@ Public Class AttendanceRecord3
     ''' Fills the record from a database row. A column is copied only when its value has exactly the
     ''' expected type, so DBNull or another type leaves the field's default. The first exception
     ''' ends reading, and the remaining fields keep their defaults. Unlike the other constructors,
-    ''' this one does not touch _isNew2 or _isModified.
+    ''' this one does not touch _isNew or _isModified.
     ''' </summary>
     Public Sub New(ByVal reader As IDataReader, Optional ByVal bHasStatusFields As Boolean = False)
         Try
@@ -416,7 +416,7 @@ Public Class AttendanceRecord3
 #Region "Save"
     Public Sub Save(ByVal connection_string As String) Implements IAttendanceRecord.Save
         ' With nothing new, changed or deleted, no connection is opened.
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         Dim OleDbC As OleDb.OleDbConnection = New OleDb.OleDbConnection(connection_string)
         Dim cmd As String = ""
         Try
@@ -425,7 +425,7 @@ Public Class AttendanceRecord3
             ' command rather than an insert.
             If _isDeleted Then
                 cmd = EmbeddedStrings.ReadString(22681) & _id
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 ' The values are appended in this fixed order: student, session, mark, weight,
                 ' confirmed, homeroom status, markers. Mark and weight go out as stored
                 ' hundredths, not as the decimals the properties return.
@@ -464,7 +464,7 @@ Public Class AttendanceRecord3
                 ' keep their existing id.
                 If _id <= 0 Then _id = id
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(23316))
             End If

@@ -27,14 +27,14 @@ Public Class AttendanceRecord4
 #Region "Constructor"
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
         m_IsLoaded = False
     End Sub
 
     Public Sub New(ByVal bLoaded As Boolean)
         MyBase.New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
         m_IsLoaded = bLoaded
     End Sub
@@ -218,7 +218,7 @@ Public Class AttendanceRecord4
             End If
             ' The record is marked clean and not new only when every read succeeded. A failure
             ' sets IsValid False and leaves these flags unchanged.
-            _isNew2 = False
+            _isNew = False
             _isModified = False
         Catch excp As Exception
             m_IsValid = False
@@ -886,7 +886,7 @@ Public Class AttendanceRecord4
 
     Public Sub SaveToDatabase(ByVal szConn As String)
         ' Nothing is written unless the record is dirty, new or marked deleted.
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         ' A record whose IsLoaded flag is set is never written. SyncWithDatabase clears the
         ' flag first for exactly this reason.
         If IsLoaded Then Return
@@ -910,7 +910,7 @@ Public Class AttendanceRecord4
             If _isDeleted Then
                 szSQL = EmbeddedStrings.ReadString(15267) & CStr(m_Id)
                 sqlComm.CommandText = szSQL
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 szSQL = EmbeddedStrings.ReadString(15338)
                 sqlComm.CommandText = szSQL
                 sqlComm.Parameters.AddRange(New OleDbParameter() {paramPeriod, paramDate, paramState})
@@ -934,7 +934,7 @@ Public Class AttendanceRecord4
             If nAffected = 1 Then
                 If m_Id <= 0 Then m_Id = nLastId
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(15636))
             End If

@@ -53,7 +53,7 @@ Partial Public Class AttendanceRecord5
     ''' <remarks>All fields are given a default value. Primary Keys are -1.</remarks>
     Public Sub New()
         ' A new record starts as new and dirty, so its first save inserts it.
-        Me._isNew2 = True
+        Me._isNew = True
         Me._isModified = True
     End Sub
 
@@ -138,7 +138,7 @@ Partial Public Class AttendanceRecord5
 
             ' Only a read that finishes without an exception marks the record as stored and
             ' unchanged.
-            Me._isNew2 = False
+            Me._isNew = False
             Me._isModified = False
         Catch ex As Exception
             Me._isValid = False
@@ -572,7 +572,7 @@ Partial Public Class AttendanceRecord5
 
         ' Returns without opening a connection when the record is neither dirty, new nor marked
         ' deleted.
-        If Not Me._isModified And Not Me._isNew2 And Not Me._isDeleted Then Exit Sub
+        If Not Me._isModified And Not Me._isNew And Not Me._isDeleted Then Exit Sub
 
         pSequence = New OleDb.OleDbParameter(EmbeddedStrings.ReadString(17185), OleDb.OleDbType.Integer)
         pStatus = New OleDb.OleDbParameter(EmbeddedStrings.ReadString(17210), OleDb.OleDbType.UnsignedTinyInt)
@@ -620,7 +620,7 @@ Partial Public Class AttendanceRecord5
             If Me._isDeleted Then
                 sql = EmbeddedStrings.ReadString(17559) & CStr(Me._id)
                 cmd.CommandText = sql
-            ElseIf Me._isNew2 Then
+            ElseIf Me._isNew Then
                 sql = EmbeddedStrings.ReadString(17628)
                 cmd.CommandText = sql
                 ' OLE DB parameters are bound by position, not by name. The order in this array
@@ -647,7 +647,7 @@ Partial Public Class AttendanceRecord5
             If rowsAffected = 1 Then
                 If Me._id <= 0 Then Me._id = newId
                 Me._isModified = False
-                Me._isNew2 = False
+                Me._isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(18612))
             End If

@@ -7,7 +7,7 @@ Partial Public Class CachedPage
 
     Public ReadOnly Property IsLoaded As Boolean Implements IRecordBase.IsLoaded
         Get
-            Return Not _isNew2
+            Return Not _isNew
         End Get
     End Property
 

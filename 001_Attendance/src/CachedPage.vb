@@ -25,13 +25,13 @@ Partial Public Class CachedPage
 
     Public Sub New()
         ' A new record is both new and dirty, so its first Save inserts it.
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
     Public Sub New(ByVal acct As Account)
         Parent = acct
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -411,7 +411,7 @@ Partial Public Class CachedPage
         Dim newID, rowsAffected As Integer
 
         ' Nothing to write unless the record is new, changed or marked for deletion.
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
         ' A deleted record that is no longer dirty was removed by an earlier Save.
         If _isDeleted And Not _isModified Then Exit Sub
 
@@ -423,7 +423,7 @@ Partial Public Class CachedPage
             ' set.
             If _isDeleted Then
                 sql = EmbeddedStrings.ReadString(35934) & mCachedPageID
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = EmbeddedStrings.ReadString(36023) & mOwnerID & EmbeddedStrings.ReadString(5135) & mStartDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(36271) & mEndDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(5154) & mParentID & EmbeddedStrings.ReadString(5127) & _CategoryID & EmbeddedStrings.ReadString(5127) & mAmount & EmbeddedStrings.ReadString(5127) & mAdjustment & EmbeddedStrings.ReadString(5127) & mIncluded & EmbeddedStrings.ReadString(8028)
             ElseIf _isModified Then
                 sql = EmbeddedStrings.ReadString(36282) & mOwnerID & EmbeddedStrings.ReadString(36371) & mStartDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(10421) & mEndDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(36402) & mParentID & EmbeddedStrings.ReadString(36433) & _CategoryID & EmbeddedStrings.ReadString(23138) & mAmount & EmbeddedStrings.ReadString(23157) & mAdjustment & EmbeddedStrings.ReadString(36462) & mIncluded & EmbeddedStrings.ReadString(23287) & mCachedPageID
@@ -439,7 +439,7 @@ Partial Public Class CachedPage
                 ' delete keeps its own ID.
                 If mCachedPageID <= 0 Then mCachedPageID = newID
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 ' Any row count other than one is treated as a failed save and reported below. The
                 ' flags stay set, so a later Save tries again.

@@ -39,7 +39,7 @@ Public Class CallSchedule
     End Class
 
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -139,7 +139,7 @@ Public Class CallSchedule
     End Sub
 
     Public Sub Save(ByVal connectionString As String)
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim cmd As New OleDbCommand()
         Try
@@ -159,7 +159,7 @@ Public Class CallSchedule
                     p.Value = vals(i)
                     cmd.Parameters.Add(p)
                 Next
-                If _isNew2 Then
+                If _isNew Then
                     cmd.CommandText = "INSERT INTO CallSchedule (" & String.Join(", ", cols) & ") VALUES (" & String.Join(", ", Enumerable.Repeat("?", cols.Length)) & ")"
                 Else
                     cmd.CommandText = "UPDATE CallSchedule SET " & String.Join("=?, ", cols) & "=? WHERE ID=?"
@@ -168,8 +168,8 @@ Public Class CallSchedule
             End If
             If cmd.ExecuteNonQuery() <> 1 Then Throw New Exception("CallSchedule was not saved.")
             cmd.CommandText = "SELECT @@IDENTITY"
-            If _isNew2 Then _id = CInt(cmd.ExecuteScalar())
-            _isNew2 = False
+            If _isNew Then _id = CInt(cmd.ExecuteScalar())
+            _isNew = False
             _isModified = False
         Finally
             If conn.State = ConnectionState.Open Then conn.Close()

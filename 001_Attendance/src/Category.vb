@@ -13,7 +13,7 @@ Public Class Category
 
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -100,7 +100,7 @@ Public Class Category
 
             'When we construct an object from values already present in the database, our state
             'can/should be treated as clean (as it matches already whats in the database)
-            _isNew2 = False
+            _isNew = False
             _isModified = False
 
         Catch ex As Exception
@@ -174,12 +174,12 @@ Public Class Category
     Friend Sub Save(ByVal connectionString As String)
 
         'Only carry out a db update to this record if it has been changed since it was last read
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then
+        If Not _isModified And Not _isNew And Not _isDeleted Then
             Exit Sub
         End If
 
         'A new object that has been deleted was never written, so there is nothing to remove
-        If _isDeleted And _isNew2 Then
+        If _isDeleted And _isNew Then
             Exit Sub
         End If
 
@@ -212,7 +212,7 @@ Public Class Category
                 sql = EmbeddedStrings.ReadString(30533) & _id
                 command.CommandText = sql
 
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
 
                 'Insert this object into the database
                 sql = EmbeddedStrings.ReadString(30606)
@@ -251,7 +251,7 @@ Public Class Category
                 If _id <= 0 Then _id = newId
 
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(30866))
             End If

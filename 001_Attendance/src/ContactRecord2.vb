@@ -8,7 +8,7 @@ Partial Public Class ContactRecord2
     ''' </summary>
     Public Sub New()
         ' A new object counts as changed as well as new.
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -184,7 +184,7 @@ Partial Public Class ContactRecord2
             ' the Code and Reference setters stops a freshly loaded record from looking changed.
             ' If any read throws, the exception is passed on to the caller before this point, so
             ' the flags stay as they were.
-            _isNew2 = False
+            _isNew = False
             _isModified = False
         Catch ex As Exception
             Throw
@@ -234,7 +234,7 @@ Partial Public Class ContactRecord2
     End Property
 
     Public Sub CheckFlags(ByVal connectionString As String)
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
     End Sub
 
 End Class

@@ -21,7 +21,7 @@ Public Class CacheEntry
     ''' </summary>
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -72,7 +72,7 @@ Public Class CacheEntry
             If TypeOf reader.Item("Day") Is Byte Then Me._kind = reader.Item("Day")
             If TypeOf reader.Item("Overtime") Is Boolean Then Me._enabled = reader.Item("Overtime")
 
-            _isNew2 = False
+            _isNew = False
             _isModified = False
         Catch ex As Exception
             _isValid = False
@@ -144,7 +144,7 @@ Public Class CacheEntry
         ' Save does nothing unless the entry is new, changed or marked for deletion. Deletion is
         ' checked first, so a deleted entry is never inserted or updated, even when it is also new
         ' or dirty.
-        If _isModified = False And _isNew2 = False And _isDeleted = False Then Exit Sub
+        If _isModified = False And _isNew = False And _isDeleted = False Then Exit Sub
 
         Dim connection As New OleDbConnection(connectionString)
         Dim command As OleDbCommand
@@ -157,7 +157,7 @@ Public Class CacheEntry
             If _isDeleted Then
                 sql = "DELETE FROM tblPayGroups WHERE PayGroupID=" & _id
 
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = _
                     "INSERT INTO tblPayGroups (" & _
                         "[Hours], " & _
@@ -195,7 +195,7 @@ Public Class CacheEntry
             If rowsAffected = 1 Then
                 If Me._id <= 0 Then Me._id = newId
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception("Data was unable to be saved")
             End If

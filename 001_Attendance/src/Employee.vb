@@ -27,7 +27,7 @@ Public Class Page2
 
 #Region " Constructors "
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -82,7 +82,7 @@ Public Class Page2
 
             ' These flags are reached only if every column read succeeded. A missing column lands
             ' in the Catch and leaves IsValid False.
-            _isNew2 = False
+            _isNew = False
             _isModified = False
         Catch ex As Exception
             m_bvalid = False
@@ -180,7 +180,7 @@ Public Class Page2
 
         ' Save does nothing unless the page is dirty, new or deleted. Deletion is checked first
         ' and wins over the other two.
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
 
         Dim conn As OleDbConnection = New OleDbConnection(connection_string)
         Dim index_id_param As OleDbParameter = New OleDbParameter("indexid", OleDbType.Integer)
@@ -207,7 +207,7 @@ Public Class Page2
                 command.CommandText = qry
             Else
                 'Insert
-                If _isNew2 Then
+                If _isNew Then
                     qry = "INSERT INTO employee ([indexid], [userdate], [type], [chr_type]) " & _
                         "VALUES (@indexid, @userdate, @type, @chr_type)"
                     command.CommandText = qry
@@ -243,7 +243,7 @@ Public Class Page2
                 'Once saved, there's no turning back.
                 If Not m_id > 0 Then m_id = newID
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception("No row affected in the database after saving.")
             End If

@@ -60,7 +60,7 @@ Partial Public Class HierarchyNode
 
     Public ReadOnly Property IsLoaded As Boolean Implements IRecordBase.IsLoaded
         Get
-            Return _isValid AndAlso Not _isNew2
+            Return _isValid AndAlso Not _isNew
         End Get
     End Property
 

@@ -30,7 +30,7 @@ Partial Public Class HierarchyNode
         _isValid = True
         _isDirty = False
         _owner = Nothing
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
     Public Sub New(ByVal reader As System.Data.IDataReader, Optional ByVal useAlternateColumns As Boolean = False)
@@ -181,7 +181,7 @@ Partial Public Class HierarchyNode
     Public Sub SaveTree(ByVal connectionString As String)
         Save(connectionString)
         If IsDeleted2 Then Exit Sub
-        If _isNew2 OrElse _isModified Then Exit Sub
+        If _isNew OrElse _isModified Then Exit Sub
         Dim deletedEntries As New CatalogEntryCollection
         If Children IsNot Nothing Then
             For Each entry As CachedPage In Children
@@ -682,7 +682,7 @@ Partial Public Class HierarchyNode
 
 #Region "Persistence"
     Private Sub Save(ByVal connectionString As String)
-        If (Not _isModified And Not _isNew2 And Not _isDeleted) Then Exit Sub
+        If (Not _isModified And Not _isNew And Not _isDeleted) Then Exit Sub
 
         UpdateStoreIds()
 
@@ -761,7 +761,7 @@ Partial Public Class HierarchyNode
                 sql = EmbeddedStrings.ReadString(33385) & Me._id
                 command.CommandText = sql
 
-            ElseIf Me._isNew2 Then
+            ElseIf Me._isNew Then
                 sql = EmbeddedStrings.ReadString(33462)
                 command.CommandText = sql
                 ' Case 1: Insertion
@@ -828,7 +828,7 @@ Partial Public Class HierarchyNode
             If affectedRows = 1 Then
                 If Me._id <= 0 Then Me._id = newId
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 If Not IsDeleted2 Then _
                        Throw New System.Exception(EmbeddedStrings.ReadString(34592))

@@ -39,7 +39,7 @@ Partial Public Class Entry
 
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -50,7 +50,7 @@ Partial Public Class Entry
 
     Public Sub Save(ByVal connectionstring As String)
         ' A clean, stored, undeleted entry costs no connection.
-        If _isModified = False And _isNew2 = False And _isDeleted = False Then Exit Sub
+        If _isModified = False And _isNew = False And _isDeleted = False Then Exit Sub
         If _isDeleted = True And mint_ID <= 0 Then Exit Sub
         Dim oConn As New OleDbConnection(connectionstring)
         Dim sql As String = ""
@@ -58,7 +58,7 @@ Partial Public Class Entry
             oConn.Open()
             If _isDeleted = True Then
                 sql = "DELETE from " & TABLE_NAME & " Where " & TABLE_PREFIX & "ID=" & mint_ID
-            ElseIf _isNew2 = True Then
+            ElseIf _isNew = True Then
                 sql = "INSERT into " & TABLE_NAME & " (" & TABLE_PREFIX & "month," & TABLE_PREFIX & "day) VALUES " & "(" & mint_month & ",@Day)"
             ElseIf _isModified = True Then
                 sql = "UPDATE " & TABLE_NAME & " SET " & TABLE_PREFIX & "month=" & mint_month & "," & TABLE_PREFIX & "day=@Day Where  (" & TABLE_PREFIX & "id=" & mint_ID & ")"
@@ -81,7 +81,7 @@ Partial Public Class Entry
             If RowsAffected = 1 Then
                 If mint_ID <= 0 Then mint_ID = NewID
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
                 _isDeleted = False
             Else
                 Throw New Exception("Concurrent Access Violation, please refresh and try again")
@@ -99,7 +99,7 @@ Partial Public Class Entry
             If TypeOf (dr(TABLE_PREFIX & "id")) Is Int32 Then mint_ID = CType(dr(TABLE_PREFIX & "id"), Int32)
             If TypeOf (dr(TABLE_PREFIX & "month")) Is Int32 Then mint_month = CType(dr(TABLE_PREFIX & "month"), Int32)
             If TypeOf (dr(TABLE_PREFIX & "day")) Is DateTime Then mdt_day = CType(dr(TABLE_PREFIX & "day"), DateTime)
-            _isNew2 = False
+            _isNew = False
             _isModified = False
         Catch ex As Exception
             mb_valid = False

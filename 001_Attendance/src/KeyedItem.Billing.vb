@@ -5,7 +5,7 @@ Partial Public Class KeyedItem(Of cCloneableType)
 
     Private ReadOnly Property EditIsCommitted As Boolean Implements IEditable(Of cCloneableType).IsCommitted
         Get
-            Return Not _isNew2 AndAlso Not _isModified
+            Return Not _isNew AndAlso Not _isModified
         End Get
     End Property
 End Class

@@ -3,7 +3,7 @@ Partial Public Class KeyedItem(Of cCloneableType)
 
     Private ReadOnly Property EditIsNew As Boolean Implements IEditable(Of cCloneableType).IsNew
         Get
-            Return _isNew2
+            Return _isNew
         End Get
     End Property
 

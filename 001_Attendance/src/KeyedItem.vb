@@ -13,7 +13,7 @@ Public MustInherit Class KeyedItem(Of cCloneableType)
     ''' <summary>
     ''' Nothing in this class sets this True, so derived types must set it.
     ''' </summary>
-    Protected _isNew2 As Boolean = False
+    Protected _isNew As Boolean = False
     Protected _isDeleted As Boolean = False
 
     Public MustOverride ReadOnly Property Id22 As Integer
@@ -51,7 +51,7 @@ Public MustInherit Class KeyedItem(Of cCloneableType)
     ''' </summary>
     Public Sub MarkClean()
         _isModified = False
-        _isNew2 = False
+        _isNew = False
     End Sub
 
     Public ReadOnly Property IsDeleted2 As Boolean
@@ -68,7 +68,7 @@ Public MustInherit Class KeyedItem(Of cCloneableType)
 
     Public ReadOnly Property IsNew As Boolean
         Get
-            Return _isNew2
+            Return _isNew
         End Get
     End Property
 End Class

@@ -74,7 +74,7 @@ Public Class LedgerEntry2
     Public Sub New()
         MyBase.New()
         ' A fresh entry is new but not dirty, so its first save inserts.
-        Me._isNew2 = True
+        Me._isNew = True
         Me._isModified = False
     End Sub
 
@@ -307,7 +307,7 @@ Public Class LedgerEntry2
         Dim newId, rows As Integer
 
         ' Nothing is sent unless the entry is dirty, new or deleted.
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
 
         pGroup = New OleDbParameter(EmbeddedStrings.ReadString(1518), OleDbType.Integer)
         pLink = New OleDbParameter(EmbeddedStrings.ReadString(1559), OleDbType.Integer)
@@ -341,7 +341,7 @@ Public Class LedgerEntry2
             If _isDeleted Then
                 sql = EmbeddedStrings.ReadString(1712) & CStr(_Id)
                 cmd.CommandText = sql
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = EmbeddedStrings.ReadString(1787)
                 cmd.CommandText = sql
                 ' OLE DB binds parameters by position, so this array order must match the
@@ -368,7 +368,7 @@ Public Class LedgerEntry2
                 ' never overwritten.
                 If _Id <= 0 Then _Id = newId
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(2432))
             End If

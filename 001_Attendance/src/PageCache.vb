@@ -83,7 +83,7 @@ Partial Public Class PageCache
     ''' A new record starts both new and dirty, so the first Save inserts it.
     ''' </summary>
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
         ' Queries and Statistics are read-only fields, so every constructor must create them. Both
         ' keep a reference to this instance.
@@ -673,7 +673,7 @@ Partial Public Class PageCache
 
             ' Clearing both flags last makes a freshly loaded record look unchanged. Save then
             ' does nothing until a setter marks it dirty.
-            _isNew2 = False
+            _isNew = False
             _isModified = False
         Catch ex As Exception
             _initialized = False
@@ -1144,7 +1144,7 @@ Partial Public Class PageCache
         Dim intRecAffected As Integer
 
         ' Nothing is written unless the record is dirty, new or marked deleted.
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
 
         Dim pFirstName2 As New OleDbParameter(EmbeddedStrings.ReadString(26713), OleDbType.VarChar, 25)
         Dim pLastName2 As New OleDbParameter(EmbeddedStrings.ReadString(26736), OleDbType.VarChar, 25)
@@ -1242,7 +1242,7 @@ Partial Public Class PageCache
             If _isDeleted Then
                 strSQL = EmbeddedStrings.ReadString(27282) & _id
                 cmd.CommandText = strSQL
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 strSQL = EmbeddedStrings.ReadString(27349)
                 cmd.CommandText = strSQL
                 ' OLE DB text commands bind parameters by position, not by name. This array's
@@ -1273,7 +1273,7 @@ Partial Public Class PageCache
                 ' already positive and the result is ignored.
                 If _id <= 0 Then _id = intNewID
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(29309))
             End If

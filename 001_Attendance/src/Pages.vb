@@ -181,7 +181,7 @@ Public Class Page3
     ''' New and dirty, so the first Save inserts the page.
     ''' </summary>
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -243,7 +243,7 @@ Public Class Page3
                 mName = CStr(row.Item(EmbeddedStrings.ReadString(31392)))
             End If
 
-            _isNew2 = False
+            _isNew = False
             _isModified = False
 
         Catch ex As Exception
@@ -340,7 +340,7 @@ Public Class Page3
     Friend Sub Save(ByVal connectionString As String)
         ' Returns without touching the database when nothing is pending. The flags are plain
         ' booleans, so the non-short-circuit And is harmless.
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then
+        If Not _isModified And Not _isNew And Not _isDeleted Then
             Return
         End If
 
@@ -361,7 +361,7 @@ Public Class Page3
             If _isDeleted Then
                 query = EmbeddedStrings.ReadString(31437) & CStr(mID)
                 cmd.CommandText = query
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 query = EmbeddedStrings.ReadString(31528)
                 cmd.CommandText = query
                 cmd.Parameters.AddRange(New OleDbParameter() {nameParam})
@@ -389,7 +389,7 @@ Public Class Page3
                     mID = newId
                 End If
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(31808))
             End If

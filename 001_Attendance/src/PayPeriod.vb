@@ -40,7 +40,7 @@ Public Class PayPeriod
     Public Sub New()
         MyBase.New()
 
-        MyBase._isNew2 = True
+        MyBase._isNew = True
         MyBase._isModified = True
 
     End Sub
@@ -92,7 +92,7 @@ Public Class PayPeriod
             End If
 
             'The object is completely loaded at this point
-            MyBase._isNew2 = False
+            MyBase._isNew = False
             ' If any read throws, the exception is dropped and these flags are not reset.
             MyBase._isModified = False
         Catch ex As Exception
@@ -264,7 +264,7 @@ Public Class PayPeriod
     Public Sub Save(ByVal sConnectionString As String)
 
         ' Nothing is written unless the object is dirty, new or deleted.
-        If Not MyBase._isModified And Not MyBase._isNew2 And Not MyBase._isDeleted Then Exit Sub
+        If Not MyBase._isModified And Not MyBase._isNew And Not MyBase._isDeleted Then Exit Sub
 
         'Create a connection object
         Dim cn As New OleDbConnection(sConnectionString)
@@ -295,7 +295,7 @@ Public Class PayPeriod
             If MyBase._isDeleted Then
                 ' The delete takes no parameters; the ID is appended to the statement text.
                 sql = EmbeddedStrings.ReadString(60054) & m_AccountID
-            ElseIf MyBase._isNew2 Then
+            ElseIf MyBase._isNew Then
                 sql = EmbeddedStrings.ReadString(60141)
 
                 ' OLE DB binds parameters by position, not by name, so this order must match
@@ -327,7 +327,7 @@ Public Class PayPeriod
                     m_AccountID = newID
                 End If
                 MyBase._isModified = False
-                MyBase._isNew2 = False
+                MyBase._isNew = False
             Else
                 'No Rows were modified
                 Throw New Exception(EmbeddedStrings.ReadString(60549))

@@ -25,7 +25,7 @@ Public Class PersistentValue(Of T)
 
 		_comment = sdescr
 		_val = value
-		_isNew2 = True
+		_isNew = True
 		_isModified = True
 	End Sub
 	''' <summary>
@@ -68,7 +68,7 @@ Public Class PersistentValue(Of T)
 		End If
 
 		' A loaded value starts clean, so Save does nothing until a property is set.
-		_isNew2 = False
+		_isNew = False
 		_isModified = False
 	End Sub
 #End Region
@@ -116,7 +116,7 @@ Public Class PersistentValue(Of T)
 	Public Sub Save(ByVal connectstring As String)
 
 		' Nothing has changed, so the database is not opened at all.
-		If Not _isModified And Not _isNew2 And Not _isDeleted Then
+		If Not _isModified And Not _isNew And Not _isDeleted Then
 			Return
 		End If
 
@@ -130,7 +130,7 @@ Public Class PersistentValue(Of T)
 			If _isDeleted Then
 				sSQL = EmbeddedStrings.ReadString(54473) & _id
 			Else
-				If _isNew2 Then
+				If _isNew Then
 					sSQL = EmbeddedStrings.ReadString(54550)
 
 					If TypeOf _val Is Integer Then
@@ -241,7 +241,7 @@ Public Class PersistentValue(Of T)
 				End If
 
 				_isModified = False
-				_isNew2 = False
+				_isNew = False
 			End If
 		Catch err As Exception
 			' Any failure is rethrown with only the original message appended.

@@ -45,7 +45,7 @@ Partial Public Class PhoneCallRecord
     Public Sub New()
         ' A new record starts both new and dirty, so SaveRecord inserts it even if no property was
         ' ever set.
-        _isNew2 = True
+        _isNew = True
         _isModified = True
         ' These defaults apply only to records built here. Loaded records with a missing date get
         ' 1980-01-01 instead, so code testing for "no date" must allow for both.
@@ -197,7 +197,7 @@ Partial Public Class PhoneCallRecord
             End If
             ' The flags are cleared only after every column is read. An exception part way through
             ' keeps the earlier fields and marks the record invalid.
-            _isNew2 = False
+            _isNew = False
             _isModified = False
 
         Catch ex As Exception
@@ -614,7 +614,7 @@ Partial Public Class PhoneCallRecord
     Public Sub SaveRecord(ByVal databasePathName As String)
         ' An unchanged record that is neither new nor deleted is not written at all.
         If (Not _isModified) _
-            And (Not _isNew2) _
+            And (Not _isNew) _
             And (Not _isDeleted) Then Return
         Dim connection As New OleDbConnection(databasePathName)
 
@@ -703,7 +703,7 @@ Partial Public Class PhoneCallRecord
                 sql = EmbeddedStrings.ReadString(48176) & recordId
                 command.CommandText = sql
 
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = EmbeddedStrings.ReadString(48243)
                 command.CommandText = sql
                 ' OLE DB binds parameters by position, not by name, so this order must match the
@@ -739,7 +739,7 @@ Partial Public Class PhoneCallRecord
             If nRows = 1 Then
                 If recordId <= 0 Then recordId = newID
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(49437))
             End If

@@ -18,7 +18,7 @@ Public Class RecordEntity
 #End Region ' Dane bazy
 
     Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = False
     End Sub
     ''' <summary>
@@ -178,7 +178,7 @@ Public Class RecordEntity
 #Region "Metody bazy danych"
 
     Public Sub SaveToDatabase(ByVal connectionString As String)
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Exit Sub ' do nothing
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub ' do nothing
 
         Dim connection As New OleDbConnection(connectionString)
         Dim sql As String = ""
@@ -189,7 +189,7 @@ Public Class RecordEntity
             ' Utworzenie zapytania
             If (_isDeleted) Then
             sql = EmbeddedStrings.ReadString(9973) & _id
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
             ' Nowy rekord utwórz.
             sql = EmbeddedStrings.ReadString(10054) &
                 _pageNumber & EmbeddedStrings.ReadString(5127) &
@@ -222,7 +222,7 @@ Public Class RecordEntity
             If _id <= 0 Then _id = newId
 
             _isModified = False
-            _isNew2 = False
+            _isNew = False
         Else
             Throw New Exception(EmbeddedStrings.ReadString(10529))
         End If

@@ -10,7 +10,7 @@ Public Class ReportEntry
     Public Property LinkedRecord As PhoneCallRecord
 
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -47,7 +47,7 @@ Public Class ReportEntry
     End Sub
 
     Public Sub Save(ByVal connectionString As String)
-        If Not _isModified And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim cmd As New OleDbCommand()
         Try
@@ -64,7 +64,7 @@ Public Class ReportEntry
             If _isDeleted Then
                 cmd.CommandText = "DELETE FROM ReportEntry WHERE ID=?"
                 cmd.Parameters.Add(pId)
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 cmd.CommandText = "INSERT INTO ReportEntry (AnimalID, CollectionID, IsAutoEdited) VALUES (?, ?, ?)"
                 cmd.Parameters.AddRange(New OleDbParameter() {pAnimal, pCollection, pAuto})
             Else
@@ -73,8 +73,8 @@ Public Class ReportEntry
             End If
             If cmd.ExecuteNonQuery() <> 1 Then Throw New Exception("ReportEntry was not saved.")
             cmd.CommandText = "SELECT @@IDENTITY"
-            If _isNew2 Then _id = CInt(cmd.ExecuteScalar())
-            _isNew2 = False
+            If _isNew Then _id = CInt(cmd.ExecuteScalar())
+            _isNew = False
             _isModified = False
         Finally
             If conn.State = ConnectionState.Open Then conn.Close()

@@ -25,7 +25,7 @@ Public Class ScheduleEntry
     ''' </summary>
     Public Sub New()
         ' New and dirty, so the first Save inserts.
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
     ''' <summary>
@@ -99,7 +99,7 @@ Public Class ScheduleEntry
             End If
             ' Reached only when every column read succeeded. A read error leaves these flags as
             ' they were and marks the entry as not loaded.
-            _isNew2 = False
+            _isNew = False
             _isModified = False
 
         Catch ex As Exception
@@ -272,7 +272,7 @@ Public Class ScheduleEntry
 
     Public Sub Save(ByVal strPath As String)
         ' An unchanged, loaded entry skips the database entirely.
-        If (Not _isModified) And (Not _isNew2) And (Not _isDeleted) Then Return
+        If (Not _isModified) And (Not _isNew) And (Not _isDeleted) Then Return
 
         Dim cnxOLEDB As OleDbConnection = New OleDbConnection(strPath)
         Dim prmDescription As New OleDbParameter(EmbeddedStrings.ReadString(38911), OleDbType.VarChar)
@@ -297,7 +297,7 @@ Public Class ScheduleEntry
             If _isDeleted Then
                 strSQL = EmbeddedStrings.ReadString(39016) & mintPKID
                 cmdSQLCommand.CommandText = strSQL
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 strSQL = EmbeddedStrings.ReadString(39089)
                 cmdSQLCommand.CommandText = strSQL
                 ' OLE DB parameters bind by position, not by name, so this order must match the
@@ -327,7 +327,7 @@ Public Class ScheduleEntry
                 ' identity value.
                 If mintPKID <= 0 Then mintPKID = intIdentity
                 _isModified = False
-                _isNew2 = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(39489))
             End If

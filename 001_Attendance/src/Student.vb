@@ -79,7 +79,7 @@ Public Class Student
     End Property
 
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -300,14 +300,14 @@ Public Class Student
     End Function
 
     Public Sub Save(ByVal connection As String)
-        If Not _isModified AndAlso Not _isNew2 AndAlso Not _isDeleted Then Exit Sub
+        If Not _isModified AndAlso Not _isNew AndAlso Not _isDeleted Then Exit Sub
         PeopleStore.Execute(connection, Table)
         If Family IsNot Nothing AndAlso Family.Id > 0 Then FamilyId = Family.Id
         If _isDeleted Then
             If m_Id > 0 Then PeopleStore.Execute(connection, "DELETE FROM Students WHERE Id = ?", m_Id)
         Else
             Dim values() As Object = {FamilyId, FirstName, LastName, Code, ItemName, CInt(Gender), DateOfBirth, CInt(Status), CInt(Kind), IsActive, IsArchived, IsSettled, JuniorLounge, RegisteredDate, StartDate, InactiveDate, Period, Notes, Description, Reference, Phone, ScheduleDays}
-            If _isNew2 Then
+            If _isNew Then
                 m_Id = PeopleStore.Execute(connection, "INSERT INTO Students (" & Columns & ") VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", values)
             Else
                 Dim withKey As New List(Of Object)(values)

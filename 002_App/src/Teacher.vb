@@ -55,7 +55,7 @@ Public Class Teacher
     Public InstrumentTaught As Object
 
     Public Sub New()
-        _isNew2 = True
+        _isNew = True
         _isModified = True
     End Sub
 
@@ -375,14 +375,14 @@ Public Class Teacher
     End Function
 
     Public Sub Save(ByVal connection As String)
-        If Not _isModified AndAlso Not _isNew2 AndAlso Not _isDeleted Then Exit Sub
+        If Not _isModified AndAlso Not _isNew AndAlso Not _isDeleted Then Exit Sub
         PeopleStore.Execute(connection, Table)
         If _isDeleted Then
             If m_Id > 0 Then PeopleStore.Execute(connection, "DELETE FROM Teachers WHERE Id = ?", m_Id)
         Else
             Dim values As New List(Of Object) From {FirstName, LastName, Title, CInt(Status), Code, ItemName, Category, Contact, Manager, Address, Address2, City, Province, Postcode, HomePhone, MobilePhone, Email, EmailGreeting, Notes, Venue, ContractDateText, DateEntered, DateStarted, InspectionDate,
                 AmountText(DefaultBasicRate), AmountText(IncreasedRate), AmountText(LessonRate), AmountText(GroupLessonRate), AmountText(TotalAmount), AmountText(PaidAmount), BackColor.ToArgb(), ForeColor.ToArgb(), Reference}
-            If _isNew2 Then
+            If _isNew Then
                 m_Id = PeopleStore.Execute(connection, "INSERT INTO Teachers (" & Columns & ") VALUES (" & String.Join(", ", Enumerable.Repeat("?", values.Count)) & ")", values.ToArray())
             Else
                 values.Add(m_Id)
