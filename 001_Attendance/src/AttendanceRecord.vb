@@ -515,7 +515,7 @@ Partial Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property IsDirty2 As Boolean
+    Public Property HasChanges As Boolean
         Get
             Return _hasChanges
         End Get
