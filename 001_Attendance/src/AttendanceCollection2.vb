@@ -27,7 +27,7 @@ Public Class AttendanceCollection2
 
         For Each record As AttendanceRecord5 In Me
             ' Records that are unchanged, not new and not marked deleted are not written.
-            If record.IsDirty4 OrElse record.IsNew OrElse _
+            If record.IsModified OrElse record.IsNew OrElse _
                 record.IsDeleted2 Then
                 record.SaveToDatabase(connectionString)
             End If

@@ -6,7 +6,7 @@ Public Class CatalogEntryCollection
    Public Sub ApplyToEligible(ByVal connectionString As String ) 
       For Each item As CachedPage In Me
          ' Deleted records are saved too; unchanged ones are skipped.
-         If ( item.IsDirty4 OrElse item.IsNew OrElse item.IsDeleted2 ) Then item.Save(connectionString)
+         If ( item.IsModified OrElse item.IsNew OrElse item.IsDeleted2 ) Then item.Save(connectionString)
       Next
    End Sub
 

@@ -29,7 +29,7 @@ Partial Public Class Category
     Public Property Month As Date
 
     Public Function IsDirty(ByVal connectionString As Object) As Boolean
-        Return IsDirty4
+        Return IsModified
     End Function
 
     Public Sub Save(ByVal connectionString As Object)

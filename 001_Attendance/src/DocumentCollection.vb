@@ -41,7 +41,7 @@ Public Class DocumentCollection
         For Each record As AttendanceRecord4 In Me
             'Delete or update any objects that are within this collection
             If Not record.IsLoaded Then
-                If record.IsDirty4 _
+                If record.IsModified _
                     OrElse record.IsNew _
                     OrElse record.IsDeleted2 Then
                     record.SaveToDatabase(connectionString)

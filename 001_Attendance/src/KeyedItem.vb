@@ -60,7 +60,7 @@ Public MustInherit Class KeyedItem(Of cCloneableType)
         End Get
     End Property
 
-    Public ReadOnly Property IsDirty4 As Boolean
+    Public ReadOnly Property IsModified As Boolean
         Get
             Return _isModified
         End Get

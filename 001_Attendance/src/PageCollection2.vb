@@ -16,7 +16,7 @@ Partial Public Class PageCollection2
     Public Sub SetTitleForEditable(ByVal title As String)
         Dim record As AttendanceRecord3
         For Each record In Me
-            If record.IsDirty4 OrElse record.IsNew OrElse record.IsDeleted2 Then
+            If record.IsModified OrElse record.IsNew OrElse record.IsDeleted2 Then
                 record.Save(title)
             End If
         Next

@@ -10,7 +10,7 @@ Partial Public Class BatchFormFilter
     ' Saves the accounts (only the changed ones when asked) and then their students.
     Public Sub SaveChanges(ByVal connection As String, ByVal onlyModified As Boolean)
         For Each a As Account In Me
-            If Not onlyModified OrElse a.IsDirty4 OrElse a.IsNew Then a.Save(connection)
+            If Not onlyModified OrElse a.IsModified OrElse a.IsNew Then a.Save(connection)
             For Each s As Student In a.Students
                 s.AttachTo(a)
                 s.Save(connection)

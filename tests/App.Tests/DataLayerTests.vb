@@ -246,7 +246,7 @@ Public Class DataLayerTests
         holiday.Date = #7/2/2027#
         Dim ex = Assert.Throws(Of Exception)(Sub() holiday.Save(cs))
         Assert.Equal("Exception saving to DB:Concurrent Access Violation, please refresh and try again", ex.Message)
-        Assert.True(holiday.IsDirty4)
+        Assert.True(holiday.IsModified)
     End Sub
 
     <Fact>
