@@ -856,9 +856,9 @@ Partial Public Class Account
             For Each record As AccountRecord In m_Account.Owner.ResolverList
                 ' With ExcludeDeleted, a deleted record hides all of its entries, even ones that
                 ' are not deleted.
-                If Not (record.IsDeleted2 AndAlso ExcludeDeleted) Then
+                If Not (record.IsMarkedDeleted AndAlso ExcludeDeleted) Then
                     For Each entry As LedgerEntry2 In record.Entries
-                        If Not (entry.IsDeleted2 AndAlso ExcludeDeleted) Then
+                        If Not (entry.IsMarkedDeleted AndAlso ExcludeDeleted) Then
                             If entry.LinkId = m_Account.Id22 Then result.AddUnique(entry)
                         End If
                     Next

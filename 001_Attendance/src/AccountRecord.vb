@@ -109,7 +109,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         Return curNum.ToString(EmbeddedStrings.ReadString(2681))
     End Function
     Public Function BuildDateLabel() As String
-        If IsDeleted2 Then
+        If IsMarkedDeleted Then
             Return EmbeddedStrings.ReadString(3580)
         End If
         Dim L, F, A, M As Boolean
@@ -409,7 +409,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     End Sub
     Public Sub SaveWithEntries(ByVal connectionString As String)
         SaveToDatabase(connectionString)
-        If Not IsDeleted2 Then
+        If Not IsMarkedDeleted Then
             If Entries Is Nothing Then Return
             For Each entry As LedgerEntry2 In Entries
                 If entry IsNot Nothing Then

@@ -161,7 +161,7 @@ Public Class AttendanceCollection
         ' Each record saves on its own, so a failure partway through leaves the records saved
         ' before it in place.
         For Each item As AttendanceRecord In Me
-            If item.IsModified OrElse item.IsNew OrElse item.IsDeleted2 Then
+            If item.IsModified OrElse item.IsNew OrElse item.IsMarkedDeleted Then
                 item.SaveToDatabase(connectionString)
             End If
         Next

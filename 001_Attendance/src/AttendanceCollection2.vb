@@ -28,7 +28,7 @@ Public Class AttendanceCollection2
         For Each record As AttendanceRecord5 In Me
             ' Records that are unchanged, not new and not marked deleted are not written.
             If record.IsModified OrElse record.IsNew OrElse _
-                record.IsDeleted2 Then
+                record.IsMarkedDeleted Then
                 record.SaveToDatabase(connectionString)
             End If
         Next

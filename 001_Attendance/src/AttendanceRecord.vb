@@ -154,7 +154,7 @@ Partial Public Class AttendanceRecord
 
         SaveToDatabase(connectionString)
 
-        If IsDeleted2 Then Exit Sub
+        If IsMarkedDeleted Then Exit Sub
 
         deletedEntries = New PageCollection2()
         If Entries IsNot Nothing Then
@@ -162,7 +162,7 @@ Partial Public Class AttendanceRecord
                 If entry IsNot Nothing Then
                     entry.Enrollment = Me
                     entry.Save(connectionString)
-                    If entry.IsDeleted2 Then deletedEntries.AddUnique(entry)
+                    If entry.IsMarkedDeleted Then deletedEntries.AddUnique(entry)
                 End If
             Next
 

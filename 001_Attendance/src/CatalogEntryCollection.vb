@@ -6,7 +6,7 @@ Public Class CatalogEntryCollection
    Public Sub ApplyToEligible(ByVal connectionString As String ) 
       For Each item As CachedPage In Me
          ' Deleted records are saved too; unchanged ones are skipped.
-         If ( item.IsModified OrElse item.IsNew OrElse item.IsDeleted2 ) Then item.Save(connectionString)
+         If ( item.IsModified OrElse item.IsNew OrElse item.IsMarkedDeleted ) Then item.Save(connectionString)
       Next
    End Sub
 
@@ -21,7 +21,7 @@ Public Class CatalogEntryCollection
    Public Function CopyVisible() As CatalogEntryCollection
       Dim result As New CatalogEntryCollection
       For Each page As CachedPage In Me
-         If Not page.IsDeleted2 Then result.AddUnique(page)
+         If Not page.IsMarkedDeleted Then result.AddUnique(page)
       Next
       Return result
    End Function

@@ -43,7 +43,7 @@ Public Class DocumentCollection
             If Not record.IsLoaded Then
                 If record.IsModified _
                     OrElse record.IsNew _
-                    OrElse record.IsDeleted2 Then
+                    OrElse record.IsMarkedDeleted Then
                     record.SaveToDatabase(connectionString)
                 End If
             End If

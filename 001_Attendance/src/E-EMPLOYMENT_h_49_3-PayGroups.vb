@@ -223,7 +223,7 @@ Public Class CacheEntryCollection
     Public Sub SaveAll(ByVal connectionString As String)
         For Each entry As CacheEntry In Me
             ' The first failing Save stops the loop. Entries saved before it stay saved.
-            If entry.IsModified = True OrElse entry.IsNew = True OrElse entry.IsDeleted2 = True Then
+            If entry.IsModified = True OrElse entry.IsNew = True OrElse entry.IsMarkedDeleted = True Then
                 entry.Save(connectionString)
             End If
         Next

@@ -345,7 +345,7 @@ Public Class PageCollection3
         For Each obj As Page2 In Me
             ' An exception from one Save stops the loop. Pages saved before it stay written and
             ' keep their cleared flags.
-            If obj.IsModified OrElse obj.IsNew OrElse obj.IsDeleted2 Then obj.Save(connection_string)
+            If obj.IsModified OrElse obj.IsNew OrElse obj.IsMarkedDeleted Then obj.Save(connection_string)
         Next
 
     End Sub

@@ -180,7 +180,7 @@ Partial Public Class HierarchyNode
     End Sub
     Public Sub SaveTree(ByVal connectionString As String)
         Save(connectionString)
-        If IsDeleted2 Then Exit Sub
+        If IsMarkedDeleted Then Exit Sub
         If _isNew OrElse _isModified Then Exit Sub
         Dim deletedEntries As New CatalogEntryCollection
         If Children IsNot Nothing Then
@@ -188,7 +188,7 @@ Partial Public Class HierarchyNode
                 If Not entry Is Nothing Then
                     entry.Owner = Me
                     entry.Save(connectionString)
-                    If entry.IsDeleted2 Then
+                    If entry.IsMarkedDeleted Then
                         deletedEntries.AddUnique(entry)
                     End If
                 End If
@@ -830,7 +830,7 @@ Partial Public Class HierarchyNode
                 _isModified = False
                 _isNew = False
             Else
-                If Not IsDeleted2 Then _
+                If Not IsMarkedDeleted Then _
                        Throw New System.Exception(EmbeddedStrings.ReadString(34592))
             End If
 

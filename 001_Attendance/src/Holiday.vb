@@ -207,7 +207,7 @@ Public Class EntryCollection
 
     Public Sub SaveAll(ByVal ConnectionString As String)
         For Each oitem As Entry In Me
-            If oitem.IsModified OrElse oitem.IsNew OrElse oitem.IsDeleted2 Then
+            If oitem.IsModified OrElse oitem.IsNew OrElse oitem.IsMarkedDeleted Then
                 oitem.Save(ConnectionString)
             End If
         Next

@@ -54,7 +54,7 @@ Public MustInherit Class KeyedItem(Of cCloneableType)
         _isNew = False
     End Sub
 
-    Public ReadOnly Property IsDeleted2 As Boolean
+    Public ReadOnly Property IsMarkedDeleted As Boolean
         Get
             Return _isDeleted
         End Get

@@ -21,7 +21,7 @@ Public Class NodeCollection
         For Each item As PhoneCallRecord In Me
             ' Only new, changed or deleted records are saved. Unchanged records cause no
             ' database work.
-            If (item.IsModified OrElse item.IsNew OrElse item.IsDeleted2) = True Then item.SaveRecord(connectionString)
+            If (item.IsModified OrElse item.IsNew OrElse item.IsMarkedDeleted) = True Then item.SaveRecord(connectionString)
         Next
     End Sub
 

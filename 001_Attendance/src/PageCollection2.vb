@@ -16,7 +16,7 @@ Partial Public Class PageCollection2
     Public Sub SetTitleForEditable(ByVal title As String)
         Dim record As AttendanceRecord3
         For Each record In Me
-            If record.IsModified OrElse record.IsNew OrElse record.IsDeleted2 Then
+            If record.IsModified OrElse record.IsNew OrElse record.IsMarkedDeleted Then
                 record.Save(title)
             End If
         Next
@@ -26,7 +26,7 @@ Partial Public Class PageCollection2
         Dim result As New PageCollection2
         Dim record As AttendanceRecord3
         For Each record In Me
-            If Not record.IsDeleted2 Then
+            If Not record.IsMarkedDeleted Then
                 result.AddUnique(record)
             End If
         Next

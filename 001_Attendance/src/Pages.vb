@@ -24,7 +24,7 @@ Public Class PageItemCollection
     ''' </summary>
     Public Sub SaveAll(ByVal connectionString As String)
         For Each item As Category In Me
-            If item.IsModified OrElse item.IsNew OrElse item.IsDeleted2 Then
+            If item.IsModified OrElse item.IsNew OrElse item.IsMarkedDeleted Then
                 item.Save(connectionString)
             End If
         Next

@@ -20,7 +20,7 @@ Public Class PayPeriodCollection
     Public Sub ApplyFilter(ByVal ConnectionString As String)
         For Each period As PayPeriod In Me
             ' Periods that are unchanged are not saved.
-            If period.IsModified OrElse period.IsNew OrElse period.IsDeleted2 Then
+            If period.IsModified OrElse period.IsNew OrElse period.IsMarkedDeleted Then
                 period.Save(ConnectionString)
             End If
         Next

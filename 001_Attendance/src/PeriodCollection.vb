@@ -31,7 +31,7 @@ Public Class PeriodCollection
     Public Sub ApplyConnectionString()
         Dim node As HierarchyNode
         For Each node In Me
-            If node.IsModified OrElse node.IsNew OrElse node.IsDeleted2 Then
+            If node.IsModified OrElse node.IsNew OrElse node.IsMarkedDeleted Then
                 Call node.SaveTree(_connectionString)
             End If
         Next

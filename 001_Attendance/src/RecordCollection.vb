@@ -19,7 +19,7 @@ Public Class RecordCollection
 
 	Public Sub PropagateToChildren(ByVal connectionString As String)
 		For Each record As ReportEntry In Me
-			If record.IsModified OrElse record.IsNew OrElse record.IsDeleted2 Then record.Save(connectionString)
+			If record.IsModified OrElse record.IsNew OrElse record.IsMarkedDeleted Then record.Save(connectionString)
 		Next
 	End Sub
 

@@ -31,7 +31,7 @@ Public Class RecordCollection2
 	''' </summary>
 	Public Sub LoadNested(ByVal DBFilename As String)
 		For Each obj In Me
-			If obj.IsModified OrElse obj.IsNew OrElse obj.IsDeleted2 Then
+			If obj.IsModified OrElse obj.IsNew OrElse obj.IsMarkedDeleted Then
 				obj.Save(DBFilename)
 			End If
 		Next

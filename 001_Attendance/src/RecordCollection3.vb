@@ -21,7 +21,7 @@ Public Class RecordCollection3
         For Each item As ContactRecord2 In Me
 
             ' Unchanged records are skipped.
-            If (item.IsModified OrElse item.IsNew) OrElse item.IsDeleted2 Then
+            If (item.IsModified OrElse item.IsNew) OrElse item.IsMarkedDeleted Then
                 item.CheckFlags(connectionString)
             End If
 

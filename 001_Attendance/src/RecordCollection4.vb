@@ -14,7 +14,7 @@ Public Class RecordCollection4
 #Region "Functions"
     Sub ProcessRecords(connectionString As String)
         For Each entry As ScheduleEntry In Me
-            If entry.IsModified OrElse entry.IsNew OrElse entry.IsDeleted2 Then
+            If entry.IsModified OrElse entry.IsNew OrElse entry.IsMarkedDeleted Then
                 entry.Save(connectionString)
             End If
         Next

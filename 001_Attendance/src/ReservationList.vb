@@ -38,7 +38,7 @@ Public Class ReservationList
     ''' </summary>
     Sub ApplyDefaultText()
         For Each Entity In Me
-            If Entity.IsModified OrElse Entity.IsNew OrElse Entity.IsDeleted2 Then
+            If Entity.IsModified OrElse Entity.IsNew OrElse Entity.IsMarkedDeleted Then
                 Entity.Save(_FileName)
             End If
         Next

@@ -51,7 +51,7 @@ Public Class DataExporter
 
     Public ReadOnly Property IsDeleted As Boolean
         Get
-            Return IsDeleted2
+            Return IsMarkedDeleted
         End Get
     End Property
 
