@@ -10,7 +10,7 @@ End Interface
 
 #Region "Tile object interfaces"
 Public Interface IRecordBase
-	ReadOnly Property Id22 As Integer
+	ReadOnly Property PrimaryKey As Integer
 	Property Version As Integer
 	''' <summary>
 	''' When no Account is passed, oAI is Nothing.
@@ -69,7 +69,7 @@ End Interface
 
 #Region "Supporting enums and interfaces"
 Public Interface IContact
-	ReadOnly Property Id22 As Integer
+	ReadOnly Property PrimaryKey As Integer
 	Property FirstName As String
 	Property LastName As String
 	Property Contact As ContactReport2.ResultStatusEnum

@@ -92,7 +92,7 @@ Partial Public Class Account
 
     Public ReadOnly Property Id As Integer
         Get
-            Return Id22
+            Return PrimaryKey
         End Get
     End Property
 

@@ -143,19 +143,19 @@ Partial Public Class Account
     End Sub
 
     ''' <summary>
-    ''' Nothing is ignored, and so is an entry already present by reference or by Id22. The owner is
+    ''' Nothing is ignored, and so is an entry already present by reference or by PrimaryKey. The owner is
     ''' told only about entries actually added.
     ''' </summary>
     Public Sub AddEntry(ByVal aEntry As IActivatable)
         If aEntry Is Nothing Then Exit Sub
-        If Entries.Contains(aEntry) OrElse Entries.GetById(aEntry.Id22) IsNot Nothing Then Exit Sub
+        If Entries.Contains(aEntry) OrElse Entries.GetById(aEntry.PrimaryKey) IsNot Nothing Then Exit Sub
         Entries.AddUnique(aEntry)
         If Owner IsNot Nothing Then Owner.AddItem(aEntry)
     End Sub
 
     ''' <summary>
     ''' An item can be handled both ways. For a hierarchy node, its child pages whose Version equals
-    ''' this account's Id22 are also removed.
+    ''' this account's PrimaryKey are also removed.
     ''' </summary>
     Public Sub RemoveEntry(ByVal aItem As IRankedItem)
         Dim node As HierarchyNode
@@ -164,7 +164,7 @@ Partial Public Class Account
             node = DirectCast(aItem, HierarchyNode)
             If node.Children Is Nothing Then Exit Sub
             For Each page As CachedPage In node.Children
-                If page.Version = Id22 Then RemoveEntry(CType(page, IActivatable))
+                If page.Version = PrimaryKey Then RemoveEntry(CType(page, IActivatable))
             Next
         End If
     End Sub
@@ -289,7 +289,7 @@ Partial Public Class Account
         Return True
     End Function
 
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return m_PK
         End Get
@@ -453,7 +453,7 @@ Partial Public Class Account
     End Property
 
     ''' <summary>
-    ''' Setting Owner copies the owner's Id22 into Sequence, or 0 for Nothing, and does not mark the
+    ''' Setting Owner copies the owner's PrimaryKey into Sequence, or 0 for Nothing, and does not mark the
     ''' record dirty.
     ''' </summary>
     Public Property Owner() As PageCache
@@ -465,7 +465,7 @@ Partial Public Class Account
             If m_Owner Is Nothing Then
                 m_Sequence = 0
             Else
-                m_Sequence = m_Owner.Id22
+                m_Sequence = m_Owner.PrimaryKey
             End If
         End Set
     End Property
@@ -745,7 +745,7 @@ Partial Public Class Account
             Dim activeEntries As EntryList = GetActiveEntries(True)
             If activeEntries Is Nothing Then Return False
             For Each entry As LedgerEntry2 In activeEntries
-                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.Id22 Then
+                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.PrimaryKey Then
                     Select Case entry.Kind
                         Case LedgerEntry2.Multiplicity.Single, LedgerEntry2.Multiplicity.Nonuple
                             Return True
@@ -779,7 +779,7 @@ Partial Public Class Account
             Dim activeEntries As EntryList = GetActiveEntries(True)
             If activeEntries Is Nothing OrElse activeEntries.Count = 0 Then Return True
             For Each entry As LedgerEntry2 In activeEntries
-                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.Id22 Then
+                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.PrimaryKey Then
                     Select Case entry.Kind
                         Case LedgerEntry2.Multiplicity.Quadruple, LedgerEntry2.Multiplicity.Quintuple, LedgerEntry2.Multiplicity.Sextuple, LedgerEntry2.Multiplicity.Decuple
                             Return False
@@ -810,7 +810,7 @@ Partial Public Class Account
             Dim activeEntries As EntryList = GetActiveEntries(True)
             If activeEntries Is Nothing OrElse activeEntries.Count = 0 Then Return True
             For Each entry As LedgerEntry2 In activeEntries
-                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.Id22 Then
+                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.PrimaryKey Then
                     If entry.Reversed = bReversed Then
                         Select Case entry.Kind
                             Case LedgerEntry2.Multiplicity.Quintuple
@@ -835,7 +835,7 @@ Partial Public Class Account
             Dim activeEntries As EntryList = GetActiveEntries(True)
             If activeEntries Is Nothing Then Return False
             For Each entry As LedgerEntry2 In activeEntries
-                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.Id22 Then
+                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.PrimaryKey Then
                     Select Case entry.Kind
                         Case LedgerEntry2.Multiplicity.Quadruple, LedgerEntry2.Multiplicity.Sextuple, LedgerEntry2.Multiplicity.Decuple
                             Return True
@@ -848,7 +848,7 @@ Partial Public Class Account
         ''' <summary>
         ''' Owner must be set, because a Nothing Owner throws on the next line. A Nothing
         ''' ResolverList gives an empty list, never Nothing. Only entries whose LinkId equals this
-        ''' account's Id22 are returned.
+        ''' account's PrimaryKey are returned.
         ''' </summary>
         Public Function GetActiveEntries(Optional ByVal ExcludeDeleted As Boolean = True) As EntryList
             Dim result As New EntryList()
@@ -859,7 +859,7 @@ Partial Public Class Account
                 If Not (record.IsMarkedDeleted AndAlso ExcludeDeleted) Then
                     For Each entry As LedgerEntry2 In record.Entries
                         If Not (entry.IsMarkedDeleted AndAlso ExcludeDeleted) Then
-                            If entry.LinkId = m_Account.Id22 Then result.AddUnique(entry)
+                            If entry.LinkId = m_Account.PrimaryKey Then result.AddUnique(entry)
                         End If
                     Next
                 End If
@@ -1119,7 +1119,7 @@ Partial Public Class Account
             dtDatabase = New System.Data.OleDb.OleDbConnection(DatabasePath)
             Try
                 dtDatabase.Open()
-                sQuery = EmbeddedStrings.ReadString(44535) & m_Account.Id22 & EmbeddedStrings.ReadString(44829) & aKind & EmbeddedStrings.ReadString(44858) & Position
+                sQuery = EmbeddedStrings.ReadString(44535) & m_Account.PrimaryKey & EmbeddedStrings.ReadString(44829) & aKind & EmbeddedStrings.ReadString(44858) & Position
                 cmd = New System.Data.OleDb.OleDbCommand(sQuery, dtDatabase)
                 iCount = CInt(cmd.ExecuteScalar)
                 iResult = iCount
@@ -1267,11 +1267,11 @@ Partial Public Class Account
             dtDatabase = New System.Data.OleDb.OleDbConnection(DatabasePath)
             Try
                 dtDatabase.Open()
-                sQuery = EmbeddedStrings.ReadString(44899) & m_Account.Id22 & EmbeddedStrings.ReadString(45135) & CByte(0) & EmbeddedStrings.ReadString(16178) & dtFrom.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(45186) & dtTo.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(17027)
+                sQuery = EmbeddedStrings.ReadString(44899) & m_Account.PrimaryKey & EmbeddedStrings.ReadString(45135) & CByte(0) & EmbeddedStrings.ReadString(16178) & dtFrom.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(45186) & dtTo.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(17027)
                 cmd = New System.Data.OleDb.OleDbCommand(sQuery, dtDatabase)
                 iCount = CInt(cmd.ExecuteScalar)
 
-                sQuery = EmbeddedStrings.ReadString(45221) & m_Account.Id22 & EmbeddedStrings.ReadString(45657) & CByte(0) & EmbeddedStrings.ReadString(16178) & dtFrom.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(45186) & dtTo.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(17027)
+                sQuery = EmbeddedStrings.ReadString(45221) & m_Account.PrimaryKey & EmbeddedStrings.ReadString(45657) & CByte(0) & EmbeddedStrings.ReadString(16178) & dtFrom.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(45186) & dtTo.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(17027)
                 cmd.CommandText = sQuery
                 iCount = iCount + CInt(cmd.ExecuteScalar)
                 Return iCount

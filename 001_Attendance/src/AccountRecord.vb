@@ -219,7 +219,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     Public Function SumBalancesExcept(ByVal account As Account) As Decimal
         Dim res As Decimal = 0
         For Each entry As LedgerEntry2 In _entries
-            If entry IsNot Nothing AndAlso entry.LinkId = account.Id22 Then
+            If entry IsNot Nothing AndAlso entry.LinkId = account.PrimaryKey Then
                 res += entry.BaseAmount
             End If
         Next
@@ -237,7 +237,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         If account Is Nothing Then Return False
         If _entries Is Nothing Then Return False
         For Each entry As LedgerEntry2 In _entries
-            If entry.LinkId = account.Id22 Then
+            If entry.LinkId = account.PrimaryKey Then
                 Return True
             End If
         Next
@@ -246,7 +246,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     Public Function FilterEntries(ByVal account As Account) As EntryList
         Dim res As New EntryList
         For Each entry As LedgerEntry2 In Entries
-            If entry.LinkId = account.Id22 Then
+            If entry.LinkId = account.PrimaryKey Then
                 res.AddItem(entry)
             End If
         Next
@@ -414,7 +414,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
             For Each entry As LedgerEntry2 In Entries
                 If entry IsNot Nothing Then
                     entry.Group = Me
-                    entry.GroupId = Id22
+                    entry.GroupId = PrimaryKey
                     entry.SaveToDatabase(connectionString)
                 End If
             Next
@@ -422,16 +422,16 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     End Sub
     Public Sub AddEntry(ByVal entry As LedgerEntry2)
         If entry Is Nothing Then Return
-        If _entries.Contains(entry) OrElse _entries.FindById(entry.Id22) IsNot Nothing Then Return
+        If _entries.Contains(entry) OrElse _entries.FindById(entry.PrimaryKey) IsNot Nothing Then Return
         _entries.AddItem(entry)
     End Sub
     Public Sub RemoveEntry(ByVal entry As LedgerEntry2)
         If entry Is Nothing Then Return
-        If Not _entries.Contains(entry) AndAlso _entries.FindById(entry.Id22) Is Nothing Then Return
+        If Not _entries.Contains(entry) AndAlso _entries.FindById(entry.PrimaryKey) Is Nothing Then Return
         _entries.Remove(entry)
     End Sub
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return _id
         End Get
@@ -459,8 +459,8 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As PageCache)
             _branch = value
-            If value IsNot Nothing AndAlso value.Id22 > 0 Then
-                _revision = value.Id22
+            If value IsNot Nothing AndAlso value.PrimaryKey > 0 Then
+                _revision = value.PrimaryKey
             Else
                 _revision = 0
             End If
@@ -668,7 +668,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
             If value Is Nothing Then
                 _parentId = -1
             Else
-                _parentId = value.Id22
+                _parentId = value.PrimaryKey
             End If
             _isModified = True
         End Set

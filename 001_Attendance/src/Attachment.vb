@@ -80,7 +80,7 @@ Public Class Attachment
         End With
     End Sub
 
-    Public Overrides ReadOnly Property Id22 As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey As Integer Implements IRecordBase.PrimaryKey
         Get
             Return _id
         End Get
@@ -130,7 +130,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Category)
             _jobFor = value
-            If value IsNot Nothing Then _jobForId = value.Id22
+            If value IsNot Nothing Then _jobForId = value.PrimaryKey
         End Set
     End Property
 
@@ -159,7 +159,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Account)
             _inventoryItem = value
-            If value IsNot Nothing Then _inventoryItemId = value.Id22
+            If value IsNot Nothing Then _inventoryItemId = value.PrimaryKey
         End Set
     End Property
 
@@ -197,7 +197,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Page3)
             _vendor = value
-            If value IsNot Nothing Then _vendorId = value.Id22
+            If value IsNot Nothing Then _vendorId = value.PrimaryKey
         End Set
     End Property
 
@@ -235,7 +235,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As PhoneCallRecord)
             _employee = value
-            If value IsNot Nothing Then _employeeId = value.Id22
+            If value IsNot Nothing Then _employeeId = value.PrimaryKey
         End Set
     End Property
 

@@ -94,10 +94,10 @@ Public Class AttendanceCollection2
                 Dim record As New AttendanceRecord5(reader, True)
                 If record.IsValid Then
                     AddUnique(record)
-                    Dim id As Integer = record.Id22
-                    ' Grouping assumes rows with the same Id22 arrive next to each other, so
+                    Dim id As Integer = record.PrimaryKey
+                    ' Grouping assumes rows with the same PrimaryKey arrive next to each other, so
                     ' they share one AttendanceRecord4. lastId starts at 0, so a first row
-                    ' whose Id22 is 0 creates no student and is left unlinked.
+                    ' whose PrimaryKey is 0 creates no student and is left unlinked.
                     If id <> lastId Then
                         student = New AttendanceRecord4(reader, True)
                         lastId = id

@@ -57,7 +57,7 @@ Partial Public Class AttendanceRecord
 
         With node
             Session = attendanceSession
-            If attendanceSession IsNot Nothing Then Sequence = attendanceSession.Id22
+            If attendanceSession IsNot Nothing Then Sequence = attendanceSession.PrimaryKey
             _studentName = .Label
             _status = AttendanceRecord4.AttendanceStatusEnum.Attended
             Course = .Group
@@ -79,7 +79,7 @@ Partial Public Class AttendanceRecord
                 For Each child As CachedPage In .Children
                     newEntry = New AttendanceRecord3()
                     newEntry.Enrollment = Me
-                    newEntry.StudentId = Id22
+                    newEntry.StudentId = PrimaryKey
                     newEntry.Owner = child.Parent
                     newEntry.SessionId = child.Version
                     newEntry.Mark = child.Amount
@@ -196,7 +196,7 @@ Partial Public Class AttendanceRecord
         If attendanceSession Is Nothing OrElse Not attendanceSession.IsValid Then Exit Sub
 
         _session = attendanceSession
-        _Sequence = attendanceSession.Id22
+        _Sequence = attendanceSession.PrimaryKey
     End Sub
 
     Public Function GetDefaultRate() As Decimal
@@ -278,7 +278,7 @@ Partial Public Class AttendanceRecord
 
 #Region "Properties"
 
-    Public Overrides ReadOnly Property Id22 As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey As Integer Implements IRecordBase.PrimaryKey
         Get
             Return _recordId
         End Get
@@ -293,7 +293,7 @@ Partial Public Class AttendanceRecord
             If value Is Nothing OrElse Not value.IsValid Then
                 _Sequence = 0
             Else
-                _Sequence = value.Id22
+                _Sequence = value.PrimaryKey
             End If
             _isModified = True
         End Set
@@ -352,7 +352,7 @@ Partial Public Class AttendanceRecord
         Set(ByVal value As PhoneCallRecord)
             _course = value
             If _course IsNot Nothing Then
-                _CourseId = _course.Id22
+                _CourseId = _course.PrimaryKey
             Else
                 _CourseId = -1
             End If
@@ -395,7 +395,7 @@ Partial Public Class AttendanceRecord
         Get
             Dim currentStudent As Account = Student
             If currentStudent IsNot Nothing Then
-                Return currentStudent.Id22
+                Return currentStudent.PrimaryKey
             Else
                 Return -1
             End If
@@ -533,7 +533,7 @@ Partial Public Class AttendanceRecord
             If _page Is Nothing Then
                 _PageId = 0
             Else
-                _PageId = _page.Id22
+                _PageId = _page.PrimaryKey
             End If
             _isModified = True
         End Set

@@ -195,7 +195,7 @@ Partial Public Class AttendanceRecord2
     ''' <summary>
     ''' This stays -1 for a new record until Save inserts it or SetId is called.
     ''' </summary>
-    Public Overrides ReadOnly Property Id22() As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IRecordBase.PrimaryKey
         Get
             Return Me._id
         End Get
@@ -259,12 +259,12 @@ Partial Public Class AttendanceRecord2
             Return Me._room
         End Get
         Set(ByVal Value As Account)
-            ' A non-null Room with a positive Id22 also overwrites Version. A null Room, or an id
+            ' A non-null Room with a positive PrimaryKey also overwrites Version. A null Room, or an id
             ' of 0 or less, leaves Version as it was.
             Me._room = Value
             If Not Value Is Nothing Then
-                If Value.Id22 > 0 Then
-                    Me._version = Value.Id22
+                If Value.PrimaryKey > 0 Then
+                    Me._version = Value.PrimaryKey
                 End If
             End If
             Me._isModified = True
@@ -287,13 +287,13 @@ Partial Public Class AttendanceRecord2
             Return Me._group
         End Get
         Set(ByVal Value As PhoneCallRecord)
-            ' Lane follows the group's Id22, or 0 when the group is cleared. Setting Lane
+            ' Lane follows the group's PrimaryKey, or 0 when the group is cleared. Setting Lane
             ' afterwards overrides this, and Lane's own setter does not mark the record dirty.
             Me._group = Value
             If Value Is Nothing Then
                 Me._lane = 0
             Else
-                Me._lane = Value.Id22
+                Me._lane = Value.PrimaryKey
             End If
 
             Me._isModified = True
@@ -316,13 +316,13 @@ Partial Public Class AttendanceRecord2
             Return Me._teacher
         End Get
         Set(ByVal Value As Page3)
-            ' Period follows the teacher's Id22, or 0 when the teacher is cleared. Setting Period
+            ' Period follows the teacher's PrimaryKey, or 0 when the teacher is cleared. Setting Period
             ' afterwards overrides this without marking the record dirty.
             Me._teacher = Value
             If Value Is Nothing Then
                 Me._period = 0
             Else
-                Me._period = Value.Id22
+                Me._period = Value.PrimaryKey
             End If
 
             Me._isModified = True
@@ -481,7 +481,7 @@ Partial Public Class AttendanceRecord2
             If Value Is Nothing Then
                 Me._period2 = 0
             Else
-                Me._period2 = Value.Id22
+                Me._period2 = Value.PrimaryKey
             End If
             Me._isModified = True
         End Set
@@ -498,7 +498,7 @@ Partial Public Class AttendanceRecord2
             If Value Is Nothing Then
                 Me._lane2 = 0
             Else
-                Me._lane2 = Value.Id22
+                Me._lane2 = Value.PrimaryKey
             End If
             Me._isModified = True
         End Set
@@ -564,12 +564,12 @@ Partial Public Class AttendanceRecord2
         Set(ByVal Value As Category)
 
 
-            ' Span follows the subject's Id22, or 0 when the subject is cleared.
+            ' Span follows the subject's PrimaryKey, or 0 when the subject is cleared.
             Me._subject = Value
             If Value Is Nothing Then
                 Me._spanId = 0
             Else
-                Me._spanId = Value.Id22
+                Me._spanId = Value.PrimaryKey
             End If
 
             Me._isModified = True
@@ -869,10 +869,10 @@ Partial Public Class AttendanceRecord2
                         Return Nothing
                     End If
                     .Group = firstGroup
-                    .Lane = firstGroup.Id22
+                    .Lane = firstGroup.PrimaryKey
 
                     .IRecordBase_Group = secondGroup
-                    .IRecordBase_Lane = secondGroup.Id22
+                    .IRecordBase_Lane = secondGroup.PrimaryKey
 
                 Case SessionType.Attended
                     If attended Is Nothing Then
@@ -981,7 +981,7 @@ Partial Public Class AttendanceRecord2
                 m.Fee(Nothing) = Me.Fee(Nothing)
                 m.Urgency = Me.Urgency
                 m.CurrentStudent = session
-                m.Sequence = session.Id22
+                m.Sequence = session.PrimaryKey
                 m.IsEnabled = True
                 m.CurrentEnrollment = Me
 

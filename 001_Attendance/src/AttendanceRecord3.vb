@@ -81,7 +81,7 @@ Public Class AttendanceRecord3
         Return ""
     End Function
 
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return _id
         End Get
@@ -112,7 +112,7 @@ Public Class AttendanceRecord3
             If (_enrollment Is Nothing) Then
                 _studentId = 0
             Else
-                _studentId = _enrollment.Id22
+                _studentId = _enrollment.PrimaryKey
             End If
             _isModified = True
         End Set
@@ -138,7 +138,7 @@ Public Class AttendanceRecord3
     Public Property CodeId() As Integer Implements IAttendanceRecord.CodeId
         Get
             If (Day Is Nothing) Then Return 0
-            Return Day.Id22
+            Return Day.PrimaryKey
         End Get
         Set(ByVal Value As Integer)
             'do nothing
@@ -197,7 +197,7 @@ Public Class AttendanceRecord3
 
 #Region "Student"
     ''' <summary>
-    ''' Assigning the owner also overwrites SessionId with the account's Id22, or with 0 when
+    ''' Assigning the owner also overwrites SessionId with the account's PrimaryKey, or with 0 when
     ''' cleared, and marks the record dirty.
     ''' </summary>
     Public Property Owner() As Account Implements IAttendanceRecord.Owner
@@ -209,7 +209,7 @@ Public Class AttendanceRecord3
             If (_owner Is Nothing) Then
                 _SessionId = 0
             Else
-                _SessionId = _owner.Id22
+                _SessionId = _owner.PrimaryKey
             End If
             _isModified = True
         End Set

@@ -175,15 +175,15 @@ Public Class AttendanceRecord4
         Try
             ' A record without a positive database Id has nothing to load, so it keeps its
             ' current entries.
-            If Id22 <= 0 Then Return
-            Dim secondList As New AttendanceCollection2(szConn, Id22)
+            If PrimaryKey <= 0 Then Return
+            Dim secondList As New AttendanceCollection2(szConn, PrimaryKey)
             ' AttendanceRecord5 entries are added before AttendanceRecord ones. When both
             ' carry the same Id, the AttendanceRecord5 entry is kept.
             For Each entry As AttendanceRecord5 In secondList
                 entry.CurrentStudent = Me
                 TryAddItem(entry)
             Next
-            Dim firstList As New AttendanceCollection(szConn, Id22)
+            Dim firstList As New AttendanceCollection(szConn, PrimaryKey)
             For Each record As AttendanceRecord In firstList
                 record.Session = Me
                 TryAddItem(record)
@@ -278,8 +278,8 @@ Public Class AttendanceRecord4
             Dim newEntry As New AttendanceRecord5()
             newEntry.CurrentStudent = owner
             ' The owner from BuildWeekRecord is created with New(True) and never read from the
-            ' database, so its Id22 here is still -1.
-            newEntry.Sequence = owner.Id22
+            ' database, so its PrimaryKey here is still -1.
+            newEntry.Sequence = owner.PrimaryKey
             newEntry.Status(Nothing) = AttendanceStatusEnum.Attended
             newEntry.Course = item.Group
             newEntry.Lane = item.Lane
@@ -324,13 +324,13 @@ Public Class AttendanceRecord4
         ' Entries are skipped when they are already present by reference or when an entry with
         ' the same Id exists. The first item added for an Id wins, which is why load order
         ' matters.
-        If m_Entries.Contains(item) OrElse m_Entries.GetById(item.Id22) IsNot Nothing Then Return
+        If m_Entries.Contains(item) OrElse m_Entries.GetById(item.PrimaryKey) IsNot Nothing Then Return
         m_Entries.AddUnique(item)
     End Sub
     '------------------------------------------------------------------------
     Public Sub TryAddEntry(ByVal entry As AttendanceRecord2)
         If entry Is Nothing OrElse Not entry.IsLoaded Then Return
-        If m_Lookups.Contains(entry) OrElse m_Lookups.GetById(entry.Id22) IsNot Nothing Then Return
+        If m_Lookups.Contains(entry) OrElse m_Lookups.GetById(entry.PrimaryKey) IsNot Nothing Then Return
         m_Lookups.AddUnique(entry)
     End Sub
     '------------------------------------------------------------------------
@@ -400,8 +400,8 @@ Public Class AttendanceRecord4
         ' An item with a positive Id counts as the same item when the other has the same Id
         ' and the same runtime type. Unsaved items (Id 0 or less) count as the same only by
         ' reference.
-        If first.Id22 > 0 Then
-            If first.Id22 = second.Id22 AndAlso first.GetType() Is second.GetType() Then Return TextHelper.ComparisonResult.None
+        If first.PrimaryKey > 0 Then
+            If first.PrimaryKey = second.PrimaryKey AndAlso first.GetType() Is second.GetType() Then Return TextHelper.ComparisonResult.None
         Else
             If first Is second Then Return TextHelper.ComparisonResult.None
         End If
@@ -624,7 +624,7 @@ Public Class AttendanceRecord4
         ByVal reservations As ReservationList, ByVal periods As PeriodCollection) As AttendanceRecord4
         Dim att As New AttendanceRecord4(True)
         att.[Date] = day
-        att.Period = entry.Id22
+        att.Period = entry.PrimaryKey
         att.State = RecordState.Unchanged
         ' Computes the same Monday-based 0-6 day index as BuildWeekRecord, so both ways of
         ' building a record pick the same weekday's items.
@@ -800,7 +800,7 @@ Public Class AttendanceRecord4
 #End Region ' Link Resolution
 
 #Region "Properties"
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return m_Id
         End Get

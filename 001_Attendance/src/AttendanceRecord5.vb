@@ -166,7 +166,7 @@ Partial Public Class AttendanceRecord5
             Me._student = student
             ' Unlike the CurrentStudent setter, this ignores a missing or invalid student and does
             ' not mark the record dirty.
-            Me._Sequence = student.Id22
+            Me._Sequence = student.PrimaryKey
         End If
     End Sub
 
@@ -237,7 +237,7 @@ Partial Public Class AttendanceRecord5
 
 #Region "Properties"
 
-    Public Overrides ReadOnly Property Id22() As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IRecordBase.PrimaryKey
         Get
             Return Me._id
         End Get
@@ -254,7 +254,7 @@ Partial Public Class AttendanceRecord5
             If Me._student Is Nothing Then
                 Me._Sequence = 0
             Else
-                Me._Sequence = Me._student.Id22
+                Me._Sequence = Me._student.PrimaryKey
             End If
             Me._isModified = True
         End Set
@@ -292,7 +292,7 @@ Partial Public Class AttendanceRecord5
         Set(ByVal value As PhoneCallRecord)
             Me._course = value
             If Me._course IsNot Nothing Then
-                Me._Lane = Me._course.Id22
+                Me._Lane = Me._course.PrimaryKey
             Else
                 Me._Lane = -1
             End If
@@ -407,7 +407,7 @@ Partial Public Class AttendanceRecord5
         Set(ByVal value As Account)
             Me._owner = value
             If Me._owner IsNot Nothing Then
-                Me._Version = Me._owner.Id22
+                Me._Version = Me._owner.PrimaryKey
             Else
                 Me._Version = -1
             End If
@@ -432,7 +432,7 @@ Partial Public Class AttendanceRecord5
         Set(ByVal value As Category)
             Me._periodCategory = value
             If Me._periodCategory IsNot Nothing Then
-                Me._Span = Me._periodCategory.Id22
+                Me._Span = Me._periodCategory.PrimaryKey
             Else
                 Me._Span = -1
             End If
@@ -460,7 +460,7 @@ Partial Public Class AttendanceRecord5
             If Me._page Is Nothing Then
                 Me._Period = 0
             Else
-                Me._Period = Me._page.Id22
+                Me._Period = Me._page.PrimaryKey
             End If
             Me._isModified = True
         End Set

@@ -77,7 +77,7 @@ Partial Public Class CachedPage
 
 #Region " Public Properties "
 
-    Public Overrides ReadOnly Property Id22() As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IRecordBase.PrimaryKey
         Get
             Return mCachedPageID
         End Get
@@ -112,7 +112,7 @@ Partial Public Class CachedPage
             If mOwner Is Nothing Then
                 mOwnerID = 0
             Else
-                mOwnerID = mOwner.Id22
+                mOwnerID = mOwner.PrimaryKey
             End If
             _isModified = True
         End Set
@@ -159,7 +159,7 @@ Partial Public Class CachedPage
             If mParent Is Nothing Then
                 mParentID = 0
             Else
-                mParentID = mParent.Id22
+                mParentID = mParent.PrimaryKey
             End If
             _isModified = True
         End Set
@@ -207,7 +207,7 @@ Partial Public Class CachedPage
             If mCategory Is Nothing Then
                 _CategoryID = 0
             Else
-                _CategoryID = mCategory.Id22
+                _CategoryID = mCategory.PrimaryKey
             End If
             _isModified = True
         End Set

@@ -59,7 +59,7 @@ Public Class CallSchedule
         Calculate()
     End Sub
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return _id
         End Get
@@ -71,7 +71,7 @@ Public Class CallSchedule
         End Get
         Set(ByVal value As PhoneCallRecord)
             _callRecord = value
-            If value IsNot Nothing Then TypeID = value.Id22
+            If value IsNot Nothing Then TypeID = value.PrimaryKey
         End Set
     End Property
 
@@ -98,7 +98,7 @@ Public Class CallSchedule
     End Property
 
     Public Sub RefreshPayPeriod()
-        If _payPeriod IsNot Nothing Then PayPeriodID = _payPeriod.Id22
+        If _payPeriod IsNot Nothing Then PayPeriodID = _payPeriod.PrimaryKey
     End Sub
 
     Public Sub Refresh()

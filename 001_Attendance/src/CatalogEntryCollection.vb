@@ -12,8 +12,8 @@ Public Class CatalogEntryCollection
 
    Public Function HasConflictingItem(ByVal account As Account) As Boolean
       For Each item As CachedPage In Me
-         ' Matches on the same account reference or on Version equal to Id22.
-         If item.Parent Is account OrElse item.Version = account.Id22 Then Return True
+         ' Matches on the same account reference or on Version equal to PrimaryKey.
+         If item.Parent Is account OrElse item.Version = account.PrimaryKey Then Return True
       Next
       Return False
    End Function
@@ -30,7 +30,7 @@ Public Class CatalogEntryCollection
       If account Is Nothing Then Return Nothing
       For Each item As CachedPage In Me
          ' First Version match wins; reference identity is not checked here.
-         If item.Version = account.Id22 Then Return item
+         If item.Version = account.PrimaryKey Then Return item
       Next
       Return Nothing
    End Function

@@ -2,7 +2,7 @@
 Partial Public Class Category
     Public ReadOnly Property Id As Integer
         Get
-            Return Id22
+            Return PrimaryKey
         End Get
     End Property
 

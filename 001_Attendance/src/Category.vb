@@ -113,7 +113,7 @@ Public Class Category
         Return _name
     End Function
 
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return _id
         End Get
@@ -139,7 +139,7 @@ Public Class Category
         Set(ByVal value As Integer)
 
             ' Setting the id directly leaves _parent unchanged, so Parent may still hold an object
-            ' with a different Id22.
+            ' with a different PrimaryKey.
             _parentId = value
             _isModified = True
 
@@ -155,7 +155,7 @@ Public Class Category
 
             _parent = value
             If _parent IsNot Nothing Then
-                _parentId = _parent.Id22
+                _parentId = _parent.PrimaryKey
             Else
                 ' Clearing the parent stores 0 as the parent id.
                 _parentId = 0

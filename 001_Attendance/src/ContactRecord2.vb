@@ -196,7 +196,7 @@ Partial Public Class ContactRecord2
         Return FullAddress
     End Function
 
-    Public Overrides ReadOnly Property Id22() As Integer Implements IContact.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IContact.PrimaryKey
         Get
             Return _id
         End Get

@@ -611,7 +611,7 @@ Public Class ContactReport2
 
 						' This case appends to the starting line break instead of setting a format
 						' string, so the line has no time or name.
-						If ThePerson.Id22 = Entry.Lane Then
+						If ThePerson.PrimaryKey = Entry.Lane Then
 
 							ReturnValue &= " - transferred to this contact"
 

@@ -81,8 +81,8 @@ Public Class DependencyCollection
             If page Is Nothing Then Continue For
 
             'Add to the list
-            If result.GetById(page.Id22) Is Nothing Then
-                ' Pages are matched by Id22, not by reference. If two page objects share an Id22,
+            If result.GetById(page.PrimaryKey) Is Nothing Then
+                ' Pages are matched by PrimaryKey, not by reference. If two page objects share an PrimaryKey,
                 ' the first one reached is kept: direct parents first, then record entries, then
                 ' node children.
                 result.AddUnique(page)
@@ -111,7 +111,7 @@ Public Class DependencyCollection
                 If page Is Nothing Then Continue For
 
                 'Add to the list
-                If result.GetById(page.Id22) Is Nothing Then
+                If result.GetById(page.PrimaryKey) Is Nothing Then
                     result.AddUnique(page)
                 End If
 
@@ -140,7 +140,7 @@ Public Class DependencyCollection
                 If page Is Nothing Then Continue For
 
                 'Add to the list
-                If result.GetById(page.Id22) Is Nothing Then
+                If result.GetById(page.PrimaryKey) Is Nothing Then
                     result.AddUnique(page)
                 End If
 

@@ -86,7 +86,7 @@ Public Class CacheEntry
     End Function
 
 #Region " Public Properties "
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return Me._id
         End Get

@@ -99,7 +99,7 @@ Public Class Page2
 #End Region
 
 #Region " Properties "
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return m_id
         End Get
@@ -266,11 +266,11 @@ Public Class Page2
         Dim conn As OleDbConnection = New OleDbConnection(connection_string)
         Try
             conn.Open()
-            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid=" & CStr(obj.Id22)
+            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid=" & CStr(obj.PrimaryKey)
             Dim comm As OleDbCommand = New OleDbCommand(qry, conn)
             Dim count As Integer = CInt(comm.ExecuteScalar)
             ' This is the same as count <> 0. Children are rows whose indexid equals the parent's
-            ' Id22.
+            ' PrimaryKey.
             Return (count = 0) = False
         Catch ex As Exception
             ' Any database error is reported as no children.
@@ -291,10 +291,10 @@ Public Class Page2
         Dim conn As OleDbConnection = New OleDbConnection(connection_string)
         Try
             conn.Open()
-            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid=" & CStr(obj.Id22)
+            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid=" & CStr(obj.PrimaryKey)
             Dim comm As OleDbCommand = New OleDbCommand(qry, conn)
             Dim count As Integer = CInt(comm.ExecuteScalar)
-            ' This is True only when no row has an indexid equal to obj.Id22, which includes an
+            ' This is True only when no row has an indexid equal to obj.PrimaryKey, which includes an
             ' empty table. Errors return False.
             Return (count = 0)
         Catch ex As Exception
@@ -330,7 +330,7 @@ Public Class PageCollection3
         If Parent Is Nothing Then Return
 
         m_filter_column = "indexid"
-        PopulateFromDB(connection_string, Parent.Id22)
+        PopulateFromDB(connection_string, Parent.PrimaryKey)
 
         ' Every loaded page gets the parent reference.
         For Each child As Page2 In Me

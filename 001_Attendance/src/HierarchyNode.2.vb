@@ -34,7 +34,7 @@ Partial Public Class HierarchyNode
     Public Property Span As Integer Implements IRecordBase.Span
         Get
             Dim cat As Category = ItemCategory(Nothing)
-            Return If(cat Is Nothing, 0, cat.Id22)
+            Return If(cat Is Nothing, 0, cat.PrimaryKey)
         End Get
         Set(ByVal value As Integer)
         End Set

@@ -284,7 +284,7 @@ Partial Public Class HierarchyNode
         Loop
         Return count
     End Function
-    Public Overrides ReadOnly Property Id22() As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IRecordBase.PrimaryKey
         Get
             Return _id
         End Get
@@ -318,7 +318,7 @@ Partial Public Class HierarchyNode
             _page = newValue
             If _page Is Nothing Then _
                 _sequence = 0 Else _
-                _sequence = _page.Id22
+                _sequence = _page.PrimaryKey
             _isModified = True
         End Set
     End Property
@@ -425,7 +425,7 @@ Partial Public Class HierarchyNode
             _group = newValue
             If _group Is Nothing Then _
                 _depth = 0 Else _
-                _depth = _group.Id22
+                _depth = _group.PrimaryKey
             _isModified = True
         End Set
     End Property
@@ -628,7 +628,7 @@ Partial Public Class HierarchyNode
     Public Property Version() As Integer Implements IRecordBase.Version
         Get
             Dim parentAccount As Account = Me.Parent
-            Return If(Not parentAccount Is Nothing, parentAccount.Id22, -1)
+            Return If(Not parentAccount Is Nothing, parentAccount.PrimaryKey, -1)
         End Get
         Set(ByVal newValue As Integer)
         End Set

@@ -110,7 +110,7 @@ Partial Public Class Entry
         Return mdt_day.ToShortDateString
     End Function
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return mint_ID
         End Get
@@ -215,10 +215,10 @@ Public Class EntryCollection
 
     Public Sub CopyFrom(ByVal ConnectionString As String, ByVal Schedule As ScheduleEntry)
         If Schedule Is Nothing Then Throw New Exception(EmbeddedStrings.ReadString(9649))
-        ' Skips the load when any entry's PageNumber already equals Schedule.Id22, so copying the
+        ' Skips the load when any entry's PageNumber already equals Schedule.PrimaryKey, so copying the
         ' same schedule twice adds nothing.
         If Not ContainsId(Schedule) Then
-            Dim oEntries As New EntryCollection(ConnectionString, Schedule.Id22)
+            Dim oEntries As New EntryCollection(ConnectionString, Schedule.PrimaryKey)
             For Each oitem As Entry In oEntries
                 If oitem IsNot Nothing Then Me.AddUnique(oitem)
             Next
@@ -234,7 +234,7 @@ Public Class EntryCollection
 
     Public Function ContainsId(ByVal Schedule As ScheduleEntry) As Boolean
         For Each oitem As Entry In Me
-            If oitem.PageNumber = Schedule.Id22 Then Return True
+            If oitem.PageNumber = Schedule.PrimaryKey Then Return True
         Next
         Return False
     End Function

@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.ComponentModel
 
 ''' <summary>
-''' Base for records that track new, changed and deleted state and compare by Id22.
+''' Base for records that track new, changed and deleted state and compare by PrimaryKey.
 ''' </summary>
 Public MustInherit Class KeyedItem(Of cCloneableType)
     Implements ICloneable
@@ -16,16 +16,16 @@ Public MustInherit Class KeyedItem(Of cCloneableType)
     Protected _isNew As Boolean = False
     Protected _isDeleted As Boolean = False
 
-    Public MustOverride ReadOnly Property Id22 As Integer
+    Public MustOverride ReadOnly Property PrimaryKey As Integer
 
     Public Shared Function AreEqual(ByVal m1 As Object, m2 As Object) As Boolean
         If Not m1 Is Nothing AndAlso Not m2 Is Nothing Then
-            ' Both values must be non-Nothing and of the type argument, then only Id22 decides
+            ' Both values must be non-Nothing and of the type argument, then only PrimaryKey decides
             ' equality.
             If Not TypeOf m1 Is cCloneableType OrElse Not TypeOf m2 Is cCloneableType Then Return False
 
             Dim cApp1 As KeyedItem(Of cCloneableType) = DirectCast(m1, KeyedItem(Of cCloneableType)), cApp2 As KeyedItem(Of cCloneableType) = DirectCast(m2, KeyedItem(Of cCloneableType))
-            If cApp1.Id22 = cApp2.Id22 Then Return True
+            If cApp1.PrimaryKey = cApp2.PrimaryKey Then Return True
         End If
 
         Return False

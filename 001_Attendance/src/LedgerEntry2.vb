@@ -220,7 +220,7 @@ Public Class LedgerEntry2
         _Group = nuevo
         If nuevo IsNot Nothing Then
             nuevo.AddEntry(Me)
-            _GroupId = nuevo.Id22
+            _GroupId = nuevo.PrimaryKey
         End If
     End Sub
 
@@ -389,7 +389,7 @@ Public Class LedgerEntry2
     ''' Obtiene el Id del registro en la base de datos
     ''' </summary>
     ''' <remarks></remarks>
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return _Id
         End Get
@@ -424,7 +424,7 @@ Public Class LedgerEntry2
             _LinkedItem = value
             ' The link id follows the item only when the item has a positive id. This setter does
             ' not mark the entry dirty.
-            If value IsNot Nothing AndAlso value.Id22 > 0 Then _LinkId = value.Id22
+            If value IsNot Nothing AndAlso value.PrimaryKey > 0 Then _LinkId = value.PrimaryKey
         End Set
     End Property
 
@@ -522,8 +522,8 @@ Public Class LedgerEntry2
         Set(ByVal value As AccountRecord)
             ' Clearing the group, or giving a group without a positive id, resets GroupId to 0.
             _Group = value
-            If value IsNot Nothing AndAlso value.Id22 > 0 Then
-                _GroupId = value.Id22
+            If value IsNot Nothing AndAlso value.PrimaryKey > 0 Then
+                _GroupId = value.PrimaryKey
             Else
                 _GroupId = 0
             End If

@@ -54,7 +54,7 @@ Public Class AccountRecordCollection
             conn.Open()
             Dim cmd As New OleDbCommand("SELECT * FROM AccountRecord WHERE [" & EmbeddedStrings.ReadString(6095) & "]=? AND [" & EmbeddedStrings.ReadString(6131) & "]=?", conn)
             cmd.Parameters.Add("sequence", OleDbType.Integer).Value = sequence
-            cmd.Parameters.Add("branch", OleDbType.Integer).Value = owner.Id22
+            cmd.Parameters.Add("branch", OleDbType.Integer).Value = owner.PrimaryKey
             Dim reader As OleDbDataReader = cmd.ExecuteReader()
             While reader.Read()
                 Dim record As New AccountRecord(reader, False, True)

@@ -173,7 +173,7 @@ Partial Public Class PageCache
                 Return EmbeddedStrings.ReadString(26506)
         End Select
     End Function
-    Public Overrides ReadOnly Property Id22() As Integer Implements IContact.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IContact.PrimaryKey
         Get
             Return _id
         End Get
@@ -698,7 +698,7 @@ Partial Public Class PageCache
         If linkedItem Is Nothing Then Exit Sub
         If _entryList Is Nothing Then _entryList = New ChargeLookup
         'The collection only holds distinct copies, so skip an account that is already linked
-        If _entryList.Contains(linkedItem) OrElse _entryList.GetById(linkedItem.Id22) IsNot Nothing Then Exit Sub
+        If _entryList.Contains(linkedItem) OrElse _entryList.GetById(linkedItem.PrimaryKey) IsNot Nothing Then Exit Sub
         _entryList.AddUnique(linkedItem)
     End Sub
     Public Sub AddItem(ByVal item As IActivatable)
@@ -712,13 +712,13 @@ Partial Public Class PageCache
         _entryList.Remove(linkedItem)
     End Sub
     ''' <summary>
-    ''' Invalid records, and records whose Id22 is already present, are skipped, so the list holds
+    ''' Invalid records, and records whose PrimaryKey is already present, are skipped, so the list holds
     ''' at most one record per id.
     ''' </summary>
     Public Sub AddResolver(ByVal record As AccountRecord)
         If record Is Nothing OrElse Not record.IsValid Then Exit Sub
         If _resolverList Is Nothing Then _resolverList = New AccountRecordCollection
-        If _resolverList.GetById(record.Id22) IsNot Nothing Then Exit Sub
+        If _resolverList.GetById(record.PrimaryKey) IsNot Nothing Then Exit Sub
         _resolverList.AddUnique(record)
     End Sub
     Public Sub SetResolver(ByVal strConnection As String, ByVal intSequence As Integer)

@@ -6,7 +6,7 @@ Partial Public Class PageCollection2
         For Each record In Me
             ' A record matches by the same Owner object or by id, so records whose Owner is not
             ' yet linked still count.
-            If (record.Owner Is owner) OrElse (record.SessionId = owner.Id22) Then
+            If (record.Owner Is owner) OrElse (record.SessionId = owner.PrimaryKey) Then
                 Return True
             End If
         Next
@@ -40,7 +40,7 @@ Partial Public Class PageCollection2
         End If
         For Each record In Me
             ' Only the id is compared here, and the first match wins.
-            If record.SessionId = owner.Id22 Then
+            If record.SessionId = owner.PrimaryKey Then
                 Return record
             End If
         Next

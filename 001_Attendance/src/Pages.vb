@@ -44,7 +44,7 @@ Public Class PageItemCollection
         ' separator.
         For Each item As Category In items
             If item IsNot Nothing Then
-                result = result & item.Id22.ToString() & EmbeddedStrings.ReadString(17027)
+                result = result & item.PrimaryKey.ToString() & EmbeddedStrings.ReadString(17027)
             End If
         Next
 
@@ -268,8 +268,8 @@ Public Class Page3
         End If
 
         ' A category counts as already present if the same instance or any category with the
-        ' same Id22 is in the list.
-        If mItems.Contains(item) OrElse mItems.GetById(item.Id22) IsNot Nothing Then
+        ' same PrimaryKey is in the list.
+        If mItems.Contains(item) OrElse mItems.GetById(item.PrimaryKey) IsNot Nothing Then
             Return
         End If
 
@@ -285,7 +285,7 @@ Public Class Page3
         End If
 
         ' Returns early only when neither the instance nor its id is present.
-        If Not mItems.Contains(item) AndAlso mItems.GetById(item.Id22) Is Nothing Then
+        If Not mItems.Contains(item) AndAlso mItems.GetById(item.PrimaryKey) Is Nothing Then
             Return
         End If
 
@@ -294,7 +294,7 @@ Public Class Page3
 
 #Region "Properties"
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return mID
         End Get

@@ -152,7 +152,7 @@ Public Class PayPeriod
         Next
 
         'Create the statement for this period
-        Me.Statement = New RecordCollection2(sConnectionstring, Me.Id22)
+        Me.Statement = New RecordCollection2(sConnectionstring, Me.PrimaryKey)
 
         Me.Statement.LinkAccounts(rcItems)
 
@@ -228,7 +228,7 @@ Public Class PayPeriod
         Me.PaidTotal = tmpTotalAmount
     End Sub
 
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return m_AccountID
         End Get
@@ -281,7 +281,7 @@ Public Class PayPeriod
         Dim pDays As New OleDbParameter(EmbeddedStrings.ReadString(59824), OleDbType.UnsignedTinyInt)
         pDays.Value = Me.Days
         Dim pID As New OleDbParameter(EmbeddedStrings.ReadString(59815), OleDbType.Integer)
-        pID.Value = Me.Id22
+        pID.Value = Me.PrimaryKey
 
         Dim sql As String = ""
 

@@ -121,9 +121,9 @@ Public Class PayPeriodCollection
         End If
 
         ' The new period is never finalized and takes its PeriodNumber from
-        ' scheduleEntry.Id22, not from the prior period. scheduleEntry is read here on every
+        ' scheduleEntry.PrimaryKey, not from the prior period. scheduleEntry is read here on every
         ' path, so it must be supplied.
-        Return New PayPeriod With {.IsFinalized = False, .StartDate = nsd, .EndDate = ned, .PeriodNumber = scheduleEntry.Id22}
+        Return New PayPeriod With {.IsFinalized = False, .StartDate = nsd, .EndDate = ned, .PeriodNumber = scheduleEntry.PrimaryKey}
     End Function
 
     Public Shared Function FindFirstOverlappingPeriod(ByVal sourcepaperiods As PayPeriodCollection, ByVal targetPayPeriod As PayPeriod) As PayPeriod
@@ -137,9 +137,9 @@ Public Class PayPeriodCollection
         End If
 
         ' Both ends are inclusive, so periods sharing a single day count as overlapping. A
-        ' period with the target's Id22 is never matched, and the earliest-starting overlap is
+        ' period with the target's PrimaryKey is never matched, and the earliest-starting overlap is
         ' returned.
-        Dim match = From pp In sourcepaperiods Order By pp.StartDate Where (pp.StartDate <= targetPayPeriod.EndDate) And (pp.EndDate >= targetPayPeriod.StartDate) And (pp.Id22 <> targetPayPeriod.Id22)
+        Dim match = From pp In sourcepaperiods Order By pp.StartDate Where (pp.StartDate <= targetPayPeriod.EndDate) And (pp.EndDate >= targetPayPeriod.StartDate) And (pp.PrimaryKey <> targetPayPeriod.PrimaryKey)
 
         Return match.FirstOrDefault
 
@@ -156,7 +156,7 @@ Public Class PayPeriodCollection
         End If
 
         ' There is nothing to compare when the only period is the target itself.
-        If sourcepaperiods.Count = 0 OrElse (sourcepaperiods.Count = 1 And sourcepaperiods(0).Id22 = TargetPayPeriod.Id22) Then
+        If sourcepaperiods.Count = 0 OrElse (sourcepaperiods.Count = 1 And sourcepaperiods(0).PrimaryKey = TargetPayPeriod.PrimaryKey) Then
             Return Nothing
         End If
 

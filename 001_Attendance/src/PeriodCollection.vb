@@ -45,7 +45,7 @@ Public Class PeriodCollection
         If HasOwner(entry) Then
             target = Me
         Else
-            target = New PeriodCollection(connectionString, entry.Id22)
+            target = New PeriodCollection(connectionString, entry.PrimaryKey)
             Dim node As HierarchyNode
             For Each node In target
                 If Not node Is Nothing Then Call AddUnique(node)
@@ -61,7 +61,7 @@ Public Class PeriodCollection
     Public Function HasOwner(ByVal entry As ScheduleEntry) As Boolean
         Dim node As HierarchyNode
         For Each node In Me
-            If node.Position = entry.Id22 Then Return True
+            If node.Position = entry.PrimaryKey Then Return True
         Next
         Return False
     End Function
@@ -160,7 +160,7 @@ Public Class PeriodCollection
         If entry Is Nothing Then Return result
         Dim node As HierarchyNode
         For Each node In Me
-            If node.Position = entry.Id22 Then result.AddUnique(node)
+            If node.Position = entry.PrimaryKey Then result.AddUnique(node)
         Next
         Return result
     End Function
@@ -170,7 +170,7 @@ Public Class PeriodCollection
         If callRecord Is Nothing Then Return result
         Dim node As HierarchyNode
         For Each node In Me
-            If node.Depth = callRecord.Id22 Then result.AddUnique(node)
+            If node.Depth = callRecord.PrimaryKey Then result.AddUnique(node)
         Next
         Return result
     End Function
@@ -245,7 +245,7 @@ Public Class PeriodCollection
         Try
             connection.Open()
             Dim filter As String = EmbeddedStrings.ReadString(35271) & ownerId
-            If Not accountFilter Is Nothing Then filter &= EmbeddedStrings.ReadString(10906) & accountFilter.Id22
+            If Not accountFilter Is Nothing Then filter &= EmbeddedStrings.ReadString(10906) & accountFilter.PrimaryKey
             ' The date, end date and kind clauses are added only when the start year is after
             ' 2005. An omitted start date is year 1, so only the range constructor adds them.
             If startDate.Year > 2005 Then filter &= EmbeddedStrings.ReadString(35318) & startDate & EmbeddedStrings.ReadString(35363) & endDate & EmbeddedStrings.ReadString(35406) & kind

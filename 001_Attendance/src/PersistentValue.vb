@@ -75,7 +75,7 @@ Public Class PersistentValue(Of T)
 
 #Region "Public Properties"
 
-	Public Overrides ReadOnly Property Id22() As Integer
+	Public Overrides ReadOnly Property PrimaryKey() As Integer
 		Get
 			Return _id
 		End Get

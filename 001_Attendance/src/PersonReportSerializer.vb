@@ -25,14 +25,14 @@ Public MustInherit Class PersonReportSerializer
         For Each objItem As IContact In Persons
             Dim postjob As PhoneCallRecord = TryCast(objItem, PhoneCallRecord)
 
-            ' Only a PhoneCallRecord carries Id22, so other contacts are left out of the report.
+            ' Only a PhoneCallRecord carries PrimaryKey, so other contacts are left out of the report.
             If postjob Is Nothing Then
                 Continue For
             End If
 
             ' Contact is saved as the e-mail status and ContactedStatus as the telephone status;
             ' RestorePersons maps them back the same way.
-            Report.S_PersonList.AddUnique(New Platform.SerializedReport.Serialize_PersonEntry With {.PersonID = postjob.Id22, .EmailSentStatus = objItem.Contact, .TelephoneContactStatus = objItem.ContactedStatus})
+            Report.S_PersonList.AddUnique(New Platform.SerializedReport.Serialize_PersonEntry With {.PersonID = postjob.PrimaryKey, .EmailSentStatus = objItem.Contact, .TelephoneContactStatus = objItem.ContactedStatus})
         Next
     End Sub
 

@@ -15,7 +15,7 @@ Imports C1.C1PrintDocument
 
 ''' <summary>
 ''' Exports and restores the two statuses for the PhoneCallRecord items in PersonList, keyed by
-''' Id22.
+''' PrimaryKey.
 ''' </summary>
 Public MustInherit Class ReportBase
 Inherits Platform
@@ -51,7 +51,7 @@ Inherits Platform
 			
 			With Me.SerialReport.S_PersonList
 				Dim entry As New Platform.SerializedReport.Serialize_PersonEntry
-				entry.PersonID = callRecord.Id22
+				entry.PersonID = callRecord.PrimaryKey
 				' Contact goes to EmailSentStatus and ContactedStatus to
 				' TelephoneContactStatus. LoadFromReport reverses the same pairing, so change
 				' both together.
@@ -234,7 +234,7 @@ Inherits Platform
 			
 			With Me.SerialReport.S_PersonList
 				Dim entry As New Platform.SerializedReport.Serialize_PersonEntry
-				entry.PersonID = page.Id22
+				entry.PersonID = page.PrimaryKey
 				entry.EmailSentStatus = contact.Contact
 				entry.TelephoneContactStatus = contact.ContactedStatus
 				.AddUnique(entry)

@@ -7,7 +7,7 @@ Partial Public Class PhoneCallRecord
 
 
     ''' <summary>
-    ''' Stays -1 until SaveRecord stores a new record and takes the generated id. Id22, RecordExists
+    ''' Stays -1 until SaveRecord stores a new record and takes the generated id. PrimaryKey, RecordExists
     ''' and HasRelatedRecords all use this value.
     ''' </summary>
     Private recordId As Integer = -1
@@ -316,7 +316,7 @@ Partial Public Class PhoneCallRecord
         End If
     End Function
 
-    Public Overrides ReadOnly Property Id22() As Integer Implements IContact.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IContact.PrimaryKey
         Get
             Return recordId
         End Get
@@ -650,7 +650,7 @@ Partial Public Class PhoneCallRecord
         Dim entryId As Integer = -1
         Dim entryIds As String = ""
         If Not IsNothing(_selectedEntry) Then
-            entryId = _selectedEntry.Id22
+            entryId = _selectedEntry.PrimaryKey
         End If
         ' Colours are stored as text in 9-character columns. Loading parses them back, falling
         ' back to White and Black.
@@ -662,7 +662,7 @@ Partial Public Class PhoneCallRecord
                 ' Each id is followed by the separator from string 17027, and one trailing
                 ' character is cut below. The separator must therefore stay a single character.
                 ' For ids 3 and 7 the loop yields 3, sep, 7, sep, and the cut leaves 3, sep, 7.
-                entryIds &= entry.Id22 & EmbeddedStrings.ReadString(17027)
+                entryIds &= entry.PrimaryKey & EmbeddedStrings.ReadString(17027)
             Next
             If entryIds.Length > 0 Then
                 entryIds = Left(entryIds, entryIds.Length - 1)
@@ -791,25 +791,25 @@ Partial Public Class PhoneCallRecord
         Dim connection As New OleDbConnection(databasePathName)
         Try
             connection.Open()
-            Dim sql As String = EmbeddedStrings.ReadString(50000) & Id22
+            Dim sql As String = EmbeddedStrings.ReadString(50000) & PrimaryKey
             Dim command As New OleDbCommand(sql, connection)
             Dim result As Object = command.ExecuteScalar()
             ' IsNumeric rejects DBNull or Nothing results before CInt runs. The first count above
             ' zero returns True, and the remaining queries are skipped.
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
-            sql = EmbeddedStrings.ReadString(50113) & Id22
+            sql = EmbeddedStrings.ReadString(50113) & PrimaryKey
             command.CommandText = sql
             result = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
-            sql = EmbeddedStrings.ReadString(50220) & Id22
+            sql = EmbeddedStrings.ReadString(50220) & PrimaryKey
             command.CommandText = sql
             result = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
-            sql = EmbeddedStrings.ReadString(50319) & Id22
+            sql = EmbeddedStrings.ReadString(50319) & PrimaryKey
             command.CommandText = sql
             result = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
-            sql = EmbeddedStrings.ReadString(50319) & Id22
+            sql = EmbeddedStrings.ReadString(50319) & PrimaryKey
             command.CommandText = sql
             result = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
@@ -827,7 +827,7 @@ Partial Public Class PhoneCallRecord
         Dim connection As New OleDbConnection(databasePathName)
         Try
             connection.Open()
-            Dim sql As String = EmbeddedStrings.ReadString(50430) & Id22
+            Dim sql As String = EmbeddedStrings.ReadString(50430) & PrimaryKey
             Dim command As New OleDbCommand(sql, connection)
             Dim result As Object = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True

@@ -27,10 +27,10 @@ Public Class RecordCollection
 	ByVal schedule As ScheduleEntry,
 	Optional ByVal nodes As NodeCollection = Nothing)
 		If schedule Is Nothing Then Throw New Exception(EmbeddedStrings.ReadString(9649))
-		' A schedule counts as loaded once any record has its Id22 as AnimalID, so repeated
+		' A schedule counts as loaded once any record has its PrimaryKey as AnimalID, so repeated
 		' calls add nothing.
 		If ContainsKey(schedule) Then Exit Sub
-		Dim cc As New RecordCollection(connectionString, schedule.Id22, -1, -1, -1)
+		Dim cc As New RecordCollection(connectionString, schedule.PrimaryKey, -1, -1, -1)
 		For Each c As ReportEntry In cc
 			If c IsNot Nothing Then AddUnique(c)
 		Next
@@ -39,7 +39,7 @@ Public Class RecordCollection
 
 	Public Function ContainsKey(ByVal schedule As ScheduleEntry) As Boolean
 		For Each record As ReportEntry In Me
-			If record.AnimalID = schedule.Id22 Then Return True
+			If record.AnimalID = schedule.PrimaryKey Then Return True
 		Next
 		Return False
 	End Function
@@ -50,7 +50,7 @@ Public Class RecordCollection
 		If _recordsPurged Then Exit Sub
 		If nodes Is Nothing Then Exit Sub
 		For Each record As ReportEntry In Me
-			If record.Id22 > 0 And record.IsAutoEdited Then
+			If record.PrimaryKey > 0 And record.IsAutoEdited Then
 				Dim callRecord As PhoneCallRecord = nodes.GetById(record.CollectionID)
 				' A CollectionID with no matching call record keeps the current link.
 				If callRecord IsNot Nothing Then record.LinkedRecord = callRecord
@@ -64,7 +64,7 @@ Public Class RecordCollection
 		' A missing schedule gives an empty collection instead of an error.
 		If schedule Is Nothing Then Return result
 		For Each record As ReportEntry In Me
-			If record.AnimalID = schedule.Id22 Then result.AddUnique(record)
+			If record.AnimalID = schedule.PrimaryKey Then result.AddUnique(record)
 		Next
 		Return result
 	End Function

@@ -54,7 +54,7 @@ Public Class RecordCollection2
 		Started = DateSerial(Started.Year, Started.Month, 1)
 
 		For Each obj In Me
-			If obj.Started = Started AndAlso obj.TypeID = AccountType.Id22 Then
+			If obj.Started = Started AndAlso obj.TypeID = AccountType.PrimaryKey Then
 				Return obj
 			End If
 		Next
@@ -91,7 +91,7 @@ Public Class RecordCollection2
 		End If
 
 		For Each obj In Me
-			If obj.TypeID <> AccountType.Id22 Then
+			If obj.TypeID <> AccountType.PrimaryKey Then
 				Continue For
 			End If
 			' Year and month are compared separately, so any day within LatestDate's month
@@ -142,7 +142,7 @@ Public Class RecordCollection2
 			Exit Sub
 		End If
 		For Each obj In Me
-			If obj.PayPeriodID = Period.Id22 Then obj.PayPeriod = Period
+			If obj.PayPeriodID = Period.PrimaryKey Then obj.PayPeriod = Period
 		Next
 	End Sub
 
@@ -239,7 +239,7 @@ Public Class RecordCollection2
 		Dim dbcon As New OleDbConnection(DBFilename)
 		Try
 			dbcon.Open()
-			Dim strSQL As String = EmbeddedStrings.ReadString(59552) & Started.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(59675) & AccountType.Id22
+			Dim strSQL As String = EmbeddedStrings.ReadString(59552) & Started.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(59675) & AccountType.PrimaryKey
 			Dim sqlCmd As New OleDbCommand(strSQL, dbcon)
 
 			' The scalar is treated as a row count, and any value above zero means the month
@@ -271,7 +271,7 @@ Public Class RecordCollection2
 		Dim ret As CallSchedule = Nothing
 		Try
 			dbcon.Open()
-			Dim strSQL As String = EmbeddedStrings.ReadString(59712) & AccountType.Id22 & EmbeddedStrings.ReadString(59310) & Started.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(17180)
+			Dim strSQL As String = EmbeddedStrings.ReadString(59712) & AccountType.PrimaryKey & EmbeddedStrings.ReadString(59310) & Started.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(17180)
 			Dim sqlCmd As New OleDbCommand(strSQL, dbcon)
 			Dim dbRead As OleDbDataReader = Nothing
 			dbRead = sqlCmd.ExecuteReader()
@@ -310,7 +310,7 @@ Public Class RecordCollection2
 			dbcon.Open()
 			' Started is used exactly as passed, without being moved to the first of the month as
 			' in LoadForMonth.
-			Dim strSQL As String = EmbeddedStrings.ReadString(59712) & AccountType.Id22 & EmbeddedStrings.ReadString(59310) & Started.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(17180)
+			Dim strSQL As String = EmbeddedStrings.ReadString(59712) & AccountType.PrimaryKey & EmbeddedStrings.ReadString(59310) & Started.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(17180)
 			Dim sqlCmd As New OleDbCommand(strSQL, dbcon)
 			Dim dbRead As OleDbDataReader = Nothing
 			dbRead = sqlCmd.ExecuteReader()

@@ -69,7 +69,7 @@ Public Class RecordEntity
 
 #End Region
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return _id
         End Get
@@ -102,7 +102,7 @@ Public Class RecordEntity
         End Get
         Set(ByVal value As Account)
             _parent = value
-            _pageCount = If(value Is Nothing OrElse value.Id22 <= 0, -1, value.Id22)
+            _pageCount = If(value Is Nothing OrElse value.PrimaryKey <= 0, -1, value.PrimaryKey)
         End Set
     End Property
 
@@ -142,7 +142,7 @@ Public Class RecordEntity
         End Get
         Set(ByVal Value As Category)
             _owner = Value
-            _version = If(_owner Is Nothing, 0, Value.Id22)
+            _version = If(_owner Is Nothing, 0, Value.PrimaryKey)
             _isModified = True
         End Set
     End Property

@@ -70,8 +70,8 @@ Public Class RecordList
         End If
         For Each page As CachedPage In entries
             ' A Nothing account means no filtering. Otherwise only pages whose Version equals
-            ' account.Id22 are kept.
-            If account Is Nothing OrElse page.Version = account.Id22 Then
+            ' account.PrimaryKey are kept.
+            If account Is Nothing OrElse page.Version = account.PrimaryKey Then
                 If Not Me.Contains(page) Then
                     Me.AddUnique(page)
                 End If
@@ -98,7 +98,7 @@ Public Class RecordList
                 If node.Children IsNot Nothing AndAlso node.Children.Count > 0 Then
                     For Each page As CachedPage In node.Children
                         Dim child As IActivatable = page
-                        If account Is Nothing OrElse child.Version = account.Id22 Then
+                        If account Is Nothing OrElse child.Version = account.PrimaryKey Then
                             If Not Me.Contains(child) Then
                                 Me.AddUnique(child)
                             End If

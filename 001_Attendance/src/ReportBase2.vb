@@ -41,7 +41,7 @@ Public MustInherit Class ReportBase2
 
                     Dim mo As SerializedReport.Serialize_PersonList = CurrentReport.S_PersonList
                     Dim mn As New SerializedReport.Serialize_PersonEntry
-                    mn.PersonID = mcPerson.Id22
+                    mn.PersonID = mcPerson.PrimaryKey
                     mn.EmailSentStatus = md.Contact
                     mn.TelephoneContactStatus = md.ContactedStatus
                     mo.AddUnique(mn)

@@ -21,7 +21,7 @@ Public Class ReportEntry
         If TypeOf reader("IsAutoEdited") Is Boolean Then IsAutoEdited = CBool(reader("IsAutoEdited"))
     End Sub
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return _id
         End Get

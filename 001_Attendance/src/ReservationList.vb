@@ -55,7 +55,7 @@ Public Class ReservationList
         If HasItemForOwner(Entry) Then
             Source = Me
         Else
-            Source = New ReservationList(ConStr, Entry.Id22)
+            Source = New ReservationList(ConStr, Entry.PrimaryKey)
             For Each JM In Source
                 If JM IsNot Nothing Then
                     AddUnique(JM)
@@ -70,7 +70,7 @@ Public Class ReservationList
 
     Function HasItemForOwner(JM As ScheduleEntry) As Boolean
         For Each Entity In Me
-            If Entity.JobID = JM.Id22 Then
+            If Entity.JobID = JM.PrimaryKey Then
                 Return True
             End If
         Next
@@ -167,7 +167,7 @@ Public Class ReservationList
             Return Result
         Else
             For Each Entity In Me
-                If Entity.JobID = JM.Id22 Then
+                If Entity.JobID = JM.PrimaryKey Then
                     Result.AddUnique(Entity)
                 End If
             Next
@@ -180,7 +180,7 @@ Public Class ReservationList
             Return Result
         Else
             For Each Entity In Me
-                If Entity.EmployeeID = Rec.Id22 Then
+                If Entity.EmployeeID = Rec.PrimaryKey Then
                     Result.AddUnique(Entity)
                 End If
             Next
@@ -285,7 +285,7 @@ Public Class ReservationList
             Con.Open()
             SQL = EmbeddedStrings.ReadString(35271) & JobID
             If Not JFID Is Nothing Then
-                SQL = SQL + EmbeddedStrings.ReadString(10906) & JFID.Id22
+                SQL = SQL + EmbeddedStrings.ReadString(10906) & JFID.PrimaryKey
 
             End If
             ' An omitted Date defaults to 1 Jan 0001, so the two- and three-argument constructors

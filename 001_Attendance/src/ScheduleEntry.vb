@@ -182,17 +182,17 @@ Public Class ScheduleEntry
 
         Dim intCount As Integer = 0
         Try
-            Dim colReservations As New ReservationList(strPath, SourceDB.Id22)
-            Dim colPeriods As New PeriodCollection(strPath, SourceDB.Id22)
-            Dim colRecords As New RecordCollection(strPath, SourceDB.Id22, -1, -1, -1)
+            Dim colReservations As New ReservationList(strPath, SourceDB.PrimaryKey)
+            Dim colPeriods As New PeriodCollection(strPath, SourceDB.PrimaryKey)
+            Dim colRecords As New RecordCollection(strPath, SourceDB.PrimaryKey, -1, -1, -1)
             ' The target's linked records are removed first so the copies don't sit beside old
             ' ones. This delete stays in effect even if a copy below fails.
-            If DeleteEntry(strPath, TargetDB.Id22) < 0 Then Return -1 ' failed
+            If DeleteEntry(strPath, TargetDB.PrimaryKey) < 0 Then Return -1 ' failed
 
             For Each srcAttachment As Attachment In colReservations
                 Dim NewAttachment As New Attachment
                 Attachment.CopyFrom(NewAttachment, srcAttachment)
-                NewAttachment.Position = TargetDB.Id22
+                NewAttachment.Position = TargetDB.PrimaryKey
                 ' Start walks forward from the target's start and end walks backward from its end,
                 ' so both land inside the target range when that range spans at least a week.
                 NewAttachment.ScheduledStart(Nothing) = AdvanceToWeekday(NewAttachment.Rank, TargetDB.StartDate, False)
@@ -206,7 +206,7 @@ Public Class ScheduleEntry
             For Each srcNode As HierarchyNode In colPeriods
                 Dim NewNode As New HierarchyNode
                 HierarchyNode.CopyFrom(NewNode, srcNode)
-                NewNode.Position = TargetDB.Id22
+                NewNode.Position = TargetDB.PrimaryKey
                 NewNode.ValidFrom(Nothing) = AdvanceToWeekday(NewNode.Rank, TargetDB.StartDate, False)
                 NewNode.ValidTo(Nothing) = AdvanceToWeekday(NewNode.Rank, TargetDB.EndDate, True)
                 NewNode.IsExcluded(Nothing) = False
@@ -217,7 +217,7 @@ Public Class ScheduleEntry
             For Each srcReport As ReportEntry In colRecords
                 Dim NewReport As New ReportEntry
                 ReportEntry.CopyFrom(NewReport, srcReport)
-                NewReport.Position = TargetDB.Id22
+                NewReport.Position = TargetDB.PrimaryKey
                 NewReport.Save(strPath)
                 intCount = intCount + 1
             Next
@@ -525,7 +525,7 @@ Public Class ScheduleEntry
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return mintPKID
         End Get

@@ -11,7 +11,7 @@ Public Class Batch
 
     Private _id As Integer = -1
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return _id
         End Get

@@ -109,7 +109,7 @@ Public Class Student
         ScheduleDays = PeopleStore.Text(row("ScheduleDays"))
     End Sub
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return m_Id
         End Get

@@ -93,7 +93,7 @@ Public Class SummaryTableBuilder
                 Try
                     modificadoAllServicios = ScheduleEntry.FindByDate(IdReporte, ofe.StartDate)
                     If Not modificadoAllServicios Is Nothing Then
-                        menus = New MenuCollection(IdReporte, modificadoAllServicios.Id22)
+                        menus = New MenuCollection(IdReporte, modificadoAllServicios.PrimaryKey)
                     End If
                 Catch ex As Exception
                     ' A failed lookup discards the whole table instead of returning partial
@@ -139,7 +139,7 @@ Public Class SummaryTableBuilder
                     End If
                     ' Rows.Contains checks the primary key set in CreateSummaryTable, so a row is
                     ' appended only once and later periods update it in place.
-                    If Not val.Rows.Contains(deltaFila.Id22) Then
+                    If Not val.Rows.Contains(deltaFila.PrimaryKey) Then
                         val.Rows.Add(deltaFilaPrevia)
                     End If
                 Next
@@ -236,7 +236,7 @@ Public Class SummaryTableBuilder
         filaApoyo(EmbeddedStrings.ReadString(11604)) = grupo
         filaApoyo(EmbeddedStrings.ReadString(11621)) = DP.Postcode
 
-        filaApoyo(EmbeddedStrings.ReadString(17243)) = DP.Id22
+        filaApoyo(EmbeddedStrings.ReadString(17243)) = DP.PrimaryKey
         ' The totals must start at zero because AddTotals reads them with CInt and CDec, which
         ' fail on the DBNull of a new row.
         filaApoyo(EmbeddedStrings.ReadString(75991)) = 0

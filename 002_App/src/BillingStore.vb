@@ -79,7 +79,7 @@ Friend Module BillingStore
         Try
             Return CInt(item.Id)
         Catch ex As MissingMemberException
-            Return CInt(item.Id22)
+            Return CInt(item.PrimaryKey)
         End Try
     End Function
 End Module

@@ -58,7 +58,7 @@ Partial Friend Class Dispatcher
         entry.EndDate = EndDate
         If _isDeleted Then entry.MarkDeleted()
         entry.Save(connection)
-        Id = entry.Id22
+        Id = entry.PrimaryKey
     End Sub
 
     Protected Overrides Sub SaveEdit()

@@ -31,7 +31,7 @@ Friend Class LessonEditDialog
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         If _isNewRecord Then
-            _editedRecord = New IExclusion With {.IsNew = True, .DayOfWeek = _initialDayOfWeek, .Teacher = _currentTeacher, .CategoryId = _selectedOwner.Id22, .CodeId = AppContext.Codes.Id}
+            _editedRecord = New IExclusion With {.IsNew = True, .DayOfWeek = _initialDayOfWeek, .Teacher = _currentTeacher, .CategoryId = _selectedOwner.PrimaryKey, .CodeId = AppContext.Codes.Id}
             _startSlot.Value = _lessonIndex
             _endSlot.Value = _recordVersion
         Else

@@ -42,13 +42,13 @@ Public Class PageEditorForm
     End Property
     Public Property SelectedPageId As Int32
         Get
-            If Me.m_CV_Selected Is Nothing Then Return -1 Else Return Me.m_CV_Selected.Id22
+            If Me.m_CV_Selected Is Nothing Then Return -1 Else Return Me.m_CV_Selected.PrimaryKey
         End Get
         Set(ByVal value As Int32)
             If value <= 0 Then Return
             For Each r As Row In PageGrid.Rows
                 Dim rSelected As Category = TryCast(r(1), Category)
-                If Not (rSelected Is Nothing) AndAlso (rSelected.Id22 = value) Then
+                If Not (rSelected Is Nothing) AndAlso (rSelected.PrimaryKey = value) Then
                     PageGrid.Row = r.Index
                     Return
                 End If

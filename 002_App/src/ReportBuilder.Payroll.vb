@@ -26,20 +26,20 @@ Partial Friend Class ReportBuilder
         Dim allIncluded As Boolean = True
         For Each p As DataExporter In Items
             Dim statement As RecordCollection2 = p.Statement
-            If statement Is Nothing Then statement = New RecordCollection2(Company.Connection, p.Id22)
+            If statement Is Nothing Then statement = New RecordCollection2(Company.Connection, p.PrimaryKey)
             Dim counted As New List(Of Integer)
             For Each r As CallSchedule In statement
                 Dim teacher As Teacher = Columns.FindById(r.TypeID)
                 If teacher Is Nothing OrElse counted.Contains(r.TypeID) Then Continue For
                 counted.Add(r.TypeID)
                 Dim row As DataRow = Nothing
-                If Not rows.TryGetValue(teacher.Id22, row) Then
+                If Not rows.TryGetValue(teacher.PrimaryKey, row) Then
                     row = t.NewRow()
                     row(StringTable.GetString(14342)) = teacher.FullName
                     row("lot_group") = teacher.FullName
                     row(StringTable.GetString(14668)) = teacher.Reference
                     row(StringTable.GetString(14679)) = teacher.FullName
-                    rows.Add(teacher.Id22, row)
+                    rows.Add(teacher.PrimaryKey, row)
                     t.Rows.Add(row)
                 End If
                 Dim values As Object() = {r.Active, r.Earned, r.Inactive, r.Tax, r.Active + r.Inactive, r.Deduction, r.Benefit, r.PeriodAmount}

@@ -7,7 +7,7 @@ Friend Class Selector
 
     Public Sub New(ByVal connection As String, Optional ByVal limit As Integer = -1)
         For Each entry As ScheduleEntry In New RecordCollection4(connection, limit)
-            Add(New Dispatcher With {.Id = entry.Id22, .Name = entry.Title, .StartDate = entry.StartDate, .EndDate = entry.EndDate, .IsLoaded = True})
+            Add(New Dispatcher With {.Id = entry.PrimaryKey, .Name = entry.Title, .StartDate = entry.StartDate, .EndDate = entry.EndDate, .IsLoaded = True})
         Next
     End Sub
 

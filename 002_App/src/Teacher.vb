@@ -90,7 +90,7 @@ Public Class Teacher
         Return d.ToString(Globalization.CultureInfo.InvariantCulture)
     End Function
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return m_Id
         End Get

@@ -24,8 +24,8 @@ Public Class DataLayerTests
         Dim cs = NewDatabase()
         Dim staff As New Page2 With {.Name = "Piano", .ModifiedDate = #3/1/2027#, .Status = Page2.Status2.Review}
         staff.Save(cs)
-        Assert.True(staff.Id22 > 0)
-        Dim loaded As New Page2(cs, staff.Id22)
+        Assert.True(staff.PrimaryKey > 0)
+        Dim loaded As New Page2(cs, staff.PrimaryKey)
         Assert.True(loaded.IsValid)
         Assert.Equal("Piano", loaded.Name)
         Assert.Equal(#3/1/2027#, loaded.ModifiedDate)
@@ -40,7 +40,7 @@ Public Class DataLayerTests
         Dim weekly As New CacheEntry With {.PageNumber = 40, .Timestamp = #3/17/2027#, .Kind = CacheEntry.EntryKind.Alternate, .Enabled = True}
         weekly.Save(cs)
         Call New CacheEntry With {.PageNumber = 20, .Timestamp = #9/1/2027#}.Save(cs)
-        Dim loaded As New CacheEntry(cs, weekly.Id22)
+        Dim loaded As New CacheEntry(cs, weekly.PrimaryKey)
         Assert.True(loaded.IsValid)
         Assert.Equal(40, loaded.PageNumber)
         Assert.Equal(CacheEntry.EntryKind.Alternate, loaded.Kind)
@@ -75,7 +75,7 @@ Public Class DataLayerTests
         Dim cs = NewDatabase()
         Dim holiday As New Entry With {.Date = #12/25/2027 10:30:00 AM#, .PageNumber = 12}
         holiday.Save(cs)
-        Dim loaded As New Entry(cs, holiday.Id22)
+        Dim loaded As New Entry(cs, holiday.PrimaryKey)
         Assert.True(loaded.IsLoaded)
         Assert.Equal(#12/25/2027#, loaded.Date)
         Assert.True(EntryCollection.HasEntryOn(cs, #12/25/2027 6:00:00 PM#))
@@ -160,7 +160,7 @@ Public Class DataLayerTests
         Assert.Equal(137D, period.CalculateTotals())
         Assert.Equal(4, period.TotalCount)
         period.Statement.LoadNested(cs)
-        Assert.Equal(3, period.Statement.Select(Function(r) r.Id22).Where(Function(id) id > 0).Distinct().Count())
+        Assert.Equal(3, period.Statement.Select(Function(r) r.PrimaryKey).Where(Function(id) id > 0).Distinct().Count())
     End Sub
 
     <Fact>
@@ -226,12 +226,12 @@ Public Class DataLayerTests
         staff.Save(cs)
         staff.Name = "Violin"
         staff.Save(cs)
-        Assert.Equal("Violin", New Page2(cs, staff.Id22).Name)
+        Assert.Equal("Violin", New Page2(cs, staff.PrimaryKey).Name)
         Dim group As New CacheEntry With {.PageNumber = 10}
         group.Save(cs)
         group.MarkDeleted()
         group.Save(cs)
-        Assert.False(New CacheEntry(cs, group.Id22).IsValid)
+        Assert.False(New CacheEntry(cs, group.PrimaryKey).IsValid)
         Assert.False(New Page2(cs, 999).IsValid)
     End Sub
 
@@ -240,7 +240,7 @@ Public Class DataLayerTests
         Dim cs = NewDatabase()
         Dim holiday As New Entry With {.Date = #7/1/2027#}
         holiday.Save(cs)
-        Dim elsewhere As New Entry(cs, holiday.Id22)
+        Dim elsewhere As New Entry(cs, holiday.PrimaryKey)
         elsewhere.MarkDeleted()
         elsewhere.Save(cs)
         holiday.Date = #7/2/2027#

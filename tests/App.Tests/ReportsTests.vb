@@ -9,7 +9,7 @@ Public Class ReportsTests
         Dim cs = DataLayerTests.NewDatabase()
         Dim ann As New Teacher With {.FirstName = "Ann", .LastName = "Lee", .Reference = "T1"}
         ann.Save(cs)
-        Dim line As New CallSchedule With {.TypeID = ann.Id22, .Earned = 120D, .Tax = 20D, .Active = 3, .Included = False}
+        Dim line As New CallSchedule With {.TypeID = ann.PrimaryKey, .Earned = 120D, .Tax = 20D, .Active = 3, .Included = False}
         line.Calculate()
         Dim period As New DataExporter With {.StartDate = #3/1/2027#, .EndDate = #3/31/2027#, .Statement = New RecordCollection2()}
         period.Statement.Add(line)

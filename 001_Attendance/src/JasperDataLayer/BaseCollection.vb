@@ -6,7 +6,7 @@ Imports System.Collections.ObjectModel
 
 Namespace Global.JasperDataLayer
 ''' <summary>
-''' Collection that skips Nothing and repeated items, and finds records by a positive Id22.
+''' Collection that skips Nothing and repeated items, and finds records by a positive PrimaryKey.
 ''' </summary>
 <Serializable()> _
 Public Class BaseCollection(Of ItemType)
@@ -16,7 +16,7 @@ Public Class BaseCollection(Of ItemType)
 
     Public Sub AddUnique(ByVal Item As ItemType)
         If Item Is Nothing Then Exit Sub
-        ' Repeats are judged by the item's Equals, not by Id22.
+        ' Repeats are judged by the item's Equals, not by PrimaryKey.
         If Not Me.Contains(Item) Then Me.Add(Item)
     End Sub
 
@@ -33,23 +33,23 @@ Public Class BaseCollection(Of ItemType)
         If id <= 0 Then Return Nothing
 
         For Each item As ItemType In Me
-            ' The first of these kinds the item implements decides which Id22 is compared. Items
+            ' The first of these kinds the item implements decides which PrimaryKey is compared. Items
             ' of none of these kinds are skipped.
             Dim cHelper = TryCast(CType(item, Object), KeyedItem(Of ItemType))
             If cHelper IsNot Nothing Then
-                If cHelper.Id22 = id Then Return item
+                If cHelper.PrimaryKey = id Then Return item
             Else
                 Dim cRanked = TryCast(CType(item, Object), IRankedItem)
                 If cRanked IsNot Nothing Then
-                    If cRanked.Id22 = id Then Return item
+                    If cRanked.PrimaryKey = id Then Return item
                 Else
                     Dim cRecord = TryCast(CType(item, Object), IRecordBase)
                     If cRecord IsNot Nothing Then
-                        If cRecord.Id22 = id Then Return item
+                        If cRecord.PrimaryKey = id Then Return item
                     Else
                         Dim cSchedulable = TryCast(CType(item, Object), ISchedulable)
                         If cSchedulable IsNot Nothing Then
-                            If cSchedulable.Id22 = id Then Return item
+                            If cSchedulable.PrimaryKey = id Then Return item
                         End If
                     End If
                 End If
