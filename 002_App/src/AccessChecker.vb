@@ -1,7 +1,7 @@
 Imports Mono.Data.Sqlite
 
 ' The rights a command asks of the user. The main window enables the commands that ask Write by
-' the View right and those that ask Admin by the Edit right (MainForm2.Refresh2): they are those rights.
+' the View right and those that ask Admin by the Edit right (MainForm2.RefreshPermissions): they are those rights.
 Friend Enum AccessRight
     Write = AccessChecker.AccessRight.View
     Admin = AccessChecker.AccessRight.Edit

@@ -7,7 +7,7 @@ Partial Public Class AttendanceForm
         SaveButton.Enabled = Not value
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         SetReadOnly(AppContext.IsReadOnly OrElse (_currentOrder IsNot Nothing AndAlso _currentOrder.IsFinalized))
     End Sub
 

@@ -1,6 +1,6 @@
 ' The grid column of a category id.
 Partial Public Class AttendanceForm2
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         If Grid IsNot Nothing Then Grid.AllowEditing = Not (AppContext.IsReadOnly OrElse (Attendance IsNot Nothing AndAlso Attendance.IsLocked))
     End Sub
 

@@ -65,7 +65,7 @@ Partial Public Class AttendanceForm3
 
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         ' Every command below follows one rule: it is enabled only when the user has Edit access
         ' and AppContext.RememberUser is False. A new menu item needs its own line here, or it
         ' stays enabled regardless of rights.

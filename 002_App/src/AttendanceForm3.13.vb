@@ -86,7 +86,7 @@ Partial Public Class AttendanceForm3
         initializeTabGroups()
         RebuildCellFlags()
         PageRegistry.RegisterForm(Me)
-        Refresh2()
+        RefreshPermissions()
         ' Subscriptions are made only after the grids are filled.
         ChangeBroadcaster.Subscribe(Me)
         TeacherEditForm.RegisterOpenForm(Me)

@@ -40,7 +40,7 @@ Partial Public Class AttendanceForm4
     Private Sub ApplyLockState()
         With _controls
             For Each ctl As Control In .PendingControls
-                ' Editability depends only on AppContext.RememberUser, and Refresh2 applies it
+                ' Editability depends only on AppContext.RememberUser, and RefreshPermissions applies it
                 ' again.
                 .SetEditable(ctl, Not AppContext.RememberUser)
             Next
@@ -52,7 +52,7 @@ Partial Public Class AttendanceForm4
         End With
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         ApplyLockState()
         RestoreControlStates()
     End Sub
@@ -83,7 +83,7 @@ Partial Public Class AttendanceForm4
             WindowPersistence.SaveSetting(.Name, StringTable.GetString(18968), _selectedMonth)
             Call PageRegistry.UnregisterForm(Me)
         End With
-        ' Unsubscribing on close means Refresh2 is not called for this window once it is
+        ' Unsubscribing on close means RefreshPermissions is not called for this window once it is
         ' closing.
         Call ChangeBroadcaster.Unsubscribe(Me)
     End Sub

@@ -21,7 +21,7 @@ Partial Public Class BillingForm
 
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
         ' While AppContext.RememberUser is True, every edit command and the name box are locked.
         ' This runs again on each broadcast change.
@@ -86,8 +86,8 @@ Partial Public Class BillingForm
         ' Saved grid layout is applied only after the grids are populated.
         Call RestoreGridLayout()
         Call FormatEntryGrid()
-        Call Me.Refresh2()
-        ' Subscribing comes after the first Refresh2, and is undone on Closing.
+        Call Me.RefreshPermissions()
+        ' Subscribing comes after the first RefreshPermissions, and is undone on Closing.
         Call ChangeBroadcaster.Subscribe(Me)
 
         Call RestoreSplitterDistance()

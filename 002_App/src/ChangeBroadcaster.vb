@@ -68,19 +68,19 @@ Friend Module ChangeBroadcaster
     End Sub
 
     Friend Sub RefreshAll()
-        ' Refresh2 must not call Subscribe or Unsubscribe, because changing an ArrayList while it
+        ' RefreshPermissions must not call Subscribe or Unsubscribe, because changing an ArrayList while it
         ' is enumerated throws.
         For Each subscriber As ISubscriber In Subscribers
             ' Subscribe accepts Nothing once, so empty entries are skipped here.
             If subscriber IsNot Nothing Then
-                subscriber.Refresh2()
+                subscriber.RefreshPermissions()
             End If
         Next
     End Sub
 
     Public Interface ISubscriber
 
-        Sub Refresh2()
+        Sub RefreshPermissions()
 
     End Interface
 

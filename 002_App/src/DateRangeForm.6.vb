@@ -225,7 +225,7 @@ Partial Public Class DateRangeForm
 
   End Sub
 
-  Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+  Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
     ClearButton.Enabled = Not AppContext.ReadOnlyMode
     ExportButton.Enabled = Not AppContext.ReadOnlyMode
@@ -280,7 +280,7 @@ Partial Public Class DateRangeForm
     RebuildChargeGrid()
 
     ' This is applied once before subscribing so the commands match ReadOnlyMode right away.
-    Refresh2()
+    RefreshPermissions()
     ChangeBroadcaster.Subscribe(Me)
 
     UpdateColumnVisibility()

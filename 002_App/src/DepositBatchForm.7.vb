@@ -63,7 +63,7 @@ Partial Public Class DepositBatchForm
     ''' The broadcaster calls this on every data change, so the read-only state is checked again
     ''' each time.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
         DeleteButton.Enabled = Not AppContext.IsReadOnly
         CancelButton2.Enabled = Not AppContext.IsReadOnly
@@ -135,7 +135,7 @@ Partial Public Class DepositBatchForm
         InitializeLoader()
 
         ' Buttons follow the read-only setting from the start, before any broadcast arrives.
-        Refresh2()
+        RefreshPermissions()
 
         ChangeBroadcaster.Subscribe(Me)
 

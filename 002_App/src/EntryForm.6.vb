@@ -78,7 +78,7 @@ Partial Public Class EntryForm
     ''' Runs on load and on each broadcast; RememberUser disables print, apply and confirm, and
     ''' separate rights control the footer and the other two commands.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         Dim canEdit As Boolean = AccessChecker.HasRight(AppContext.CurrentUser3, AccessChecker.AccessRight.Edit)
         If AppContext.RememberUser Then
             Me.ExportLink.Text = StringTable.GetString(123361)
@@ -222,8 +222,8 @@ Partial Public Class EntryForm
         End If
         ' Ambil Pos
         Me.LoadWindowPosition()
-        Me.Refresh2()
-        ' The form subscribes only after Refresh2 has applied the current rights.
+        Me.RefreshPermissions()
+        ' The form subscribes only after RefreshPermissions has applied the current rights.
         ChangeBroadcaster.Subscribe(Me)
         IsLoading = True
     End Sub

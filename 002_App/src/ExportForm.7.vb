@@ -63,7 +63,7 @@ Partial Public Class ExportForm
 
 	End Sub
 
-	Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+	Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
 		' The button is disabled whenever RememberUser is set.
 		ActionButton.Enabled = Not AppContext.RememberUser
@@ -120,7 +120,7 @@ Partial Public Class ExportForm
 		Call WireRadioButtons()
 		' Sets the button state once before subscribing, so it is correct before any change
 		' notification arrives.
-		Call Refresh2()
+		Call RefreshPermissions()
 		ChangeBroadcaster.Subscribe(Me)
 		Dispatcher.Register(New Dispatcher.DataChangedHandler(AddressOf Initialize))
 

@@ -448,7 +448,7 @@ Public Class ExportOptionsForm
     ''' <summary>
     ''' Required by ISubscriber. A change notification has nothing to redraw on this form.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
     End Sub
 
@@ -501,11 +501,11 @@ Public Class ExportOptionsForm
 
 
         'Show report
-        Refresh2()
+        RefreshPermissions()
 
         'Subscribe to changes
         Dim subscriber As ChangeBroadcaster.ISubscriber = Me
-        ' Registers this form for change notifications, which reach Refresh2.
+        ' Registers this form for change notifications, which reach RefreshPermissions.
         ChangeBroadcaster.Subscribe(subscriber)
 
         'Show data source

@@ -67,7 +67,7 @@ Partial Public Class ConfigurationForm
     Private Sub ReleaseGroup()
 
     End Sub
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         ' Rights are recomputed first because UpdateControlStates reads CanEdit and CanView.
         Me.UpdateApplyButton()
         UpdateControlStates()

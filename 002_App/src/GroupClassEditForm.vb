@@ -528,7 +528,7 @@ Partial Public Class GroupClassEditForm
         WindowPersistence.SaveSetting(Me.Name, "ucHelpBox", UcHelpBox1.Visible)
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         Dim isAdminUser As Boolean
 
         isAdminUser = AccessChecker.HasAccess(AppContext.CurrentUser3, AccessChecker.AccessRight.Is_Access)
@@ -565,7 +565,7 @@ Partial Public Class GroupClassEditForm
 
         TeacherEditForm.RegisterOpenForm(Me)
         PageRegistry.RegisterForm(Me)
-        Refresh2()
+        RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
 
         CloneGroupClass()

@@ -198,7 +198,7 @@ Public Class HolidaysForm
         Next
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         With Me.GridHolidays
             .AllowDelete = Not AppContext.IsReadOnly
             .AllowEditing = Not AppContext.IsReadOnly
@@ -206,7 +206,7 @@ Public Class HolidaysForm
     End Sub
 
     Private Sub FormEditSomethingBase_Closing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' Stops the broadcaster from calling Refresh2 on a closed form.
+        ' Stops the broadcaster from calling RefreshPermissions on a closed form.
         ChangeBroadcaster.Unsubscribe(Me)
     End Sub
 
@@ -216,7 +216,7 @@ Public Class HolidaysForm
     ''' </summary>
     Private Sub HolidaysEdit_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Me.SetControlHelpString(Me)
-        Me.Refresh2()
+        Me.RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
         Me.Data_Set()
         Me.PayPeriodYear_Set()

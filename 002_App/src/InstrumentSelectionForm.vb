@@ -219,7 +219,7 @@ Public Class InstrumentSelectionForm
             Call Me.SetHelpStrings(child)
         Next
     End Sub
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         ' When RememberUser is true, the editing buttons are disabled.
         Me.ButtonSave.Enabled = Not AppContext.RememberUser
         Me.ButtonRemoveAll.Enabled = Not AppContext.RememberUser
@@ -241,7 +241,7 @@ Public Class InstrumentSelectionForm
         SetHelpStrings(Me)
         ' Buttons reflect the current state before change notifications start. The subscription is
         ' dropped in Form_FormClosing.
-        Me.Refresh2()
+        Me.RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
         ' Order matters: the cache is loaded before the master list is built, and the master list
         ' before the selected list hides rows in it.

@@ -192,7 +192,7 @@ Public Class ItemGridForm
     ''' <summary>
     ''' AllowAddNew is set only in BindGrid, so rights changes here do not affect adding rows.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         With Me.C1FlexGridStudios
             .AllowDelete = Not AppContext.UserCannotModify
             .AllowEditing = Not AppContext.UserCannotModify
@@ -219,7 +219,7 @@ Public Class ItemGridForm
         ' Must run before BindGrid, which reads mBindingList.
         Me.LayoutForm()
         Me.BindGrid()
-        Me.Refresh2()
+        Me.RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
     End Sub
 

@@ -414,7 +414,7 @@ Public Class LessonBookingForm3
     ''' This runs on load and through ChangeBroadcaster, so button states follow the current user's
     ''' rights.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         Dim bolEditCanContinue As Boolean = AccessChecker.HasAccess(AppContext.CurrentUser3, AccessChecker.AccessRight.EditLessons)
 
         ' Save stays disabled whenever RememberUser is set, even for users with edit rights.
@@ -473,7 +473,7 @@ Public Class LessonBookingForm3
     End Sub
 
     Private Sub LessonBookingForm3_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Pairs with Subscribe in Load, so a closed form stops receiving Refresh2 calls.
+        ' Pairs with Subscribe in Load, so a closed form stops receiving RefreshPermissions calls.
         ChangeBroadcaster.Unsubscribe(Me)
         SaveHelpBoxState()
     End Sub
@@ -499,8 +499,8 @@ Public Class LessonBookingForm3
             ' This must come before LoadBooking, which reads the student's name.
             Me.objPersonNameOnly = _currentBooking.Student
             LoadBooking()
-            Refresh2()
-            ' Subscribing after Refresh2 means the initial state is set before any broadcast
+            RefreshPermissions()
+            ' Subscribing after RefreshPermissions means the initial state is set before any broadcast
             ' arrives.
             ChangeBroadcaster.Subscribe(Me)
 

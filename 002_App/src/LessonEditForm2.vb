@@ -593,7 +593,7 @@ Partial Public Class LessonEditForm2
     ''' Called through ChangeBroadcaster when rights or settings change, so the control states are
     ''' applied again.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         ApplyAccessRights()
         ApplyControlStates()
     End Sub

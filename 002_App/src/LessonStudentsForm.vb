@@ -1025,7 +1025,7 @@ Public Class LessonStudentsForm
     ''' Also runs on broadcast changes. Save is enabled only for users with the EditArrangements
     ''' right and while RememberUser is not True.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         Dim tempbool As Boolean = AccessChecker.HasAccess(AppContext.CurrentUser3, AccessChecker.AccessRight.EditArrangements)
         Me.ButtonSave.Enabled = Not (AppContext.RememberUser = True) And tempbool
 
@@ -1056,7 +1056,7 @@ Public Class LessonStudentsForm
         End If
         ' Hidden until FillSelectedStudents picks the panel for the line type.
         LessonDetailsGroupBox.Visible = False
-        Me.Refresh2()
+        Me.RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
         Me.LoadStudentList()
         FillSelectedStudents()

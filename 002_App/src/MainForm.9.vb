@@ -128,7 +128,7 @@ Partial Public Class MainForm
         Next
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         Dim bssDB As Boolean = Permissions.HasAccess(AppContext.CurrentUser3, Permissions.AccessLevel.Full)
         Dim bssDBDelete As Boolean
         Dim bssDBModify As Boolean = Permissions.HasAccess(AppContext.CurrentUser3, Permissions.AccessLevel.Modify)

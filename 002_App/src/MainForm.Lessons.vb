@@ -19,7 +19,7 @@ Partial Public Class MainForm
         ReDim _cellHighlights(6, 66, _items.Count)
         ReDim _assignmentFlags(6, 66, _items.Count)
         InitializeView()
-        Refresh2()
+        RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
         _isReady = True
     End Sub

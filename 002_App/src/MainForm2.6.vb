@@ -154,7 +154,7 @@ Partial Public Class MainForm2
         Next
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
 
         ' The Copy item is disabled whenever the user is remembered, whatever their rights.
@@ -405,9 +405,9 @@ Partial Public Class MainForm2
                 End If
 
                 RefreshRecentFiles()
-                Refresh2()
+                RefreshPermissions()
                 ChangeBroadcaster.Subscribe(Me)
-                ' This runs after Refresh2, so UpdateControlStates sets CopyMenuItem2 last at
+                ' This runs after RefreshPermissions, so UpdateControlStates sets CopyMenuItem2 last at
                 ' startup.
                 InitializeSession()
 

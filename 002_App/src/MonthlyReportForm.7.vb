@@ -31,7 +31,7 @@ Partial Public Class MonthlyReportForm
         _endPeriodCalculator.Initialize(AppContext.Session.Connection, AppContext.Numbers, _category, _account, _department, _branch)
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         Dim hasAccess As Boolean = Permissions.HasAccess(AppContext.CurrentUser3, Permissions.AccessLevel.Supervisor)
         ' ANDing with the access check clears a checkbox restored from saved settings when the
         ' user lacks Supervisor access, so that option never stays on for them.
@@ -96,7 +96,7 @@ Partial Public Class MonthlyReportForm
 
         ' Runs after LoadSettings so the access rule overrides any restored AlternateEndDate
         ' state.
-        Refresh2()
+        RefreshPermissions()
         ' Subscribed only after the first refresh. From then on, broadcasts re-apply the access
         ' rule while the window is open.
         ChangeBroadcaster.Subscribe(Me)

@@ -48,8 +48,8 @@ Partial Public Class OptionsForm
 
 #Region "Form Interface"
 
-    Public Sub Refresh2() _
-    Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() _
+    Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         ' When RememberUser is True, all six action buttons are disabled together.
         SaveButton.Enabled = Not AppContext.RememberUser
         BtnCStrReValuat.Enabled = Not AppContext.RememberUser
@@ -124,7 +124,7 @@ Partial Public Class OptionsForm
 
         ' Sets the buttons once for the current session; after subscribing, broadcasts keep them
         ' in step.
-        Refresh2()
+        RefreshPermissions()
 
         ChangeBroadcaster.Subscribe(Me)
 

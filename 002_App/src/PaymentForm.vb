@@ -247,7 +247,7 @@ Public Class PaymentForm
     ''' Called on each broadcast change. The save button is disabled while AppContext.RememberUser
     ''' is True.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         SavePaymentButton.Enabled = Not AppContext.RememberUser
     End Sub
     Private Sub PaymentForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -267,7 +267,7 @@ Public Class PaymentForm
         If _currentPayment Is Nothing Then
             Throw New Exception(StringTable.GetString(54449))
         End If
-        Refresh2()
+        RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
         Display()
 

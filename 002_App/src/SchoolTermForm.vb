@@ -740,7 +740,7 @@ Public Class SchoolTermForm
     ''' <summary>
     ''' When AppContext.RememberUser is True, every editing action and grid editing are disabled.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
         Me.ButtonAddNewTerm.Enabled = Not AppContext.RememberUser
         Me.ButtonEmptySchedule.Enabled = Not AppContext.RememberUser
@@ -778,7 +778,7 @@ Public Class SchoolTermForm
     Private Sub SchoolTermForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         isLoaded = False
         SetHelpStrings(Me)
-        Refresh2()
+        RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
         InitSchoolTermObort()
         CurrentSchoolTerm = AppContext.Codes

@@ -413,7 +413,7 @@ Public Class StaffListForm
         ControlHelpers.HighlightMarkedText(HelpMessageBox)
     End Sub
 #End Region
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
     End Sub
 
@@ -498,7 +498,7 @@ Public Class StaffListForm
         InitGlobalStaffListOrCreateANewOne()
 
         LoadStaffListGridWithFilteredStaffInfoSelected()
-        Refresh2()
+        RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
     End Sub
 End Class

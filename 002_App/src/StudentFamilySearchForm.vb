@@ -1021,7 +1021,7 @@ Partial Public Class StudentFamilySearchForm
     End Sub
 #End Region
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
     End Sub
     Private Sub RestoreSplitterDistance()
         ' The same setting key is used by SaveSplitterDistance. A saved distance smaller than

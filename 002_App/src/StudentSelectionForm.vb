@@ -185,7 +185,7 @@ Public Class StudentSelectionForm
         mCurrentTerm = AppContext.AppDatabase.DataCache.CurrentTerm
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         ' The broadcaster calls this when permissions change while the form is open. Only the
         ' payment button follows the Read right; the profile button needs no permission.
         LaunchPaymentButton.Enabled = AccessChecker.CanLaunch(AppContext.CurrentUser, AccessChecker.AccessRight.Read)
@@ -206,7 +206,7 @@ Public Class StudentSelectionForm
     End Sub
 
     Private Sub Graduation_Profile_FormClosing(ByVal eventsender As System.Object, ByVal eventargs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Unsubscribing here stops the broadcaster from calling Refresh2 on a form that has
+        ' Unsubscribing here stops the broadcaster from calling RefreshPermissions on a form that has
         ' closed.
         ChangeBroadcaster.Unsubscribe(Me)
     End Sub
@@ -223,8 +223,8 @@ Public Class StudentSelectionForm
         ' This comes after FillGrid, which selects the first row and sets the buttons from
         ' the selection.
         LaunchPaymentButton.Enabled = AccessChecker.CanLaunch(AppContext.CurrentUser, AccessChecker.AccessRight.Read)
-        Refresh2()
-        ' Subscribing last means Refresh2 cannot run before the grid and buttons are set up.
+        RefreshPermissions()
+        ' Subscribing last means RefreshPermissions cannot run before the grid and buttons are set up.
         ChangeBroadcaster.Subscribe(Me)
         mIsLoaded = True
     End Sub

@@ -546,7 +546,7 @@ Public Class TeacherEditForm : Implements ChangeBroadcaster.ISubscriber
     ''' Called on change broadcasts as well as on Load, so saving follows the current read-only
     ''' mode.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         Me.SaveButton.Enabled = Not AppContext.ReadOnlyMode
         Me.C1CommandSave.Enabled = Not AppContext.ReadOnlyMode
 
@@ -605,7 +605,7 @@ Public Class TeacherEditForm : Implements ChangeBroadcaster.ISubscriber
         ' are zero.
         Me._clearAllFields()
         Me._showteacher()
-        Me.Refresh2()
+        Me.RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
         Me.isLoaded = True
     End Sub

@@ -580,7 +580,7 @@ Public Class TeacherListForm
         UcHelpBox1.ClearHelpText()
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
     End Sub
 

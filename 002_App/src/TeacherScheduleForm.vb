@@ -220,7 +220,7 @@ Public Class TeacherScheduleForm
 
     If spot Is Nothing Then
       ' An empty cell opens a new lesson only when AppContext.RememberUser is False, the same flag
-      ' that disables ButtonDeleteSpot in Refresh2.
+      ' that disables ButtonDeleteSpot in RefreshPermissions.
       If Not AppContext.RememberUser Then
         DefineSpot()
       End If
@@ -701,7 +701,7 @@ Public Class TeacherScheduleForm
     Next
   End Sub
 
-  Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+  Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
     ButtonDeleteSpot.Enabled = Not AppContext.RememberUser
   End Sub
 
@@ -804,7 +804,7 @@ Public Class TeacherScheduleForm
       MsgBox(StringTable.GetString(237845), MsgBoxStyle.Critical, StringTable.GetString(237682))
     End If
 
-    Refresh2()
+    RefreshPermissions()
     ChangeBroadcaster.Subscribe(Me)
 
     SetupColumns()

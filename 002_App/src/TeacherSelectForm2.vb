@@ -160,8 +160,8 @@ Public Class TeacherSelectForm2
 #End Region
 
 #Region "Public Methods"
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
-        ' Refresh2 runs on load and on every broadcast.
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
+        ' RefreshPermissions runs on load and on every broadcast.
         Me.ButtonAddTeacher.Enabled = Not AppContext.RememberUser
         Me.ButtonDeleteTeacher.Enabled = Not AppContext.RememberUser
     End Sub
@@ -196,7 +196,7 @@ Public Class TeacherSelectForm2
 
         ' The buttons get their state before subscribing, so they are correct before the first
         ' broadcast arrives.
-        Refresh2()
+        RefreshPermissions()
         ChangeBroadcaster.Subscribe(Me)
     End Sub
 #End Region

@@ -347,7 +347,7 @@ Partial Class StudentRentalsForm
     ''' Called through the change broadcaster. While RememberUser is True, add, edit and delete
     ''' are disabled.
     ''' </summary>
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         ButtonAddRental.Enabled = Not AppContext.RememberUser
         ButtonEditRental.Enabled = Not AppContext.RememberUser
         ButtonDeleteRental.Enabled = Not AppContext.RememberUser
@@ -373,7 +373,7 @@ Partial Class StudentRentalsForm
         Else
             SetDataWithCurrentStudent()
             ' Runs before the grid is filled, so the buttons start in the RememberUser state.
-            Refresh2()
+            RefreshPermissions()
             ChangeBroadcaster.Subscribe(Me)
             RefreshStudentList()
             ' ThisStudent must be set by the caller for the add dialog to open on load.

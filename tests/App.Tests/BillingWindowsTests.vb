@@ -89,7 +89,7 @@ Public Class BillingWindowsTests
                         Assert.True(f.NameTextBox.ReadOnly)
                         Assert.False(f.AddButton2.Enabled)
                         AppContext.RememberUser = False
-                        f.Refresh2()
+                        f.RefreshPermissions()
                         Assert.False(f.NameTextBox.ReadOnly)
                         f.Close()
                     End Using
