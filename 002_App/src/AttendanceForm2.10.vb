@@ -40,9 +40,9 @@ Partial Public Class AttendanceForm2
     Private Sub GridRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Grid2.RowColChange
 
 
-        ' Details are refreshed only while _isLoading is True. At any other time, row changes are
+        ' Details are refreshed only while _isLoaded is True. At any other time, row changes are
         ' ignored.
-        If _isLoading = False Then Exit Sub
+        If _isLoaded = False Then Exit Sub
 
         ' The cast gives Nothing for rows that hold no AttendanceRecord. ShowEntryDetails then
         ' hides the details box.

@@ -48,8 +48,8 @@ Partial Public Class AttendanceForm2
     End Sub
 
     Private Sub CycleAttendanceMode()
-        ' Runs only while _isLoading is True.
-        If _isLoading = False Then Exit Sub
+        ' Runs only while _isLoaded is True.
+        If _isLoaded = False Then Exit Sub
         _displayMode += 1
         ' Only 1 and 2 alternate: 2 becomes 3, which wraps to 1, and the first call from 0 gives
         ' 1.
@@ -57,7 +57,7 @@ Partial Public Class AttendanceForm2
 
         ' Cleared while the menu and command state change, so any re-entrant call stops at the
         ' guard above. It is restored before the columns are redrawn.
-        _isLoading = False
+        _isLoaded = False
         AttendanceMenuItem.Checked = False
 
         Select Case _displayMode
@@ -74,7 +74,7 @@ Partial Public Class AttendanceForm2
         ' The toolbar command mirrors the menu item's checked state.
         AttendanceCommand.Checked = AttendanceMenuItem.Checked
 
-        _isLoading = True
+        _isLoaded = True
 
         SetColumnVisibility(_displayMode)
     End Sub

@@ -61,9 +61,9 @@ Handles StartDateEdit.ValueChanged
         ' Only a Date is passed on; an empty or unparsed box leaves the view unchanged.
         If Not TypeOf CType(StartDateEdit, C1.Win.C1Input.C1TextBox).Value Is Date Then Exit Sub
 
-        ' Nothing happens while _isLoading is False; SetDate sets it to True only after a reload,
+        ' Nothing happens while _isLoaded is False; SetDate sets it to True only after a reload,
         ' never on the ApplyDate path.
-        If _isLoading = False Then Exit Sub
+        If _isLoaded = False Then Exit Sub
 
         Me.SetDate(CType(CType(StartDateEdit, C1.Win.C1Input.C1TextBox).Value, Date))
 
@@ -86,7 +86,7 @@ Handles StartDateEdit.ValueChanged
     End Sub
     ''' <summary>
     ''' A date that CanAcceptDate passes goes to ApplyDate and skips the reload, leaving CurrentDate
-    ''' and _isLoading as they were.
+    ''' and _isLoaded as they were.
     ''' </summary>
     Private Sub SetDate(ByVal value As DateTime)
 
@@ -98,7 +98,7 @@ Handles StartDateEdit.ValueChanged
         End If
         CurrentDate = value
         Dim status As AttendanceStatus = RefreshView()
-        _isLoading = True
+        _isLoaded = True
 
     End Sub
 

@@ -81,7 +81,7 @@ Partial Public Class AttendanceForm2
     ''' still be entered.
     ''' </summary>
     Private Sub OnBeforeEdit(sender As Object, e As RangeEventArgs) Handles FlexGridView.BeforeRowColChange
-        If Not _isLoading Then Exit Sub
+        If Not _isLoaded Then Exit Sub
         Dim cell As CellRange = Grid.GetCellRange(e.NewRange.r1, e.NewRange.c1)
         If _hasPendingEdit AndAlso cell.Data IsNot Nothing Then e.Cancel = True
     End Sub
@@ -89,7 +89,7 @@ Partial Public Class AttendanceForm2
     Private Sub RefreshDisplay()
         Static anchorRow As Integer = 0
         Static anchorCol As Integer = 0
-        If Not _isLoading Then Exit Sub
+        If Not _isLoaded Then Exit Sub
         Dim row As Integer = Grid.Row
         Dim col As Integer = Grid.Col
         RefreshPresenters()
@@ -237,12 +237,12 @@ Partial Public Class AttendanceForm2
     End Sub
 
     Private Sub OnPreviousWeekClick(sender As Object, e As ClickEventArgs) Handles PreviousButton.Click
-        If _isLoading Then AddDays(-7)
+        If _isLoaded Then AddDays(-7)
     End Sub
 
     Private Sub OnWeekNavigationCommand(sender As Object, e As ClickEventArgs) Handles C1CommandTBNavNextWeek.Click
         Dim days As Integer
-        If _isLoading Then
+        If _isLoaded Then
             days = 7
             ' The step becomes -7 only when the sender is PreviousButton.
             If sender Is PreviousButton Then days = days * -1
@@ -251,20 +251,20 @@ Partial Public Class AttendanceForm2
     End Sub
 
     Private Sub OnPreviousWeekKey(sender As Object, e As EventArgs) Handles LastWeekToolStripMenuItem.Click
-        If _isLoading Then AddDays(-7)
+        If _isLoaded Then AddDays(-7)
     End Sub
 
     Private Sub OnPreviousDayKey(sender As Object, e As EventArgs) Handles LastDayToolStripMenuItem.Click
-        If _isLoading Then AddDays(-1)
+        If _isLoaded Then AddDays(-1)
     End Sub
 
     Private Sub OnNextDayKey(sender As Object, e As EventArgs) Handles NextDayToolStripMenuItem.Click
-        If _isLoading Then AddDays(1)
+        If _isLoaded Then AddDays(1)
     End Sub
 
     Private Sub OnWeekNavigationKey(sender As Object, e As EventArgs) Handles NextWeekToolStripMenuItem.Click
         Dim days As Integer
-        If _isLoading Then
+        If _isLoaded Then
             days = 7
             If sender Is PreviousButton Then days = days * -1
             AddDays(days)

@@ -189,14 +189,14 @@ Partial Public Class AttendanceForm2
 
     Private Function RefreshView() As AttendanceStatus
 
-        ' _isLoading is False while the view rebuilds and True once it is done or nothing was
+        ' _isLoaded is False while the view rebuilds and True once it is done or nothing was
         ' loaded. If an exception is caught below, it stays False.
-        _isLoading = False
+        _isLoaded = False
 
         Attendance = LoadSchedule(CurrentDate)
 
         If Attendance Is Nothing Then
-            _isLoading = True
+            _isLoaded = True
             Return Nothing
         End If
 
@@ -277,7 +277,7 @@ Partial Public Class AttendanceForm2
                     Grid.Visible = False
                     ContentPanel.Visible = True
 
-                    _isLoading = True
+                    _isLoaded = True
 
                 Else
 
@@ -292,7 +292,7 @@ Partial Public Class AttendanceForm2
                 ' -1 leaves no cell selected after a reload.
                 Grid.Row = -1
                 Grid.Col = -1
-                _isLoading = True
+                _isLoaded = True
 
                 ' Refresh
                 Grid.Refresh()

@@ -156,7 +156,7 @@ Partial Public Class AttendanceForm2
     Private Renderer As TeacherCollection
     Private Context As AttendanceService
     Private _columnWidth As Integer = 100
-    Private _isLoading As Boolean = False
+    Private _isLoaded As Boolean = False
     Private _isReadOnly As Boolean = False
     Private _activeControl2 As System.Windows.Forms.Control
     Private _currentSelection As ScheduleItem
