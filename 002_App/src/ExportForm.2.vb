@@ -36,9 +36,9 @@ Partial Public Class ExportForm
     End Sub
 
     Private Sub RefreshWhenEnabled(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PeriodRadio.CheckedChanged, RadioModeB.CheckedChanged
-        ' This does nothing unless _isLoading is True. The checks in UpdateRowDetails raise this
+        ' This does nothing unless _isLoaded is True. The checks in UpdateRowDetails raise this
         ' handler, which then refreshes the selection mode.
-        If Not Me._isLoading Then Return
+        If Not Me._isLoaded Then Return
         Me.UpdateSelectionMode()
     End Sub
 
@@ -58,7 +58,7 @@ Partial Public Class ExportForm
     End Sub
 
     Private Sub SelectRadioPeriod(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If Not Me._isLoading Then Return
+        If Not Me._isLoaded Then Return
         Dim radio As RadioButton = TryCast(sender, RadioButton)
         If radio Is Nothing Then Return
 
@@ -105,10 +105,10 @@ Partial Public Class ExportForm
 
     Private Sub UpdateRadioFont(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If Not TypeOf sender Is RadioButton Then Return
-        If Not Me._isLoading Then Return
-        ' The flag is cleared while the font changes so that handlers gated on _isLoading return
+        If Not Me._isLoaded Then Return
+        ' The flag is cleared while the font changes so that handlers gated on _isLoaded return
         ' early during the change. It is restored to True afterwards.
-        Me._isLoading = False
+        Me._isLoaded = False
 
         With DirectCast(sender, RadioButton)
             If .Checked Then
@@ -118,7 +118,7 @@ Partial Public Class ExportForm
             End If
         End With
 
-        Me._isLoading = True
+        Me._isLoaded = True
     End Sub
 
     Private Sub ResetFilters(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -150,7 +150,7 @@ Partial Public Class ExportForm
     End Sub
 
     Private Sub RefreshOnKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FilterTextBox.KeyUp, SearchBox.KeyUp
-        If Me._isLoading Then Me.ApplyFilter()
+        If Me._isLoaded Then Me.ApplyFilter()
     End Sub
 
     Private Sub ReloadGrid(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrimaryButton.Click
@@ -198,7 +198,7 @@ Partial Public Class ExportForm
         Me._selectedPage = Nothing
         Me._batchSelection = Nothing
 
-        If Not Me._isLoading Then
+        If Not Me._isLoaded Then
 
             Me.HeaderPanel.Visible = False
             Me.OptionsGroup.Visible = False
@@ -242,7 +242,7 @@ Partial Public Class ExportForm
                 Me.UpdateMenuState(status)
 
                 Select Case status
-                    ' Setting Checked here raises RefreshWhenEnabled. _isLoading is True at this
+                    ' Setting Checked here raises RefreshWhenEnabled. _isLoaded is True at this
                     ' point, so that handler updates the selection mode.
                     Case Is = PageStatus.Running
                         Me.PeriodRadio.Enabled = True

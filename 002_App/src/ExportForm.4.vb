@@ -5,14 +5,14 @@ Partial Public Class ExportForm
   Inherits System.Windows.Forms.Form
 
   Private Sub RebuildGrid()
-    ' _isLoading works as a reentry guard. It is cleared before the fill and set again at
+    ' _isLoaded works as a reentry guard. It is cleared before the fill and set again at
     ' the end, also when the fill throws, so later calls can rebuild again.
-    If Not _isLoading Then Return
+    If Not _isLoaded Then Return
     If Not (_panelOpacity >= 0 And _panelOpacity <= 8) Then Return
     Dim IncludePayments As Boolean = RadioHoliday.Checked Or RadioFifteenth.Checked
     Dim IncludeBilings As Boolean = RadioTwelfth.Checked Or RadioFifteenth.Checked
     Dim IncludeQuotes As Boolean = RadioFourteenth.Checked Or RadioFifteenth.Checked
-    _isLoading = False
+    _isLoaded = False
     Try
     With Grid
       .Redraw = False
@@ -313,7 +313,7 @@ gonx:
     ButtonPanel.Visible = True
     Finally
       Grid.Redraw = True
-      _isLoading = True
+      _isLoaded = True
     End Try
   End Sub
 

@@ -111,7 +111,7 @@ Partial Public Class ExportForm
 
 	Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-		_isLoading = False
+		_isLoaded = False
 
 		Call SetHelpStrings(Me)
 		Call InitializeDataSources()
@@ -125,7 +125,7 @@ Partial Public Class ExportForm
 		Dispatcher.Register(New Dispatcher.DataChangedHandler(AddressOf Initialize))
 
 		' form is now loaded
-		_isLoading = True
+		_isLoaded = True
 
 	End Sub
 

@@ -80,7 +80,7 @@ Partial Public Class ExportForm
 #Region "Global Declarations"
     'Declarations for misc variables
     Friend Shared DefaultInstance As ExportForm
-    Dim _isLoading As Boolean = False
+    Dim _isLoaded As Boolean = False
     Dim _isRefreshing As Boolean = False
     ''' <summary>
     ''' Held as a Byte, so it can only take values from 0 to 255. With VB's default overflow
