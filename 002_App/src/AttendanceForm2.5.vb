@@ -120,7 +120,7 @@ Partial Public Class AttendanceForm2
         ' When the cell holds no item, CurrentDetail keeps the teacher from the previous
         ' selection.
         If item IsNot Nothing Then CurrentDetail = _currentSelection.Teacher
-        _activeControl2.Visible = False
+        _detailControl.Visible = False
         ' The footer slot number is the row plus 27, so row 1 gives slot 28. CByte throws an
         ' OverflowException once row reaches 229.
         FooterLabel.Text = CommonHelpers.SlotToTimeString(CByte(row + 27), True)

@@ -266,7 +266,7 @@ Partial Public Class AttendanceForm2
 
     ''' <summary>
     ''' Fills the presenter that matches the item's type. An item of any other type leaves found
-    ''' False, which hides _activeControl2.
+    ''' False, which hides _detailControl.
     ''' </summary>
     Private Sub BindPresenter( _
            ByVal item As ScheduleItem)
@@ -346,7 +346,7 @@ Partial Public Class AttendanceForm2
                 DetailPanel.LoadTeacher()
             End If
         End If
-        _activeControl2.Visible = found
+        _detailControl.Visible = found
     End Sub
 
 

@@ -236,7 +236,7 @@ Partial Public Class AttendanceForm2
                     LoadMenuItem.Enabled = False
                     CloseCommand.Enabled = False
 
-                    _activeControl2 = DetailView
+                    _detailControl = DetailView
 
                 Else
                     ShowNoDataStatus()
@@ -248,7 +248,7 @@ Partial Public Class AttendanceForm2
                     LoadMenuItem.Enabled = True
                     CloseCommand.Enabled = True
 
-                    _activeControl2 = Notifier
+                    _detailControl = Notifier
 
                 End If
 

@@ -158,7 +158,7 @@ Partial Public Class AttendanceForm2
     Private _columnWidth As Integer = 100
     Private _isLoaded As Boolean = False
     Private _isReadOnly As Boolean = False
-    Private _activeControl2 As System.Windows.Forms.Control
+    Private _detailControl As System.Windows.Forms.Control
     Private _currentSelection As ScheduleItem
     ''' <summary>
     ''' This is a Byte, so any value assigned must stay within 0 to 255 or the conversion
