@@ -3,7 +3,7 @@ Partial Friend Class AppContext
     Private Shared _environment As Global.Attendance.ConfigurationLoader
     Private Shared _environmentFile As DataFile
 
-    Public Shared ReadOnly Property Environment2 As Global.Attendance.ConfigurationLoader
+    Public Shared ReadOnly Property Configuration As Global.Attendance.ConfigurationLoader
         Get
             If _environmentFile IsNot AppDatabase Then LoadConfiguration()
             Return _environment

@@ -138,7 +138,7 @@ Partial Public Class AttendanceForm
 
     Private Sub UpdateFrequencyLabel()
         Dim s As String = ""
-        _payPeriodFrequency = AppContext.Environment2.Instance.PayPeriodFrequency.Value
+        _payPeriodFrequency = AppContext.Configuration.Instance.PayPeriodFrequency.Value
         Select Case _payPeriodFrequency
             Case DataExporter.PayPeriodFrequencyEnum.Biweekly
                 s = "Showing all the employees having a pay period ending in the selected month and whose frequency is Biweekly"

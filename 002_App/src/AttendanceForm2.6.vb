@@ -83,7 +83,7 @@ Partial Public Class AttendanceForm2
             Dim groupEntry As GroupItem = item
             ' The prompt appears only when the feature flag is on and the status is Removed or
             ' Promotion. Otherwise the requested status is applied as given.
-            If AppContext.Environment2.Options.Option1.Value And (status = AttendanceStatus.AttendanceStatusEnum.Removed Or status = AttendanceStatus.AttendanceStatusEnum.Promotion) Then
+            If AppContext.Configuration.Options.Option1.Value And (status = AttendanceStatus.AttendanceStatusEnum.Removed Or status = AttendanceStatus.AttendanceStatusEnum.Promotion) Then
                 status = ConfirmStatusChange(item, status)
             End If
             ' The old status must be read for the totals before the next lines overwrite it.
@@ -211,7 +211,7 @@ Partial Public Class AttendanceForm2
         Else
             Dim msgBoxResult_1 As MsgBoxResult = MsgBox(StringTable.GetString(72775), MsgBoxStyle.YesNo, StringTable.GetString(72884))
             If msgBoxResult_1 = MsgBoxResult.No Then Exit Sub
-            Me.Attendance.Deny(AppContext.Environment2.Attendance)
+            Me.Attendance.Deny(AppContext.Configuration.Attendance)
             Try
                 Me.Attendance.Save(AppContext.AppDatabase.Connection)
                 Me.RefreshView()
@@ -234,11 +234,11 @@ Partial Public Class AttendanceForm2
         Dim msgBoxResult_1 As MsgBoxResult = MsgBox(StringTable.GetString(72929), MsgBoxStyle.YesNo, StringTable.GetString(73063))
         If msgBoxResult_1 = MsgBoxResult.No Then Return
         ' The pending action is only reported. It does not stop the cancellation.
-        If AppContext.Environment2.Attendance.Status IsNot Nothing Then
-            Dim action As String = AttendanceStatus.DescribeAction(AppContext.Environment2.Attendance.Status.Value, False)
+        If AppContext.Configuration.Attendance.Status IsNot Nothing Then
+            Dim action As String = AttendanceStatus.DescribeAction(AppContext.Configuration.Attendance.Status.Value, False)
             Dim msgBoxResult_2 As MsgBoxResult = MsgBox(StringTable.GetString(73108) & action & StringTable.GetString(73248), MsgBoxStyle.Information, StringTable.GetString(73482))
         End If
-        Me.Attendance.Cancel(AppContext.Environment2.Attendance)
+        Me.Attendance.Cancel(AppContext.Configuration.Attendance)
         Try
             Me.Attendance.Save(AppContext.AppDatabase.Connection)
         Catch ex As System.Exception

@@ -176,7 +176,7 @@ Partial Public Class AttendanceForm2
             If eAction = AttendanceRecord.CellStateValue.Absent Or eAction = AttendanceRecord.CellStateValue.Excused Then
                 eStatus = AttendanceStatus.AttendanceStatusEnum.Absent
                 If eAction = AttendanceRecord.CellStateValue.Excused Then eStatus = AttendanceStatus.AttendanceStatusEnum.Excused
-                If AppContext.Environment2.Options.Option1.Value Then eStatus = ConfirmStatusChange(oCell, eStatus)
+                If AppContext.Configuration.Options.Option1.Value Then eStatus = ConfirmStatusChange(oCell, eStatus)
                 If eStatus = AttendanceStatus.AttendanceStatusEnum.Absent Then
                     eAction = AttendanceRecord.CellStateValue.Absent
                 ElseIf eStatus = AttendanceStatus.AttendanceStatusEnum.Excused Then

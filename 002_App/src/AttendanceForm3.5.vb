@@ -71,7 +71,7 @@ Partial Public Class AttendanceForm3
                 Dim groupRow As GroupItem = DirectCast(item, GroupItem)
 
                 'if clicking on completed then display dropped
-                If AppContext.Environment2.Options.Option1.Value = True _
+                If AppContext.Configuration.Options.Option1.Value = True _
                                 And status = AttendanceStatus.AttendanceStatusEnum.Completed _
                                 Or status = AttendanceStatus.AttendanceStatusEnum.Dropped Then
                     status = ResolveStatus(item, status)
@@ -199,7 +199,7 @@ Partial Public Class AttendanceForm3
 
         If answer = MsgBoxResult.No Then Exit Sub
 
-        Context.Deny(AppContext.Environment2.Attendance)
+        Context.Deny(AppContext.Configuration.Attendance)
 
         Try
             ' The form data is reloaded only after the database write succeeds. On failure an
@@ -226,12 +226,12 @@ Partial Public Class AttendanceForm3
 
         ' When the environment has the extra value, the user is told its text before the submit
         ' goes ahead.
-        If AppContext.Environment2.Attendance.Status IsNot Nothing Then
-            Dim text As String = AttendanceStatus.DescribeAction(AppContext.Environment2.Attendance.Status.Value, False)
+        If AppContext.Configuration.Attendance.Status IsNot Nothing Then
+            Dim text As String = AttendanceStatus.DescribeAction(AppContext.Configuration.Attendance.Status.Value, False)
             Dim infoResult As MsgBoxResult = MsgBox(StringTable.GetString(73108) & text & StringTable.GetString(73248), MsgBoxStyle.Information, StringTable.GetString(73482))
         End If
 
-        Context.Cancel(AppContext.Environment2.Attendance)
+        Context.Cancel(AppContext.Configuration.Attendance)
 
         Try
             Context.Save(AppContext.AppDatabase.c08ec65860abcfe5b378ccf9b042552b1)

@@ -167,7 +167,7 @@ Partial Public Class AttendanceForm3
             If action = AttendanceRecord.CellStateValue.Copy Or action = AttendanceRecord.CellStateValue.Delete Then
                 status = AttendanceStatus.AttendanceStatusEnum.Present
                 If action = AttendanceRecord.CellStateValue.Delete Then status = AttendanceStatus.AttendanceStatusEnum.Absent
-                If AppContext.Environment2.Options.Option1.Value Then status = ResolveStatus(entry, status)
+                If AppContext.Configuration.Options.Option1.Value Then status = ResolveStatus(entry, status)
                 If status = AttendanceStatus.AttendanceStatusEnum.Present Then
                     action = AttendanceRecord.CellStateValue.Copy
                 ElseIf status = AttendanceStatus.AttendanceStatusEnum.Absent Then

@@ -72,9 +72,9 @@ Partial Public Class AttendanceReportForm2
                 AttendanceReport.DataSource.Recordset = table
                 AttendanceReport.Fields(StringTable.GetString(13741)).Text = StringTable.GetString(219163) & calendarDate.ToString(StringTable.GetString(219220))
                 AttendanceReport.Fields(StringTable.GetString(219229)).Text = AppHost.Application2.Info.Version.ToString
-                AttendanceReport.Fields(StringTable.GetString(13904)).Text = AppContext.Environment2.Company.CompanyName.ToString()
-                AttendanceReport.Fields(StringTable.GetString(47986)).Text = AppContext.Environment2.Profile.Street.ToString & StringTable.GetString(16717) & AppContext.Environment2.Profile.City.ToString & StringTable.GetString(16717) & AppContext.Environment2.Profile.State.ToString()
-                AttendanceReport.Fields(StringTable.GetString(219260)).Text = AppContext.Environment2.Profile.Phone.ToString()
+                AttendanceReport.Fields(StringTable.GetString(13904)).Text = AppContext.Configuration.Company.CompanyName.ToString()
+                AttendanceReport.Fields(StringTable.GetString(47986)).Text = AppContext.Configuration.Profile.Street.ToString & StringTable.GetString(16717) & AppContext.Configuration.Profile.City.ToString & StringTable.GetString(16717) & AppContext.Configuration.Profile.State.ToString()
+                AttendanceReport.Fields(StringTable.GetString(219260)).Text = AppContext.Configuration.Profile.Phone.ToString()
                 AttendanceReport.Fields(StringTable.GetString(219307)).Text = StringTable.GetString(219332) & calendarDate.ToString(StringTable.GetString(219220))
                 Try
                     ProgressPanel.Visible = True

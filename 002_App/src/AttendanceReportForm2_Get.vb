@@ -211,7 +211,7 @@ Partial Public Class AttendanceReportForm2
             Case selected Is OtherRadioButton
                 _context = New OtherContactType()
         End Select
-        If _context IsNot Nothing Then _context.Environment = AppContext.Environment2
+        If _context IsNot Nothing Then _context.Environment = AppContext.Configuration
     End Sub
 
     ''' <summary>

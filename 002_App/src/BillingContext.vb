@@ -2,7 +2,7 @@
 Friend Class BillingContext
     Public ReadOnly Property Settings As Global.Attendance.ConfigurationLoader.FlagSet
         Get
-            Return AppContext.Environment2.Settings
+            Return AppContext.Configuration.Settings
         End Get
     End Property
 

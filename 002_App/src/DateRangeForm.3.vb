@@ -236,10 +236,10 @@ Partial Public Class DateRangeForm
 
             ' A rental charge is taxed only when the tax is enabled and set to apply to charges;
             ' fees use ApplyToFees instead.
-            If AppContext.Environment2.Billing.Tax1.Enabled.Value And AppContext.Environment2.Billing.Tax1.ApplyToCharges.Value Then
+            If AppContext.Configuration.Billing.Tax1.Enabled.Value And AppContext.Configuration.Billing.Tax1.ApplyToCharges.Value Then
                 .IsTax1 = True
             End If
-            If AppContext.Environment2.Billing.Tax2.Enabled.Value And AppContext.Environment2.Billing.Tax2.ApplyToCharges.Value Then
+            If AppContext.Configuration.Billing.Tax2.Enabled.Value And AppContext.Configuration.Billing.Tax2.ApplyToCharges.Value Then
                 .IsTax2 = True
             End If
 
@@ -285,7 +285,7 @@ Partial Public Class DateRangeForm
         ' Go on if a student is selected or fees are general; only when both fail does the user
         ' see the message and nothing is added.
         If Not _selectedAccount Is Nothing Then GoTo skip
-        If AppContext.Environment2.Fees.IsGeneral.Value Then GoTo skip
+        If AppContext.Configuration.Fees.IsGeneral.Value Then GoTo skip
         MsgBox(StringTable.GetString(22336), MsgBoxStyle.Critical, StringTable.GetString(22297))
         Exit Sub
 
@@ -301,19 +301,19 @@ skip:
             .Amount = 0
             'Set the amount to the default fee at the time of adding.
             'NOTE: This value may change at a future time.
-            If AppContext.Environment2.Fees.DefaultAmount.Value > 0 Then .Amount = CDec(AppContext.Environment2.Fees.DefaultAmount.Value / 100)
+            If AppContext.Configuration.Fees.DefaultAmount.Value > 0 Then .Amount = CDec(AppContext.Configuration.Fees.DefaultAmount.Value / 100)
             ' A general fee is attached to no student.
-            If AppContext.Environment2.Fees.IsGeneral.Value Then
+            If AppContext.Configuration.Fees.IsGeneral.Value Then
                 .Student = Nothing
             Else
 
                 .Student = _selectedAccount
             End If
 
-            If AppContext.Environment2.Billing.Tax1.Enabled.Value And AppContext.Environment2.Billing.Tax1.ApplyToFees.Value Then
+            If AppContext.Configuration.Billing.Tax1.Enabled.Value And AppContext.Configuration.Billing.Tax1.ApplyToFees.Value Then
                 .IsTax1 = True
             End If
-            If AppContext.Environment2.Billing.Tax2.Enabled.Value And AppContext.Environment2.Billing.Tax2.ApplyToFees.Value Then
+            If AppContext.Configuration.Billing.Tax2.Enabled.Value And AppContext.Configuration.Billing.Tax2.ApplyToFees.Value Then
                 .IsTax2 = True
             End If
 

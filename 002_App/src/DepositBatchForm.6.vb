@@ -157,10 +157,10 @@ Partial Public Class DepositBatchForm
         BatchReport.DataSource.Recordset = oDatos
         ' The picture is cleared so the field shows the company name as text.
         BatchReport.Fields(StringTable.GetString(13741)).Picture = Nothing
-        BatchReport.Fields(StringTable.GetString(13741)).Text = AppContext.Environment2.Company.CompanyName.ToString
-        BatchReport.Fields(StringTable.GetString(16922)).Text = AppContext.Environment2.Profile.ServerTime.ToString
+        BatchReport.Fields(StringTable.GetString(13741)).Text = AppContext.Configuration.Company.CompanyName.ToString
+        BatchReport.Fields(StringTable.GetString(16922)).Text = AppContext.Configuration.Profile.ServerTime.ToString
         BatchReport.Fields(StringTable.GetString(30170)).Text = gr.StartDate.ToString(StringTable.GetString(30203))
-        BatchReport.Fields(StringTable.GetString(30238)).Text = StringTable.GetString(30277) & AppContext.Environment2.Company.CompanyName.ToString
+        BatchReport.Fields(StringTable.GetString(30238)).Text = StringTable.GetString(30277) & AppContext.Configuration.Company.CompanyName.ToString
 
         ' Only the All and Custom scopes set this field. Any other scope keeps the text from the
         ' layout file.

@@ -173,7 +173,7 @@ Partial Public Class EmailDistributionForm
         fromLine = StringTable.GetString(103144)
         subjectLine = StringTable.GetString(103187)
 
-        schedule = New ScheduleRecord(AppContext.Environment2.MailSettings)
+        schedule = New ScheduleRecord(AppContext.Configuration.MailSettings)
         ' header, fromLine and subjectLine are format strings. Each takes one value in {0}.
         If schedule IsNot Nothing AndAlso Not String.IsNullOrWhiteSpace(schedule.SenderAddress) Then
             fromLine = String.Format(fromLine, schedule.SenderAddress)
@@ -252,7 +252,7 @@ Partial Public Class EmailDistributionForm
                 MainTabs.SelectTab(PreviewTabPage)
             Else
                 missingSettings = False
-                store = AppContext.Environment2
+                store = AppContext.Configuration
                 ' Stops at the first empty setting. The server, user name and password are all
                 ' required.
                 If String.IsNullOrWhiteSpace(store.MailSettings.SmtpServer.Value) Then
@@ -266,7 +266,7 @@ Partial Public Class EmailDistributionForm
                 If missingSettings Then
                     MsgBox(StringTable.GetString(103490), MsgBoxStyle.Critical, StringTable.GetString(103726))
                 Else
-                    _schedule = New ScheduleRecord(AppContext.Environment2.MailSettings)
+                    _schedule = New ScheduleRecord(AppContext.Configuration.MailSettings)
                     StatusLabel2.Text = String.Format(_defaultGreeting, 1, Pages.Count)
                     _currentPageIndex = 0
                     _totalRecipients = Pages.Count

@@ -168,7 +168,7 @@ Partial Public Class EntryForm
         ' The list is cleared first so repeated calls do not add duplicates; an unmatched profile
         ' kind leaves it empty and the label unchanged.
         TypeCombo.Items.Clear()
-        Select Case AppContext.Environment2.Profile.Kind.ToString()
+        Select Case AppContext.Configuration.Profile.Kind.ToString()
             Case StringTable.GetString(123397)
                 StatusLabel2.Text = StringTable.GetString(123416)
                 TypeCombo.Items.AddRange(AppContext.FirstCategoryItems)

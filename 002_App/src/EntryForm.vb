@@ -144,7 +144,7 @@ Partial Public Class EntryForm
     ''' change does not reach a form that is already open. If any object in this chain is Nothing,
     ''' constructing the form throws NullReferenceException.
     ''' </summary>
-    Private _countryCode As String = AppContext.Environment2.User.ProfileInfo.CountryCode
+    Private _countryCode As String = AppContext.Configuration.User.ProfileInfo.CountryCode
     Private _rules As AttendanceService
     Private _contact As Catalog2
     Private _payment As TeacherCollection

@@ -13,7 +13,7 @@ Partial Public Class ExportForm
 
 		With rptDoc
 			.DefaultUnit = UnitTypeEnum.Mm
-			.DocumentName = AppContext.Environment2.CurrentOrganization.Name.ToString()
+			.DocumentName = AppContext.Configuration.CurrentOrganization.Name.ToString()
 			.PageSettings.Landscape = True
 			.PageSettings.Margins.Left = 30
 			.StartDoc()

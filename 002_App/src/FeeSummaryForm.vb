@@ -203,7 +203,7 @@ Public Class FeeSummaryForm
                     LessonChecked = False
                 End If
 
-                If Not AppContext.Environment2.Fees.IncludeLessons.Value Then
+                If Not AppContext.Configuration.Fees.IncludeLessons.Value Then
                     LessonChecked = False
                 End If
 
@@ -362,7 +362,7 @@ Public Class FeeSummaryForm
                         LessonChecked = False
                     End If
 
-                    If Not AppContext.Environment2.Fees.IncludeRegistrationFee.Value Then
+                    If Not AppContext.Configuration.Fees.IncludeRegistrationFee.Value Then
                         LessonChecked = False
                     End If
 
@@ -370,7 +370,7 @@ Public Class FeeSummaryForm
                     gridRow.UserData = s
                     gridRow("col_object") = s.Name
                     ' RegistrationFee is kept in hundredths, so a setting of 2500 shows as 25.
-                    gridRow("col_price") = AppContext.Environment2.Fees.DefaultAmount.Value / 100
+                    gridRow("col_price") = AppContext.Configuration.Fees.DefaultAmount.Value / 100
                     gridRow("col_item_active") = LessonChecked
                 End If
             Next
@@ -407,10 +407,10 @@ Public Class FeeSummaryForm
                     gridRow("col_object") = s.Name
                     ' BookPrice is also in hundredths. With 1500 and two active lessons the row
                     ' totals 2 × 15.00 = 30.00.
-                    gridRow("col_price") = AppContext.Environment2.Fees.BookPrice.Value / 100
+                    gridRow("col_price") = AppContext.Configuration.Fees.BookPrice.Value / 100
                     gridRow("col_qty") = bookQty
                     ' The initial tick comes from the IncludeBooks setting.
-                    gridRow("col_item_active") = AppContext.Environment2.Fees.IncludeBooks.Value
+                    gridRow("col_item_active") = AppContext.Configuration.Fees.IncludeBooks.Value
                 End If
             Next
             .Row = -1

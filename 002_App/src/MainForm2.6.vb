@@ -201,8 +201,8 @@ Partial Public Class MainForm2
         If result.Length = 0 Then
             AppContext.IsConnected = True
             Me.Text = ""
-            If AppContext.Environment2 IsNot Nothing Then
-                Me.Text = AppContext.Environment2.Owner.Name.ToString() & StringTable.GetString(46713) & AppContext.Environment2.Profile.Version.ToString()
+            If AppContext.Configuration IsNot Nothing Then
+                Me.Text = AppContext.Configuration.Owner.Name.ToString() & StringTable.GetString(46713) & AppContext.Configuration.Profile.Version.ToString()
             End If
             ' Remove before Insert keeps one entry per file and moves it to the front. For
             ' example, [B, A, C] opening C becomes [C, B, A].
@@ -264,7 +264,7 @@ Partial Public Class MainForm2
         Else
             Me.Text = AppContext.AppDatabase.Title
             StatusBar.Invalidate()
-            If AppContext.Environment2 IsNot Nothing AndAlso Not AppContext.Environment2.State.IsConfigured.Value Then
+            If AppContext.Configuration IsNot Nothing AndAlso Not AppContext.Configuration.State.IsConfigured.Value Then
                 ContentPanel.Visible = True
                 MsgBox(StringTable.GetString(143697), MsgBoxStyle.Information, StringTable.GetString(143971))
             End If

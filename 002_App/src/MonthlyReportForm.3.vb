@@ -197,7 +197,7 @@ Partial Public Class MonthlyReportForm
             ReportHeaderModel2.Columns.AllWidths = 250
             ' Chương trình làm 2 bảng rồi nhét vào header và footer
             If Not AppContext.AppDatabase Is Nothing Then
-                ReportHeaderModel2.Body.Cell(0, 0).RenderText.Text = AppContext.Environment2.Branch.BranchName.ToString
+                ReportHeaderModel2.Body.Cell(0, 0).RenderText.Text = AppContext.Configuration.Branch.BranchName.ToString
             End If
             ReportHeaderModel2.Body.Cell(0, 1).RenderText.Text = items.TeacherName
             ReportHeaderModel2.Body.Cell(0, 2).RenderText.Text = Format(_monthStart, StringTable.GetString(187824))

@@ -83,7 +83,7 @@ Partial Public Class MonthlyReportForm
             h.Columns(0).WidthStr = "30%"
             h.Columns(1).WidthStr = "30%"
             h.Columns(2).WidthStr = "30%"
-            CType(CType(h.Header, C1.C1PrintDocument.TableBand).Cell(0, 1), C1.C1PrintDocument.DocumentElementWithRO).RenderText.Text = AppContext.Environment2.Current.CompanyName.ToString()
+            CType(CType(h.Header, C1.C1PrintDocument.TableBand).Cell(0, 1), C1.C1PrintDocument.DocumentElementWithRO).RenderText.Text = AppContext.Configuration.Current.CompanyName.ToString()
             CType(CType(h.Header, C1.C1PrintDocument.TableBand).Cell(0, 1), C1.C1PrintDocument.DocumentElementWithRO).RenderText.Style.TextAlignHorz = C1.C1PrintDocument.AlignHorzEnum.Far
             CType(h.Header, C1.C1PrintDocument.TableBand).Cell(0, 1).StyleTableCell.Font = New Font(FONT_NAME.TIMES_NEW_ROMAN, 14, FontStyle.Bold)
             CType(h.Header, C1.C1PrintDocument.TableBand).Rows(0).HeightStr = "6%"

@@ -48,7 +48,7 @@ Partial Public Class MonthlyReportForm
 
         End With
 
-        headerTable.Body.Cell(0, 0).RenderText.Text = AppContext.Environment2.Organization.Title.ToString
+        headerTable.Body.Cell(0, 0).RenderText.Text = AppContext.Configuration.Organization.Title.ToString
         headerTable.Body.Cell(0, 0).RenderText.Style.Font = New System.Drawing.Font("Times New Roman", 11, FontStyle.Regular)
         headerTable.Body.Cell(0, 0).RenderText.Style.TextAlignHorz = C1.C1PrintDocument.AlignHorzEnum.Center
 

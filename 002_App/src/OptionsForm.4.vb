@@ -6,29 +6,29 @@ Partial Public Class OptionsForm
 
     Private Sub LoadControls()
         ' applying
-        InputTextBox1.Text = AppContext.Environment2.General.Field1.ToString
-        InputTextBox7.Text = AppContext.Environment2.General.Field7.ToString
-        InputTextBox6.Text = AppContext.Environment2.Profile.Field6.ToString
-        InputTextBox5.Text = AppContext.Environment2.Profile.Field5.ToString
-        InputTextBox4.Text = AppContext.Environment2.Profile.Field4.ToString
-        InputTextBox3.Text = AppContext.Environment2.Profile.Field3.ToString
-        ThemeComboBox.Text = AppContext.Environment2.Profile.Theme.ToString
-        LanguageComboBox.Text = AppContext.Environment2.Profile.Language.ToString
-        InputTextBox2.Text = AppContext.Environment2.Profile.Field2.ToString
+        InputTextBox1.Text = AppContext.Configuration.General.Field1.ToString
+        InputTextBox7.Text = AppContext.Configuration.General.Field7.ToString
+        InputTextBox6.Text = AppContext.Configuration.Profile.Field6.ToString
+        InputTextBox5.Text = AppContext.Configuration.Profile.Field5.ToString
+        InputTextBox4.Text = AppContext.Configuration.Profile.Field4.ToString
+        InputTextBox3.Text = AppContext.Configuration.Profile.Field3.ToString
+        ThemeComboBox.Text = AppContext.Configuration.Profile.Theme.ToString
+        LanguageComboBox.Text = AppContext.Configuration.Profile.Language.ToString
+        InputTextBox2.Text = AppContext.Configuration.Profile.Field2.ToString
 
-        EnableCheckBox2.Checked = AppContext.Environment2.Options.Enabled.Value
-        If AppContext.Environment2.Options.UseSecond.Value Then
+        EnableCheckBox2.Checked = AppContext.Configuration.Options.Enabled.Value
+        If AppContext.Configuration.Options.UseSecond.Value Then
             SecondRadioButton.Checked = True
         Else
             FirstRadioButton.Checked = True
         End If
         ' Timeout is stored in hundredths and shown as a decimal, so a stored 250 shows as 2.5.
         ' SaveValues applies the reverse scaling.
-        TimeoutNumericEdit.Value = AppContext.Environment2.Options.Timeout.Value / 100.0#
+        TimeoutNumericEdit.Value = AppContext.Configuration.Options.Timeout.Value / 100.0#
 
-        OptionCheckBox1.Checked = AppContext.Environment2.Options.Option1.Value
-        OptionCheckBox2.Checked = AppContext.Environment2.Options.Option2.Value
-        RetryNumericEdit.Value = AppContext.Environment2.Options.Retry.Value / 100.0#
+        OptionCheckBox1.Checked = AppContext.Configuration.Options.Option1.Value
+        OptionCheckBox2.Checked = AppContext.Configuration.Options.Option2.Value
+        RetryNumericEdit.Value = AppContext.Configuration.Options.Retry.Value / 100.0#
     End Sub
 #End Region
 
@@ -51,34 +51,34 @@ Partial Public Class OptionsForm
         End If
 
         '//////// General info
-        AppContext.Environment2.General.Field1.Value = InputTextBox1.Text
+        AppContext.Configuration.General.Field1.Value = InputTextBox1.Text
         ' Each value is closed with EndEdit before the save call, so the save sees the committed
         ' value.
-        DirectCast(AppContext.Environment2.General.Field1, IEditable(Of PersistentValue(Of String))).EndEdit()
-        AppContext.Environment2.General.Field7.Value = InputTextBox7.Text
-        DirectCast(AppContext.Environment2.General.Field7, IEditable(Of PersistentValue(Of String))).EndEdit()
-        AppContext.Environment2.Profile.Field6.Value = InputTextBox6.Text
-        DirectCast(AppContext.Environment2.Profile.Field6, IEditable(Of PersistentValue(Of String))).EndEdit()
-        AppContext.Environment2.Profile.Field5.Value = InputTextBox5.Text
-        DirectCast(AppContext.Environment2.Profile.Field5, IEditable(Of PersistentValue(Of String))).EndEdit()
-        AppContext.Environment2.Profile.Field4.Value = InputTextBox4.Text
-        DirectCast(AppContext.Environment2.Profile.Field4, IEditable(Of PersistentValue(Of String))).EndEdit()
-        AppContext.Environment2.Profile.Field3.Value = InputTextBox3.Text
-        DirectCast(AppContext.Environment2.Profile.Field3, IEditable(Of PersistentValue(Of String))).EndEdit()
-        AppContext.Environment2.Profile.Language.Value = LanguageComboBox.Text
-        DirectCast(AppContext.Environment2.Profile.Language, IEditable(Of PersistentValue(Of String))).EndEdit()
-        AppContext.Environment2.Profile.Field2.Value = InputTextBox2.Text
-        DirectCast(AppContext.Environment2.Profile.Field2, IEditable(Of PersistentValue(Of String))).EndEdit()
-        AppContext.Environment2.Profile.Theme.Value = ThemeComboBox.Text
-        DirectCast(AppContext.Environment2.Profile.Theme, IEditable(Of PersistentValue(Of String))).EndEdit()
+        DirectCast(AppContext.Configuration.General.Field1, IEditable(Of PersistentValue(Of String))).EndEdit()
+        AppContext.Configuration.General.Field7.Value = InputTextBox7.Text
+        DirectCast(AppContext.Configuration.General.Field7, IEditable(Of PersistentValue(Of String))).EndEdit()
+        AppContext.Configuration.Profile.Field6.Value = InputTextBox6.Text
+        DirectCast(AppContext.Configuration.Profile.Field6, IEditable(Of PersistentValue(Of String))).EndEdit()
+        AppContext.Configuration.Profile.Field5.Value = InputTextBox5.Text
+        DirectCast(AppContext.Configuration.Profile.Field5, IEditable(Of PersistentValue(Of String))).EndEdit()
+        AppContext.Configuration.Profile.Field4.Value = InputTextBox4.Text
+        DirectCast(AppContext.Configuration.Profile.Field4, IEditable(Of PersistentValue(Of String))).EndEdit()
+        AppContext.Configuration.Profile.Field3.Value = InputTextBox3.Text
+        DirectCast(AppContext.Configuration.Profile.Field3, IEditable(Of PersistentValue(Of String))).EndEdit()
+        AppContext.Configuration.Profile.Language.Value = LanguageComboBox.Text
+        DirectCast(AppContext.Configuration.Profile.Language, IEditable(Of PersistentValue(Of String))).EndEdit()
+        AppContext.Configuration.Profile.Field2.Value = InputTextBox2.Text
+        DirectCast(AppContext.Configuration.Profile.Field2, IEditable(Of PersistentValue(Of String))).EndEdit()
+        AppContext.Configuration.Profile.Theme.Value = ThemeComboBox.Text
+        DirectCast(AppContext.Configuration.Profile.Theme, IEditable(Of PersistentValue(Of String))).EndEdit()
 
         ' Saving this group always marks the environment as configured, even if no field changed.
-        AppContext.Environment2.State.IsConfigured.Value = True
-        DirectCast(AppContext.Environment2.State.IsConfigured, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        AppContext.Configuration.State.IsConfigured.Value = True
+        DirectCast(AppContext.Configuration.State.IsConfigured, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
 
         '//////// Save info
-        Dim saved = AppContext.Environment2.SaveGeneral(AppContext.AppDatabase.Connection)
+        Dim saved = AppContext.Configuration.SaveGeneral(AppContext.AppDatabase.Connection)
 
         If Not saved Then
             MsgBox(StringTable.GetString(165176), MsgBoxStyle.Critical, StringTable.GetString(95068))
@@ -94,7 +94,7 @@ Partial Public Class OptionsForm
             Exit Sub
         End If
 
-        Dim profileSaved = AppContext.Environment2.SaveProfile(AppContext.AppDatabase.Connection)
+        Dim profileSaved = AppContext.Configuration.SaveProfile(AppContext.AppDatabase.Connection)
         If Not profileSaved Then
             ' A failed profile save shows the same error text as a failed general save.
             MsgBox(StringTable.GetString(165176), MsgBoxStyle.Critical, StringTable.GetString(95068))
@@ -135,19 +135,19 @@ Partial Public Class OptionsForm
     ''' Refreshes only the options group, including QuantityEdit, which LoadControls does not set.
     ''' </summary>
     Private Sub RefreshControls()
-        EnableCheckBox2.Checked = AppContext.Environment2.Options.Enabled.Value
-        If AppContext.Environment2.Options.UseSecond.Value Then
+        EnableCheckBox2.Checked = AppContext.Configuration.Options.Enabled.Value
+        If AppContext.Configuration.Options.UseSecond.Value Then
             SecondRadioButton.Checked = True
         Else
             FirstRadioButton.Checked = True
         End If
-        TimeoutNumericEdit.Value = AppContext.Environment2.Options.Timeout.Value / 100.0#
+        TimeoutNumericEdit.Value = AppContext.Configuration.Options.Timeout.Value / 100.0#
 
-        OptionCheckBox1.Checked = AppContext.Environment2.Options.Option1.Value
-        OptionCheckBox2.Checked = AppContext.Environment2.Options.Option2.Value
-        RetryNumericEdit.Value = AppContext.Environment2.Options.Retry.Value / 100.0#
+        OptionCheckBox1.Checked = AppContext.Configuration.Options.Option1.Value
+        OptionCheckBox2.Checked = AppContext.Configuration.Options.Option2.Value
+        RetryNumericEdit.Value = AppContext.Configuration.Options.Retry.Value / 100.0#
 
-        QuantityEdit.Value = AppContext.Environment2.Options.Quantity.Value / 100.0#
+        QuantityEdit.Value = AppContext.Configuration.Options.Quantity.Value / 100.0#
     End Sub
 #End Region
 
@@ -168,45 +168,45 @@ Partial Public Class OptionsForm
             Exit Sub
         End If
 
-        AppContext.Environment2.Options.Enabled.Value = EnableCheckBox2.Checked
-        DirectCast(AppContext.Environment2.Options.Enabled, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
-        AppContext.Environment2.Options.UseSecond.Value = SecondRadioButton.Checked
-        DirectCast(AppContext.Environment2.Options.UseSecond, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        AppContext.Configuration.Options.Enabled.Value = EnableCheckBox2.Checked
+        DirectCast(AppContext.Configuration.Options.Enabled, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        AppContext.Configuration.Options.UseSecond.Value = SecondRadioButton.Checked
+        DirectCast(AppContext.Configuration.Options.UseSecond, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
         If IsNumeric(TimeoutNumericEdit.Value) Then
             Dim timeout = CDbl(TimeoutNumericEdit.Value)
             ' CInt rounds to the nearest whole hundredth, so 2.5 is stored as 250. Keep this
             ' factor matched with the one used when loading.
-            AppContext.Environment2.Options.Timeout.Value = CInt(timeout * 100)
+            AppContext.Configuration.Options.Timeout.Value = CInt(timeout * 100)
         Else
             ' An empty or non-numeric editor value is stored as 0 rather than keeping the previous
             ' value.
-            AppContext.Environment2.Options.Timeout.Value = 0
+            AppContext.Configuration.Options.Timeout.Value = 0
         End If
-        DirectCast(AppContext.Environment2.Options.Timeout, IEditable(Of PersistentValue(Of Integer))).EndEdit()
-        AppContext.Environment2.Options.Option1.Value = OptionCheckBox1.Checked
-        DirectCast(AppContext.Environment2.Options.Option1, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
-        AppContext.Environment2.Options.Option2.Value = OptionCheckBox2.Checked
-        DirectCast(AppContext.Environment2.Options.Option2, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Configuration.Options.Timeout, IEditable(Of PersistentValue(Of Integer))).EndEdit()
+        AppContext.Configuration.Options.Option1.Value = OptionCheckBox1.Checked
+        DirectCast(AppContext.Configuration.Options.Option1, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        AppContext.Configuration.Options.Option2.Value = OptionCheckBox2.Checked
+        DirectCast(AppContext.Configuration.Options.Option2, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
         If IsNumeric(RetryNumericEdit.Value) Then
             Dim retry = CDbl(RetryNumericEdit.Value)
             ' Retry uses the same hundredths scaling as Timeout, so 1.25 is stored as 125.
-            AppContext.Environment2.Options.Retry.Value = CInt(retry * 100)
+            AppContext.Configuration.Options.Retry.Value = CInt(retry * 100)
         Else
-            AppContext.Environment2.Options.Retry.Value = 0
+            AppContext.Configuration.Options.Retry.Value = 0
         End If
-        DirectCast(AppContext.Environment2.Options.Retry, IEditable(Of PersistentValue(Of Integer))).EndEdit()
+        DirectCast(AppContext.Configuration.Options.Retry, IEditable(Of PersistentValue(Of Integer))).EndEdit()
 
         If IsNumeric(QuantityEdit.Value) Then
             Dim quantity = CDbl(QuantityEdit.Value)
             ' Quantity uses the same hundredths scaling, so 3 is stored as 300.
-            AppContext.Environment2.Options.Quantity.Value = CInt(quantity * 100)
+            AppContext.Configuration.Options.Quantity.Value = CInt(quantity * 100)
         Else
-            AppContext.Environment2.Options.Quantity.Value = 0
+            AppContext.Configuration.Options.Quantity.Value = 0
         End If
-        DirectCast(AppContext.Environment2.Options.Quantity, IEditable(Of PersistentValue(Of Integer))).EndEdit()
+        DirectCast(AppContext.Configuration.Options.Quantity, IEditable(Of PersistentValue(Of Integer))).EndEdit()
 
         '//////// Save info
-        Dim saved = AppContext.Environment2.SaveOptions(AppContext.AppDatabase.Connection)
+        Dim saved = AppContext.Configuration.SaveOptions(AppContext.AppDatabase.Connection)
 
         If Not saved Then
             MsgBox(StringTable.GetString(165176), MsgBoxStyle.Critical, StringTable.GetString(95068))
@@ -245,7 +245,7 @@ Partial Public Class OptionsForm
     Private Sub ApplyCodeText()
 
         Dim code =
-            AppContext.Environment2.Employee.Code.ToString
+            AppContext.Configuration.Employee.Code.ToString
         If Not IsValidCode(code) Then
             code = StringTable.GetString(165499)
         End If

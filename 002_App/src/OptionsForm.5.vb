@@ -14,10 +14,10 @@ Partial Public Class OptionsForm
             Exit Sub
         End If
 
-        AppContext.Environment2.CurrentRow.EmployeeCode.Value = isRowExist
+        AppContext.Configuration.CurrentRow.EmployeeCode.Value = isRowExist
 
         ' If the save fails, CurrentRow already holds the new code in memory.
-        Dim isSaved As Boolean = AppContext.Environment2.SaveEmployee(AppContext.AppDatabase.Connection)
+        Dim isSaved As Boolean = AppContext.Configuration.SaveEmployee(AppContext.AppDatabase.Connection)
         If Not isSaved Then
             MsgBox(StringTable.GetString(165176), MsgBoxStyle.Critical, StringTable.GetString(95068))
             Exit Sub
@@ -41,7 +41,7 @@ Partial Public Class OptionsForm
 
     Private Sub RestoreAttendanceStatus()
         ' A status outside these four cases leaves every radio as it was.
-        Select Case AppContext.Environment2.Attendance.Status.Value
+        Select Case AppContext.Configuration.Attendance.Status.Value
             Case AttendanceStatus.AttendanceStatusEnum.Present
                 Me.PresentRadio.Checked = True
             Case AttendanceStatus.AttendanceStatusEnum.Late
@@ -66,19 +66,19 @@ Partial Public Class OptionsForm
         Dim isChecked As Boolean = True
 
         If isChecked = Me.PresentRadio.Checked Then
-            AppContext.Environment2.Attendance.Status.Value = AttendanceStatus.AttendanceStatusEnum.Present
+            AppContext.Configuration.Attendance.Status.Value = AttendanceStatus.AttendanceStatusEnum.Present
         ElseIf isChecked = Me.LateRadio.Checked Then
-            AppContext.Environment2.Attendance.Status.Value = AttendanceStatus.AttendanceStatusEnum.Late
+            AppContext.Configuration.Attendance.Status.Value = AttendanceStatus.AttendanceStatusEnum.Late
         ElseIf isChecked = Me.AbsentRadio.Checked Then
-            AppContext.Environment2.Attendance.Status.Value = AttendanceStatus.AttendanceStatusEnum.Absent
+            AppContext.Configuration.Attendance.Status.Value = AttendanceStatus.AttendanceStatusEnum.Absent
         ElseIf isChecked = Me.ExcusedRadio.Checked Then
-            AppContext.Environment2.Attendance.Status.Value = AttendanceStatus.AttendanceStatusEnum.Excused
+            AppContext.Configuration.Attendance.Status.Value = AttendanceStatus.AttendanceStatusEnum.Excused
         End If
 
         ' The status is set, then committed through IEditable, then saved. Keep this order.
-        CType(AppContext.Environment2.Attendance.Status, IEditable(Of PersistentValue(Of AttendanceStatus.AttendanceStatusEnum))).EndEdit()
+        CType(AppContext.Configuration.Attendance.Status, IEditable(Of PersistentValue(Of AttendanceStatus.AttendanceStatusEnum))).EndEdit()
 
-        Dim isSuccess As Boolean = AppContext.Environment2.SaveAttendance(AppContext.AppDatabase.Connection)
+        Dim isSuccess As Boolean = AppContext.Configuration.SaveAttendance(AppContext.AppDatabase.Connection)
         If Not isSuccess Then
             MsgBox(StringTable.GetString(165176), MsgBoxStyle.Critical, StringTable.GetString(95068))
         Else
@@ -95,27 +95,27 @@ Partial Public Class OptionsForm
         ' The control-to-field pairs do not follow the control names (OptionCheckBox5 is
         ' Primary.Active, ReadOnlyCheckBox is Secondary.Active). Keep them identical to
         ' SaveSettingsValues or saved values will land in the wrong field.
-        OptionCheckBox5.Checked = AppContext.Environment2.Settings.Primary.Active.Value
-        InputTextBox8.Text = AppContext.Environment2.Settings.Primary.Name.Value
+        OptionCheckBox5.Checked = AppContext.Configuration.Settings.Primary.Active.Value
+        InputTextBox8.Text = AppContext.Configuration.Settings.Primary.Name.Value
         ' Hours are stored as an integer scaled by 10000 and shown unscaled: a stored 75000 shows
         ' as 7.5. This must stay the inverse of the multiply in SaveSettingsValues.
-        PortNumericEdit.Value = AppContext.Environment2.Settings.Primary.Hours.Value / 10000
-        OptionCheckBox6.Checked = AppContext.Environment2.Settings.Primary.FlagOne.Value
-        OptionCheckBox7.Checked = AppContext.Environment2.Settings.Primary.FlagTwo.Value
-        OptionCheckBox8.Checked = AppContext.Environment2.Settings.Primary.FlagThree.Value
-        OptionCheckBox4.Checked = AppContext.Environment2.Settings.Primary.FlagFour.Value
-        OptionCheckBox3.Checked = AppContext.Environment2.Settings.Primary.FlagFive.Value
-        DebugCheckBox.Checked = AppContext.Environment2.Settings.Primary.FlagSix.Value
+        PortNumericEdit.Value = AppContext.Configuration.Settings.Primary.Hours.Value / 10000
+        OptionCheckBox6.Checked = AppContext.Configuration.Settings.Primary.FlagOne.Value
+        OptionCheckBox7.Checked = AppContext.Configuration.Settings.Primary.FlagTwo.Value
+        OptionCheckBox8.Checked = AppContext.Configuration.Settings.Primary.FlagThree.Value
+        OptionCheckBox4.Checked = AppContext.Configuration.Settings.Primary.FlagFour.Value
+        OptionCheckBox3.Checked = AppContext.Configuration.Settings.Primary.FlagFive.Value
+        DebugCheckBox.Checked = AppContext.Configuration.Settings.Primary.FlagSix.Value
 
-        ReadOnlyCheckBox.Checked = AppContext.Environment2.Settings.Secondary.Active.Value
-        NameTextBox.Text = AppContext.Environment2.Settings.Secondary.Name.Value
-        SecondaryHoursEdit.Value = AppContext.Environment2.Settings.Secondary.Hours.Value / 10000
-        AutoSaveCheckBox.Checked = AppContext.Environment2.Settings.Secondary.FlagOne.Value
-        EnableCheckBox.Checked = AppContext.Environment2.Settings.Secondary.FlagTwo.Value
-        SecondaryFlagThreeCheck.Checked = AppContext.Environment2.Settings.Secondary.FlagThree.Value
-        PreviewCheckBox.Checked = AppContext.Environment2.Settings.Secondary.FlagFour.Value
-        LogCheckBox.Checked = AppContext.Environment2.Settings.Secondary.FlagFive.Value
-        CompactModeCheckBox.Checked = AppContext.Environment2.Settings.Secondary.FlagSix.Value
+        ReadOnlyCheckBox.Checked = AppContext.Configuration.Settings.Secondary.Active.Value
+        NameTextBox.Text = AppContext.Configuration.Settings.Secondary.Name.Value
+        SecondaryHoursEdit.Value = AppContext.Configuration.Settings.Secondary.Hours.Value / 10000
+        AutoSaveCheckBox.Checked = AppContext.Configuration.Settings.Secondary.FlagOne.Value
+        EnableCheckBox.Checked = AppContext.Configuration.Settings.Secondary.FlagTwo.Value
+        SecondaryFlagThreeCheck.Checked = AppContext.Configuration.Settings.Secondary.FlagThree.Value
+        PreviewCheckBox.Checked = AppContext.Configuration.Settings.Secondary.FlagFour.Value
+        LogCheckBox.Checked = AppContext.Configuration.Settings.Secondary.FlagFive.Value
+        CompactModeCheckBox.Checked = AppContext.Configuration.Settings.Secondary.FlagSix.Value
     End Sub
 
     Private Sub SaveSettingsValues()
@@ -130,43 +130,43 @@ Partial Public Class OptionsForm
         Dim selectedRate As Decimal
 
         ' This mapping mirrors LoadSettingsFields pair for pair.
-        AppContext.Environment2.Settings.Primary.Active.Value = OptionCheckBox5.Checked
-        AppContext.Environment2.Settings.Primary.Name.Value = InputTextBox8.Text
+        AppContext.Configuration.Settings.Primary.Active.Value = OptionCheckBox5.Checked
+        AppContext.Configuration.Settings.Primary.Name.Value = InputTextBox8.Text
 
         ' A non-numeric or empty edit value skips the assignment, so the stored Hours keeps its
         ' previous value. Entering 7.5 saves 75000. CInt rounds half to even, so 7.50005 (75000.5)
         ' saves 75000. A result beyond the Int32 range throws OverflowException.
         If IsNumeric(PortNumericEdit.Value) Then
             selectedRate = CDec(PortNumericEdit.Value) * 10000
-            AppContext.Environment2.Settings.Primary.Hours.Value = CInt(selectedRate)
+            AppContext.Configuration.Settings.Primary.Hours.Value = CInt(selectedRate)
         End If
 
-        AppContext.Environment2.Settings.Primary.FlagOne.Value = OptionCheckBox6.Checked
-        AppContext.Environment2.Settings.Primary.FlagTwo.Value = OptionCheckBox7.Checked
-        AppContext.Environment2.Settings.Primary.FlagThree.Value = OptionCheckBox8.Checked
-        AppContext.Environment2.Settings.Primary.FlagFour.Value = OptionCheckBox4.Checked
-        AppContext.Environment2.Settings.Primary.FlagFive.Value = OptionCheckBox3.Checked
-        AppContext.Environment2.Settings.Primary.FlagSix.Value = DebugCheckBox.Checked
+        AppContext.Configuration.Settings.Primary.FlagOne.Value = OptionCheckBox6.Checked
+        AppContext.Configuration.Settings.Primary.FlagTwo.Value = OptionCheckBox7.Checked
+        AppContext.Configuration.Settings.Primary.FlagThree.Value = OptionCheckBox8.Checked
+        AppContext.Configuration.Settings.Primary.FlagFour.Value = OptionCheckBox4.Checked
+        AppContext.Configuration.Settings.Primary.FlagFive.Value = OptionCheckBox3.Checked
+        AppContext.Configuration.Settings.Primary.FlagSix.Value = DebugCheckBox.Checked
 
 
-        AppContext.Environment2.Settings.Secondary.Active.Value = ReadOnlyCheckBox.Checked
-        AppContext.Environment2.Settings.Secondary.Name.Value = NameTextBox.Text
+        AppContext.Configuration.Settings.Secondary.Active.Value = ReadOnlyCheckBox.Checked
+        AppContext.Configuration.Settings.Secondary.Name.Value = NameTextBox.Text
 
         ' Same scaling and rounding as the primary group. selectedRate is reused here and still
         ' holds the primary result when this check fails.
         If IsNumeric(SecondaryHoursEdit.Value) Then
             selectedRate = CDec(SecondaryHoursEdit.Value) * 10000
-            AppContext.Environment2.Settings.Secondary.Hours.Value = CInt(selectedRate)
+            AppContext.Configuration.Settings.Secondary.Hours.Value = CInt(selectedRate)
         End If
 
-        AppContext.Environment2.Settings.Secondary.FlagOne.Value = AutoSaveCheckBox.Checked
-        AppContext.Environment2.Settings.Secondary.FlagTwo.Value = EnableCheckBox.Checked
-        AppContext.Environment2.Settings.Secondary.FlagThree.Value = SecondaryFlagThreeCheck.Checked
-        AppContext.Environment2.Settings.Secondary.FlagFour.Value = PreviewCheckBox.Checked
-        AppContext.Environment2.Settings.Secondary.FlagFive.Value = LogCheckBox.Checked
-        AppContext.Environment2.Settings.Secondary.FlagSix.Value = CompactModeCheckBox.Checked
+        AppContext.Configuration.Settings.Secondary.FlagOne.Value = AutoSaveCheckBox.Checked
+        AppContext.Configuration.Settings.Secondary.FlagTwo.Value = EnableCheckBox.Checked
+        AppContext.Configuration.Settings.Secondary.FlagThree.Value = SecondaryFlagThreeCheck.Checked
+        AppContext.Configuration.Settings.Secondary.FlagFour.Value = PreviewCheckBox.Checked
+        AppContext.Configuration.Settings.Secondary.FlagFive.Value = LogCheckBox.Checked
+        AppContext.Configuration.Settings.Secondary.FlagSix.Value = CompactModeCheckBox.Checked
 
-        success = AppContext.Environment2.SaveSettings(AppContext.AppDatabase.Connection)
+        success = AppContext.Configuration.SaveSettings(AppContext.AppDatabase.Connection)
         If Not success Then
             MsgBox(StringTable.GetString(165176), MsgBoxStyle.Critical, StringTable.GetString(95068))
         Else
@@ -179,13 +179,13 @@ Partial Public Class OptionsForm
 
         ' The details are display-only. Nothing here is written back, and Approved is read through
         ' Value while the others use ToString.
-        EmailTextBox.Text = AppContext.Environment2.Details.Email.ToString
-        InputTextBox.Text = AppContext.Environment2.Details.InputValue.ToString
-        ApprovedCheck.Checked = AppContext.Environment2.Details.Approved.Value
-        BalanceTextBox.Text = AppContext.Environment2.Details.Balance.ToString
-        LeaveTextBox.Text = AppContext.Environment2.Details.Leave.ToString
-        DatabaseTextBox.Text = AppContext.Environment2.Details.DatabaseName.ToString
-        CarryOverTextBox.Text = AppContext.Environment2.Details.CarryOver.ToString
+        EmailTextBox.Text = AppContext.Configuration.Details.Email.ToString
+        InputTextBox.Text = AppContext.Configuration.Details.InputValue.ToString
+        ApprovedCheck.Checked = AppContext.Configuration.Details.Approved.Value
+        BalanceTextBox.Text = AppContext.Configuration.Details.Balance.ToString
+        LeaveTextBox.Text = AppContext.Configuration.Details.Leave.ToString
+        DatabaseTextBox.Text = AppContext.Configuration.Details.DatabaseName.ToString
+        CarryOverTextBox.Text = AppContext.Configuration.Details.CarryOver.ToString
 
     End Sub
 

@@ -23,15 +23,15 @@ Partial Public Class OptionsForm
             End If
         End If
 
-        AppContext.Environment2.MailSettings.EmailAddress.Value = EmailTextBox.Text
-        AppContext.Environment2.MailSettings.Port.Value = CInt(InputTextBox.Text)
-        AppContext.Environment2.MailSettings.IsApproved.Value = ApprovedCheck.Checked
-        AppContext.Environment2.MailSettings.Balance.Value = BalanceTextBox.Text
-        AppContext.Environment2.MailSettings.LastName.Value = LeaveTextBox.Text
-        AppContext.Environment2.MailSettings.FirstName.Value = DatabaseTextBox.Text
-        AppContext.Environment2.MailSettings.CarryOver.Value = CarryOverTextBox.Text
+        AppContext.Configuration.MailSettings.EmailAddress.Value = EmailTextBox.Text
+        AppContext.Configuration.MailSettings.Port.Value = CInt(InputTextBox.Text)
+        AppContext.Configuration.MailSettings.IsApproved.Value = ApprovedCheck.Checked
+        AppContext.Configuration.MailSettings.Balance.Value = BalanceTextBox.Text
+        AppContext.Configuration.MailSettings.LastName.Value = LeaveTextBox.Text
+        AppContext.Configuration.MailSettings.FirstName.Value = DatabaseTextBox.Text
+        AppContext.Configuration.MailSettings.CarryOver.Value = CarryOverTextBox.Text
 
-        Dim saved As Boolean = AppContext.Environment2.SaveMailSettings(AppContext.AppDatabase.Connection)
+        Dim saved As Boolean = AppContext.Configuration.SaveMailSettings(AppContext.AppDatabase.Connection)
         If Not saved Then
             MsgBox(StringTable.GetString(165833), MsgBoxStyle.Critical, StringTable.GetString(95068))
         ElseIf Not silent Then
@@ -204,7 +204,7 @@ Partial Public Class OptionsForm
     Private Sub LoadSettingsIntoControls()
 
         ' A frequency value not listed here leaves every radio as it was.
-        Select Case AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value
+        Select Case AppContext.Configuration.PayrollSettings.PayPeriodFrequency.Value
             Case DataExporter.PayPeriodFrequencyEnum.Weekly
                 RadioButton2.Checked = True
             Case DataExporter.PayPeriodFrequencyEnum.SemiMonthly
@@ -215,14 +215,14 @@ Partial Public Class OptionsForm
                 ModeRadio.Checked = True
         End Select
 
-        CheckBox6.Checked = AppContext.Environment2.PayrollSettings.Option6.Value
-        CheckBox4.Checked = AppContext.Environment2.PayrollSettings.Option4.Value
-        AllowOvertimeCheckBox.Checked = AppContext.Environment2.PayrollSettings.AllowOvertime.Value
-        CheckBox2.Checked = AppContext.Environment2.PayrollSettings.Option2.Value
+        CheckBox6.Checked = AppContext.Configuration.PayrollSettings.Option6.Value
+        CheckBox4.Checked = AppContext.Configuration.PayrollSettings.Option4.Value
+        AllowOvertimeCheckBox.Checked = AppContext.Configuration.PayrollSettings.AllowOvertime.Value
+        CheckBox2.Checked = AppContext.Configuration.PayrollSettings.Option2.Value
 
         ' The percentage is stored as an integer scaled by 100. A stored value of 1250 shows as
         ' 12.5.
-        DirectCast(PercentageNumericEdit, C1.Win.C1Input.C1TextBox).Value = AppContext.Environment2.PayrollSettings.Percentage.Value / 100.0
+        DirectCast(PercentageNumericEdit, C1.Win.C1Input.C1TextBox).Value = AppContext.Configuration.PayrollSettings.Percentage.Value / 100.0
 
     End Sub
 
@@ -239,44 +239,44 @@ Partial Public Class OptionsForm
         ' value.
         Select Case True
             Case RadioButton2.Checked
-                AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.Weekly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
+                AppContext.Configuration.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.Weekly
+                DirectCast(AppContext.Configuration.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
             Case BiWeeklyRadio.Checked
-                AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.BiWeekly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
+                AppContext.Configuration.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.BiWeekly
+                DirectCast(AppContext.Configuration.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
             Case RadioButton1.Checked
-                AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.SemiMonthly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
+                AppContext.Configuration.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.SemiMonthly
+                DirectCast(AppContext.Configuration.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
             Case ModeRadio.Checked
-                AppContext.Environment2.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.Monthly
-                DirectCast(AppContext.Environment2.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
+                AppContext.Configuration.PayrollSettings.PayPeriodFrequency.Value = DataExporter.PayPeriodFrequencyEnum.Monthly
+                DirectCast(AppContext.Configuration.PayrollSettings.PayPeriodFrequency, IEditable(Of PersistentValue(Of DataExporter.PayPeriodFrequencyEnum))).EndEdit()
         End Select
 
-        AppContext.Environment2.PayrollSettings.Option6.Value = CheckBox6.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        AppContext.Configuration.PayrollSettings.Option6.Value = CheckBox6.Checked
+        DirectCast(AppContext.Configuration.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
-        AppContext.Environment2.PayrollSettings.Option4.Value = CheckBox4.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        AppContext.Configuration.PayrollSettings.Option4.Value = CheckBox4.Checked
+        DirectCast(AppContext.Configuration.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
-        AppContext.Environment2.PayrollSettings.AllowOvertime.Value = AllowOvertimeCheckBox.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        AppContext.Configuration.PayrollSettings.AllowOvertime.Value = AllowOvertimeCheckBox.Checked
+        DirectCast(AppContext.Configuration.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
-        AppContext.Environment2.PayrollSettings.Option2.Value = CheckBox2.Checked
-        DirectCast(AppContext.Environment2.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        AppContext.Configuration.PayrollSettings.Option2.Value = CheckBox2.Checked
+        DirectCast(AppContext.Configuration.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
         ' An empty or non-numeric value is stored as 0.
         If IsNumeric(DirectCast(PercentageNumericEdit, C1.Win.C1Input.C1TextBox).Value) Then
             Dim percentage As Double = CDbl(DirectCast(PercentageNumericEdit, C1.Win.C1Input.C1TextBox).Value)
             ' Scaling back up, 12.5 is stored as 1250, and 12.346 is stored as 1235 after CInt
             ' rounds 1234.6.
-            AppContext.Environment2.PayrollSettings.Percentage.Value = CInt(percentage * 100.0)
+            AppContext.Configuration.PayrollSettings.Percentage.Value = CInt(percentage * 100.0)
         Else
-            AppContext.Environment2.PayrollSettings.Percentage.Value = 0
+            AppContext.Configuration.PayrollSettings.Percentage.Value = 0
         End If
 
-        DirectCast(AppContext.Environment2.PayrollSettings.Percentage, IEditable(Of PersistentValue(Of Integer))).EndEdit()
+        DirectCast(AppContext.Configuration.PayrollSettings.Percentage, IEditable(Of PersistentValue(Of Integer))).EndEdit()
 
-        Dim saved As Boolean = AppContext.Environment2.SavePayrollSettings(AppContext.AppDatabase.Connection)
+        Dim saved As Boolean = AppContext.Configuration.SavePayrollSettings(AppContext.AppDatabase.Connection)
 
         If Not saved Then
             Dim errorResult As MsgBoxResult = MsgBox(StringTable.GetString(165176), MsgBoxStyle.Critical, StringTable.GetString(95068))

@@ -117,7 +117,7 @@ Partial Public Class OptionsForm
         ' leaves no subscription behind.
         If AppContext.AppDatabase Is Nothing Then _
                 Throw New Exception(StringTable.GetString(166877))
-        If AppContext.Environment2 Is Nothing Then _
+        If AppContext.Configuration Is Nothing Then _
                 Throw New Exception(StringTable.GetString(166938))
 
         LoadProfileDetails()

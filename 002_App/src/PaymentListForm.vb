@@ -516,7 +516,7 @@ Public Class PaymentListForm
             preview = New PrintPreviewForm
             LoadReportFile()
             C1Report1.DataSource.Recordset = reportTable
-            C1Report1.Fields("CompanyName").Text = AppContext.Environment2.Company.Name.ToString()
+            C1Report1.Fields("CompanyName").Text = AppContext.Configuration.Company.Name.ToString()
             dayText = ""
             If ReportCounter >= 0 And ReportCounter < 8 Then
                 dayText = AppContext.DayNames(ReportCounter)

@@ -44,9 +44,9 @@ Partial Public Class ReportForm
             Dim ss As String = ""
             Dim branc As String = ""
             ' Without an environment, the title and branch fields are left blank.
-            If AppContext.Environment2 IsNot Nothing Then
-                ss = AppContext.Environment2.Company.CompanyName.Value
-                branc = AppContext.Environment2.Company.BranchName.Value
+            If AppContext.Configuration IsNot Nothing Then
+                ss = AppContext.Configuration.Company.CompanyName.Value
+                branc = AppContext.Configuration.Company.BranchName.Value
             End If
 
             ' The report is bound to the in-memory table set next, not to a connection.
@@ -143,9 +143,9 @@ Partial Public Class ReportForm
         Dim com As String = ""
         ' Here branc holds the location name and com the branch name, the same values as ss and
         ' branc in PrintReport.
-        If AppContext.Environment2 IsNot Nothing Then
-            branc = AppContext.Environment2.Company.CompanyName.Value
-            com = AppContext.Environment2.Company.BranchName.Value
+        If AppContext.Configuration IsNot Nothing Then
+            branc = AppContext.Configuration.Company.CompanyName.Value
+            com = AppContext.Configuration.Company.BranchName.Value
         End If
 
         ' WriteHeaderRows returns the row where the column headings go.

@@ -55,11 +55,11 @@ Partial Public Class ReportForm
                 Dim rowIndex As Integer = 0
                 Dim companyName As String = ""
                 Dim officeName As String = ""
-                ' Without Environment2 the titles are written with empty company and office
+                ' Without Configuration the titles are written with empty company and office
                 ' names.
-                If AppContext.Environment2 IsNot Nothing Then
-                    companyName = AppContext.Environment2.Company.CompanyName.Value
-                    officeName = AppContext.Environment2.Company.BranchName.Value
+                If AppContext.Configuration IsNot Nothing Then
+                    companyName = AppContext.Configuration.Company.CompanyName.Value
+                    officeName = AppContext.Configuration.Company.BranchName.Value
                 End If
 
                 'title rows

@@ -61,9 +61,9 @@ Partial Public Class ReportForm
 
             Dim compID As String = ""
             Dim compName As String = ""
-            If Not AppContext.Environment2 Is Nothing Then
-                compID = AppContext.Environment2.Company.CompanyName.Value
-                compName = AppContext.Environment2.Company.BranchName.Value
+            If Not AppContext.Configuration Is Nothing Then
+                compID = AppContext.Configuration.Company.CompanyName.Value
+                compName = AppContext.Configuration.Company.BranchName.Value
             End If
 
 

@@ -281,7 +281,7 @@ Public Class SchedulePrintForm
         With doc
             .DefaultUnit = UnitTypeEnum.Inch
 
-            schoolName = AppContext.Environment2.Company.CompanyName.Value
+            schoolName = AppContext.Configuration.Company.CompanyName.Value
             .DocumentName = AppContext.DayNames(dayIndex) & StringTable.GetString(183598) & schoolName
             .PageSettings.Landscape = True
             .PageSettings.Margins.Top = 40
@@ -538,7 +538,7 @@ Public Class SchedulePrintForm
             schedule = LoadSchedule(DailyDatePicker.Value)
         End If
 
-        prtDocument = PrintDispatcher.BuildDailySchedule(schedule, printSize, AppContext.Environment2)
+        prtDocument = PrintDispatcher.BuildDailySchedule(schedule, printSize, AppContext.Configuration)
 
         Me.Cursor = Cursors.Arrow
 

@@ -559,13 +559,13 @@ Public Class TeacherEditForm : Implements ChangeBroadcaster.ISubscriber
             .ScheduleBackColor = Drawing.Color.LightBlue,
             .ScheduleForeColor = Drawing.Color.Black
         }
-        If AppContext.Environment2 IsNot Nothing Then
+        If AppContext.Configuration IsNot Nothing Then
             ' The settings hold rates in hundredths, so a stored 2500 becomes a rate of 25.00.
-            Me._currentTeacher.DefaultBasicRate = CDec(AppContext.Environment2.RateSettings.DefaultBasicRate.Value / 100)
-            Me._currentTeacher.IncreasedRate = CDec(AppContext.Environment2.HigherRateSettings.HigherRate.Value / 100)
+            Me._currentTeacher.DefaultBasicRate = CDec(AppContext.Configuration.RateSettings.DefaultBasicRate.Value / 100)
+            Me._currentTeacher.IncreasedRate = CDec(AppContext.Configuration.HigherRateSettings.HigherRate.Value / 100)
             If SelectionChecker.IsValid(
-            AppContext.Environment2.ProvinceSettings.DefaultProvince.Value, 1) Then
-                Me._currentTeacher.Province = AppContext.Environment2.ProvinceSettings.DefaultProvince.Value
+            AppContext.Configuration.ProvinceSettings.DefaultProvince.Value, 1) Then
+                Me._currentTeacher.Province = AppContext.Configuration.ProvinceSettings.DefaultProvince.Value
             End If
 
         End If

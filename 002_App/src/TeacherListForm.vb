@@ -18,11 +18,11 @@ Public Class TeacherListForm
     End Sub
 
     Private Sub InitialiseGrid()
-        If AppContext.Environment2 IsNot Nothing Then
+        If AppContext.Configuration IsNot Nothing Then
             ' Without these settings the prefix and venue stay empty, and 7-character numbers are
             ' stored without a prefix.
-            If AppContext.Environment2.Defaults.PhonePrefix IsNot Nothing Then PhonePrefix = AppContext.Environment2.Defaults.PhonePrefix.Value
-            If AppContext.Environment2.Defaults.DefaultVenue IsNot Nothing Then DefaultVenue = AppContext.Environment2.Defaults.DefaultVenue.Value
+            If AppContext.Configuration.Defaults.PhonePrefix IsNot Nothing Then PhonePrefix = AppContext.Configuration.Defaults.PhonePrefix.Value
+            If AppContext.Configuration.Defaults.DefaultVenue IsNot Nothing Then DefaultVenue = AppContext.Configuration.Defaults.DefaultVenue.Value
         End If
 
         'Column names
@@ -36,8 +36,8 @@ Public Class TeacherListForm
             .Rows.Count = 2
 
             Dim VenueComboStr As String = ""
-            If AppContext.Environment2 IsNot Nothing AndAlso AppContext.Environment2.Profile.VenueList IsNot Nothing Then
-                VenueComboStr = AppContext.BuildComboList(AppContext.Environment2.Profile.VenueList.Value)
+            If AppContext.Configuration IsNot Nothing AndAlso AppContext.Configuration.Profile.VenueList IsNot Nothing Then
+                VenueComboStr = AppContext.BuildComboList(AppContext.Configuration.Profile.VenueList.Value)
                 ' The venue combo list is set only when it has text.
                 If SelectionChecker.HasText(VenueComboStr, 1) Then .Cols(StringTable.GetString(92611)).ComboList = VenueComboStr
             End If
@@ -489,10 +489,10 @@ Public Class TeacherListForm
         NewTeacher.ForeColour = Color.Black
         NewTeacher.Venue = DefaultVenue
 
-        If AppContext.Environment2 IsNot Nothing Then
+        If AppContext.Configuration IsNot Nothing Then
             ' Fees are held in hundredths, so 2500 becomes a rate of 25.
-            NewTeacher.LessonRate = CDec(AppContext.Environment2.LessonFees.LessonRate.Value / 100)
-            NewTeacher.GroupLessonRate = CDec(AppContext.Environment2.GroupFees.GroupLessonRate.Value / 100)
+            NewTeacher.LessonRate = CDec(AppContext.Configuration.LessonFees.LessonRate.Value / 100)
+            NewTeacher.GroupLessonRate = CDec(AppContext.Configuration.GroupFees.GroupLessonRate.Value / 100)
         End If
         Return NewTeacher
     End Function

@@ -122,9 +122,9 @@ Public Class TransactionPrintForm
             dtView = courseDetail.DefaultView
             C1Report1.Fields("Subreport2").Subreport.Fields("TrackReport").Subreport.DataSource.Recordset = dtView
 
-            C1Report1.Fields("AdditionalCost").Text = AppContext.Environment2.Fees.AdditionalCost.ToString()
-            C1Report1.Fields("Members").Text = AppContext.Environment2.Profile.Members.ToString()
-            C1Report1.Fields("Guests").Text = AppContext.Environment2.Profile.Guests.ToString()
+            C1Report1.Fields("AdditionalCost").Text = AppContext.Configuration.Fees.AdditionalCost.ToString()
+            C1Report1.Fields("Members").Text = AppContext.Configuration.Profile.Members.ToString()
+            C1Report1.Fields("Guests").Text = AppContext.Configuration.Profile.Guests.ToString()
 
             ' A render failure only shows a message, preferring the inner exception's text; the
             ' preview still receives whatever document exists.

@@ -161,7 +161,7 @@ Public Class BillingWindowsTests
                 NewFile()
                 Dim family As New Account With {.FirstName = "Ann", .LastName = "Lee"}
                 Dim tom = AddStudent(family)
-                Dim tax = AppContext.Environment2.Settings
+                Dim tax = AppContext.Configuration.Settings
                 tax.Primary.Visible.Value = True
                 tax.Primary.Hidden.Value = True
                 tax.Secondary.Visible.Value = True

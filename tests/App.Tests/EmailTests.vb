@@ -39,7 +39,7 @@ Public Class EmailTests
         server.BeginOutputReadLine()
         Try
             Assert.Equal("", App.AppUtilities.ImportFile(DataLayerTests.NewDatabase().Split(""""c)(1)))
-            With App.AppContext.Environment2.MailSettings
+            With App.AppContext.Configuration.MailSettings
                 .SmtpServer.Value = "127.0.0.1" : .Port.Value = port : .IsApproved.Value = False
                 .UserName.Value = "office" : .Password.Value = "secret" : .EmailAddress.Value = "office@school.test"
             End With
