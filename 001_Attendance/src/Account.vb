@@ -35,8 +35,8 @@ Partial Public Class Account
     ''' A new record is flagged as new and dirty, so the first Save inserts it.
     ''' </summary>
     Sub New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
         Queries = New AccountQueries(Me)
         Statistics = New AccountStatistics(Me)
     End Sub
@@ -121,8 +121,8 @@ Partial Public Class Account
 
             ' The flags are cleared only after every column was read, so a record loaded this way
             ' saves only after an edit.
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
 
         Catch ex As Exception
             m_Valid = False
@@ -143,19 +143,19 @@ Partial Public Class Account
     End Sub
 
     ''' <summary>
-    ''' Nothing is ignored, and so is an entry already present by reference or by Id22. The owner is
+    ''' Nothing is ignored, and so is an entry already present by reference or by PrimaryKey. The owner is
     ''' told only about entries actually added.
     ''' </summary>
     Public Sub AddEntry(ByVal aEntry As IActivatable)
         If aEntry Is Nothing Then Exit Sub
-        If Entries.Contains(aEntry) OrElse Entries.GetById(aEntry.Id22) IsNot Nothing Then Exit Sub
+        If Entries.Contains(aEntry) OrElse Entries.GetById(aEntry.PrimaryKey) IsNot Nothing Then Exit Sub
         Entries.AddUnique(aEntry)
         If Owner IsNot Nothing Then Owner.AddItem(aEntry)
     End Sub
 
     ''' <summary>
     ''' An item can be handled both ways. For a hierarchy node, its child pages whose Version equals
-    ''' this account's Id22 are also removed.
+    ''' this account's PrimaryKey are also removed.
     ''' </summary>
     Public Sub RemoveEntry(ByVal aItem As IRankedItem)
         Dim node As HierarchyNode
@@ -164,7 +164,7 @@ Partial Public Class Account
             node = DirectCast(aItem, HierarchyNode)
             If node.Children Is Nothing Then Exit Sub
             For Each page As CachedPage In node.Children
-                If page.Version = Id22 Then RemoveEntry(CType(page, IActivatable))
+                If page.Version = PrimaryKey Then RemoveEntry(CType(page, IActivatable))
             Next
         End If
     End Sub
@@ -289,7 +289,7 @@ Partial Public Class Account
         Return True
     End Function
 
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return m_PK
         End Get
@@ -313,7 +313,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As String)
             m_FirstName = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -323,7 +323,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As String)
             m_LastName = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -339,7 +339,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As AccountTier)
             m_Tier = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -349,7 +349,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Boolean)
             m_IsActive = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -359,7 +359,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Date)
             m_OpenedOn = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -408,7 +408,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As String)
             m_Notes = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -418,7 +418,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Boolean)
             m_IsLocked = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -428,7 +428,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As AccountStatus)
             m_Status = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -453,7 +453,7 @@ Partial Public Class Account
     End Property
 
     ''' <summary>
-    ''' Setting Owner copies the owner's Id22 into Sequence, or 0 for Nothing, and does not mark the
+    ''' Setting Owner copies the owner's PrimaryKey into Sequence, or 0 for Nothing, and does not mark the
     ''' record dirty.
     ''' </summary>
     Public Property Owner() As PageCache
@@ -465,7 +465,7 @@ Partial Public Class Account
             If m_Owner Is Nothing Then
                 m_Sequence = 0
             Else
-                m_Sequence = m_Owner.Id22
+                m_Sequence = m_Owner.PrimaryKey
             End If
         End Set
     End Property
@@ -476,7 +476,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Boolean)
             m_IsFlagged = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -486,7 +486,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Date)
             m_StartDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -496,7 +496,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Date)
             m_PeriodStart = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -506,7 +506,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Date)
             m_PeriodEnd = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -516,7 +516,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As Boolean)
             m_IsPaid = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -526,7 +526,7 @@ Partial Public Class Account
         End Get
         Set(ByVal value As String)
             m_Reference = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -575,7 +575,7 @@ Partial Public Class Account
     Public Sub Save(ByVal DatabasePath As String)
         Dim intSQLAutoNum As Integer
         Dim iRetVal As Integer
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
 
         Dim dtDatabase As New System.Data.OleDb.OleDbConnection(DatabasePath)
         Dim pSequence As New System.Data.OleDb.OleDbParameter(EmbeddedStrings.ReadString(6131), System.Data.OleDb.OleDbType.Integer)
@@ -619,14 +619,14 @@ Partial Public Class Account
             If _isDeleted Then
                 sQuery = EmbeddedStrings.ReadString(41504) & m_PK
                 cmd.CommandText = sQuery
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sQuery = EmbeddedStrings.ReadString(41571)
                 cmd.CommandText = sQuery
                 ' OLE DB parameters are matched by position, not by name, so this order must
                 ' follow the placeholders in the insert text.
                 cmd.Parameters.AddRange(New OleDb.OleDbParameter() {pSequence, pFirstName, pLastName, pIsActive, pTier, pOpenedOn, pNotes, pIsLocked, pStatus, pIsFlagged, pStartDate, pPeriodStart, pPeriodEnd, pIsPaid, pReference})
                 CommandHelper.PrepareParameters(cmd.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sQuery = EmbeddedStrings.ReadString(41905)
                 cmd.CommandText = sQuery
                 ' This is the same order as the insert, with the key added last for the update's
@@ -646,8 +646,8 @@ Partial Public Class Account
             ' stay set so the save can be retried.
             If iRetVal = 1 Then
                 If m_PK <= 0 Then m_PK = intSQLAutoNum
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(42249))
             End If
@@ -745,7 +745,7 @@ Partial Public Class Account
             Dim activeEntries As EntryList = GetActiveEntries(True)
             If activeEntries Is Nothing Then Return False
             For Each entry As LedgerEntry2 In activeEntries
-                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.Id22 Then
+                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.PrimaryKey Then
                     Select Case entry.Kind
                         Case LedgerEntry2.Multiplicity.Single, LedgerEntry2.Multiplicity.Nonuple
                             Return True
@@ -779,7 +779,7 @@ Partial Public Class Account
             Dim activeEntries As EntryList = GetActiveEntries(True)
             If activeEntries Is Nothing OrElse activeEntries.Count = 0 Then Return True
             For Each entry As LedgerEntry2 In activeEntries
-                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.Id22 Then
+                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.PrimaryKey Then
                     Select Case entry.Kind
                         Case LedgerEntry2.Multiplicity.Quadruple, LedgerEntry2.Multiplicity.Quintuple, LedgerEntry2.Multiplicity.Sextuple, LedgerEntry2.Multiplicity.Decuple
                             Return False
@@ -810,7 +810,7 @@ Partial Public Class Account
             Dim activeEntries As EntryList = GetActiveEntries(True)
             If activeEntries Is Nothing OrElse activeEntries.Count = 0 Then Return True
             For Each entry As LedgerEntry2 In activeEntries
-                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.Id22 Then
+                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.PrimaryKey Then
                     If entry.Reversed = bReversed Then
                         Select Case entry.Kind
                             Case LedgerEntry2.Multiplicity.Quintuple
@@ -835,7 +835,7 @@ Partial Public Class Account
             Dim activeEntries As EntryList = GetActiveEntries(True)
             If activeEntries Is Nothing Then Return False
             For Each entry As LedgerEntry2 In activeEntries
-                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.Id22 Then
+                If entry IsNot Nothing AndAlso entry.LinkId = m_Account.PrimaryKey Then
                     Select Case entry.Kind
                         Case LedgerEntry2.Multiplicity.Quadruple, LedgerEntry2.Multiplicity.Sextuple, LedgerEntry2.Multiplicity.Decuple
                             Return True
@@ -848,7 +848,7 @@ Partial Public Class Account
         ''' <summary>
         ''' Owner must be set, because a Nothing Owner throws on the next line. A Nothing
         ''' ResolverList gives an empty list, never Nothing. Only entries whose LinkId equals this
-        ''' account's Id22 are returned.
+        ''' account's PrimaryKey are returned.
         ''' </summary>
         Public Function GetActiveEntries(Optional ByVal ExcludeDeleted As Boolean = True) As EntryList
             Dim result As New EntryList()
@@ -856,10 +856,10 @@ Partial Public Class Account
             For Each record As AccountRecord In m_Account.Owner.ResolverList
                 ' With ExcludeDeleted, a deleted record hides all of its entries, even ones that
                 ' are not deleted.
-                If Not (record.IsDeleted2 AndAlso ExcludeDeleted) Then
+                If Not (record.IsMarkedDeleted AndAlso ExcludeDeleted) Then
                     For Each entry As LedgerEntry2 In record.Entries
-                        If Not (entry.IsDeleted2 AndAlso ExcludeDeleted) Then
-                            If entry.LinkId = m_Account.Id22 Then result.AddUnique(entry)
+                        If Not (entry.IsMarkedDeleted AndAlso ExcludeDeleted) Then
+                            If entry.LinkId = m_Account.PrimaryKey Then result.AddUnique(entry)
                         End If
                     Next
                 End If
@@ -1119,7 +1119,7 @@ Partial Public Class Account
             dtDatabase = New System.Data.OleDb.OleDbConnection(DatabasePath)
             Try
                 dtDatabase.Open()
-                sQuery = EmbeddedStrings.ReadString(44535) & m_Account.Id22 & EmbeddedStrings.ReadString(44829) & aKind & EmbeddedStrings.ReadString(44858) & Position
+                sQuery = EmbeddedStrings.ReadString(44535) & m_Account.PrimaryKey & EmbeddedStrings.ReadString(44829) & aKind & EmbeddedStrings.ReadString(44858) & Position
                 cmd = New System.Data.OleDb.OleDbCommand(sQuery, dtDatabase)
                 iCount = CInt(cmd.ExecuteScalar)
                 iResult = iCount
@@ -1267,11 +1267,11 @@ Partial Public Class Account
             dtDatabase = New System.Data.OleDb.OleDbConnection(DatabasePath)
             Try
                 dtDatabase.Open()
-                sQuery = EmbeddedStrings.ReadString(44899) & m_Account.Id22 & EmbeddedStrings.ReadString(45135) & CByte(0) & EmbeddedStrings.ReadString(16178) & dtFrom.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(45186) & dtTo.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(17027)
+                sQuery = EmbeddedStrings.ReadString(44899) & m_Account.PrimaryKey & EmbeddedStrings.ReadString(45135) & CByte(0) & EmbeddedStrings.ReadString(16178) & dtFrom.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(45186) & dtTo.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(17027)
                 cmd = New System.Data.OleDb.OleDbCommand(sQuery, dtDatabase)
                 iCount = CInt(cmd.ExecuteScalar)
 
-                sQuery = EmbeddedStrings.ReadString(45221) & m_Account.Id22 & EmbeddedStrings.ReadString(45657) & CByte(0) & EmbeddedStrings.ReadString(16178) & dtFrom.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(45186) & dtTo.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(17027)
+                sQuery = EmbeddedStrings.ReadString(45221) & m_Account.PrimaryKey & EmbeddedStrings.ReadString(45657) & CByte(0) & EmbeddedStrings.ReadString(16178) & dtFrom.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(45186) & dtTo.ToString(EmbeddedStrings.ReadString(17002)) & EmbeddedStrings.ReadString(17027)
                 cmd.CommandText = sQuery
                 iCount = iCount + CInt(cmd.ExecuteScalar)
                 Return iCount

@@ -33,8 +33,8 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
 
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
-        _isDirty2 = False
+        _isNew = True
+        _isModified = False
     End Sub
     Sub New(ByVal dr As IDataReader, Optional ByVal bAuxillaryTables As Boolean = False, Optional ByVal bAuxOnly As Boolean = False)
         Dim b As Byte
@@ -109,7 +109,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         Return curNum.ToString(EmbeddedStrings.ReadString(2681))
     End Function
     Public Function BuildDateLabel() As String
-        If IsDeleted2 Then
+        If IsMarkedDeleted Then
             Return EmbeddedStrings.ReadString(3580)
         End If
         Dim L, F, A, M As Boolean
@@ -219,7 +219,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     Public Function SumBalancesExcept(ByVal account As Account) As Decimal
         Dim res As Decimal = 0
         For Each entry As LedgerEntry2 In _entries
-            If entry IsNot Nothing AndAlso entry.LinkId = account.Id22 Then
+            If entry IsNot Nothing AndAlso entry.LinkId = account.PrimaryKey Then
                 res += entry.BaseAmount
             End If
         Next
@@ -237,7 +237,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         If account Is Nothing Then Return False
         If _entries Is Nothing Then Return False
         For Each entry As LedgerEntry2 In _entries
-            If entry.LinkId = account.Id22 Then
+            If entry.LinkId = account.PrimaryKey Then
                 Return True
             End If
         Next
@@ -246,7 +246,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     Public Function FilterEntries(ByVal account As Account) As EntryList
         Dim res As New EntryList
         For Each entry As LedgerEntry2 In Entries
-            If entry.LinkId = account.Id22 Then
+            If entry.LinkId = account.PrimaryKey Then
                 res.AddItem(entry)
             End If
         Next
@@ -409,12 +409,12 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     End Sub
     Public Sub SaveWithEntries(ByVal connectionString As String)
         SaveToDatabase(connectionString)
-        If Not IsDeleted2 Then
+        If Not IsMarkedDeleted Then
             If Entries Is Nothing Then Return
             For Each entry As LedgerEntry2 In Entries
                 If entry IsNot Nothing Then
                     entry.Group = Me
-                    entry.GroupId = Id22
+                    entry.GroupId = PrimaryKey
                     entry.SaveToDatabase(connectionString)
                 End If
             Next
@@ -422,16 +422,16 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
     End Sub
     Public Sub AddEntry(ByVal entry As LedgerEntry2)
         If entry Is Nothing Then Return
-        If _entries.Contains(entry) OrElse _entries.FindById(entry.Id22) IsNot Nothing Then Return
+        If _entries.Contains(entry) OrElse _entries.FindById(entry.PrimaryKey) IsNot Nothing Then Return
         _entries.AddItem(entry)
     End Sub
     Public Sub RemoveEntry(ByVal entry As LedgerEntry2)
         If entry Is Nothing Then Return
-        If Not _entries.Contains(entry) AndAlso _entries.FindById(entry.Id22) Is Nothing Then Return
+        If Not _entries.Contains(entry) AndAlso _entries.FindById(entry.PrimaryKey) Is Nothing Then Return
         _entries.Remove(entry)
     End Sub
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return _id
         End Get
@@ -450,7 +450,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Integer)
             _revision = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Branch As PageCache
@@ -459,8 +459,8 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As PageCache)
             _branch = value
-            If value IsNot Nothing AndAlso value.Id22 > 0 Then
-                _revision = value.Id22
+            If value IsNot Nothing AndAlso value.PrimaryKey > 0 Then
+                _revision = value.PrimaryKey
             Else
                 _revision = 0
             End If
@@ -472,7 +472,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Date)
             _startDate.Date = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property EndDate As Date
@@ -481,7 +481,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Date)
             _endDate.Date = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Category As Grade
@@ -490,7 +490,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Grade)
             _category = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property CategoryName As String
@@ -527,7 +527,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As String)
             _label = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Note As String
@@ -536,7 +536,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As String)
             _note = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property IsClosed As Boolean
@@ -553,7 +553,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Boolean)
             _isLocked = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property IsPosted As Boolean
@@ -562,7 +562,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Boolean)
             _isPosted = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Reference As String
@@ -571,7 +571,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As String)
             _reference = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property OpenedOn As Date
@@ -580,7 +580,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Date)
             _openedOn.Date = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property ClosedOn As Date
@@ -589,7 +589,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Date)
             _closedOn.Date = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Amount As Decimal
@@ -598,7 +598,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Decimal)
             _amount = CInt(value * 10000)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Balance As Decimal
@@ -607,7 +607,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Decimal)
             _balance = CInt(value * 10000)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property TotalAmount As Decimal
@@ -638,7 +638,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Boolean)
             _isReviewed = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Memo As String
@@ -647,7 +647,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As String)
             _memo = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property ParentId As Integer
@@ -656,7 +656,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
         Set(ByVal value As Integer)
             _parentId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property Parent As Batch
@@ -668,9 +668,9 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
             If value Is Nothing Then
                 _parentId = -1
             Else
-                _parentId = value.Id22
+                _parentId = value.PrimaryKey
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public ReadOnly Property Status As AccountStatus
@@ -726,14 +726,14 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
         End Get
     End Property
     Public Sub SaveToDatabase(ByVal connectionString As String)
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim sql As String = ""
         Try
             conn.Open()
             If _isDeleted Then
                 sql = EmbeddedStrings.ReadString(4458) & CStr(_id)
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = EmbeddedStrings.ReadString(4547) & CStr(_sequence) & EmbeddedStrings.ReadString(5127) &
                     CStr(_revision) & EmbeddedStrings.ReadString(5127) &
                     CStr(_startDate.DayNumber) & EmbeddedStrings.ReadString(5127) &
@@ -752,7 +752,7 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
                     CStr(_parentId) & EmbeddedStrings.ReadString(5127) &
                     CStr(_amount) & EmbeddedStrings.ReadString(5127) &
                     CStr(_balance) & EmbeddedStrings.ReadString(5159)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sql = EmbeddedStrings.ReadString(5164) & CStr(_sequence) &
                     EmbeddedStrings.ReadString(5257) & CStr(_revision) &
                     EmbeddedStrings.ReadString(5284) & CStr(_startDate.DayNumber) &
@@ -779,8 +779,8 @@ Public Class AccountRecord : Inherits KeyedItem(Of AccountRecord)
             Dim newId As Integer = CInt(cmd.ExecuteScalar())
             If rows = 1 Then
                 If _id <= 0 Then _id = newId
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(5839))
             End If

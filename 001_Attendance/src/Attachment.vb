@@ -33,8 +33,8 @@ Public Class Attachment
     Public Property LinkedSession As AttendanceRecord2
 
     Public Sub New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal reader As IDataReader, Optional ByVal flag As Boolean = False)
@@ -65,7 +65,7 @@ Public Class Attachment
     Public Shared Sub CopyFrom(ByVal target As Attachment, ByVal source As Attachment)
         If target Is Nothing Or source Is Nothing Then Exit Sub
         Dim id As Integer = target._id
-        Dim isNew As Boolean = target._isNew2
+        Dim isNew As Boolean = target._isNew
         Dim copy As Attachment = DirectCast(source.MemberwiseClone(), Attachment)
         With target
             ._jobId = copy._jobId : ._jobForId = copy._jobForId : ._inventoryItemId = copy._inventoryItemId
@@ -76,11 +76,11 @@ Public Class Attachment
             ._started = copy._started : ._done = copy._done : ._jobFor = copy._jobFor
             ._inventoryItem = copy._inventoryItem : ._vendor = copy._vendor : ._employee = copy._employee
             .Level = copy.Level : .Urgency = copy.Urgency
-            ._id = id : ._isNew2 = isNew : ._isDirty2 = True
+            ._id = id : ._isNew = isNew : ._isModified = True
         End With
     End Sub
 
-    Public Overrides ReadOnly Property Id22 As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey As Integer Implements IRecordBase.PrimaryKey
         Get
             Return _id
         End Get
@@ -92,7 +92,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _jobId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -111,7 +111,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _jobForId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -130,7 +130,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Category)
             _jobFor = value
-            If value IsNot Nothing Then _jobForId = value.Id22
+            If value IsNot Nothing Then _jobForId = value.PrimaryKey
         End Set
     End Property
 
@@ -149,7 +149,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _inventoryItemId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -159,7 +159,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Account)
             _inventoryItem = value
-            If value IsNot Nothing Then _inventoryItemId = value.Id22
+            If value IsNot Nothing Then _inventoryItemId = value.PrimaryKey
         End Set
     End Property
 
@@ -178,7 +178,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _vendorId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -197,7 +197,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Page3)
             _vendor = value
-            If value IsNot Nothing Then _vendorId = value.Id22
+            If value IsNot Nothing Then _vendorId = value.PrimaryKey
         End Set
     End Property
 
@@ -216,7 +216,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _employeeId = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -235,7 +235,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As PhoneCallRecord)
             _employee = value
-            If value IsNot Nothing Then _employeeId = value.Id22
+            If value IsNot Nothing Then _employeeId = value.PrimaryKey
         End Set
     End Property
 
@@ -254,7 +254,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Boolean)
             _sold = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -276,7 +276,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Boolean)
             _flagged = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -286,7 +286,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Byte)
             _priority = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -315,7 +315,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Integer)
             _itemCode = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -325,7 +325,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Date)
             _arrival = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -335,7 +335,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Date)
             _return = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -381,7 +381,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Boolean)
             _started = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -400,7 +400,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Boolean)
             _done = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -416,7 +416,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Decimal)
             _priceCents = CInt(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -426,7 +426,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Decimal)
             _feeCents = CInt(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -436,7 +436,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Byte)
             _startSlot = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -446,7 +446,7 @@ Public Class Attachment
         End Get
         Set(ByVal value As Byte)
             _endSlot = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -497,7 +497,7 @@ Public Class Attachment
 
     Public ReadOnly Property IsLoaded As Boolean Implements IRecordBase.IsLoaded
         Get
-            Return _isValid AndAlso Not _isNew2
+            Return _isValid AndAlso Not _isNew
         End Get
     End Property
 
@@ -510,7 +510,7 @@ Public Class Attachment
     End Function
 
     Public Sub Save(ByVal connectionString As String)
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim cmd As New OleDbCommand()
         Try
@@ -528,7 +528,7 @@ Public Class Attachment
                     p.Value = vals(i)
                     cmd.Parameters.Add(p)
                 Next
-                If _isNew2 Then
+                If _isNew Then
                     cmd.CommandText = "INSERT INTO Attachment (" & String.Join(", ", cols) & ") VALUES (" & String.Join(", ", Enumerable.Repeat("?", cols.Length)) & ")"
                 Else
                     cmd.CommandText = "UPDATE Attachment SET " & String.Join("=?, ", cols) & "=? WHERE ID=?"
@@ -537,9 +537,9 @@ Public Class Attachment
             End If
             If cmd.ExecuteNonQuery() <> 1 Then Throw New Exception("Attachment was not saved.")
             cmd.CommandText = "SELECT @@IDENTITY"
-            If _isNew2 Then _id = CInt(cmd.ExecuteScalar())
-            _isNew2 = False
-            _isDirty2 = False
+            If _isNew Then _id = CInt(cmd.ExecuteScalar())
+            _isNew = False
+            _isModified = False
         Finally
             If conn.State = ConnectionState.Open Then conn.Close()
         End Try

@@ -27,8 +27,8 @@ Public Class AttendanceCollection2
 
         For Each record As AttendanceRecord5 In Me
             ' Records that are unchanged, not new and not marked deleted are not written.
-            If record.IsDirty4 OrElse record.IsNew OrElse _
-                record.IsDeleted2 Then
+            If record.IsModified OrElse record.IsNew OrElse _
+                record.IsMarkedDeleted Then
                 record.SaveToDatabase(connectionString)
             End If
         Next
@@ -94,10 +94,10 @@ Public Class AttendanceCollection2
                 Dim record As New AttendanceRecord5(reader, True)
                 If record.IsValid Then
                     AddUnique(record)
-                    Dim id As Integer = record.Id22
-                    ' Grouping assumes rows with the same Id22 arrive next to each other, so
+                    Dim id As Integer = record.PrimaryKey
+                    ' Grouping assumes rows with the same PrimaryKey arrive next to each other, so
                     ' they share one AttendanceRecord4. lastId starts at 0, so a first row
-                    ' whose Id22 is 0 creates no student and is left unlinked.
+                    ' whose PrimaryKey is 0 creates no student and is left unlinked.
                     If id <> lastId Then
                         student = New AttendanceRecord4(reader, True)
                         lastId = id

@@ -38,8 +38,8 @@ Partial Public Class AttendanceRecord
 #Region "Constructors"
 
     Public Sub New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal dr As IDataReader, Optional ByVal isClone As Boolean = False)
@@ -50,14 +50,14 @@ Partial Public Class AttendanceRecord
         Dim entry As AttendanceRecord3
         Dim newEntry As AttendanceRecord3
 
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
 
         If node Is Nothing Then Exit Sub
 
         With node
             Session = attendanceSession
-            If attendanceSession IsNot Nothing Then Sequence = attendanceSession.Id22
+            If attendanceSession IsNot Nothing Then Sequence = attendanceSession.PrimaryKey
             _studentName = .Label
             _status = AttendanceRecord4.AttendanceStatusEnum.Attended
             Course = .Group
@@ -79,7 +79,7 @@ Partial Public Class AttendanceRecord
                 For Each child As CachedPage In .Children
                     newEntry = New AttendanceRecord3()
                     newEntry.Enrollment = Me
-                    newEntry.StudentId = Id22
+                    newEntry.StudentId = PrimaryKey
                     newEntry.Owner = child.Parent
                     newEntry.SessionId = child.Version
                     newEntry.Mark = child.Amount
@@ -138,8 +138,8 @@ Partial Public Class AttendanceRecord
                 End If
             End If
 
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
         Catch ex As Exception
             _isValid = False
         End Try
@@ -154,7 +154,7 @@ Partial Public Class AttendanceRecord
 
         SaveToDatabase(connectionString)
 
-        If IsDeleted2 Then Exit Sub
+        If IsMarkedDeleted Then Exit Sub
 
         deletedEntries = New PageCollection2()
         If Entries IsNot Nothing Then
@@ -162,7 +162,7 @@ Partial Public Class AttendanceRecord
                 If entry IsNot Nothing Then
                     entry.Enrollment = Me
                     entry.Save(connectionString)
-                    If entry.IsDeleted2 Then deletedEntries.AddUnique(entry)
+                    If entry.IsMarkedDeleted Then deletedEntries.AddUnique(entry)
                 End If
             Next
 
@@ -196,7 +196,7 @@ Partial Public Class AttendanceRecord
         If attendanceSession Is Nothing OrElse Not attendanceSession.IsValid Then Exit Sub
 
         _session = attendanceSession
-        _Sequence = attendanceSession.Id22
+        _Sequence = attendanceSession.PrimaryKey
     End Sub
 
     Public Function GetDefaultRate() As Decimal
@@ -278,7 +278,7 @@ Partial Public Class AttendanceRecord
 
 #Region "Properties"
 
-    Public Overrides ReadOnly Property Id22 As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey As Integer Implements IRecordBase.PrimaryKey
         Get
             Return _recordId
         End Get
@@ -293,9 +293,9 @@ Partial Public Class AttendanceRecord
             If value Is Nothing OrElse Not value.IsValid Then
                 _Sequence = 0
             Else
-                _Sequence = value.Id22
+                _Sequence = value.PrimaryKey
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -305,7 +305,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As String)
             _studentName = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -326,7 +326,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As AttendanceRecord4.AttendanceStatusEnum)
             _status = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -352,11 +352,11 @@ Partial Public Class AttendanceRecord
         Set(ByVal value As PhoneCallRecord)
             _course = value
             If _course IsNot Nothing Then
-                _CourseId = _course.Id22
+                _CourseId = _course.PrimaryKey
             Else
                 _CourseId = -1
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -395,7 +395,7 @@ Partial Public Class AttendanceRecord
         Get
             Dim currentStudent As Account = Student
             If currentStudent IsNot Nothing Then
-                Return currentStudent.Id22
+                Return currentStudent.PrimaryKey
             Else
                 Return -1
             End If
@@ -415,7 +415,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Decimal)
             _hours = CShort(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -430,7 +430,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Decimal)
             _rate = CShort(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -456,7 +456,7 @@ Partial Public Class AttendanceRecord
                     _levelMedium = False
                     _levelHigh = False
             End Select
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -482,7 +482,7 @@ Partial Public Class AttendanceRecord
                     _urgencyMedium = False
                     _urgencyHigh = False
             End Select
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -491,7 +491,7 @@ Partial Public Class AttendanceRecord
             Return _isLocked
         End Get
         Set(ByVal value As Boolean)
-            If _isLocked <> value Then _isDirty2 = True
+            If _isLocked <> value Then _isModified = True
             _isLocked = value
         End Set
     End Property
@@ -502,7 +502,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Boolean)
             _isExcused = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -515,7 +515,7 @@ Partial Public Class AttendanceRecord
         End Set
     End Property
 
-    Public Property IsDirty2 As Boolean
+    Public Property HasChanges As Boolean
         Get
             Return _hasChanges
         End Get
@@ -533,9 +533,9 @@ Partial Public Class AttendanceRecord
             If _page Is Nothing Then
                 _PageId = 0
             Else
-                _PageId = _page.Id22
+                _PageId = _page.PrimaryKey
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -545,7 +545,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Byte)
             _startPeriod = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -555,7 +555,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Date)
             _startPeriod = TextHelper.TimeToPeriod(value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -565,7 +565,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Byte)
             _endPeriod = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -575,7 +575,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Date)
             _endPeriod = TextHelper.TimeToPeriod(value)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -585,7 +585,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Byte)
             _endPeriod = _startPeriod + CByte(Math.Truncate(value / 15))
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -617,7 +617,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As Boolean)
             _isEnabled = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -627,7 +627,7 @@ Partial Public Class AttendanceRecord
         End Get
         Set(ByVal value As AttendanceRecord4.AttendanceFlags)
             _slot = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -658,7 +658,7 @@ Partial Public Class AttendanceRecord
         Dim command As OleDbCommand
         Dim newId As Integer, recordsAffected As Integer
 
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
 
         connection = New OleDbConnection(connectionString)
         sql = ""
@@ -668,7 +668,7 @@ Partial Public Class AttendanceRecord
 
             If _isDeleted Then
                 sql = EmbeddedStrings.ReadString(19868) & CStr(_recordId)
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = EmbeddedStrings.ReadString(19949) & _Sequence &
                     EmbeddedStrings.ReadString(5135) & Replace(_studentName, "'", "''") &
                     EmbeddedStrings.ReadString(5154) & CByte(_status) &
@@ -687,7 +687,7 @@ Partial Public Class AttendanceRecord
                     EmbeddedStrings.ReadString(5127) & _isExcused &
                     EmbeddedStrings.ReadString(5127) & _isLocked &
                     EmbeddedStrings.ReadString(8028)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sql = EmbeddedStrings.ReadString(20421) & _Sequence &
                     EmbeddedStrings.ReadString(20506) & Replace(_studentName, "'", "''") &
                     EmbeddedStrings.ReadString(20533) & CByte(_status) &
@@ -716,8 +716,8 @@ Partial Public Class AttendanceRecord
 
             If recordsAffected = 1 Then
                 If _recordId <= 0 Then _recordId = newId
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(21005))
             End If

@@ -4,7 +4,7 @@ Imports System.Data.SqlServerCe
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' One attendance entry. Most setters set _isDirty2, which Save uses to decide whether to write.
+''' One attendance entry. Most setters set _isModified, which Save uses to decide whether to write.
 ''' Lane, Period, Version, Span, IsAttached, Attachment and DurationMinutes do not set it.
 ''' </summary>
 Partial Public Class AttendanceRecord2
@@ -28,8 +28,8 @@ Partial Public Class AttendanceRecord2
 
         Me._isAttached = False
         Me._isLoaded = True
-        Me._isNew2 = True
-        Me._isDirty2 = True
+        Me._isNew = True
+        Me._isModified = True
     End Sub
     Sub New(ByVal reader As System.Data.IDataReader, _
         Optional ByVal flag As Boolean = False)
@@ -184,9 +184,9 @@ Partial Public Class AttendanceRecord2
             If TypeOf reader(EmbeddedStrings.ReadString(23995)) Is Short Then Me._feeCents = CShort(reader(EmbeddedStrings.ReadString(23995)))
             If TypeOf reader(EmbeddedStrings.ReadString(24010)) Is Integer Then Me._spanId = CInt(reader(EmbeddedStrings.ReadString(24010)))
             ' These are cleared only after every column has been read, so a failed load keeps the
-            ' previous _isNew2 and _isDirty2.
-            Me._isNew2 = False
-            Me._isDirty2 = False
+            ' previous _isNew and _isModified.
+            Me._isNew = False
+            Me._isModified = False
         Catch ex As Exception
             Me._isLoaded = False
         End Try
@@ -195,7 +195,7 @@ Partial Public Class AttendanceRecord2
     ''' <summary>
     ''' This stays -1 for a new record until Save inserts it or SetId is called.
     ''' </summary>
-    Public Overrides ReadOnly Property Id22() As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IRecordBase.PrimaryKey
         Get
             Return Me._id
         End Get
@@ -211,7 +211,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._date = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _date As DateTime
@@ -249,7 +249,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As SessionType)
             Me._kind = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _kind As SessionType
@@ -259,15 +259,15 @@ Partial Public Class AttendanceRecord2
             Return Me._room
         End Get
         Set(ByVal Value As Account)
-            ' A non-null Room with a positive Id22 also overwrites Version. A null Room, or an id
+            ' A non-null Room with a positive PrimaryKey also overwrites Version. A null Room, or an id
             ' of 0 or less, leaves Version as it was.
             Me._room = Value
             If Not Value Is Nothing Then
-                If Value.Id22 > 0 Then
-                    Me._version = Value.Id22
+                If Value.PrimaryKey > 0 Then
+                    Me._version = Value.PrimaryKey
                 End If
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _room As Account
@@ -287,16 +287,16 @@ Partial Public Class AttendanceRecord2
             Return Me._group
         End Get
         Set(ByVal Value As PhoneCallRecord)
-            ' Lane follows the group's Id22, or 0 when the group is cleared. Setting Lane
+            ' Lane follows the group's PrimaryKey, or 0 when the group is cleared. Setting Lane
             ' afterwards overrides this, and Lane's own setter does not mark the record dirty.
             Me._group = Value
             If Value Is Nothing Then
                 Me._lane = 0
             Else
-                Me._lane = Value.Id22
+                Me._lane = Value.PrimaryKey
             End If
 
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _group As PhoneCallRecord
@@ -316,16 +316,16 @@ Partial Public Class AttendanceRecord2
             Return Me._teacher
         End Get
         Set(ByVal Value As Page3)
-            ' Period follows the teacher's Id22, or 0 when the teacher is cleared. Setting Period
+            ' Period follows the teacher's PrimaryKey, or 0 when the teacher is cleared. Setting Period
             ' afterwards overrides this without marking the record dirty.
             Me._teacher = Value
             If Value Is Nothing Then
                 Me._period = 0
             Else
-                Me._period = Value.Id22
+                Me._period = Value.PrimaryKey
             End If
 
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _teacher As Page3
@@ -337,7 +337,7 @@ Partial Public Class AttendanceRecord2
 
         Set(ByVal Value As Byte)
             Me._startSlot = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _startSlot As Byte
@@ -348,7 +348,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._startSlot = TextHelper.TimeToSlot(Value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -359,7 +359,7 @@ Partial Public Class AttendanceRecord2
 
         Set(ByVal Value As Byte)
             Me._endSlot = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _endSlot As Byte
@@ -374,7 +374,7 @@ Partial Public Class AttendanceRecord2
 
         Set(ByVal Value As Byte)
             ' Minutes are cut to whole slots: 50 gives 3 slots, which reads back as 45. This
-            ' setter leaves _isDirty2 unchanged.
+            ' setter leaves _isModified unchanged.
             Me._endSlot = CType(Me._startSlot + CByte(System.Math.Truncate(Value / 15)), Byte)
         End Set
     End Property
@@ -385,7 +385,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._endSlot = TextHelper.TimeToSlot(Value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -395,7 +395,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As Boolean)
             Me._needsReview = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -407,7 +407,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As Boolean)
             Me._isFixed = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -420,7 +420,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As Byte)
             Me._startSlot2 = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _startSlot2 As Byte
@@ -432,7 +432,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._startSlot2 = TextHelper.TimeToSlot(Value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -444,7 +444,7 @@ Partial Public Class AttendanceRecord2
 
         Set(ByVal Value As Byte)
             Me._endSlot2 = Value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _endSlot2 As Byte
@@ -456,7 +456,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As DateTime)
             Me._endSlot2 = TextHelper.TimeToSlot(Value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -481,9 +481,9 @@ Partial Public Class AttendanceRecord2
             If Value Is Nothing Then
                 Me._period2 = 0
             Else
-                Me._period2 = Value.Id22
+                Me._period2 = Value.PrimaryKey
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _teacher2 As Page3
@@ -498,9 +498,9 @@ Partial Public Class AttendanceRecord2
             If Value Is Nothing Then
                 Me._lane2 = 0
             Else
-                Me._lane2 = Value.Id22
+                Me._lane2 = Value.PrimaryKey
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _group2 As PhoneCallRecord
@@ -516,7 +516,7 @@ Partial Public Class AttendanceRecord2
             ' 327.67 or Convert.ToInt16 throws. A half cent rounds to the even cent: 12.345
             ' becomes 1234 and reads back as 12.34.
             Me._costCents = Convert.ToInt16(Value * 100)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -529,7 +529,7 @@ Partial Public Class AttendanceRecord2
         End Get
         Set(ByVal Value As Decimal)
             Me._feeCents = Convert.ToInt16(Value * 100)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _feeCents As Short
@@ -564,15 +564,15 @@ Partial Public Class AttendanceRecord2
         Set(ByVal Value As Category)
 
 
-            ' Span follows the subject's Id22, or 0 when the subject is cleared.
+            ' Span follows the subject's PrimaryKey, or 0 when the subject is cleared.
             Me._subject = Value
             If Value Is Nothing Then
                 Me._spanId = 0
             Else
-                Me._spanId = Value.Id22
+                Me._spanId = Value.PrimaryKey
             End If
 
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
     Private _subject As Category
@@ -635,7 +635,7 @@ Partial Public Class AttendanceRecord2
 
         ' Nothing is written unless the record is new, changed or marked deleted. A deleted record
         ' is removed even if it is also new or changed.
-        If Not (Me._isDirty2) And Not (Me._isNew2) And Not (Me._isDeleted) Then Exit Sub
+        If Not (Me._isModified) And Not (Me._isNew) And Not (Me._isDeleted) Then Exit Sub
 
         Dim oledbConnection As New System.Data.OleDb.OleDbConnection(connectionString)
         Dim s As String = ""
@@ -649,7 +649,7 @@ Partial Public Class AttendanceRecord2
 
             Else
 
-                If Me._isNew2 Then
+                If Me._isNew Then
                     ' Every value goes into the statement text. The date uses a fixed format
                     ' string, Booleans appear as True or False, and Cost and Fee are whole cents
                     ' widened to Integer.
@@ -672,7 +672,7 @@ Partial Public Class AttendanceRecord2
                             Me._spanId & EmbeddedStrings.ReadString(11476)
 
                 Else
-                    If Me._isDirty2 Then
+                    If Me._isModified Then
 
 
                         s = EmbeddedStrings.ReadString(24776) & Me._date.ToString(EmbeddedStrings.ReadString(9123)) & _
@@ -716,8 +716,8 @@ Partial Public Class AttendanceRecord2
                 If Me._id <= 0 Then
                     Me._id = lastid
                 End If
-                Me._isDirty2 = False
-                Me._isNew2 = False
+                Me._isModified = False
+                Me._isNew = False
             Else
 
             End If
@@ -743,7 +743,7 @@ Partial Public Class AttendanceRecord2
     End Function
 
     Friend Sub ClearDirty()
-        Me._isDirty2 = False
+        Me._isModified = False
     End Sub
 
     Shared Sub CopyValues(ByVal target As AttendanceRecord2, ByVal source As AttendanceRecord2)
@@ -869,10 +869,10 @@ Partial Public Class AttendanceRecord2
                         Return Nothing
                     End If
                     .Group = firstGroup
-                    .Lane = firstGroup.Id22
+                    .Lane = firstGroup.PrimaryKey
 
                     .IRecordBase_Group = secondGroup
-                    .IRecordBase_Lane = secondGroup.Id22
+                    .IRecordBase_Lane = secondGroup.PrimaryKey
 
                 Case SessionType.Attended
                     If attended Is Nothing Then
@@ -981,7 +981,7 @@ Partial Public Class AttendanceRecord2
                 m.Fee(Nothing) = Me.Fee(Nothing)
                 m.Urgency = Me.Urgency
                 m.CurrentStudent = session
-                m.Sequence = session.Id22
+                m.Sequence = session.PrimaryKey
                 m.IsEnabled = True
                 m.CurrentEnrollment = Me
 

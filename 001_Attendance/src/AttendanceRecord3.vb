@@ -7,8 +7,8 @@ Public Class AttendanceRecord3
     ''' A new record is marked both new and dirty so that the first Save inserts a row.
     ''' </summary>
     Public Sub New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     ''' <summary>
@@ -17,15 +17,15 @@ Public Class AttendanceRecord3
     ''' </summary>
     Public Sub New(ByVal pAccount As Account)
         Owner = pAccount
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     ''' <summary>
     ''' Fills the record from a database row. A column is copied only when its value has exactly the
     ''' expected type, so DBNull or another type leaves the field's default. The first exception
     ''' ends reading, and the remaining fields keep their defaults. Unlike the other constructors,
-    ''' this one does not touch _isNew2 or _isDirty2.
+    ''' this one does not touch _isNew or _isModified.
     ''' </summary>
     Public Sub New(ByVal reader As IDataReader, Optional ByVal bHasStatusFields As Boolean = False)
         Try
@@ -81,7 +81,7 @@ Public Class AttendanceRecord3
         Return ""
     End Function
 
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return _id
         End Get
@@ -95,7 +95,7 @@ Public Class AttendanceRecord3
         End Get
         Set(ByVal Value As Integer)
             _studentId = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -112,9 +112,9 @@ Public Class AttendanceRecord3
             If (_enrollment Is Nothing) Then
                 _studentId = 0
             Else
-                _studentId = _enrollment.Id22
+                _studentId = _enrollment.PrimaryKey
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -138,7 +138,7 @@ Public Class AttendanceRecord3
     Public Property CodeId() As Integer Implements IAttendanceRecord.CodeId
         Get
             If (Day Is Nothing) Then Return 0
-            Return Day.Id22
+            Return Day.PrimaryKey
         End Get
         Set(ByVal Value As Integer)
             'do nothing
@@ -197,7 +197,7 @@ Public Class AttendanceRecord3
 
 #Region "Student"
     ''' <summary>
-    ''' Assigning the owner also overwrites SessionId with the account's Id22, or with 0 when
+    ''' Assigning the owner also overwrites SessionId with the account's PrimaryKey, or with 0 when
     ''' cleared, and marks the record dirty.
     ''' </summary>
     Public Property Owner() As Account Implements IAttendanceRecord.Owner
@@ -209,9 +209,9 @@ Public Class AttendanceRecord3
             If (_owner Is Nothing) Then
                 _SessionId = 0
             Else
-                _SessionId = _owner.Id22
+                _SessionId = _owner.PrimaryKey
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -232,7 +232,7 @@ Public Class AttendanceRecord3
             ' 3.75 is stored as 375. CShort rounds half to even, so 1.005 becomes 100, not 101.
             ' Values above 327.67 or below -327.68 overflow the Short and throw.
             _mark = CShort(Value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -253,7 +253,7 @@ Public Class AttendanceRecord3
             ' Same hundredths storage as Mark: 0.5 is stored as 50, and the same Short range and
             ' rounding apply.
             _weight = CShort(Value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -273,7 +273,7 @@ Public Class AttendanceRecord3
         End Get
         Set(ByVal Value As AttendanceRecord4.AttendanceStatusEnum)
             _homeroomStatus = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -298,7 +298,7 @@ Public Class AttendanceRecord3
         End Get
         Set(ByVal Value As Boolean)
             _isConfirmed = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -308,7 +308,7 @@ Public Class AttendanceRecord3
         End Get
         Set(ByVal Value As AttendanceRecord4.AttendanceFlags)
             _markers = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -416,7 +416,7 @@ Public Class AttendanceRecord3
 #Region "Save"
     Public Sub Save(ByVal connection_string As String) Implements IAttendanceRecord.Save
         ' With nothing new, changed or deleted, no connection is opened.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         Dim OleDbC As OleDb.OleDbConnection = New OleDb.OleDbConnection(connection_string)
         Dim cmd As String = ""
         Try
@@ -425,7 +425,7 @@ Public Class AttendanceRecord3
             ' command rather than an insert.
             If _isDeleted Then
                 cmd = EmbeddedStrings.ReadString(22681) & _id
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 ' The values are appended in this fixed order: student, session, mark, weight,
                 ' confirmed, homeroom status, markers. Mark and weight go out as stored
                 ' hundredths, not as the decimals the properties return.
@@ -436,7 +436,7 @@ Public Class AttendanceRecord3
                 _isConfirmed & EmbeddedStrings.ReadString(5127) & _
                 _homeroomStatus & EmbeddedStrings.ReadString(5127) & _
                 _markers & EmbeddedStrings.ReadString(8028)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 cmd = EmbeddedStrings.ReadString(23020) & _studentId & _
                 EmbeddedStrings.ReadString(23109) & _SessionId & _
                 EmbeddedStrings.ReadString(23138) & _mark & _
@@ -463,8 +463,8 @@ Public Class AttendanceRecord3
                 ' Only a record without an id takes the returned value, so updates and deletes
                 ' keep their existing id.
                 If _id <= 0 Then _id = id
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(23316))
             End If

@@ -27,15 +27,15 @@ Public Class AttendanceRecord4
 #Region "Constructor"
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
         m_IsLoaded = False
     End Sub
 
     Public Sub New(ByVal bLoaded As Boolean)
         MyBase.New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
         m_IsLoaded = bLoaded
     End Sub
 
@@ -175,15 +175,15 @@ Public Class AttendanceRecord4
         Try
             ' A record without a positive database Id has nothing to load, so it keeps its
             ' current entries.
-            If Id22 <= 0 Then Return
-            Dim secondList As New AttendanceCollection2(szConn, Id22)
+            If PrimaryKey <= 0 Then Return
+            Dim secondList As New AttendanceCollection2(szConn, PrimaryKey)
             ' AttendanceRecord5 entries are added before AttendanceRecord ones. When both
             ' carry the same Id, the AttendanceRecord5 entry is kept.
             For Each entry As AttendanceRecord5 In secondList
                 entry.CurrentStudent = Me
                 TryAddItem(entry)
             Next
-            Dim firstList As New AttendanceCollection(szConn, Id22)
+            Dim firstList As New AttendanceCollection(szConn, PrimaryKey)
             For Each record As AttendanceRecord In firstList
                 record.Session = Me
                 TryAddItem(record)
@@ -218,8 +218,8 @@ Public Class AttendanceRecord4
             End If
             ' The record is marked clean and not new only when every read succeeded. A failure
             ' sets IsValid False and leaves these flags unchanged.
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
         Catch excp As Exception
             m_IsValid = False
         End Try
@@ -278,8 +278,8 @@ Public Class AttendanceRecord4
             Dim newEntry As New AttendanceRecord5()
             newEntry.CurrentStudent = owner
             ' The owner from BuildWeekRecord is created with New(True) and never read from the
-            ' database, so its Id22 here is still -1.
-            newEntry.Sequence = owner.Id22
+            ' database, so its PrimaryKey here is still -1.
+            newEntry.Sequence = owner.PrimaryKey
             newEntry.Status(Nothing) = AttendanceStatusEnum.Attended
             newEntry.Course = item.Group
             newEntry.Lane = item.Lane
@@ -324,13 +324,13 @@ Public Class AttendanceRecord4
         ' Entries are skipped when they are already present by reference or when an entry with
         ' the same Id exists. The first item added for an Id wins, which is why load order
         ' matters.
-        If m_Entries.Contains(item) OrElse m_Entries.GetById(item.Id22) IsNot Nothing Then Return
+        If m_Entries.Contains(item) OrElse m_Entries.GetById(item.PrimaryKey) IsNot Nothing Then Return
         m_Entries.AddUnique(item)
     End Sub
     '------------------------------------------------------------------------
     Public Sub TryAddEntry(ByVal entry As AttendanceRecord2)
         If entry Is Nothing OrElse Not entry.IsLoaded Then Return
-        If m_Lookups.Contains(entry) OrElse m_Lookups.GetById(entry.Id22) IsNot Nothing Then Return
+        If m_Lookups.Contains(entry) OrElse m_Lookups.GetById(entry.PrimaryKey) IsNot Nothing Then Return
         m_Lookups.AddUnique(entry)
     End Sub
     '------------------------------------------------------------------------
@@ -400,8 +400,8 @@ Public Class AttendanceRecord4
         ' An item with a positive Id counts as the same item when the other has the same Id
         ' and the same runtime type. Unsaved items (Id 0 or less) count as the same only by
         ' reference.
-        If first.Id22 > 0 Then
-            If first.Id22 = second.Id22 AndAlso first.GetType() Is second.GetType() Then Return TextHelper.ComparisonResult.None
+        If first.PrimaryKey > 0 Then
+            If first.PrimaryKey = second.PrimaryKey AndAlso first.GetType() Is second.GetType() Then Return TextHelper.ComparisonResult.None
         Else
             If first Is second Then Return TextHelper.ComparisonResult.None
         End If
@@ -624,7 +624,7 @@ Public Class AttendanceRecord4
         ByVal reservations As ReservationList, ByVal periods As PeriodCollection) As AttendanceRecord4
         Dim att As New AttendanceRecord4(True)
         att.[Date] = day
-        att.Period = entry.Id22
+        att.Period = entry.PrimaryKey
         att.State = RecordState.Unchanged
         ' Computes the same Monday-based 0-6 day index as BuildWeekRecord, so both ways of
         ' building a record pick the same weekday's items.
@@ -800,7 +800,7 @@ Public Class AttendanceRecord4
 #End Region ' Link Resolution
 
 #Region "Properties"
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return m_Id
         End Get
@@ -812,7 +812,7 @@ Public Class AttendanceRecord4
         End Get
         Set(ByVal Value As Integer)
             m_Period = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     '------------------------------------------------------------------------
@@ -822,7 +822,7 @@ Public Class AttendanceRecord4
         End Get
         Set(ByVal Value As DateTime)
             m_Date = Value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     '------------------------------------------------------------------------
@@ -886,7 +886,7 @@ Public Class AttendanceRecord4
 
     Public Sub SaveToDatabase(ByVal szConn As String)
         ' Nothing is written unless the record is dirty, new or marked deleted.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         ' A record whose IsLoaded flag is set is never written. SyncWithDatabase clears the
         ' flag first for exactly this reason.
         If IsLoaded Then Return
@@ -910,12 +910,12 @@ Public Class AttendanceRecord4
             If _isDeleted Then
                 szSQL = EmbeddedStrings.ReadString(15267) & CStr(m_Id)
                 sqlComm.CommandText = szSQL
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 szSQL = EmbeddedStrings.ReadString(15338)
                 sqlComm.CommandText = szSQL
                 sqlComm.Parameters.AddRange(New OleDbParameter() {paramPeriod, paramDate, paramState})
                 CommandHelper.DumpParameterInfo(sqlComm.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 szSQL = EmbeddedStrings.ReadString(15486)
                 sqlComm.CommandText = szSQL
                 sqlComm.Parameters.AddRange(New OleDbParameter() {paramPeriod, paramDate, paramState, paramID})
@@ -933,8 +933,8 @@ Public Class AttendanceRecord4
             ' database failure.
             If nAffected = 1 Then
                 If m_Id <= 0 Then m_Id = nLastId
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(15636))
             End If

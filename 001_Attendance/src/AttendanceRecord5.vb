@@ -53,8 +53,8 @@ Partial Public Class AttendanceRecord5
     ''' <remarks>All fields are given a default value. Primary Keys are -1.</remarks>
     Public Sub New()
         ' A new record starts as new and dirty, so its first save inserts it.
-        Me._isNew2 = True
-        Me._isDirty2 = True
+        Me._isNew = True
+        Me._isModified = True
     End Sub
 
     ''' <summary>
@@ -138,8 +138,8 @@ Partial Public Class AttendanceRecord5
 
             ' Only a read that finishes without an exception marks the record as stored and
             ' unchanged.
-            Me._isNew2 = False
-            Me._isDirty2 = False
+            Me._isNew = False
+            Me._isModified = False
         Catch ex As Exception
             Me._isValid = False
         End Try
@@ -166,7 +166,7 @@ Partial Public Class AttendanceRecord5
             Me._student = student
             ' Unlike the CurrentStudent setter, this ignores a missing or invalid student and does
             ' not mark the record dirty.
-            Me._Sequence = student.Id22
+            Me._Sequence = student.PrimaryKey
         End If
     End Sub
 
@@ -237,7 +237,7 @@ Partial Public Class AttendanceRecord5
 
 #Region "Properties"
 
-    Public Overrides ReadOnly Property Id22() As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IRecordBase.PrimaryKey
         Get
             Return Me._id
         End Get
@@ -254,9 +254,9 @@ Partial Public Class AttendanceRecord5
             If Me._student Is Nothing Then
                 Me._Sequence = 0
             Else
-                Me._Sequence = Me._student.Id22
+                Me._Sequence = Me._student.PrimaryKey
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -266,7 +266,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As AttendanceRecord4.AttendanceStatusEnum)
             Me._status = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -292,11 +292,11 @@ Partial Public Class AttendanceRecord5
         Set(ByVal value As PhoneCallRecord)
             Me._course = value
             If Me._course IsNot Nothing Then
-                Me._Lane = Me._course.Id22
+                Me._Lane = Me._course.PrimaryKey
             Else
                 Me._Lane = -1
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -323,7 +323,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Decimal)
             Me._adjustment = Convert.ToInt16(value * 100)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -339,7 +339,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Decimal)
             Me._costAdjustment = Convert.ToInt16(value * 100)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -369,7 +369,7 @@ Partial Public Class AttendanceRecord5
                     Me._levelMedium = False
                     Me._levelHigh = False
             End Select
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -396,7 +396,7 @@ Partial Public Class AttendanceRecord5
                     Me._urgencyMedium = False
                     Me._urgencyHigh = False
             End Select
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -407,11 +407,11 @@ Partial Public Class AttendanceRecord5
         Set(ByVal value As Account)
             Me._owner = value
             If Me._owner IsNot Nothing Then
-                Me._Version = Me._owner.Id22
+                Me._Version = Me._owner.PrimaryKey
             Else
                 Me._Version = -1
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -432,11 +432,11 @@ Partial Public Class AttendanceRecord5
         Set(ByVal value As Category)
             Me._periodCategory = value
             If Me._periodCategory IsNot Nothing Then
-                Me._Span = Me._periodCategory.Id22
+                Me._Span = Me._periodCategory.PrimaryKey
             Else
                 Me._Span = -1
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -460,9 +460,9 @@ Partial Public Class AttendanceRecord5
             If Me._page Is Nothing Then
                 Me._Period = 0
             Else
-                Me._Period = Me._page.Id22
+                Me._Period = Me._page.PrimaryKey
             End If
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -472,7 +472,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Byte)
             Me._startSlot = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -482,7 +482,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As DateTime)
             Me._startSlot = TextHelper.TimeToSlot(value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -492,7 +492,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Byte)
             Me._endSlot = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -502,7 +502,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As DateTime)
             Me._endSlot = TextHelper.TimeToSlot(value)
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -518,7 +518,7 @@ Partial Public Class AttendanceRecord5
             ' becomes 3 slots and reads back as 45. The end slot is always computed from the
             ' current start slot, so set StartSlot or StartTime before Duration.
             Me._endSlot = Me._startSlot + CByte(Math.Truncate(value / 15))
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -528,7 +528,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As Boolean)
             Me._isEnabled = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -538,7 +538,7 @@ Partial Public Class AttendanceRecord5
         End Get
         Set(ByVal value As AttendanceRecord4.AttendanceFlags)
             Me._flags = value
-            Me._isDirty2 = True
+            Me._isModified = True
         End Set
     End Property
 
@@ -572,7 +572,7 @@ Partial Public Class AttendanceRecord5
 
         ' Returns without opening a connection when the record is neither dirty, new nor marked
         ' deleted.
-        If Not Me._isDirty2 And Not Me._isNew2 And Not Me._isDeleted Then Exit Sub
+        If Not Me._isModified And Not Me._isNew And Not Me._isDeleted Then Exit Sub
 
         pSequence = New OleDb.OleDbParameter(EmbeddedStrings.ReadString(17185), OleDb.OleDbType.Integer)
         pStatus = New OleDb.OleDbParameter(EmbeddedStrings.ReadString(17210), OleDb.OleDbType.UnsignedTinyInt)
@@ -620,14 +620,14 @@ Partial Public Class AttendanceRecord5
             If Me._isDeleted Then
                 sql = EmbeddedStrings.ReadString(17559) & CStr(Me._id)
                 cmd.CommandText = sql
-            ElseIf Me._isNew2 Then
+            ElseIf Me._isNew Then
                 sql = EmbeddedStrings.ReadString(17628)
                 cmd.CommandText = sql
                 ' OLE DB parameters are bound by position, not by name. The order in this array
                 ' must match the order of the placeholders in the insert text.
                 cmd.Parameters.AddRange(New OleDb.OleDbParameter() {pSequence, pStatus, pLane, pAdjustment, pCostAdjustment, pLevelMedium, pLevelHigh, pUrgencyMedium, pUrgencyHigh, pVersion, pSpan, pPeriod, pStartSlot, pEndSlot, pEnabled, pFlags})
                 CommandHelper.PrepareParameters(cmd.Parameters)
-            ElseIf Me._isDirty2 Then
+            ElseIf Me._isModified Then
                 sql = EmbeddedStrings.ReadString(18120)
                 cmd.CommandText = sql
                 ' Same order as the insert, with the key added last for the update's condition.
@@ -646,8 +646,8 @@ Partial Public Class AttendanceRecord5
             ' was, so a later save tries the same statement again.
             If rowsAffected = 1 Then
                 If Me._id <= 0 Then Me._id = newId
-                Me._isDirty2 = False
-                Me._isNew2 = False
+                Me._isModified = False
+                Me._isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(18612))
             End If

@@ -21,8 +21,8 @@ Public Class CacheEntry
     ''' </summary>
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal reader As System.Data.IDataReader, Optional ByVal flag As Boolean = False)
@@ -72,8 +72,8 @@ Public Class CacheEntry
             If TypeOf reader.Item("Day") Is Byte Then Me._kind = reader.Item("Day")
             If TypeOf reader.Item("Overtime") Is Boolean Then Me._enabled = reader.Item("Overtime")
 
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
         Catch ex As Exception
             _isValid = False
         End Try
@@ -86,7 +86,7 @@ Public Class CacheEntry
     End Function
 
 #Region " Public Properties "
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return Me._id
         End Get
@@ -98,7 +98,7 @@ Public Class CacheEntry
         End Get
         Set(ByVal value As Integer)
             Me._pageNumber = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -108,7 +108,7 @@ Public Class CacheEntry
         End Get
         Set(ByVal value As Date)
             Me._timestamp = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -118,7 +118,7 @@ Public Class CacheEntry
         End Get
         Set(ByVal value As EntryKind)
             Me._kind = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -128,7 +128,7 @@ Public Class CacheEntry
         End Get
         Set(ByVal value As Boolean)
             Me._enabled = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -144,7 +144,7 @@ Public Class CacheEntry
         ' Save does nothing unless the entry is new, changed or marked for deletion. Deletion is
         ' checked first, so a deleted entry is never inserted or updated, even when it is also new
         ' or dirty.
-        If _isDirty2 = False And _isNew2 = False And _isDeleted = False Then Exit Sub
+        If _isModified = False And _isNew = False And _isDeleted = False Then Exit Sub
 
         Dim connection As New OleDbConnection(connectionString)
         Dim command As OleDbCommand
@@ -157,7 +157,7 @@ Public Class CacheEntry
             If _isDeleted Then
                 sql = "DELETE FROM tblPayGroups WHERE PayGroupID=" & _id
 
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = _
                     "INSERT INTO tblPayGroups (" & _
                         "[Hours], " & _
@@ -171,7 +171,7 @@ Public Class CacheEntry
                         _enabled & _
                     ")"
 
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sql = _
                     "UPDATE tblPayGroups SET " & _
                         "[Hours] = " & _pageNumber & ", " & _
@@ -194,8 +194,8 @@ Public Class CacheEntry
             ' reaches the caller as an exception whose message starts with "Unable to Save: ".
             If rowsAffected = 1 Then
                 If Me._id <= 0 Then Me._id = newId
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception("Data was unable to be saved")
             End If
@@ -223,7 +223,7 @@ Public Class CacheEntryCollection
     Public Sub SaveAll(ByVal connectionString As String)
         For Each entry As CacheEntry In Me
             ' The first failing Save stops the loop. Entries saved before it stay saved.
-            If entry.IsDirty4 = True OrElse entry.IsNew = True OrElse entry.IsDeleted2 = True Then
+            If entry.IsModified = True OrElse entry.IsNew = True OrElse entry.IsMarkedDeleted = True Then
                 entry.Save(connectionString)
             End If
         Next

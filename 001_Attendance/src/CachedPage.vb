@@ -25,14 +25,14 @@ Partial Public Class CachedPage
 
     Public Sub New()
         ' A new record is both new and dirty, so its first Save inserts it.
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal acct As Account)
         Parent = acct
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     'Useful when you're mapping data from a DataReader i.e. no need to hit the database again
@@ -77,7 +77,7 @@ Partial Public Class CachedPage
 
 #Region " Public Properties "
 
-    Public Overrides ReadOnly Property Id22() As Integer Implements IRecordBase.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IRecordBase.PrimaryKey
         Get
             Return mCachedPageID
         End Get
@@ -90,7 +90,7 @@ Partial Public Class CachedPage
         Set(ByVal value As Integer)
             ' Only the ID changes here. mOwner keeps whatever node it held before.
             mOwnerID = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -112,9 +112,9 @@ Partial Public Class CachedPage
             If mOwner Is Nothing Then
                 mOwnerID = 0
             Else
-                mOwnerID = mOwner.Id22
+                mOwnerID = mOwner.PrimaryKey
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -124,7 +124,7 @@ Partial Public Class CachedPage
         End Get
         Set(ByVal value As Date)
             mStartDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -134,7 +134,7 @@ Partial Public Class CachedPage
         End Get
         Set(ByVal value As Date)
             mEndDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -159,9 +159,9 @@ Partial Public Class CachedPage
             If mParent Is Nothing Then
                 mParentID = 0
             Else
-                mParentID = mParent.Id22
+                mParentID = mParent.PrimaryKey
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -183,7 +183,7 @@ Partial Public Class CachedPage
             ' ±327.67 make Convert.ToInt16 throw OverflowException. Finer fractions are rounded to
             ' nearest even, so 12.345 becomes 1234.
             mAmount = Convert.ToInt16(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -194,7 +194,7 @@ Partial Public Class CachedPage
         Set(ByVal value As Decimal)
             ' Same hundredths scaling and ±327.67 range as Amount.
             mAdjustment = Convert.ToInt16(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -207,9 +207,9 @@ Partial Public Class CachedPage
             If mCategory Is Nothing Then
                 _CategoryID = 0
             Else
-                _CategoryID = mCategory.Id22
+                _CategoryID = mCategory.PrimaryKey
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -227,7 +227,7 @@ Partial Public Class CachedPage
         End Get
         Set(ByVal value As Boolean)
             mIncluded = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 #End Region
@@ -411,9 +411,9 @@ Partial Public Class CachedPage
         Dim newID, rowsAffected As Integer
 
         ' Nothing to write unless the record is new, changed or marked for deletion.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
         ' A deleted record that is no longer dirty was removed by an earlier Save.
-        If _isDeleted And Not _isDirty2 Then Exit Sub
+        If _isDeleted And Not _isModified Then Exit Sub
 
         conn = New OleDbConnection(connectionString)
         sql = ""
@@ -423,9 +423,9 @@ Partial Public Class CachedPage
             ' set.
             If _isDeleted Then
                 sql = EmbeddedStrings.ReadString(35934) & mCachedPageID
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = EmbeddedStrings.ReadString(36023) & mOwnerID & EmbeddedStrings.ReadString(5135) & mStartDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(36271) & mEndDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(5154) & mParentID & EmbeddedStrings.ReadString(5127) & _CategoryID & EmbeddedStrings.ReadString(5127) & mAmount & EmbeddedStrings.ReadString(5127) & mAdjustment & EmbeddedStrings.ReadString(5127) & mIncluded & EmbeddedStrings.ReadString(8028)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 sql = EmbeddedStrings.ReadString(36282) & mOwnerID & EmbeddedStrings.ReadString(36371) & mStartDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(10421) & mEndDate.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(36402) & mParentID & EmbeddedStrings.ReadString(36433) & _CategoryID & EmbeddedStrings.ReadString(23138) & mAmount & EmbeddedStrings.ReadString(23157) & mAdjustment & EmbeddedStrings.ReadString(36462) & mIncluded & EmbeddedStrings.ReadString(23287) & mCachedPageID
             End If
             cmd = New OleDbCommand(sql, conn)
@@ -438,8 +438,8 @@ Partial Public Class CachedPage
                 ' Only a record without a positive ID takes the returned value, so an update or
                 ' delete keeps its own ID.
                 If mCachedPageID <= 0 Then mCachedPageID = newID
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 ' Any row count other than one is treated as a failed save and reported below. The
                 ' flags stay set, so a later Save tries again.

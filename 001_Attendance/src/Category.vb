@@ -13,8 +13,8 @@ Public Class Category
 
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal reader As IDataReader, _
@@ -100,8 +100,8 @@ Public Class Category
 
             'When we construct an object from values already present in the database, our state
             'can/should be treated as clean (as it matches already whats in the database)
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
 
         Catch ex As Exception
             _exists = False
@@ -113,7 +113,7 @@ Public Class Category
         Return _name
     End Function
 
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return _id
         End Get
@@ -127,7 +127,7 @@ Public Class Category
 
             ' The 25 here matches the length of the VarChar name parameter used in Save.
             _name = TextHelper.Truncate(value, 25)
-            _isDirty2 = True
+            _isModified = True
 
         End Set
     End Property
@@ -139,9 +139,9 @@ Public Class Category
         Set(ByVal value As Integer)
 
             ' Setting the id directly leaves _parent unchanged, so Parent may still hold an object
-            ' with a different Id22.
+            ' with a different PrimaryKey.
             _parentId = value
-            _isDirty2 = True
+            _isModified = True
 
 
         End Set
@@ -155,12 +155,12 @@ Public Class Category
 
             _parent = value
             If _parent IsNot Nothing Then
-                _parentId = _parent.Id22
+                _parentId = _parent.PrimaryKey
             Else
                 ' Clearing the parent stores 0 as the parent id.
                 _parentId = 0
             End If
-            _isDirty2 = True
+            _isModified = True
 
         End Set
     End Property
@@ -174,12 +174,12 @@ Public Class Category
     Friend Sub Save(ByVal connectionString As String)
 
         'Only carry out a db update to this record if it has been changed since it was last read
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then
+        If Not _isModified And Not _isNew And Not _isDeleted Then
             Exit Sub
         End If
 
         'A new object that has been deleted was never written, so there is nothing to remove
-        If _isDeleted And _isNew2 Then
+        If _isDeleted And _isNew Then
             Exit Sub
         End If
 
@@ -212,7 +212,7 @@ Public Class Category
                 sql = EmbeddedStrings.ReadString(30533) & _id
                 command.CommandText = sql
 
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
 
                 'Insert this object into the database
                 sql = EmbeddedStrings.ReadString(30606)
@@ -222,7 +222,7 @@ Public Class Category
                 command.Parameters.AddRange(New OleDb.OleDbParameter() {nameParameter, parentIdParameter})
                 CommandHelper.PrepareParameters(command.Parameters)
 
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
 
                 'Update the object within the database
                 sql = EmbeddedStrings.ReadString(30736)
@@ -250,8 +250,8 @@ Public Class Category
                 ' the write.
                 If _id <= 0 Then _id = newId
 
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(30866))
             End If

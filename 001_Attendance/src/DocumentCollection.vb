@@ -41,9 +41,9 @@ Public Class DocumentCollection
         For Each record As AttendanceRecord4 In Me
             'Delete or update any objects that are within this collection
             If Not record.IsLoaded Then
-                If record.IsDirty4 _
+                If record.IsModified _
                     OrElse record.IsNew _
-                    OrElse record.IsDeleted2 Then
+                    OrElse record.IsMarkedDeleted Then
                     record.SaveToDatabase(connectionString)
                 End If
             End If

@@ -27,8 +27,8 @@ Public Class Page2
 
 #Region " Constructors "
     Public Sub New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal dr As System.Data.IDataReader, Optional ByVal arg As Boolean = False)
@@ -82,8 +82,8 @@ Public Class Page2
 
             ' These flags are reached only if every column read succeeded. A missing column lands
             ' in the Catch and leaves IsValid False.
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
         Catch ex As Exception
             m_bvalid = False
         End Try
@@ -99,7 +99,7 @@ Public Class Page2
 #End Region
 
 #Region " Properties "
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return m_id
         End Get
@@ -111,7 +111,7 @@ Public Class Page2
         End Get
         Set(ByVal value As Integer)
             m_index_id = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -127,7 +127,7 @@ Public Class Page2
         End Get
         Set(ByVal value As Date)
             m_userdate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -139,7 +139,7 @@ Public Class Page2
             ' This sets the dirty flag, so a Status change on its own is written by Save.
             ' The same holds for SortOrder.
             m_enum_type = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -164,7 +164,7 @@ Public Class Page2
         End Get
         Set(ByVal value As String)
             m_chr_type = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -180,7 +180,7 @@ Public Class Page2
 
         ' Save does nothing unless the page is dirty, new or deleted. Deletion is checked first
         ' and wins over the other two.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Exit Sub
+        If Not _isModified And Not _isNew And Not _isDeleted Then Exit Sub
 
         Dim conn As OleDbConnection = New OleDbConnection(connection_string)
         Dim index_id_param As OleDbParameter = New OleDbParameter("indexid", OleDbType.Integer)
@@ -207,7 +207,7 @@ Public Class Page2
                 command.CommandText = qry
             Else
                 'Insert
-                If _isNew2 Then
+                If _isNew Then
                     qry = "INSERT INTO employee ([indexid], [userdate], [type], [chr_type]) " & _
                         "VALUES (@indexid, @userdate, @type, @chr_type)"
                     command.CommandText = qry
@@ -215,7 +215,7 @@ Public Class Page2
                     ' match the placeholder order in the SQL.
                     command.Parameters.AddRange(New OleDbParameter() {index_id_param, userdate_param, enum_type_param, chr_type_param})
                     CommandHelper.PrepareParameters(command.Parameters)
-                ElseIf _isDirty2 Then
+                ElseIf _isModified Then
                     qry = "UPDATE employee SET " & _
                         "[indexid]=@indexid, " & _
                         "[userdate]=@userdate, " & _
@@ -242,8 +242,8 @@ Public Class Page2
             If affected_rows = 1 Then
                 'Once saved, there's no turning back.
                 If Not m_id > 0 Then m_id = newID
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception("No row affected in the database after saving.")
             End If
@@ -266,11 +266,11 @@ Public Class Page2
         Dim conn As OleDbConnection = New OleDbConnection(connection_string)
         Try
             conn.Open()
-            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid=" & CStr(obj.Id22)
+            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid=" & CStr(obj.PrimaryKey)
             Dim comm As OleDbCommand = New OleDbCommand(qry, conn)
             Dim count As Integer = CInt(comm.ExecuteScalar)
             ' This is the same as count <> 0. Children are rows whose indexid equals the parent's
-            ' Id22.
+            ' PrimaryKey.
             Return (count = 0) = False
         Catch ex As Exception
             ' Any database error is reported as no children.
@@ -291,10 +291,10 @@ Public Class Page2
         Dim conn As OleDbConnection = New OleDbConnection(connection_string)
         Try
             conn.Open()
-            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid=" & CStr(obj.Id22)
+            Dim qry As String = "SELECT COUNT(*) FROM employee WHERE indexid=" & CStr(obj.PrimaryKey)
             Dim comm As OleDbCommand = New OleDbCommand(qry, conn)
             Dim count As Integer = CInt(comm.ExecuteScalar)
-            ' This is True only when no row has an indexid equal to obj.Id22, which includes an
+            ' This is True only when no row has an indexid equal to obj.PrimaryKey, which includes an
             ' empty table. Errors return False.
             Return (count = 0)
         Catch ex As Exception
@@ -330,7 +330,7 @@ Public Class PageCollection3
         If Parent Is Nothing Then Return
 
         m_filter_column = "indexid"
-        PopulateFromDB(connection_string, Parent.Id22)
+        PopulateFromDB(connection_string, Parent.PrimaryKey)
 
         ' Every loaded page gets the parent reference.
         For Each child As Page2 In Me
@@ -345,7 +345,7 @@ Public Class PageCollection3
         For Each obj As Page2 In Me
             ' An exception from one Save stops the loop. Pages saved before it stay written and
             ' keep their cleared flags.
-            If obj.IsDirty4 OrElse obj.IsNew OrElse obj.IsDeleted2 Then obj.Save(connection_string)
+            If obj.IsModified OrElse obj.IsNew OrElse obj.IsMarkedDeleted Then obj.Save(connection_string)
         Next
 
     End Sub

@@ -39,8 +39,8 @@ Partial Public Class Entry
 
     Public Sub New()
         MyBase.New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal dr As IDataReader, Optional ByVal AllFields As Boolean = False)
@@ -50,7 +50,7 @@ Partial Public Class Entry
 
     Public Sub Save(ByVal connectionstring As String)
         ' A clean, stored, undeleted entry costs no connection.
-        If _isDirty2 = False And _isNew2 = False And _isDeleted = False Then Exit Sub
+        If _isModified = False And _isNew = False And _isDeleted = False Then Exit Sub
         If _isDeleted = True And mint_ID <= 0 Then Exit Sub
         Dim oConn As New OleDbConnection(connectionstring)
         Dim sql As String = ""
@@ -58,9 +58,9 @@ Partial Public Class Entry
             oConn.Open()
             If _isDeleted = True Then
                 sql = "DELETE from " & TABLE_NAME & " Where " & TABLE_PREFIX & "ID=" & mint_ID
-            ElseIf _isNew2 = True Then
+            ElseIf _isNew = True Then
                 sql = "INSERT into " & TABLE_NAME & " (" & TABLE_PREFIX & "month," & TABLE_PREFIX & "day) VALUES " & "(" & mint_month & ",@Day)"
-            ElseIf _isDirty2 = True Then
+            ElseIf _isModified = True Then
                 sql = "UPDATE " & TABLE_NAME & " SET " & TABLE_PREFIX & "month=" & mint_month & "," & TABLE_PREFIX & "day=@Day Where  (" & TABLE_PREFIX & "id=" & mint_ID & ")"
             End If
             Dim cmd As New OleDbCommand(sql, oConn)
@@ -80,8 +80,8 @@ Partial Public Class Entry
             ' as a concurrency error, and the Catch below wraps it with the save prefix.
             If RowsAffected = 1 Then
                 If mint_ID <= 0 Then mint_ID = NewID
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
                 _isDeleted = False
             Else
                 Throw New Exception("Concurrent Access Violation, please refresh and try again")
@@ -99,8 +99,8 @@ Partial Public Class Entry
             If TypeOf (dr(TABLE_PREFIX & "id")) Is Int32 Then mint_ID = CType(dr(TABLE_PREFIX & "id"), Int32)
             If TypeOf (dr(TABLE_PREFIX & "month")) Is Int32 Then mint_month = CType(dr(TABLE_PREFIX & "month"), Int32)
             If TypeOf (dr(TABLE_PREFIX & "day")) Is DateTime Then mdt_day = CType(dr(TABLE_PREFIX & "day"), DateTime)
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
         Catch ex As Exception
             mb_valid = False
         End Try
@@ -110,7 +110,7 @@ Partial Public Class Entry
         Return mdt_day.ToShortDateString
     End Function
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return mint_ID
         End Get
@@ -123,7 +123,7 @@ Partial Public Class Entry
         Set(value As Integer)
             mint_month = value
             ' Setting any value, even the same one, marks the entry dirty.
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -133,7 +133,7 @@ Partial Public Class Entry
         End Get
         Set(value As DateTime)
             mdt_day = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -207,7 +207,7 @@ Public Class EntryCollection
 
     Public Sub SaveAll(ByVal ConnectionString As String)
         For Each oitem As Entry In Me
-            If oitem.IsDirty4 OrElse oitem.IsNew OrElse oitem.IsDeleted2 Then
+            If oitem.IsModified OrElse oitem.IsNew OrElse oitem.IsMarkedDeleted Then
                 oitem.Save(ConnectionString)
             End If
         Next
@@ -215,10 +215,10 @@ Public Class EntryCollection
 
     Public Sub CopyFrom(ByVal ConnectionString As String, ByVal Schedule As ScheduleEntry)
         If Schedule Is Nothing Then Throw New Exception(EmbeddedStrings.ReadString(9649))
-        ' Skips the load when any entry's PageNumber already equals Schedule.Id22, so copying the
+        ' Skips the load when any entry's PageNumber already equals Schedule.PrimaryKey, so copying the
         ' same schedule twice adds nothing.
         If Not ContainsId(Schedule) Then
-            Dim oEntries As New EntryCollection(ConnectionString, Schedule.Id22)
+            Dim oEntries As New EntryCollection(ConnectionString, Schedule.PrimaryKey)
             For Each oitem As Entry In oEntries
                 If oitem IsNot Nothing Then Me.AddUnique(oitem)
             Next
@@ -234,7 +234,7 @@ Public Class EntryCollection
 
     Public Function ContainsId(ByVal Schedule As ScheduleEntry) As Boolean
         For Each oitem As Entry In Me
-            If oitem.PageNumber = Schedule.Id22 Then Return True
+            If oitem.PageNumber = Schedule.PrimaryKey Then Return True
         Next
         Return False
     End Function

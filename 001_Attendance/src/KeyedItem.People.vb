@@ -3,13 +3,13 @@ Partial Public Class KeyedItem(Of cCloneableType)
 
     Private ReadOnly Property EditIsNew As Boolean Implements IEditable(Of cCloneableType).IsNew
         Get
-            Return _isNew2
+            Return _isNew
         End Get
     End Property
 
     Private ReadOnly Property EditIsModified As Boolean Implements IEditable(Of cCloneableType).IsModified
         Get
-            Return _isDirty2
+            Return _isModified
         End Get
     End Property
 

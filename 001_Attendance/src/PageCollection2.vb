@@ -6,7 +6,7 @@ Partial Public Class PageCollection2
         For Each record In Me
             ' A record matches by the same Owner object or by id, so records whose Owner is not
             ' yet linked still count.
-            If (record.Owner Is owner) OrElse (record.SessionId = owner.Id22) Then
+            If (record.Owner Is owner) OrElse (record.SessionId = owner.PrimaryKey) Then
                 Return True
             End If
         Next
@@ -16,7 +16,7 @@ Partial Public Class PageCollection2
     Public Sub SetTitleForEditable(ByVal title As String)
         Dim record As AttendanceRecord3
         For Each record In Me
-            If record.IsDirty4 OrElse record.IsNew OrElse record.IsDeleted2 Then
+            If record.IsModified OrElse record.IsNew OrElse record.IsMarkedDeleted Then
                 record.Save(title)
             End If
         Next
@@ -26,7 +26,7 @@ Partial Public Class PageCollection2
         Dim result As New PageCollection2
         Dim record As AttendanceRecord3
         For Each record In Me
-            If Not record.IsDeleted2 Then
+            If Not record.IsMarkedDeleted Then
                 result.AddUnique(record)
             End If
         Next
@@ -40,7 +40,7 @@ Partial Public Class PageCollection2
         End If
         For Each record In Me
             ' Only the id is compared here, and the first match wins.
-            If record.SessionId = owner.Id22 Then
+            If record.SessionId = owner.PrimaryKey Then
                 Return record
             End If
         Next

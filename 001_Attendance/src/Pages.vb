@@ -24,7 +24,7 @@ Public Class PageItemCollection
     ''' </summary>
     Public Sub SaveAll(ByVal connectionString As String)
         For Each item As Category In Me
-            If item.IsDirty4 OrElse item.IsNew OrElse item.IsDeleted2 Then
+            If item.IsModified OrElse item.IsNew OrElse item.IsMarkedDeleted Then
                 item.Save(connectionString)
             End If
         Next
@@ -44,7 +44,7 @@ Public Class PageItemCollection
         ' separator.
         For Each item As Category In items
             If item IsNot Nothing Then
-                result = result & item.Id22.ToString() & EmbeddedStrings.ReadString(17027)
+                result = result & item.PrimaryKey.ToString() & EmbeddedStrings.ReadString(17027)
             End If
         Next
 
@@ -181,8 +181,8 @@ Public Class Page3
     ''' New and dirty, so the first Save inserts the page.
     ''' </summary>
     Public Sub New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal row As IDataReader, Optional ByVal checkType As Boolean = False)
@@ -243,8 +243,8 @@ Public Class Page3
                 mName = CStr(row.Item(EmbeddedStrings.ReadString(31392)))
             End If
 
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
 
         Catch ex As Exception
             ' A failed read, such as a missing column, only clears Exists and leaves the new
@@ -268,8 +268,8 @@ Public Class Page3
         End If
 
         ' A category counts as already present if the same instance or any category with the
-        ' same Id22 is in the list.
-        If mItems.Contains(item) OrElse mItems.GetById(item.Id22) IsNot Nothing Then
+        ' same PrimaryKey is in the list.
+        If mItems.Contains(item) OrElse mItems.GetById(item.PrimaryKey) IsNot Nothing Then
             Return
         End If
 
@@ -285,7 +285,7 @@ Public Class Page3
         End If
 
         ' Returns early only when neither the instance nor its id is present.
-        If Not mItems.Contains(item) AndAlso mItems.GetById(item.Id22) Is Nothing Then
+        If Not mItems.Contains(item) AndAlso mItems.GetById(item.PrimaryKey) Is Nothing Then
             Return
         End If
 
@@ -294,7 +294,7 @@ Public Class Page3
 
 #Region "Properties"
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return mID
         End Get
@@ -308,7 +308,7 @@ Public Class Page3
             ' Cut to 20 characters to fit the VarChar(20) name parameter used in Save. The
             ' page is marked dirty even when the value is unchanged.
             mName = TextHelper.TrimString(value, 20)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -340,7 +340,7 @@ Public Class Page3
     Friend Sub Save(ByVal connectionString As String)
         ' Returns without touching the database when nothing is pending. The flags are plain
         ' booleans, so the non-short-circuit And is harmless.
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then
+        If Not _isModified And Not _isNew And Not _isDeleted Then
             Return
         End If
 
@@ -361,12 +361,12 @@ Public Class Page3
             If _isDeleted Then
                 query = EmbeddedStrings.ReadString(31437) & CStr(mID)
                 cmd.CommandText = query
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 query = EmbeddedStrings.ReadString(31528)
                 cmd.CommandText = query
                 cmd.Parameters.AddRange(New OleDbParameter() {nameParam})
                 CommandHelper.PrepareParameters(cmd.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 query = EmbeddedStrings.ReadString(31670)
                 cmd.CommandText = query
                 ' OLE DB binds parameters by position, not name, so nameParam must come before
@@ -388,8 +388,8 @@ Public Class Page3
                 If mID <= 0 Then
                     mID = newId
                 End If
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(31808))
             End If

@@ -40,8 +40,8 @@ Public Class PayPeriod
     Public Sub New()
         MyBase.New()
 
-        MyBase._isNew2 = True
-        MyBase._isDirty2 = True
+        MyBase._isNew = True
+        MyBase._isModified = True
 
     End Sub
 
@@ -92,9 +92,9 @@ Public Class PayPeriod
             End If
 
             'The object is completely loaded at this point
-            MyBase._isNew2 = False
+            MyBase._isNew = False
             ' If any read throws, the exception is dropped and these flags are not reset.
-            MyBase._isDirty2 = False
+            MyBase._isModified = False
         Catch ex As Exception
 
         End Try
@@ -152,7 +152,7 @@ Public Class PayPeriod
         Next
 
         'Create the statement for this period
-        Me.Statement = New RecordCollection2(sConnectionstring, Me.Id22)
+        Me.Statement = New RecordCollection2(sConnectionstring, Me.PrimaryKey)
 
         Me.Statement.LinkAccounts(rcItems)
 
@@ -228,7 +228,7 @@ Public Class PayPeriod
         Me.PaidTotal = tmpTotalAmount
     End Sub
 
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return m_AccountID
         End Get
@@ -264,7 +264,7 @@ Public Class PayPeriod
     Public Sub Save(ByVal sConnectionString As String)
 
         ' Nothing is written unless the object is dirty, new or deleted.
-        If Not MyBase._isDirty2 And Not MyBase._isNew2 And Not MyBase._isDeleted Then Exit Sub
+        If Not MyBase._isModified And Not MyBase._isNew And Not MyBase._isDeleted Then Exit Sub
 
         'Create a connection object
         Dim cn As New OleDbConnection(sConnectionString)
@@ -281,7 +281,7 @@ Public Class PayPeriod
         Dim pDays As New OleDbParameter(EmbeddedStrings.ReadString(59824), OleDbType.UnsignedTinyInt)
         pDays.Value = Me.Days
         Dim pID As New OleDbParameter(EmbeddedStrings.ReadString(59815), OleDbType.Integer)
-        pID.Value = Me.Id22
+        pID.Value = Me.PrimaryKey
 
         Dim sql As String = ""
 
@@ -295,14 +295,14 @@ Public Class PayPeriod
             If MyBase._isDeleted Then
                 ' The delete takes no parameters; the ID is appended to the statement text.
                 sql = EmbeddedStrings.ReadString(60054) & m_AccountID
-            ElseIf MyBase._isNew2 Then
+            ElseIf MyBase._isNew Then
                 sql = EmbeddedStrings.ReadString(60141)
 
                 ' OLE DB binds parameters by position, not by name, so this order must match
                 ' the placeholders in the insert text. The ID is left out because the database
                 ' assigns it.
                 cmd.Parameters.AddRange(New OleDbParameter() {pPeriodNumber, pStartDate, pEndDate, pIsFinalized, pDays})
-            ElseIf MyBase._isDirty2 Then
+            ElseIf MyBase._isModified Then
                 sql = EmbeddedStrings.ReadString(60343)
                 ' The ID comes last here, so its placeholder must be the last one in the
                 ' update text.
@@ -326,8 +326,8 @@ Public Class PayPeriod
                     ' construction, or 0), so updates keep their ID.
                     m_AccountID = newID
                 End If
-                MyBase._isDirty2 = False
-                MyBase._isNew2 = False
+                MyBase._isModified = False
+                MyBase._isNew = False
             Else
                 'No Rows were modified
                 Throw New Exception(EmbeddedStrings.ReadString(60549))

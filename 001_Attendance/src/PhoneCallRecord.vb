@@ -7,7 +7,7 @@ Partial Public Class PhoneCallRecord
 
 
     ''' <summary>
-    ''' Stays -1 until SaveRecord stores a new record and takes the generated id. Id22, RecordExists
+    ''' Stays -1 until SaveRecord stores a new record and takes the generated id. PrimaryKey, RecordExists
     ''' and HasRelatedRecords all use this value.
     ''' </summary>
     Private recordId As Integer = -1
@@ -45,8 +45,8 @@ Partial Public Class PhoneCallRecord
     Public Sub New()
         ' A new record starts both new and dirty, so SaveRecord inserts it even if no property was
         ' ever set.
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
         ' These defaults apply only to records built here. Loaded records with a missing date get
         ' 1980-01-01 instead, so code testing for "no date" must allow for both.
         _startDate = DateSerial(1990, 1, 1)
@@ -197,8 +197,8 @@ Partial Public Class PhoneCallRecord
             End If
             ' The flags are cleared only after every column is read. An exception part way through
             ' keeps the earlier fields and marks the record invalid.
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
 
         Catch ex As Exception
             _isValid = False
@@ -316,7 +316,7 @@ Partial Public Class PhoneCallRecord
         End If
     End Function
 
-    Public Overrides ReadOnly Property Id22() As Integer Implements IContact.Id22
+    Public Overrides ReadOnly Property PrimaryKey() As Integer Implements IContact.PrimaryKey
         Get
             Return recordId
         End Get
@@ -328,7 +328,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _primaryPhone = TextHelper.CropValue(value, 15)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -338,7 +338,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _secondaryPhone = TextHelper.CropValue(value, 15)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -356,7 +356,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Category)
             _selectedEntry = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -368,7 +368,7 @@ Partial Public Class PhoneCallRecord
             ' Normalized first and then cut to 10 characters, so the limit applies to the
             ' normalized text.
             regionCode = TextHelper.CropValue(TextHelper.NormalizeText(value), 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -378,7 +378,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _prefix = TextHelper.CropValue(TextHelper.NormalizeText(value), 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -388,7 +388,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _name = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -398,7 +398,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _title = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -408,7 +408,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _company = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -418,7 +418,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _address = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -428,7 +428,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _postcode = TextHelper.CropValue(value, 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -438,7 +438,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _city = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -452,7 +452,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             county = TextHelper.CropValue(value, 50)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -469,7 +469,7 @@ Partial Public Class PhoneCallRecord
         Set(ByVal value As String)
             ' Unlike the other text setters, this one does not crop the value.
             _lastName = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -485,7 +485,7 @@ Partial Public Class PhoneCallRecord
             If _contacts IsNot Nothing AndAlso _contacts.Count > 0 Then
                 _selectedEntry = _contacts(0)
             End If
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -495,7 +495,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _extension = TextHelper.CropValue(value, 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -505,7 +505,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _reference = TextHelper.CropValue(value, 10)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -515,7 +515,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Color)
             _foreColor = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -525,7 +525,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Color)
             _backColor = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -535,7 +535,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As String)
             _note = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -546,7 +546,7 @@ Partial Public Class PhoneCallRecord
         Set(ByVal value As String)
             ' Cut to one character to fit the one-character flag parameter.
             _flag = TextHelper.CropValue(value, 1)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -560,7 +560,7 @@ Partial Public Class PhoneCallRecord
             ' Convert.ToInt16 rounds halves to even and throws OverflowException beyond the Short
             ' range. 0.125 is stored as 12, 0.135 as 14, and anything above 327.67 fails.
             discountPercent = System.Convert.ToInt16(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -571,7 +571,7 @@ Partial Public Class PhoneCallRecord
         Set(ByVal value As Decimal)
             ' Same hundredths encoding and rounding as Discount: 1.5 is stored as 150.
             _surcharge = System.Convert.ToInt16(value * 100)
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -581,7 +581,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As PhoneCallRecord.DialPriority)
             _priority = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -591,7 +591,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Date)
             _startDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -601,7 +601,7 @@ Partial Public Class PhoneCallRecord
         End Get
         Set(ByVal value As Date)
             _endDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -613,8 +613,8 @@ Partial Public Class PhoneCallRecord
 
     Public Sub SaveRecord(ByVal databasePathName As String)
         ' An unchanged record that is neither new nor deleted is not written at all.
-        If (Not _isDirty2) _
-            And (Not _isNew2) _
+        If (Not _isModified) _
+            And (Not _isNew) _
             And (Not _isDeleted) Then Return
         Dim connection As New OleDbConnection(databasePathName)
 
@@ -650,7 +650,7 @@ Partial Public Class PhoneCallRecord
         Dim entryId As Integer = -1
         Dim entryIds As String = ""
         If Not IsNothing(_selectedEntry) Then
-            entryId = _selectedEntry.Id22
+            entryId = _selectedEntry.PrimaryKey
         End If
         ' Colours are stored as text in 9-character columns. Loading parses them back, falling
         ' back to White and Black.
@@ -662,7 +662,7 @@ Partial Public Class PhoneCallRecord
                 ' Each id is followed by the separator from string 17027, and one trailing
                 ' character is cut below. The separator must therefore stay a single character.
                 ' For ids 3 and 7 the loop yields 3, sep, 7, sep, and the cut leaves 3, sep, 7.
-                entryIds &= entry.Id22 & EmbeddedStrings.ReadString(17027)
+                entryIds &= entry.PrimaryKey & EmbeddedStrings.ReadString(17027)
             Next
             If entryIds.Length > 0 Then
                 entryIds = Left(entryIds, entryIds.Length - 1)
@@ -703,7 +703,7 @@ Partial Public Class PhoneCallRecord
                 sql = EmbeddedStrings.ReadString(48176) & recordId
                 command.CommandText = sql
 
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 sql = EmbeddedStrings.ReadString(48243)
                 command.CommandText = sql
                 ' OLE DB binds parameters by position, not by name, so this order must match the
@@ -713,7 +713,7 @@ Partial Public Class PhoneCallRecord
                     entryIdsParam, foreColorParam, backColorParam, noteParam, flagParam, discountParam, surchargeParam, _
                     priorityParam, startDateParam, endDateParam})
                 CommandHelper.PrepareParameters(command.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
 
                 sql = EmbeddedStrings.ReadString(48841)
                 command.CommandText = sql
@@ -738,8 +738,8 @@ Partial Public Class PhoneCallRecord
             ' never cleared here.
             If nRows = 1 Then
                 If recordId <= 0 Then recordId = newID
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(49437))
             End If
@@ -791,25 +791,25 @@ Partial Public Class PhoneCallRecord
         Dim connection As New OleDbConnection(databasePathName)
         Try
             connection.Open()
-            Dim sql As String = EmbeddedStrings.ReadString(50000) & Id22
+            Dim sql As String = EmbeddedStrings.ReadString(50000) & PrimaryKey
             Dim command As New OleDbCommand(sql, connection)
             Dim result As Object = command.ExecuteScalar()
             ' IsNumeric rejects DBNull or Nothing results before CInt runs. The first count above
             ' zero returns True, and the remaining queries are skipped.
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
-            sql = EmbeddedStrings.ReadString(50113) & Id22
+            sql = EmbeddedStrings.ReadString(50113) & PrimaryKey
             command.CommandText = sql
             result = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
-            sql = EmbeddedStrings.ReadString(50220) & Id22
+            sql = EmbeddedStrings.ReadString(50220) & PrimaryKey
             command.CommandText = sql
             result = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
-            sql = EmbeddedStrings.ReadString(50319) & Id22
+            sql = EmbeddedStrings.ReadString(50319) & PrimaryKey
             command.CommandText = sql
             result = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
-            sql = EmbeddedStrings.ReadString(50319) & Id22
+            sql = EmbeddedStrings.ReadString(50319) & PrimaryKey
             command.CommandText = sql
             result = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True
@@ -827,7 +827,7 @@ Partial Public Class PhoneCallRecord
         Dim connection As New OleDbConnection(databasePathName)
         Try
             connection.Open()
-            Dim sql As String = EmbeddedStrings.ReadString(50430) & Id22
+            Dim sql As String = EmbeddedStrings.ReadString(50430) & PrimaryKey
             Dim command As New OleDbCommand(sql, connection)
             Dim result As Object = command.ExecuteScalar()
             If IsNumeric(result) AndAlso CInt(result) > 0 Then Return True

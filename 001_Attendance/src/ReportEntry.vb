@@ -10,8 +10,8 @@ Public Class ReportEntry
     Public Property LinkedRecord As PhoneCallRecord
 
     Public Sub New()
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
 
     Public Sub New(ByVal reader As IDataReader, Optional ByVal flag As Boolean = False)
@@ -21,7 +21,7 @@ Public Class ReportEntry
         If TypeOf reader("IsAutoEdited") Is Boolean Then IsAutoEdited = CBool(reader("IsAutoEdited"))
     End Sub
 
-    Public Overrides ReadOnly Property Id22 As Integer
+    Public Overrides ReadOnly Property PrimaryKey As Integer
         Get
             Return _id
         End Get
@@ -33,7 +33,7 @@ Public Class ReportEntry
         End Get
         Set(ByVal value As Integer)
             AnimalID = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 
@@ -43,11 +43,11 @@ Public Class ReportEntry
         target.CollectionID = source.CollectionID
         target.IsAutoEdited = source.IsAutoEdited
         target.LinkedRecord = source.LinkedRecord
-        target._isDirty2 = True
+        target._isModified = True
     End Sub
 
     Public Sub Save(ByVal connectionString As String)
-        If Not _isDirty2 And Not _isNew2 And Not _isDeleted Then Return
+        If Not _isModified And Not _isNew And Not _isDeleted Then Return
         Dim conn As New OleDbConnection(connectionString)
         Dim cmd As New OleDbCommand()
         Try
@@ -64,7 +64,7 @@ Public Class ReportEntry
             If _isDeleted Then
                 cmd.CommandText = "DELETE FROM ReportEntry WHERE ID=?"
                 cmd.Parameters.Add(pId)
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 cmd.CommandText = "INSERT INTO ReportEntry (AnimalID, CollectionID, IsAutoEdited) VALUES (?, ?, ?)"
                 cmd.Parameters.AddRange(New OleDbParameter() {pAnimal, pCollection, pAuto})
             Else
@@ -73,9 +73,9 @@ Public Class ReportEntry
             End If
             If cmd.ExecuteNonQuery() <> 1 Then Throw New Exception("ReportEntry was not saved.")
             cmd.CommandText = "SELECT @@IDENTITY"
-            If _isNew2 Then _id = CInt(cmd.ExecuteScalar())
-            _isNew2 = False
-            _isDirty2 = False
+            If _isNew Then _id = CInt(cmd.ExecuteScalar())
+            _isNew = False
+            _isModified = False
         Finally
             If conn.State = ConnectionState.Open Then conn.Close()
         End Try

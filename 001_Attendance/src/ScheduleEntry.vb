@@ -25,8 +25,8 @@ Public Class ScheduleEntry
     ''' </summary>
     Public Sub New()
         ' New and dirty, so the first Save inserts.
-        _isNew2 = True
-        _isDirty2 = True
+        _isNew = True
+        _isModified = True
     End Sub
     ''' <summary>
     ''' This form of constructor means you already have an open datareader to the table that you pass, and you have called reader.read() so you are on the correct record. Doesn't advance the reader.
@@ -99,8 +99,8 @@ Public Class ScheduleEntry
             End If
             ' Reached only when every column read succeeded. A read error leaves these flags as
             ' they were and marks the entry as not loaded.
-            _isNew2 = False
-            _isDirty2 = False
+            _isNew = False
+            _isModified = False
 
         Catch ex As Exception
             mblnExists = False
@@ -182,17 +182,17 @@ Public Class ScheduleEntry
 
         Dim intCount As Integer = 0
         Try
-            Dim colReservations As New ReservationList(strPath, SourceDB.Id22)
-            Dim colPeriods As New PeriodCollection(strPath, SourceDB.Id22)
-            Dim colRecords As New RecordCollection(strPath, SourceDB.Id22, -1, -1, -1)
+            Dim colReservations As New ReservationList(strPath, SourceDB.PrimaryKey)
+            Dim colPeriods As New PeriodCollection(strPath, SourceDB.PrimaryKey)
+            Dim colRecords As New RecordCollection(strPath, SourceDB.PrimaryKey, -1, -1, -1)
             ' The target's linked records are removed first so the copies don't sit beside old
             ' ones. This delete stays in effect even if a copy below fails.
-            If DeleteEntry(strPath, TargetDB.Id22) < 0 Then Return -1 ' failed
+            If DeleteEntry(strPath, TargetDB.PrimaryKey) < 0 Then Return -1 ' failed
 
             For Each srcAttachment As Attachment In colReservations
                 Dim NewAttachment As New Attachment
                 Attachment.CopyFrom(NewAttachment, srcAttachment)
-                NewAttachment.Position = TargetDB.Id22
+                NewAttachment.Position = TargetDB.PrimaryKey
                 ' Start walks forward from the target's start and end walks backward from its end,
                 ' so both land inside the target range when that range spans at least a week.
                 NewAttachment.ScheduledStart(Nothing) = AdvanceToWeekday(NewAttachment.Rank, TargetDB.StartDate, False)
@@ -206,7 +206,7 @@ Public Class ScheduleEntry
             For Each srcNode As HierarchyNode In colPeriods
                 Dim NewNode As New HierarchyNode
                 HierarchyNode.CopyFrom(NewNode, srcNode)
-                NewNode.Position = TargetDB.Id22
+                NewNode.Position = TargetDB.PrimaryKey
                 NewNode.ValidFrom(Nothing) = AdvanceToWeekday(NewNode.Rank, TargetDB.StartDate, False)
                 NewNode.ValidTo(Nothing) = AdvanceToWeekday(NewNode.Rank, TargetDB.EndDate, True)
                 NewNode.IsExcluded(Nothing) = False
@@ -217,7 +217,7 @@ Public Class ScheduleEntry
             For Each srcReport As ReportEntry In colRecords
                 Dim NewReport As New ReportEntry
                 ReportEntry.CopyFrom(NewReport, srcReport)
-                NewReport.Position = TargetDB.Id22
+                NewReport.Position = TargetDB.PrimaryKey
                 NewReport.Save(strPath)
                 intCount = intCount + 1
             Next
@@ -272,7 +272,7 @@ Public Class ScheduleEntry
 
     Public Sub Save(ByVal strPath As String)
         ' An unchanged, loaded entry skips the database entirely.
-        If (Not _isDirty2) And (Not _isNew2) And (Not _isDeleted) Then Return
+        If (Not _isModified) And (Not _isNew) And (Not _isDeleted) Then Return
 
         Dim cnxOLEDB As OleDbConnection = New OleDbConnection(strPath)
         Dim prmDescription As New OleDbParameter(EmbeddedStrings.ReadString(38911), OleDbType.VarChar)
@@ -297,14 +297,14 @@ Public Class ScheduleEntry
             If _isDeleted Then
                 strSQL = EmbeddedStrings.ReadString(39016) & mintPKID
                 cmdSQLCommand.CommandText = strSQL
-            ElseIf _isNew2 Then
+            ElseIf _isNew Then
                 strSQL = EmbeddedStrings.ReadString(39089)
                 cmdSQLCommand.CommandText = strSQL
                 ' OLE DB parameters bind by position, not by name, so this order must match the
                 ' placeholders in the insert statement.
                 cmdSQLCommand.Parameters.AddRange(New OleDbParameter() {prmDescription, prmStartDate, prmEndDate, prmIsFullDay, prmHolidayColor})
                 CommandHelper.PrepareParameters(cmdSQLCommand.Parameters)
-            ElseIf _isDirty2 Then
+            ElseIf _isModified Then
                 strSQL = EmbeddedStrings.ReadString(39289)
                 cmdSQLCommand.CommandText = strSQL
                 ' The key goes last because the update statement takes it after the field values.
@@ -326,8 +326,8 @@ Public Class ScheduleEntry
                 ' A key of zero or less means unsaved, so a loaded key is never replaced by the
                 ' identity value.
                 If mintPKID <= 0 Then mintPKID = intIdentity
-                _isDirty2 = False
-                _isNew2 = False
+                _isModified = False
+                _isNew = False
             Else
                 Throw New Exception(EmbeddedStrings.ReadString(39489))
             End If
@@ -525,7 +525,7 @@ Public Class ScheduleEntry
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overrides ReadOnly Property Id22() As Integer
+    Public Overrides ReadOnly Property PrimaryKey() As Integer
         Get
             Return mintPKID
         End Get
@@ -539,7 +539,7 @@ Public Class ScheduleEntry
             mstrDescription = TextHelper.FixString(value, 30)
             ' Every setter marks the entry dirty so the next Save writes it, even when the value
             ' is unchanged.
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property StartDate() As DateTime
@@ -548,7 +548,7 @@ Public Class ScheduleEntry
         End Get
         Set(ByVal value As DateTime)
             mdteStartDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property EndDate() As DateTime
@@ -557,7 +557,7 @@ Public Class ScheduleEntry
         End Get
         Set(ByVal value As DateTime)
             mdteEndDate = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property IsActive() As Boolean
@@ -566,7 +566,7 @@ Public Class ScheduleEntry
         End Get
         Set(ByVal value As Boolean)
             mblnIsFullDay = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
     Public Property HighlightColor() As Color
@@ -575,7 +575,7 @@ Public Class ScheduleEntry
         End Get
         Set(ByVal value As Color)
             mcolHolidayColor = value
-            _isDirty2 = True
+            _isModified = True
         End Set
     End Property
 

@@ -156,9 +156,9 @@ Partial Public Class AttendanceForm2
     Private Renderer As TeacherCollection
     Private Context As AttendanceService
     Private _columnWidth As Integer = 100
-    Private _isLoading As Boolean = False
+    Private _isLoaded As Boolean = False
     Private _isReadOnly As Boolean = False
-    Private _activeControl2 As System.Windows.Forms.Control
+    Private _detailControl As System.Windows.Forms.Control
     Private _currentSelection As ScheduleItem
     ''' <summary>
     ''' This is a Byte, so any value assigned must stay within 0 to 255 or the conversion

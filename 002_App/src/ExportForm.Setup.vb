@@ -63,7 +63,7 @@ Partial Public Class ExportForm
 
 	End Sub
 
-	Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+	Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
 		' The button is disabled whenever RememberUser is set.
 		ActionButton.Enabled = Not AppContext.RememberUser
@@ -111,7 +111,7 @@ Partial Public Class ExportForm
 
 	Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-		_isLoading = False
+		_isLoaded = False
 
 		Call SetHelpStrings(Me)
 		Call InitializeDataSources()
@@ -120,12 +120,12 @@ Partial Public Class ExportForm
 		Call WireRadioButtons()
 		' Sets the button state once before subscribing, so it is correct before any change
 		' notification arrives.
-		Call Refresh2()
+		Call RefreshPermissions()
 		ChangeBroadcaster.Subscribe(Me)
 		Dispatcher.Register(New Dispatcher.DataChangedHandler(AddressOf Initialize))
 
 		' form is now loaded
-		_isLoading = True
+		_isLoaded = True
 
 	End Sub
 

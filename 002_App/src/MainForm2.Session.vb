@@ -154,7 +154,7 @@ Partial Public Class MainForm2
         Next
     End Sub
 
-    Public Sub Refresh2() Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
 
 
         ' The Copy item is disabled whenever the user is remembered, whatever their rights.
@@ -201,8 +201,8 @@ Partial Public Class MainForm2
         If result.Length = 0 Then
             AppContext.IsConnected = True
             Me.Text = ""
-            If AppContext.Environment2 IsNot Nothing Then
-                Me.Text = AppContext.Environment2.Owner.Name.ToString() & StringTable.GetString(46713) & AppContext.Environment2.Profile.Version.ToString()
+            If AppContext.Configuration IsNot Nothing Then
+                Me.Text = AppContext.Configuration.Owner.Name.ToString() & StringTable.GetString(46713) & AppContext.Configuration.Profile.Version.ToString()
             End If
             ' Remove before Insert keeps one entry per file and moves it to the front. For
             ' example, [B, A, C] opening C becomes [C, B, A].
@@ -264,7 +264,7 @@ Partial Public Class MainForm2
         Else
             Me.Text = AppContext.AppDatabase.Title
             StatusBar.Invalidate()
-            If AppContext.Environment2 IsNot Nothing AndAlso Not AppContext.Environment2.State.IsConfigured.Value Then
+            If AppContext.Configuration IsNot Nothing AndAlso Not AppContext.Configuration.State.IsConfigured.Value Then
                 ContentPanel.Visible = True
                 MsgBox(StringTable.GetString(143697), MsgBoxStyle.Information, StringTable.GetString(143971))
             End If
@@ -405,9 +405,9 @@ Partial Public Class MainForm2
                 End If
 
                 RefreshRecentFiles()
-                Refresh2()
+                RefreshPermissions()
                 ChangeBroadcaster.Subscribe(Me)
-                ' This runs after Refresh2, so UpdateControlStates sets CopyMenuItem2 last at
+                ' This runs after RefreshPermissions, so UpdateControlStates sets CopyMenuItem2 last at
                 ' startup.
                 InitializeSession()
 

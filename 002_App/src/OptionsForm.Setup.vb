@@ -48,8 +48,8 @@ Partial Public Class OptionsForm
 
 #Region "Form Interface"
 
-    Public Sub Refresh2() _
-    Implements ChangeBroadcaster.ISubscriber.Refresh2
+    Public Sub RefreshPermissions() _
+    Implements ChangeBroadcaster.ISubscriber.RefreshPermissions
         ' When RememberUser is True, all six action buttons are disabled together.
         SaveButton.Enabled = Not AppContext.RememberUser
         BtnCStrReValuat.Enabled = Not AppContext.RememberUser
@@ -117,14 +117,14 @@ Partial Public Class OptionsForm
         ' leaves no subscription behind.
         If AppContext.AppDatabase Is Nothing Then _
                 Throw New Exception(StringTable.GetString(166877))
-        If AppContext.Environment2 Is Nothing Then _
+        If AppContext.Configuration Is Nothing Then _
                 Throw New Exception(StringTable.GetString(166938))
 
         LoadProfileDetails()
 
         ' Sets the buttons once for the current session; after subscribing, broadcasts keep them
         ' in step.
-        Refresh2()
+        RefreshPermissions()
 
         ChangeBroadcaster.Subscribe(Me)
 
