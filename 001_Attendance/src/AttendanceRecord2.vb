@@ -369,13 +369,13 @@ Partial Public Class AttendanceRecord2
             ' Each slot is 15 minutes, so start 36 and end 40 give 4 × 15 = 60. An end before the
             ' start, or a span of more than 17 slots (over 255 minutes), overflows Byte and
             ' throws.
-            Return CType((CType((Me._endSlot - Me._startSlot), Byte) * 15), Byte)
+            Return CType((Me._endSlot - Me._startSlot) * 15, Byte)
         End Get
 
         Set(ByVal Value As Byte)
             ' Minutes are cut to whole slots: 50 gives 3 slots, which reads back as 45. This
             ' setter leaves _isDirty2 unchanged.
-            Me._endSlot = CType(Me._startSlot + CByte(System.Math.Truncate(Value / 15)), Byte)
+            Me._endSlot = Me._startSlot + CByte(System.Math.Truncate(Value / 15))
         End Set
     End Property
 
@@ -463,11 +463,11 @@ Partial Public Class AttendanceRecord2
     Private Property IRecordBase_DurationMinutes() As Byte _
          Implements IRecordBase.DurationMinutes
         Get
-            Return CType((CType((Me._endSlot2 - Me._startSlot2), Byte) * 15), Byte)
+            Return CType((Me._endSlot2 - Me._startSlot2) * 15, Byte)
         End Get
 
         Set(ByVal Value As Byte)
-            Me._endSlot2 = CType(Me._startSlot2 + CByte(System.Math.Truncate(Value / 15)), Byte)
+            Me._endSlot2 = Me._startSlot2 + CByte(System.Math.Truncate(Value / 15))
         End Set
     End Property
 

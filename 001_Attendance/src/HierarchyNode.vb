@@ -640,7 +640,7 @@ Partial Public Class HierarchyNode
     End Property
     Public Property Duration() As Byte Implements IRecordBase.DurationMinutes
         Get
-            Return CType(_endSlot - _startSlot, Byte) * 15
+            Return (_endSlot - _startSlot) * 15
         End Get
         Set(ByVal newValue As Byte)
             _endSlot = CType(_startSlot + (Math.Truncate(newValue / 15)), Byte)
@@ -672,7 +672,7 @@ Partial Public Class HierarchyNode
     End Property
     Public Function GetRank() As Integer Implements IRankedItem.GetRank
 
-        Dim result As Integer = CType(Me.Rank * 1000 + Me.Slot, Integer)
+        Dim result As Integer = Me.Rank * 1000 + Me.Slot
         Return result
 
     End Function

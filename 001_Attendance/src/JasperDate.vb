@@ -84,7 +84,7 @@ Friend Class JasperDate
 		End Get
 		Set(ByVal value As Date)
 			m_date = value
-			m_dayNumber = CInt(ToDayNumber(m_date))
+			m_dayNumber = ToDayNumber(m_date)
 		End Set
 	End Property
 	

@@ -373,7 +373,7 @@ Public Class PayPeriod
             dr = cmd.ExecuteReader(CommandBehavior.SingleRow)
 
             If dr.Read Then
-                ai = New PayPeriod(DirectCast(dr, System.Data.IDataReader), False)
+                ai = New PayPeriod(dr, False)
             End If
 
         Catch ex As Exception

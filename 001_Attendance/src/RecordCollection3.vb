@@ -48,7 +48,7 @@ Public Class RecordCollection3
 
             dataReader = command.ExecuteReader
             Do While dataReader.Read
-                Dim dataItem As ContactRecord2 = New ContactRecord2(CType(dataReader, IDataReader))
+                Dim dataItem As ContactRecord2 = New ContactRecord2(dataReader)
                 Call AddUnique(dataItem)
             Loop
 

@@ -119,11 +119,11 @@ Partial Public Class MonthlyReportForm
         If startRow < 0 Then Return startRow
         Try
             Dim currentRow As Integer = startRow
-            Dim groupKey As Integer = CInt(CType(_grid.Rows(currentRow), C1.Win.C1FlexGrid.Row).UserData)
+            Dim groupKey As Integer = CInt(_grid.Rows(currentRow).UserData)
             ' A group is the run of consecutive rows sharing the same row UserData. The result is
             ' the last row before the first one whose value exceeds maxValue, or startRow - 1 if
             ' startRow itself exceeds it.
-            Do While currentRow < _grid.Rows.Count AndAlso CInt(CType(_grid.Rows(currentRow), C1.Win.C1FlexGrid.Row).UserData) = groupKey
+            Do While currentRow < _grid.Rows.Count AndAlso CInt(_grid.Rows(currentRow).UserData) = groupKey
                 Dim range As C1.Win.C1FlexGrid.CellRange = _grid.GetCellRange(currentRow, _grid.Cols(StringTable.GetString(1953)).Index)
                 If CByte(range.UserData) > maxValue Then Return currentRow - 1
                 currentRow += 1
@@ -141,7 +141,7 @@ Partial Public Class MonthlyReportForm
             Dim groupKey As Integer = CType(_grid.Rows(currentRow).UserData, Integer)
             ' The group key must be a weekday index from 0 to 6.
             If Not (groupKey >= 0 And groupKey < 7) Then Return -1
-            Do While CInt(CType(_grid.Rows(currentRow), C1.Win.C1FlexGrid.Row).UserData) = groupKey
+            Do While CInt(_grid.Rows(currentRow).UserData) = groupKey
                 Dim studentRange As C1.Win.C1FlexGrid.CellRange = _grid.GetCellRange(currentRow, _grid.Cols(StringTable.GetString(14668)).Index)
                 Dim valueRange As C1.Win.C1FlexGrid.CellRange = _grid.GetCellRange(currentRow, _grid.Cols(StringTable.GetString(1953)).Index)
                 ' The student is matched by reference, so an equal but separate Student object is
