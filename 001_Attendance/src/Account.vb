@@ -370,8 +370,7 @@ Partial Public Class Account
     ''' </summary>
     Public Property AgeInYears() As Integer
         Get
-            Dim iYears As Integer = CInt(DateDiff(DateInterval.Year, m_OpenedOn, Date.Today))
-            Return iYears
+            Return CInt(DateDiff(DateInterval.Year, m_OpenedOn, Date.Today))
         End Get
         Set(ByVal value As Integer)
             m_OpenedOn = Today.AddYears(value * -1)
@@ -1149,8 +1148,7 @@ Partial Public Class Account
 
         Public Function CountMatching(Optional ByVal bActive As Boolean = True) As Integer
             If m_Account.Entries Is Nothing Then Return 0
-            Dim iCount As Integer = (From rec In m_Account.Entries Where CType(rec, IRankedItem).Active(Nothing) = bActive).Count()
-            Return iCount
+            Return (From rec In m_Account.Entries Where CType(rec, IRankedItem).Active(Nothing) = bActive).Count()
         End Function
 
         ''' <summary>

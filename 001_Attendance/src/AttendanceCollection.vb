@@ -324,13 +324,7 @@ Public Class AttendanceCollection
         Implements IComparer(Of AttendanceRecord)
 
         Public Function Compare(ByVal x As AttendanceRecord, ByVal y As AttendanceRecord) As Integer Implements IComparer(Of AttendanceRecord).Compare
-            Dim first As AttendanceRecord = x
-            Dim second As AttendanceRecord = y
-            Dim firstKey As Integer = first.BuildSortKey()
-            Dim secondKey As Integer = second.BuildSortKey()
-            Dim firstComparable As IComparable = firstKey
-            Dim secondComparable As IComparable = secondKey
-            Return firstComparable.CompareTo(secondComparable)
+            Return x.BuildSortKey().CompareTo(y.BuildSortKey())
         End Function
     End Class
 

@@ -146,11 +146,7 @@ Public Class AttendanceCollection2
         Implements IComparer(Of AttendanceRecord5)
 
         Public Function Compare(ByVal x As AttendanceRecord5, ByVal y As AttendanceRecord5) As Integer Implements IComparer(Of AttendanceRecord5).Compare
-            Dim first As AttendanceRecord5 = x
-            Dim second As AttendanceRecord5 = y
-            ' Each BuildSortKey must be IComparable and of a type the other key's CompareTo
-            ' accepts, or the sort throws.
-            Return CType(first.BuildSortKey, IComparable).CompareTo(CType(second.BuildSortKey, IComparable))
+            Return x.BuildSortKey.CompareTo(y.BuildSortKey)
         End Function
     End Class
 

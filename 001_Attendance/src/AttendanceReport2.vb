@@ -135,8 +135,7 @@ Public Class AttendanceReport2
         If Not TypeOf contact Is PhoneCallRecord Then
             Return ""
         Else
-            Dim crt As PhoneCallRecord = CType(contact, PhoneCallRecord)
-            Return crt.Comment
+            Return CType(contact, PhoneCallRecord).Comment
         End If
     End Function
 

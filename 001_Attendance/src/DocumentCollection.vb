@@ -147,9 +147,7 @@ Public Class DocumentCollection
             ' parts of the date that format keeps affect the match.
             Dim sql As String = EmbeddedStrings.ReadString(17079) & day.ToString(EmbeddedStrings.ReadString(9123)) & EmbeddedStrings.ReadString(17180)
             Dim command As New OleDb.OleDbCommand(sql, connection)
-            Dim count As Integer = CInt(command.ExecuteScalar())
-
-            Return count > 0
+            Return CInt(command.ExecuteScalar()) > 0
         Catch ex As Exception
             Throw New Exception(EmbeddedStrings.ReadString(15711) & ex.Message)
         Finally

@@ -672,8 +672,7 @@ Partial Public Class HierarchyNode
     End Property
     Public Function GetRank() As Integer Implements IRankedItem.GetRank
 
-        Dim result As Integer = Me.Rank * 1000 + Me.Slot
-        Return result
+        Return Me.Rank * 1000 + Me.Slot
 
     End Function
 

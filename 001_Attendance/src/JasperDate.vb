@@ -32,9 +32,7 @@ Friend Class JasperDate
 		
         ' Undoes the shift in ToDayNumber. For example, -32768 gives BaseDate and -32767 gives
         ' the day after.
-        Dim offset As Integer = number + 32768
-        Dim result As Date = BaseDate.AddDays(offset)
-        Return result
+        Return BaseDate.AddDays(number + 32768)
 		
     End Function
 	
@@ -55,9 +53,7 @@ Friend Class JasperDate
 			
 		End If
 		
-		Dim result As Integer = days - 32768
-		
-		Return result
+		Return days - 32768
 		
 	End Function
 	

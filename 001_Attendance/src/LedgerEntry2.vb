@@ -577,8 +577,7 @@ Public Class LedgerEntry2
 
     Public ReadOnly Property Total() As Decimal
         Get
-            Dim d As Decimal = BaseAmount
-            Return d + TaxAmount + DiscountAmount
+            Return BaseAmount + TaxAmount + DiscountAmount
         End Get
     End Property
 

@@ -228,11 +228,8 @@ Public Class NodeCollection
 
         Public Function Compare(ByVal x As PhoneCallRecord, ByVal y As PhoneCallRecord) As Integer Implements IComparer(Of PhoneCallRecord).Compare
 
-            Dim objVirtual1 As PhoneCallRecord = x
-            Dim objVirtual2 As PhoneCallRecord = y
-
             ' String.CompareTo compares using the current culture.
-            Return objVirtual1.Name.CompareTo(objVirtual2.Name)
+            Return x.Name.CompareTo(y.Name)
         End Function
     End Class
 

@@ -146,11 +146,8 @@ Public Class PageItemCollection
         Implements IComparer(Of Category)
 
         Public Function Compare(ByVal x As Category, ByVal y As Category) As Integer Implements IComparer(Of Category).Compare
-            Dim xItem As Category = x
-            Dim yItem As Category = y
-
-            ' x.Name must not be Nothing, or the call on the cast value fails.
-            Return CType(xItem.Name, IComparable).CompareTo(yItem.Name)
+            ' x.Name must not be Nothing, or the call fails.
+            Return x.Name.CompareTo(y.Name)
         End Function
 
     End Class

@@ -291,14 +291,7 @@ Public Class PeriodCollection
         ''' Both nodes must be non-Nothing, because GetRank is called on each.
         ''' </summary>
         Public Function Compare(ByVal x As HierarchyNode, ByVal y As HierarchyNode) As Integer Implements IComparer(Of HierarchyNode).Compare
-            Dim first As HierarchyNode = x
-            Dim second As HierarchyNode = y
-            Dim firstRank As Integer = first.GetRank()
-            Dim secondRank As Integer = second.GetRank()
-
-            Dim firstValue As System.IComparable = CType(firstRank, System.IComparable)
-            Dim secondValue As System.IComparable = CType(secondRank, System.IComparable)
-            Return firstValue.CompareTo(secondValue)
+            Return x.GetRank().CompareTo(y.GetRank())
 
         End Function
     End Class
@@ -307,13 +300,7 @@ Public Class PeriodCollection
         Implements IComparer(Of HierarchyNode)
 
         Public Function Compare(ByVal x As HierarchyNode, ByVal y As HierarchyNode) As Integer Implements IComparer(Of HierarchyNode).Compare
-            Dim first As HierarchyNode = x
-            Dim second As HierarchyNode = y
-            Dim firstStart As DateTime = first.StartDate
-            Dim secondStart As DateTime = second.StartDate
-            Dim firstValue As System.IComparable = CType(firstStart, System.IComparable)
-            Dim secondValue As System.IComparable = CType(secondStart, System.IComparable)
-            Return firstValue.CompareTo(secondValue)
+            Return x.StartDate.CompareTo(y.StartDate)
 
         End Function
     End Class

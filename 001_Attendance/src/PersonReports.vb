@@ -153,8 +153,7 @@ Inherits ReportBase
 			report.CallStatus = 
 				Platform.Attributes.EmailStatus
 			
-			Dim message As ContactReport2 = report
-			Me.Messages.AddUnique(message)
+			Me.Messages.AddUnique(report)
 			
 		Next
 

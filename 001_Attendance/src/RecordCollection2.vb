@@ -244,8 +244,7 @@ Public Class RecordCollection2
 
 			' The scalar is treated as a row count, and any value above zero means the month
 			' exists.
-			Dim cnt As Integer = CInt(sqlCmd.ExecuteScalar)
-			Return cnt > 0
+			Return CInt(sqlCmd.ExecuteScalar) > 0
 
 		Catch ex As Exception
 			Throw New Exception(EmbeddedStrings.ReadString(58925) & ex.Message)

@@ -379,12 +379,7 @@ Public Class ReservationList
         ''' order.
         ''' </summary>
         Public Function compare(x As Attachment, y As Attachment) As Integer Implements IComparer(Of Attachment).Compare
-            Dim xItem As Attachment = x
-            Dim yitem As Attachment = y
-
-            Dim xc As Integer = xItem.ItemCode()
-            Dim yc As Integer = yitem.ItemCode()
-            Return xc.CompareTo(yc)
+            Return x.ItemCode.CompareTo(y.ItemCode)
         End Function
     End Class
     Private Class StartDateComparer
@@ -393,12 +388,7 @@ Public Class ReservationList
         ''' Ascending by EstimatedArrivalDate, time included.
         ''' </summary>
         Public Function compare(x As Attachment, y As Attachment) As Integer Implements IComparer(Of Attachment).Compare
-            Dim xItem As Attachment = x
-            Dim yitem As Attachment = y
-
-            Dim xc As Date = xItem.EstimatedArrivalDate
-            Dim yc As Date = yitem.EstimatedArrivalDate
-            Return xc.CompareTo(yc)
+            Return x.EstimatedArrivalDate.CompareTo(y.EstimatedArrivalDate)
         End Function
     End Class
 End Class

@@ -411,8 +411,7 @@ Public Class ScheduleEntry
             If blnFilter Then strSQL = strSQL & EmbeddedStrings.ReadString(40313) & blnValue.ToString()
             Dim cmdSQLCommand As OleDbCommand = New OleDbCommand(strSQL, cnxOLEDB)
             ' -1 is returned on failure, so callers can tell an error from a real count of zero.
-            Dim intCount As Integer = CInt(cmdSQLCommand.ExecuteScalar())
-            Return intCount
+            Return CInt(cmdSQLCommand.ExecuteScalar())
         Catch ex As Exception
             Return -1
         Finally
@@ -430,8 +429,7 @@ Public Class ScheduleEntry
             Dim strSQL As String = EmbeddedStrings.ReadString(34866) & mintPKID & EmbeddedStrings.ReadString(289)
             If blnFilter Then strSQL = strSQL & EmbeddedStrings.ReadString(40313) & blnValue.ToString()
             Dim cmdSQLCommand As OleDbCommand = New OleDbCommand(strSQL, cnxOLEDB)
-            Dim intCount As Integer = CInt(cmdSQLCommand.ExecuteScalar())
-            Return intCount
+            Return CInt(cmdSQLCommand.ExecuteScalar())
         Catch ex As Exception
             Return -1
         Finally
