@@ -439,13 +439,11 @@ Public Class AttendanceRecord4
                 End If
             End If
             If TypeOf second Is AttendanceRecord2 Then
-                ' Switches on the raw byte value of Kind, not on named members. Renumbering
-                ' SessionType silently changes which kinds fall into these two groups.
-                Select Case CByte(firstSession.Kind)
-                    Case 1, 2, 3, 7
+                Select Case firstSession.Kind
+                    Case AttendanceRecord2.SessionType.StudentCancelled, AttendanceRecord2.SessionType.TeacherCancelled, AttendanceRecord2.SessionType.NoShowCalledLate, AttendanceRecord2.SessionType.SubsequentCancel
                         If secondSession.Kind = AttendanceRecord2.SessionType.Substitute Or secondSession.Kind = AttendanceRecord2.SessionType.Makeup Then _
                             Return TextHelper.ComparisonResult.None
-                    Case 4, 5
+                    Case AttendanceRecord2.SessionType.TeacherAbsent, AttendanceRecord2.SessionType.Attended
                         If secondSession.Kind = AttendanceRecord2.SessionType.Regular Or secondSession.Kind = AttendanceRecord2.SessionType.Recurring Or _
                             secondSession.Kind = AttendanceRecord2.SessionType.Weekly Or secondSession.Kind = AttendanceRecord2.SessionType.Monthly Then _
                             Return TextHelper.ComparisonResult.None

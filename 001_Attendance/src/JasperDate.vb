@@ -14,7 +14,7 @@ Friend Class JasperDate
     Friend Sub New()
 
 		'Default to the date of 1/1/2001
-        Me.m_date = DateSerial(2001, 1, 1)
+        Me.m_date = BaseDate
         Me.m_dayNumber = ToDayNumber(Me.m_date)
 
     End Sub
