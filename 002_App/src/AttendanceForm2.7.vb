@@ -14,11 +14,11 @@ Partial Public Class AttendanceForm2
         If MsgBox("Hapus Semua Data ?", MsgBoxStyle.YesNo) = _
           MsgBoxResult.Yes Then
             If TryLoadDocument() Then
-                Dim doneResult As MsgBoxResult = MsgBox("Record " & CurrentDate.ToString("dd/MM/yyyy") & " berhasil dihapus !", MsgBoxStyle.OkOnly)
-                Dim status As AttendanceStatus = RefreshView()
+                MsgBox("Record " & CurrentDate.ToString("dd/MM/yyyy") & " berhasil dihapus !", MsgBoxStyle.OkOnly)
+                RefreshView()
             End If
         Else
-            Dim warningResult As MsgBoxResult = MsgBox( _
+            MsgBox( _
                              "Edit Data Dibatalkan. Record " & CurrentDate.ToString("dd/MM/yyyy") _
                                & " Tidak berhasil dihapus !", _
                               MsgBoxStyle.Exclamation, _
@@ -32,7 +32,7 @@ Partial Public Class AttendanceForm2
     ''' </summary>
     Private Function TryLoadDocument() As Boolean
         If TryRefreshGrid(False) Then
-            Dim status As AttendanceStatus = RefreshView()
+            RefreshView()
             Return True
         End If
         Return False
@@ -172,13 +172,7 @@ Partial Public Class AttendanceForm2
         Dim entry = GetEntryAt( _
              row, col)
         If entry Is Nothing Then Exit Sub
-        If TypeOf entry Is ResultRecord Then
-            Dim resultEntry As ResultRecord = entry
-        ElseIf TypeOf entry Is GroupItem Then
-            Dim groupEntry As GroupItem = entry
-        Else
-            Exit Sub
-        End If
+        If Not TypeOf entry Is ResultRecord AndAlso Not TypeOf entry Is GroupItem Then Exit Sub
         Dim editor As New LessonMoveForm
         _cellEditor = editor
         With editor

@@ -151,7 +151,6 @@ Partial Public Class AttendanceForm3
         _cellFlags(row, col) = _cellFlags(row, col) Or 8
 
         If TypeOf item Is GroupItem Then
-            Dim group As GroupItem = item
             _commentRow = row
             _commentCol = col
             _hasPendingComment = True

@@ -37,8 +37,7 @@ Partial Public Class MainForm2
 
     Private Sub OnInfoMenuClick(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles CropCommand.Click
         Using oFormLogEntry As New LogEntryForm()
-            Dim ioRes As DialogResult
-            ioRes = oFormLogEntry.ShowDialog()
+            oFormLogEntry.ShowDialog()
         End Using
     End Sub
 
