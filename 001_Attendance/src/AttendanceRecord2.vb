@@ -1046,7 +1046,6 @@ Partial Public Class AttendanceRecord2
             msfound = CType(m, ISchedulable)
 
 
-            Dim mysibling As Boolean = False
             If strict Then
                 If msfound.Period <> Me.Period Then Continue For
                 If msfound.StartSlot <> Me.StartSlot Then Continue For

@@ -144,7 +144,6 @@ Public Class AttendanceReport2
 #Region "misc"
 
     Private Function CreateDocument(ca As CallSchedule) As C1.C1PrintDocument.C1PrintDocument
-        Dim cnumcolumns As Byte = 3
         Dim crt As New C1.C1PrintDocument.C1PrintDocument
         ' Missing schedule data returns an empty document without StartDoc being called.
         If ca Is Nothing Then

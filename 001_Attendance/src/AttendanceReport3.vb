@@ -120,7 +120,6 @@ Public Class AttendanceReport3
     End Function
 
     Private Function CreateDocument(ByVal schedule As CallSchedule) As C1.C1PrintDocument.C1PrintDocument
-        Dim firstDayColumn As Byte = 3
         Dim document As New C1.C1PrintDocument.C1PrintDocument
         ' A missing schedule, record or period yields an empty, unstarted document, so callers
         ' always get a document back.
@@ -212,9 +211,6 @@ Public Class AttendanceReport3
         ' The seven day tables are rebuilt for every document, so rows from one student never
         ' carry into the next sheet.
         Me.InitializeDayTables(document, schedulePeriod.StartDate, schedulePeriod.EndDate)
-        Dim lastColumn As Integer = -1
-        Dim columnOffset As Integer = 3
-        Dim isFirst As Boolean = True
         Dim dayRows As ArrayList() = schedule.MainTableLists
         If dayRows Is Nothing Then Return
         For dayIndex As Integer = 0 To dayRows.GetUpperBound(0)

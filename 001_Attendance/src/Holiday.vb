@@ -165,7 +165,6 @@ Public Class EntryCollection
         Dim oConn As New OleDbConnection(ConnectionString)
         Try
             oConn.Open()
-            Dim ExtraWhere As String = ""
             Dim Q As String = "Select * from " & Entry.TABLE_NAME
             If EntryID > 0 Then
                 Q = Q & " Where " & Entry.TABLE_PREFIX & "month=" & EntryID

@@ -33,7 +33,6 @@ Public Class PersistentValue(Of T)
 	''' column whose type doesn't match leaves the value at its default.
 	''' </summary>
 	Public Sub New(ByVal record As IDataReader, Optional ByVal cached As Boolean = True)
-		Dim sPrefix As String = ""
 
 		If TypeOf record(EmbeddedStrings.ReadString(55364)) Is Integer Then
 			_id = CType(record(EmbeddedStrings.ReadString(55364)), Integer)

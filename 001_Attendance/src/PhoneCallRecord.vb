@@ -236,7 +236,6 @@ Partial Public Class PhoneCallRecord
         ' An empty keyword string matches every record, while an empty query in MatchesSearch
         ' matches none.
         If newValue.Length <= 0 Then Return True
-        Dim loFound As Boolean = False
         newValue = UCase(newValue)
         ' Splitting on single spaces makes runs of spaces yield empty parts, and empty parts count
         ' as matched below. All parts must match, but each may match a different number. For

@@ -48,7 +48,6 @@ Public Class RichTextConverter
     Private Function FontToString(ByRef font As System.Drawing.Font) As String
         Dim result = "\f0\fs" & font.FontFamily.Name & " {\cf1\f0\fs" & font.SizeInPoints & ";"
         Dim styles As String = ""
-        Dim extra As String = ""
         If font.Italic = True Then
             styles += "\i"
         End If
@@ -99,7 +98,6 @@ Public Class RichTextConverter
         Dim position As Integer = 0
         Dim entries As New ArrayList
         Dim values As New ArrayList
-        Dim lastEntry As NamedValue = Nothing
         For index As Integer = 0 To textBox.Text.Length - 1
             position = index
             textBox.Select(position, 1)
