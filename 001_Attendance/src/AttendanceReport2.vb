@@ -135,8 +135,7 @@ Public Class AttendanceReport2
         If Not TypeOf contact Is PhoneCallRecord Then
             Return ""
         Else
-            Dim crt As PhoneCallRecord = CType(contact, PhoneCallRecord)
-            Return crt.Comment
+            Return CType(contact, PhoneCallRecord).Comment
         End If
     End Function
 
@@ -145,7 +144,6 @@ Public Class AttendanceReport2
 #Region "misc"
 
     Private Function CreateDocument(ca As CallSchedule) As C1.C1PrintDocument.C1PrintDocument
-        Dim cnumcolumns As Byte = 3
         Dim crt As New C1.C1PrintDocument.C1PrintDocument
         ' Missing schedule data returns an empty document without StartDoc being called.
         If ca Is Nothing Then

@@ -14,7 +14,7 @@ Friend Class JasperDate
     Friend Sub New()
 
 		'Default to the date of 1/1/2001
-        Me.m_date = DateSerial(2001, 1, 1)
+        Me.m_date = BaseDate
         Me.m_dayNumber = ToDayNumber(Me.m_date)
 
     End Sub
@@ -32,9 +32,7 @@ Friend Class JasperDate
 		
         ' Undoes the shift in ToDayNumber. For example, -32768 gives BaseDate and -32767 gives
         ' the day after.
-        Dim offset As Integer = number + 32768
-        Dim result As Date = BaseDate.AddDays(offset)
-        Return result
+        Return BaseDate.AddDays(number + 32768)
 		
     End Function
 	
@@ -55,9 +53,7 @@ Friend Class JasperDate
 			
 		End If
 		
-		Dim result As Integer = days - 32768
-		
-		Return result
+		Return days - 32768
 		
 	End Function
 	
@@ -84,7 +80,7 @@ Friend Class JasperDate
 		End Get
 		Set(ByVal value As Date)
 			m_date = value
-			m_dayNumber = CInt(ToDayNumber(m_date))
+			m_dayNumber = ToDayNumber(m_date)
 		End Set
 	End Property
 	
