@@ -326,12 +326,8 @@ Friend Class LessonMoveForm
                 Select Case L_Result
                     Case ConflictCheck.ConflictResult.BayNameChange
                         Dim L_msgboxResult As MsgBoxResult = MsgBox("This move would result in the change of the name of the lesson bay.", MsgBoxStyle.Critical)
-                        GroupItem.Restore(L_GroupItem, L_Undo)
-                        Return
                     Case ConflictCheck.ConflictResult.MonthlyUpgrade
                         MsgBox("One Or More Students Have Already Upgraded to Pay monthly:- This move would result in the loss of reference checking.", MsgBoxStyle.Critical)
-                        GroupItem.Restore(L_GroupItem, L_Undo)
-                        Return
                     Case ConflictCheck.ConflictResult.Warning
                         Dim L_msgboxResult As MsgBoxResult = MsgBox(StringTable.GetString(61015), MsgBoxStyle.Critical, StringTable.GetString(61173))
                     Case ConflictCheck.ConflictResult.LeavesBay
@@ -340,8 +336,6 @@ Friend Class LessonMoveForm
                         End If
                     Case Else
                         Dim L_msgboxResult As MsgBoxResult = MsgBox("The lesson is now in the past.", MsgBoxStyle.Critical)
-                        GroupItem.Restore(L_GroupItem, L_Undo)
-                        Return
                 End Select
                 If L_Result <> ConflictCheck.ConflictResult.None Then
                     GroupItem.Restore(L_GroupItem, L_Undo)
@@ -407,24 +401,16 @@ Friend Class LessonMoveForm
             Select Case L_Result
                 Case ConflictCheck.ConflictResult.BayNameChange
                     Dim L_msgboxResult As MsgBoxResult = MsgBox("This move would result in the change of the name of the lesson bay.", MsgBoxStyle.Critical)
-                    AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
-                    Return
                 Case ConflictCheck.ConflictResult.MonthlyUpgrade
                     Dim L_msgboxResult As MsgBoxResult = MsgBox("One Or More Students Have Already Upgraded to Pay monthly:- This move would result in the loss of reference checking.", MsgBoxStyle.Critical)
-                    AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
-                    Return
                 Case ConflictCheck.ConflictResult.Warning
                     Dim L_msgboxResult As MsgBoxResult = MsgBox(StringTable.GetString(61015), MsgBoxStyle.Critical, StringTable.GetString(61173))
-                    AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
-                    Return
                 Case ConflictCheck.ConflictResult.LeavesBay
                     If MsgBox("This student will not be" & " in the lesson bay in the new term." & ControlChars.CrLf & "These lessons will have to be removed from this bay on this day when the term takes effect." & ControlChars.CrLf & "Do you wish to remove the lesson from the bay?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         L_Result = ConflictCheck.ConflictResult.None
                     End If
                 Case Else
                     Dim L_msgboxResult As MsgBoxResult = MsgBox("The lesson is now in the past.", MsgBoxStyle.Critical)
-                    AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
-                    Return
             End Select
             If L_Result <> ConflictCheck.ConflictResult.None Then
                 AttendanceRecord.Restore(L_AttendanceRecord, L_Undo)
