@@ -14,7 +14,6 @@ Partial Public Class MonthlyReportForm
     ''' </summary>
     Private Sub PrintMonthlyReports(ByVal applyWatermark As Boolean)
 
-        Dim previewForm As New PrintPreviewForm
         Dim al_dc As New TeacherCollection
 
         ' Only checked entries that really are Teacher objects are collected, so the loops below
@@ -39,7 +38,6 @@ Partial Public Class MonthlyReportForm
             If TypeOf StartDateEdit.Value Is DateTime Then
             Else
                 MsgBox(StringTable.GetString(187515), MsgBoxStyle.OkOnly)
-                previewForm.Dispose()
                 Exit Sub
             End If
             Dim myDate1 As Date = CDate(StartDateEdit.Value)
@@ -47,7 +45,6 @@ Partial Public Class MonthlyReportForm
             ' run before any document is built.
             If Not (myDate1.Year <= 2100) Or Not (myDate1.Year >= 1995) Then
                 Dim _msgRes As MsgBoxResult = MsgBox(StringTable.GetString(187515), MsgBoxStyle.OkOnly)
-                previewForm.Dispose()
                 Exit Sub
             End If
             ' For a date in February of a leap year, this gives day 1 and day 29. DaysInMonth
@@ -76,11 +73,9 @@ Partial Public Class MonthlyReportForm
             ' An empty editor converts to the default date, year 1. That value is caught here, and
             ' the year check below would also reject it.
             If (from_date = Nothing) Then
-                previewForm.Dispose()
                 Exit Sub
             End If
             If (from_date.Year < 1995) Or (from_date.Year > 2100) Then
-                previewForm.Dispose()
                 Exit Sub
             End If
             ' Both week modes start from the same chosen date and overwrite the same two fields.
@@ -109,11 +104,9 @@ Partial Public Class MonthlyReportForm
         If AlternateEndDateCheckBox.Checked = True Then
             Dim from_date As Date = CDate(EndDateEdit.Value)
             If (from_date = Nothing) Then
-                previewForm.Dispose()
                 Exit Sub
             End If
             If (from_date.Year < 1995) Or (from_date.Year > 2100) Then
-                previewForm.Dispose()
                 Exit Sub
             End If
             _fromDate = from_date
@@ -137,6 +130,7 @@ Partial Public Class MonthlyReportForm
             End If
         End If
         Dim count As Integer = 1
+        Dim previewForm As New PrintPreviewForm
         Dim document As New C1.C1PrintDocument.C1PrintDocument
         Cursor = Windows.Forms.Cursors.WaitCursor
         For Each doc As C1.C1PrintDocument.C1PrintDocument In coll
