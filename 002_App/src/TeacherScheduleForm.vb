@@ -724,13 +724,8 @@ Public Class TeacherScheduleForm
 
       scrollPosition = m_C1FlexGrid(i).ScrollPosition
       ' A grid at the origin writes zeros, so any value saved earlier is replaced.
-      If Not scrollPosition.IsEmpty Then
-        WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77746) & CStr(i), m_C1FlexGrid(i).ScrollPosition.X)
-        WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77761) & CStr(i), m_C1FlexGrid(i).ScrollPosition.Y)
-      Else
-        WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77746) & CStr(i), 0)
-        WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77761) & CStr(i), 0)
-      End If
+      WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77746) & CStr(i), m_C1FlexGrid(i).ScrollPosition.X)
+      WindowPersistence.SaveSetting(Me.Name, StringTable.GetString(77761) & CStr(i), m_C1FlexGrid(i).ScrollPosition.Y)
 
       scrollPosition.X = 0
       scrollPosition.Y = 0
