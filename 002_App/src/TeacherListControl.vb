@@ -319,13 +319,12 @@ Public Class TeacherListControl
         Dim oldFont As Font = mRadioButton.Font
         If mRadioButton.Checked = True Then
             mRadioButton.Font = New Font(oldFont, FontStyle.Bold)
-            If oldFont IsNot System.Windows.Forms.Control.DefaultFont AndAlso (mRadioButton.Parent Is Nothing OrElse oldFont IsNot mRadioButton.Parent.Font) Then oldFont.Dispose()
             m_lastCheckBoxChanged = mRadioButton
             RefreshGrid()
         Else
             mRadioButton.Font = New Font(oldFont, FontStyle.Regular)
-            If oldFont IsNot System.Windows.Forms.Control.DefaultFont AndAlso (mRadioButton.Parent Is Nothing OrElse oldFont IsNot mRadioButton.Parent.Font) Then oldFont.Dispose()
         End If
+        If oldFont IsNot System.Windows.Forms.Control.DefaultFont AndAlso (mRadioButton.Parent Is Nothing OrElse oldFont IsNot mRadioButton.Parent.Font) Then oldFont.Dispose()
     End Sub
 
     Private Sub TeacherGrid_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeacherGrid.Resize
