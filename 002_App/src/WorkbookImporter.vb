@@ -622,7 +622,7 @@ Friend Module WorkbookImporter
                 SetImportResult(crow, False, StringTable.GetString(92492))
                 unloadCount -= 1
                 If existingAccounts.FindByName(co.Name) Is Nothing Then emptyAccounts.AddItem(co)
-            ElseIf resultAccounts.FindByName(co.Name) Is co AndAlso keptAccounts.FindByName(co.Name) Is Nothing Then
+            ElseIf resultAccounts.FindByName(co.Name) Is co Then
                 keptAccounts.AddItem(co)
             End If
         Next
