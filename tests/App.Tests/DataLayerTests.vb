@@ -219,6 +219,18 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' A teacher's sheet is exported as a PDF in the temp folder, named from the phone text whatever it holds.
+    <Fact>
+    Public Sub ContactSheetIsExportedIntoTheTempFolder()
+        Dim report As New ContactReport()
+        report(Platform.ReportField.ReportDate) = #3/15/2027#
+        Dim teacher As New PhoneCallRecord With {.PrimaryPhone = "555/0101", .SecondaryPhone = "555\0102", .Tag = New C1.C1PrintDocument.C1PrintDocument()}
+        Dim pdf As String = report.ExportPdf(teacher)
+        Assert.Equal(IO.Path.GetTempPath(), IO.Path.GetDirectoryName(pdf) & IO.Path.DirectorySeparatorChar)
+        Assert.True(IO.File.Exists(pdf))
+        IO.File.Delete(pdf)
+    End Sub
+
     <Fact>
     Public Sub SavesFollowTheRecordFlags()
         Dim cs = NewDatabase()
