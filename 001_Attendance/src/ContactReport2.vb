@@ -254,8 +254,8 @@ Public Class ContactReport2
 
 			End If
 
-			NewDocumentContent = NewDocumentContent.Replace("[[FirstName]]", Trim(Subject.LastName))
-			NewDocumentContent = NewDocumentContent.Replace("[[PersonFirstName]]", Trim(Subject.LastName))
+			NewDocumentContent = NewDocumentContent.Replace("[[FirstName]]", Trim(Subject.FirstName))
+			NewDocumentContent = NewDocumentContent.Replace("[[PersonFirstName]]", Trim(Subject.FirstName))
 
 		End If
 

@@ -231,6 +231,14 @@ Public Class DataLayerTests
         IO.File.Delete(pdf)
     End Sub
 
+    ' A reminder letter's first-name tokens take the person's first name.
+    <Fact>
+    Public Sub ReminderLetterFillsTheFirstNameTokens()
+        Dim letter As New ContactReport2 With {.Template = "Dear [[FirstName]] ([[PersonFirstName]])", .Subject = New ContactRecord2 With {.FirstName = "Ann", .LastName = "Lee"}}
+        letter.Render()
+        Assert.Equal("Dear Ann (Ann)", letter.RenderedText)
+    End Sub
+
     <Fact>
     Public Sub SavesFollowTheRecordFlags()
         Dim cs = NewDatabase()
