@@ -320,7 +320,6 @@ Public Class AttendanceRecord3
             ' matching flags set, the result is an empty string.
             If ((_markers And AttendanceRecord4.AttendanceFlags.Dirty) <> 0) Then ret_val += EmbeddedStrings.ReadString(17507)
             If ((_markers And AttendanceRecord4.AttendanceFlags.Locked) <> 0) Then ret_val += EmbeddedStrings.ReadString(17534)
-            If ((_markers And AttendanceRecord4.AttendanceFlags.Dirty) <> 0) Then ret_val += EmbeddedStrings.ReadString(17507)
             If ((_markers And AttendanceRecord4.AttendanceFlags.None) <> 0) Then ret_val += EmbeddedStrings.ReadString(289)
             Return ret_val
         End Get

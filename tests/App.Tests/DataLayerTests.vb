@@ -208,7 +208,7 @@ Public Class DataLayerTests
         For Each c In {"E23572", "E23583"} : row.Columns.Add(c, GetType(Short)) : Next
         For Each c In {"E17210", "E14974"} : row.Columns.Add(c, GetType(Byte)) : Next
         row.Columns.Add("E17427", GetType(Boolean))
-        row.Rows.Add(4, 9, 2, 375S, 1S, CByte(3), CByte(0), True)
+        row.Rows.Add(4, 9, 2, 375S, 1S, CByte(3), CByte(AttendanceRecord4.AttendanceFlags.Dirty), True)
         Using r = row.CreateDataReader()
             r.Read()
             Dim mark As New AttendanceRecord3(r)
@@ -216,6 +216,7 @@ Public Class DataLayerTests
             Assert.Equal(3.75D, mark.Mark)
             Assert.Equal(AttendanceRecord4.AttendanceStatusEnum.StudentCancelled, mark.HomeroomStatus)
             Assert.True(mark.IsConfirmed)
+            Assert.Equal(EmbeddedStrings.ReadString(17507), mark.MarkerText)
         End Using
     End Sub
 
