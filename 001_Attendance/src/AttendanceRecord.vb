@@ -636,7 +636,6 @@ Partial Public Class AttendanceRecord
             Dim names As String = ""
             If (_slot And AttendanceRecord4.AttendanceFlags.Dirty) <> 0 Then names &= EmbeddedStrings.ReadString(17507)
             If (_slot And AttendanceRecord4.AttendanceFlags.Locked) <> 0 Then names &= EmbeddedStrings.ReadString(17534)
-            If (_slot And AttendanceRecord4.AttendanceFlags.Dirty) <> 0 Then names &= EmbeddedStrings.ReadString(17507)
             If (_slot And AttendanceRecord4.AttendanceFlags.None) <> 0 Then names &= EmbeddedStrings.ReadString(289)
             Return names
         End Get
