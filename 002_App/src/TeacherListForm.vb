@@ -502,24 +502,20 @@ Public Class TeacherListForm
         Dim EditFinished As Boolean = Me.C1FlexGridTeacherList.FinishEditing()
         Dim RI As C1.Win.C1FlexGrid.Row = GridRowHelpers.GetCurrentRow(Me.C1FlexGridTeacherList)
         If RI Is Nothing Then Exit Sub
-        Dim SelectedStudent As Student = TryCast(RI.UserData, Student)
-        If SelectedStudent Is Nothing Then
+        Dim SelectedTeacher As Teacher = TryCast(RI.UserData, Teacher)
+        If SelectedTeacher Is Nothing Then
             Exit Sub
         End If
-        Dim StudentAccount As AppSettings = SelectedStudent.Account
+        Dim WasNew As Boolean = SelectedTeacher.IsNew
 
-        ' The row is removed only after the deletes are saved, so a failure leaves it in place.
+        ' The row is removed only after the delete is saved, so a failure leaves it in place.
         Try
-            CType(SelectedStudent, IEditable(Of Student)).MarkDeleted()
-            SelectedStudent.Save(AppContext.AppDatabase.Connection)
-            StudentAccount.RemoveStudent(SelectedStudent)
-            ' An account with no students left is deleted as well.
-            If StudentAccount.Students Is Nothing OrElse StudentAccount.Students.Count = 0 Then
-                CType(StudentAccount, IEditable(Of AppSettings)).MarkDeleted()
-                StudentAccount.Save(AppContext.AppDatabase.Connection)
-            End If
-            SelectedStudent.Account = Nothing
-            SelectedStudent = Nothing
+            ' Delete also takes the teacher out of the cached list that Teachers refers to.
+            SelectedTeacher.Delete(AppContext.AppDatabase.Connection)
+            SelectedTeacher = Nothing
+            ' A removed unsaved new teacher (a No to the duplicate prompt) lets adding start again
+            ' once the row change that the removal raises sets the buttons.
+            If WasNew Then isAddingNew = False
             Me.C1FlexGridTeacherList.Rows.Remove(RI)
             ButtonDeleteTeacher.Enabled = False
         Catch ex As Exception
