@@ -101,6 +101,9 @@ Public Class PageEditorForm
             Return
         End If
         Dim newTitle As String = CType(PageGrid.Rows(Me.m_IndexRowForEdit)(1), String)
+        ' The edit left the typed text in the cell; the Category goes back, so the lookups by
+        ' object and id still find this row, and the cell shows its name.
+        PageGrid.Rows(Me.m_IndexRowForEdit)(1) = Me.m_CV_Selected
         ' An empty title is refused and the page keeps its old name.
         If (newTitle.Length <= 0) Or (Me.m_CV_Selected Is Nothing) Then
             e.Cancel = True

@@ -325,4 +325,24 @@ Public Class MaintenanceWindowsTests
             Close(main)
         End Try
     End Sub
+
+    ' The studio list's editor (PageEditorForm): a studio renamed in its cell is still found by object. Its rows are
+    ' added as LoadRows adds them, since the studio list itself reads hidden SQL; the rename's save shows a box here.
+    <Fact>
+    Public Sub AStudioRenamedInItsCellIsStillFoundInTheGrid()
+        Dim studio As New Attendance.Category With {.Name = "Room 1"}
+        Using boxes As New MessageBoxes, host As New Form, f As New PageEditorForm With {.AllowEditing = True}
+            host.Controls.Add(f)
+            host.Show()
+            f.LoadRows()
+            f.PageGrid.Rows.Add()(1) = studio
+            f.PageGrid.StartEditing(1, 1)
+            f.PageGrid.Editor.Text = "Room 2"
+            Assert.True(f.PageGrid.FinishEditing())
+            Assert.Equal("Room 2", f.SelectedPageTitle)
+            f.PageGrid.Row = -1
+            f.SelectedPage = studio
+            Assert.Equal(1, f.PageGrid.Row)
+        End Using
+    End Sub
 End Class
