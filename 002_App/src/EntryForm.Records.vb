@@ -320,15 +320,16 @@ Partial Public Class EntryForm
 
 
             Dim row As C1.Win.C1FlexGrid.Row = Nothing
-            For Each gridRow As C1.Win.C1FlexGrid.Row In ItemsGrid.Rows
+            For Each gridRow As C1.Win.C1FlexGrid.Row In ItemGrid.Rows
                 If gridRow.UserData Is CurrentRecord Then
                     row = gridRow
                     Exit For
                 End If
             Next
 
-            ' The row is left unchanged when the record has no row or sits at index 0.
-            If row Is Nothing OrElse row.Index <= 0 Then Return
+            ' The row is left unchanged when the record has no row or sits in a fixed row; this
+            ' grid has none, so its first record is row 0.
+            If row Is Nothing OrElse row.Index < ItemGrid.Rows.Fixed Then Return
 
             row(StringTable.GetString(19195)) = ReferenceTextBox.Text & StringTable.GetString(29771) & NameTextBox2.Text
             row(StringTable.GetString(23362)) = CurrentRecord.StatusText
