@@ -294,8 +294,8 @@ Partial Class EntryForm
         '
         'CloseCommand
         '
-        Me.CloseCommand.Name = "C1Command31"
-        resources.ApplyResources(Me.CloseCommand, "C1Command31")
+        Me.CloseCommand.Name = "C1Command211"
+        resources.ApplyResources(Me.CloseCommand, "C1Command211")
         '
         'NotesTextBox3
         '
