@@ -136,11 +136,12 @@ Partial Class ExportForm
                     If bNoInvoices Then
                         If Not aAccount.IsActive Then Continue For
                         Dim aLayout As ColumnLayout = Nothing
-                        ' If the new set cannot be created, the layout stays Nothing, so neither
-                        ' export nor column fill happens.
+                        ' If the new set cannot be created, the failure is reported and the layout
+                        ' stays Nothing, so neither export nor column fill happens.
                         Try
                             aLayout = ColumnLayout.Create(aAccount, AppContext.Codes.DefaultCode, _document, AppContext.CurrentUser, Nothing)
                         Catch ex As Exception
+                            MsgBox(StringTable.GetString(40642), MsgBoxStyle.Critical)
                         End Try
                         If bSingle AndAlso aLayout IsNot Nothing Then aLayout.SetFilter(aMode)
                         Try
