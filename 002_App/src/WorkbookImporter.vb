@@ -687,7 +687,7 @@ Friend Module WorkbookImporter
     ''' </summary>
     Private Sub InitHeaderMap()
         headerColumnMap = New Dictionary(Of String, Integer)()
-        headerColumnMap.Add(StringTable.GetString(48196), 0)
+        headerColumnMap.Add(StringTable.GetString(48196), 1)
         headerColumnMap.Add(StringTable.GetString(92561), 2)
         headerColumnMap.Add(StringTable.GetString(92574), 4)
         headerColumnMap.Add(StringTable.GetString(92583), 5)

@@ -121,4 +121,24 @@ Public Class JobTests
             AppUtilities.ResetCurrentFile()
         End Try
     End Sub
+
+    ' A family sheet row numbered in its first column is taken and saved with its students; the families' save is
+    ' hidden SQL E41571 (README), so reaching it stops the import.
+    <Fact>
+    Public Sub FamiliesFromAWorkbookReachTheirSave()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        DatabaseSchema.CreateDatabase(path)
+        Assert.Equal("", AppUtilities.ImportFile(path))
+        Try
+            Dim families As New Data.DataTable, students As New Data.DataTable
+            For c = 1 To 9 : families.Columns.Add() : Next
+            For c = 1 To 4 : students.Columns.Add() : Next
+            families.Rows.Add("3", "Lee")
+            students.Rows.Add("3", "S1", "Ann Lee")
+            Dim ex = Assert.Throws(Of Exception)(Sub() WorkbookImporter.AttachItemsToHeaders(families, students))
+            Assert.Contains("E41571", ex.Message)
+        Finally
+            AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
 End Class
