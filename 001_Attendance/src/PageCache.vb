@@ -374,6 +374,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _fax1 = TextHelper.CleanText(Value)
+            _isModified = True
         End Set
     End Property
     Public Property Fax2() As String
@@ -382,6 +383,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _fax2 = TextHelper.CleanText(Value)
+            _isModified = True
         End Set
     End Property
     Public Property Fax3() As String
@@ -390,6 +392,7 @@ Partial Public Class PageCache
         End Get
         Set(ByVal Value As String)
             _fax3 = TextHelper.CleanText(Value)
+            _isModified = True
         End Set
     End Property
     Public Property Note1() As String
@@ -616,7 +619,7 @@ Partial Public Class PageCache
     ''' Fills fields from the current row of dr. Each value is taken only when the column holds the
     ''' expected type, so DBNull leaves the field at its default. A missing column makes the indexer
     ''' throw. The catch then sets _initialized to False, keeps the fields read so far and leaves
-    ''' the new and dirty flags unchanged.
+    ''' the new flag unchanged, and the dirty flag too unless a fax was read through its property.
     ''' </summary>
     Private Sub LoadFromDataReader(ByVal dr As IDataReader, ByVal bln As Boolean)
         Dim strFieldPrePend As String

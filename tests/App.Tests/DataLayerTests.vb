@@ -70,6 +70,15 @@ Public Class DataLayerTests
         Assert.Same(household.FirstEntry(), household.EntryList(0))
     End Sub
 
+    ' A stored household (clean once loaded or saved) whose fax is changed is due for its next Save.
+    <Fact>
+    Public Sub HouseholdsFaxChangeMarksItForSaving()
+        Dim household As New PageCache()
+        household.MarkClean()
+        household.Fax2 = "5550199"
+        Assert.True(household.IsModified)
+    End Sub
+
     <Fact>
     Public Sub HolidayIsSavedAndFoundByDate()
         Dim cs = NewDatabase()
