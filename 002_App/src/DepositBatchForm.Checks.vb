@@ -271,7 +271,8 @@ Partial Public Class DepositBatchForm
         Dim matched As Boolean = True
 
         ' This matches the first checked radio in this order. If none is checked, Status is never
-        ' set and _lastKind keeps the kind from the previous call.
+        ' set and the kind stays None, so the statement takes payments of every kind.
+        _lastKind = Contact.DepositMonthScope.None
         Select Case matched
             Case FirstOptionRadio.Checked
                 selection.Status = Contact.DepositMonthScope.Refund

@@ -309,6 +309,29 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
+    ' Deposits: a cheque made after Cancel cleared the kinds (a data change enabling its button again) is of no kind and
+    ' takes every payment, not those of the kind checked for the cheque made before.
+    <Fact>
+    Public Sub AChequeMadeWithNoKindCheckedTakesEveryPayment()
+        Using s As New Session
+            AppContext.RememberUser = False
+            Call New App.Contact With {.Status = App.Contact.DepositMonthScope.Refund, .PaidOn = Today, .Amount = 20D}.Commit(s.Cs)
+            Dim f = DirectCast(s.Open("OpenInvoiceEntry"), DepositBatchForm)
+            Dim made = Function() DirectCast(GetType(DepositBatchForm).GetField("_entries", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), BatchFormState).Last()
+            Assert.True(f.RadioKindTwo.Checked)
+            f.DeleteButton.PerformClick()
+            Assert.Empty(made().Lines)
+            ' Cancel (its button shows over a cheque's listed payments).
+            GetType(DepositBatchForm).GetMethod("ResetOptions", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+            Assert.False(f.RadioKindTwo.Checked)
+            f.RefreshPermissions()
+            f.DeleteButton.PerformClick()
+            Assert.Equal(App.Contact.DepositMonthScope.None, made().Status)
+            Assert.Equal(20D, Assert.Single(made().Lines).Amount)
+            Assert.Empty(s.Errors)
+        End Using
+    End Sub
+
     ' Side bar > Payment manager and Post-dated cheques, with a school year of id 1: each window's Load reads the term's
     ' private lessons by that id and stops on the bookings' hidden SQL (README), not on reading the id as a term.
     <Fact>
