@@ -161,8 +161,9 @@ Partial Public Class AttendanceReportForm2
 
     ''' <summary>
     ''' Places each timeline item. With no call rows, items follow one another below startRow.
-    ''' Otherwise an item goes under the call rows of its RelatedStudent. Each item must be a
-    ''' ScheduleItem, because CType throws for any other type.
+    ''' Otherwise an item goes under the call rows of its RelatedStudent, or, when none is its
+    ''' student's, below the row before it. Each item must be a ScheduleItem, because CType
+    ''' throws for any other type.
     ''' </summary>
     Private Sub AddTimelineRows(ByVal account As AppSettings, _
                                 ByVal startRow As Row, ByVal seenRows As Collection)
@@ -194,8 +195,11 @@ Partial Public Class AttendanceReportForm2
                     ' A single matching call row with an empty timeline cell takes the item on the
                     ' same row. Otherwise a new row goes under the last match. Inserted rows are
                     ' not added to seenRows, so a later item for the same call lands directly
-                    ' under the call row, above the items placed before it.
-                    If lastRow Is firstRow Then
+                    ' under the call row, above the items placed before it. An item matching no
+                    ' call row goes under the row placed before it, as with no call rows.
+                    If firstRow Is Nothing Then
+                        targetRow = Me.DetailGrid.Rows.Insert(targetRow.Index + 1)
+                    ElseIf lastRow Is firstRow Then
                         If Me.DetailGrid.GetUserData(firstRow.Index, StringTable.GetString(218603)) Is Nothing Then
                             targetRow = firstRow
                         Else

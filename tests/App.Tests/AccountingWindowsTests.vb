@@ -266,6 +266,31 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
+    ' Reports hub, compressed view: each student of a family has a call row, a lesson goes on or under its student's
+    ' row, and a lesson of no student of the family follows the rows placed before it. (The family is put on the shown
+    ' report: no report here gives a family its lessons.)
+    <Fact>
+    Public Sub TheCompressedViewPlacesEachLessonOfAFamily()
+        Using s As New Session
+            Dim f = DirectCast(s.Open("OpenProductList"), AttendanceReportForm2)
+            Dim ann As New Student With {.FirstName = "Ann"}
+            Dim family As New Account With {.LastName = "Lee"}
+            family.AddStudent(ann)
+            family.Lessons = New List(Of Object) From {New BookCopy With {.RelatedStudent = ann, .StartTime = #3/15/2027 9:00#},
+                                                       New BookCopy With {.StartTime = #3/15/2027 10:00#}}
+            Dim report As New PhoneContactType With {.Items = New List(Of Object) From {family}}
+            GetType(AttendanceReportForm2).GetField("_context", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, report)
+            Assert.True(f.ShowHiddenCheckBox.Checked)
+            f.CompressCheckBox.Checked = False
+            f.CompressCheckBox.Checked = True
+            Dim g = f.DetailGrid
+            Assert.Equal(4, g.Rows.Count)
+            Assert.Equal({"Ann", #3/15/2027 9:00#.ToShortTimeString()}, {g(2, "S23369"), g(2, "S218603")})
+            Assert.Equal(#3/15/2027 10:00#.ToShortTimeString(), g(3, "S218603"))
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
     ' Monthly attendance summary: each day of the month is loaded through the data layer's sheet of the day, whose
     ' SQL is hidden (README): no day holds a lesson, so Generate shows nothing.
     <Fact>
