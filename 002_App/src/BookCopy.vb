@@ -186,7 +186,15 @@ Public Class BookCopy
     Public Sub DeleteGroup(ByVal connection As Object)
         Delete(connection)
     End Sub
-    Public Property Department As Object
+    Private _department As Object
+    Public Property Department(Optional ByVal a0 As Object = Nothing) As Object
+        Get
+            Return _department
+        End Get
+        Set(ByVal value As Object)
+            _department = value
+        End Set
+    End Property
     Private _description As String
     Public Property Description(Optional ByVal a0 As Object = Nothing) As String
         Get

@@ -266,27 +266,32 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
-    ' Reports hub, compressed view: each student of a family has a call row, a lesson goes on or under its student's
-    ' row, and a lesson of no student of the family follows the rows placed before it. (The family is put on the shown
-    ' report: no report here gives a family its lessons.)
+    ' Reports hub, compressed view: each student of a family has a call row; a lesson or note goes on its student's row
+    ' while that holds none, else under it, and one of no student of the family follows the rows placed before it.
+    ' (The family is put on the shown report: no report here gives a family its lessons and notes.)
     <Fact>
-    Public Sub TheCompressedViewPlacesEachLessonOfAFamily()
+    Public Sub TheCompressedViewPlacesEachLessonAndNoteOfAFamily()
         Using s As New Session
             Dim f = DirectCast(s.Open("OpenProductList"), AttendanceReportForm2)
             Dim ann As New Student With {.FirstName = "Ann"}
+            Dim bob As New Student With {.FirstName = "Bob"}
             Dim family As New Account With {.LastName = "Lee"}
             family.AddStudent(ann)
+            family.AddStudent(bob)
             family.Lessons = New List(Of Object) From {New BookCopy With {.RelatedStudent = ann, .StartTime = #3/15/2027 9:00#},
                                                        New BookCopy With {.StartTime = #3/15/2027 10:00#}}
+            family.NoteEntries = New List(Of Object) From {New BookCopy With {.RelatedStudent = bob, .StartTime = #3/15/2027 11:00#}}
             Dim report As New PhoneContactType With {.Items = New List(Of Object) From {family}}
             GetType(AttendanceReportForm2).GetField("_context", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, report)
             Assert.True(f.ShowHiddenCheckBox.Checked)
             f.CompressCheckBox.Checked = False
             f.CompressCheckBox.Checked = True
             Dim g = f.DetailGrid
-            Assert.Equal(4, g.Rows.Count)
-            Assert.Equal({"Ann", #3/15/2027 9:00#.ToShortTimeString()}, {g(2, "S23369"), g(2, "S218603")})
-            Assert.Equal(#3/15/2027 10:00#.ToShortTimeString(), g(3, "S218603"))
+            Dim at = Function(h As Integer) New Date(2027, 3, 15, h, 0, 0).ToShortTimeString()
+            Assert.Equal(5, g.Rows.Count)
+            Assert.Equal({"Ann", at(9)}, {g(2, "S23369"), g(2, "S218603")})
+            Assert.Equal(at(10), g(3, "S218603"))
+            Assert.Equal({"Bob", at(11)}, {g(4, "S23369"), g(4, "Appointment")})
             s.AssertNothingRaised()
         End Using
     End Sub
