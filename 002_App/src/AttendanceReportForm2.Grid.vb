@@ -265,10 +265,13 @@ Partial Public Class AttendanceReportForm2
                             lastRow = seenRow
                         End If
                     Next
-                    If lastRow Is firstRow Then
-                        ' The check uses the timeline cell, so a call row that already holds a
-                        ' timeline entry gets its note on a new row.
-                        If Me.DetailGrid.GetUserData(firstRow.Index, StringTable.GetString(218603)) Is Nothing Then
+                    ' A note matching no call row goes under the row placed before it.
+                    If firstRow Is Nothing Then
+                        targetRow = Me.DetailGrid.Rows.Insert(targetRow.Index + 1)
+                    ElseIf lastRow Is firstRow Then
+                        ' The check uses the timeline and note cells, so a call row that already
+                        ' holds a timeline entry or a note gets its note on a new row.
+                        If Me.DetailGrid.GetUserData(firstRow.Index, StringTable.GetString(218603)) Is Nothing AndAlso Me.DetailGrid.GetUserData(firstRow.Index, "UserData") Is Nothing Then
                             targetRow = firstRow
                         Else
                             targetRow = Me.DetailGrid.Rows.Insert(lastRow.Index + 1)

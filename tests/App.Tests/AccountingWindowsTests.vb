@@ -280,7 +280,9 @@ Public Class AccountingWindowsTests
             family.AddStudent(bob)
             family.Lessons = New List(Of Object) From {New BookCopy With {.RelatedStudent = ann, .StartTime = #3/15/2027 9:00#},
                                                        New BookCopy With {.StartTime = #3/15/2027 10:00#}}
-            family.NoteEntries = New List(Of Object) From {New BookCopy With {.RelatedStudent = bob, .StartTime = #3/15/2027 11:00#}}
+            family.NoteEntries = New List(Of Object) From {New BookCopy With {.RelatedStudent = bob, .StartTime = #3/15/2027 11:00#},
+                                                           New BookCopy With {.RelatedStudent = bob, .StartTime = #3/15/2027 12:00#},
+                                                           New BookCopy With {.StartTime = #3/15/2027 13:00#}}
             Dim report As New PhoneContactType With {.Items = New List(Of Object) From {family}}
             GetType(AttendanceReportForm2).GetField("_context", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, report)
             Assert.True(f.ShowHiddenCheckBox.Checked)
@@ -288,10 +290,11 @@ Public Class AccountingWindowsTests
             f.CompressCheckBox.Checked = True
             Dim g = f.DetailGrid
             Dim at = Function(h As Integer) New Date(2027, 3, 15, h, 0, 0).ToShortTimeString()
-            Assert.Equal(5, g.Rows.Count)
+            Assert.Equal(7, g.Rows.Count)
             Assert.Equal({"Ann", at(9)}, {g(2, "S23369"), g(2, "S218603")})
             Assert.Equal(at(10), g(3, "S218603"))
             Assert.Equal({"Bob", at(11)}, {g(4, "S23369"), g(4, "Appointment")})
+            Assert.Equal({at(12), at(13)}, {g(5, "Appointment"), g(6, "Appointment")})
             s.AssertNothingRaised()
         End Using
     End Sub
