@@ -266,6 +266,39 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
+    ' Reports hub, compressed view: each student of a family has a call row; a lesson or note goes on its student's row
+    ' while that holds none, else under it, and one of no student of the family follows the rows placed before it.
+    ' (The family is put on the shown report: no report here gives a family its lessons and notes.)
+    <Fact>
+    Public Sub TheCompressedViewPlacesEachLessonAndNoteOfAFamily()
+        Using s As New Session
+            Dim f = DirectCast(s.Open("OpenProductList"), AttendanceReportForm2)
+            Dim ann As New Student With {.FirstName = "Ann"}
+            Dim bob As New Student With {.FirstName = "Bob"}
+            Dim family As New Account With {.LastName = "Lee"}
+            family.AddStudent(ann)
+            family.AddStudent(bob)
+            family.Lessons = New List(Of Object) From {New BookCopy With {.RelatedStudent = ann, .StartTime = #3/15/2027 9:00#},
+                                                       New BookCopy With {.StartTime = #3/15/2027 10:00#}}
+            family.NoteEntries = New List(Of Object) From {New BookCopy With {.RelatedStudent = bob, .StartTime = #3/15/2027 11:00#},
+                                                           New BookCopy With {.RelatedStudent = bob, .StartTime = #3/15/2027 12:00#},
+                                                           New BookCopy With {.StartTime = #3/15/2027 13:00#}}
+            Dim report As New PhoneContactType With {.Items = New List(Of Object) From {family}}
+            GetType(AttendanceReportForm2).GetField("_context", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, report)
+            Assert.True(f.ShowHiddenCheckBox.Checked)
+            f.CompressCheckBox.Checked = False
+            f.CompressCheckBox.Checked = True
+            Dim g = f.DetailGrid
+            Dim at = Function(h As Integer) New Date(2027, 3, 15, h, 0, 0).ToShortTimeString()
+            Assert.Equal(7, g.Rows.Count)
+            Assert.Equal({"Ann", at(9)}, {g(2, "S23369"), g(2, "S218603")})
+            Assert.Equal(at(10), g(3, "S218603"))
+            Assert.Equal({"Bob", at(11)}, {g(4, "S23369"), g(4, "Appointment")})
+            Assert.Equal({at(12), at(13)}, {g(5, "Appointment"), g(6, "Appointment")})
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
     ' Monthly attendance summary: each day of the month is loaded through the data layer's sheet of the day, whose
     ' SQL is hidden (README): no day holds a lesson, so Generate shows nothing.
     <Fact>
@@ -306,6 +339,29 @@ Public Class AccountingWindowsTests
             closer.Start()
             Assert.Equal({"c50cf16b199c7e541bbacef89780873"}, WorkbookImporter.GetSheetNames(file).Cast(Of String))
             s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Deposits: a cheque made after Cancel cleared the kinds (a data change enabling its button again) is of no kind and
+    ' takes every payment, not those of the kind checked for the cheque made before.
+    <Fact>
+    Public Sub AChequeMadeWithNoKindCheckedTakesEveryPayment()
+        Using s As New Session
+            AppContext.RememberUser = False
+            Call New App.Contact With {.Status = App.Contact.DepositMonthScope.Refund, .PaidOn = Today, .Amount = 20D}.Commit(s.Cs)
+            Dim f = DirectCast(s.Open("OpenInvoiceEntry"), DepositBatchForm)
+            Dim made = Function() DirectCast(GetType(DepositBatchForm).GetField("_entries", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), BatchFormState).Last()
+            Assert.True(f.RadioKindTwo.Checked)
+            f.DeleteButton.PerformClick()
+            Assert.Empty(made().Lines)
+            ' Cancel (its button shows over a cheque's listed payments).
+            GetType(DepositBatchForm).GetMethod("ResetOptions", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+            Assert.False(f.RadioKindTwo.Checked)
+            f.RefreshPermissions()
+            f.DeleteButton.PerformClick()
+            Assert.Equal(App.Contact.DepositMonthScope.None, made().Status)
+            Assert.Equal(20D, Assert.Single(made().Lines).Amount)
+            Assert.Empty(s.Errors)
         End Using
     End Sub
 
