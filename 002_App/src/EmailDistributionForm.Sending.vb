@@ -90,7 +90,7 @@ Partial Public Class EmailDistributionForm
         Dim converter As RtfToTextConverter
 
         ' A template is used only when this box is checked. Otherwise templateText stays empty and
-        ' the function returns "", even if the editor holds text.
+        ' the function returns the editor HTML alone.
         If SslCheckBox.Checked Then
             templatePath = ""
             entry = Nothing
@@ -137,7 +137,7 @@ Partial Public Class EmailDistributionForm
             End Try
         End If
 
-        merged = ""
+        merged = convertedText
         If Not String.IsNullOrWhiteSpace(templateText) Then
             ' The editor HTML replaces every occurrence of the placeholder. Without a placeholder
             ' it is appended after the template.

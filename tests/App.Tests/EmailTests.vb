@@ -76,4 +76,24 @@ Public Class EmailTests
             server.Kill()
         End Try
     End Sub
+
+    ' The text written in the editor, with no template ticked, is every message's body.
+    <Fact>
+    Public Sub TheEditorTextIsTheBodyWithoutATemplate()
+        Try
+            Assert.Equal("", App.AppUtilities.ImportFile(DataLayerTests.NewDatabase().Split(""""c)(1)))
+            Dim item As New App.MailItem With {.Group = New Attendance.Account With {.Name = "lee", .Email = "lee@family.test"}}
+            Using boxes As New MessageBoxes, f As New App.EmailDistributionForm
+                f.OriginalPages = New Attendance.ItemCollection From {item}
+                f.Show()
+                f.SslCheckBox.Checked = False
+                f.SubjectTextBox.Text = "Recital"
+                f.ContentEditor.Text = "Bring your music"
+                f.PrimaryButton.PerformClick()
+            End Using
+            Assert.Contains("Bring your music", item.BodyTemplate)
+        Finally
+            App.AppUtilities.ResetCurrentFile()
+        End Try
+    End Sub
 End Class
