@@ -85,17 +85,14 @@ Partial Public Class LessonEditForm2
             Remainder = NewMin Mod 15
             If Remainder = 0 Then
                 'already set
-            ElseIf Remainder < 7 Then
+            ElseIf Remainder > 7 Then
                 NewMin = NewMin - Remainder + 15
                 If NewMin = 60 Then
                     NewMin = 0
                     NewHour = NewHour + 1
                 End If
-            ElseIf Remainder >= 7 Then
+            ElseIf Remainder <= 7 Then
                 NewMin = NewMin - Remainder
-                If NewMin = 45 Then
-                    NewHour = NewHour - 1
-                End If
             End If
             'now NewMin is an exact multiple of 15
             'check we haven't gone out of bounds

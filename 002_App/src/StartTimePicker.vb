@@ -62,25 +62,21 @@ Public Class StartTimePicker
             int_Minutes = .Minute
             int_Hour = .Hour
         End With
-        ' Remainders below 7 round up and the rest round down: 9:01 becomes 9:15, 9:10 becomes
-        ' 9:00.
+        ' Remainders above 7 round up and the rest round down: 9:01 becomes 9:00, 9:10 becomes
+        ' 9:15.
         int_Remainder = int_Minutes Mod 15
         If int_Remainder = 0 Then
             ' OK
         Else
-            If int_Remainder < 7 Then
+            If int_Remainder > 7 Then
                 int_Minutes = int_Minutes - int_Remainder + 15
-                ' 9:46 rounds to 60 minutes, which carries into 10:00.
+                ' 9:53 rounds to 60 minutes, which carries into 10:00.
                 If int_Minutes = 60 Then
                     int_Minutes = 0
                     int_Hour = int_Hour + 1
                 End If
-            ElseIf int_Remainder >= 7 Then
+            ElseIf int_Remainder <= 7 Then
                 int_Minutes = int_Minutes - int_Remainder
-                ' Rounding down to 45 also steps back an hour, so 9:59 becomes 8:45.
-                If int_Minutes = 45 Then
-                    int_Hour = int_Hour - 1
-                End If
             End If
         End If
         ' Both assignments belong to the single-line If, keeping starts between 6:00 and 23:45.

@@ -120,6 +120,33 @@ Public Class DailyWindowsTests
         Assert.Equal("Duo|False|2 student(s)", shown)
     End Sub
 
+    ' A start typed a little past a quarter hour goes back to it; 10:52 keeps its hour.
+    <Fact>
+    Public Sub ATypedStartTimeSnapsToTheNearestQuarterHour()
+        Dim shown As New List(Of Date)
+        OnFile(Sub()
+                   Cache.groupLoader = SavedTeachers()
+                   Dim day As New AttendanceStatus("", #3/15/2027#)
+                   Dim lesson As New ContainerItem(Nothing, day) With {.Title = "Duo", .Studio = New Attendance.Category With {.Name = "Studio C"}, .StartTime = #10:00:00 AM#, .EndTime = #11:00:00 AM#, .StudentList = New LessonSessionList}
+                   Using f As New LessonEditForm2
+                       f.Context = day
+                       f.Container = lesson
+                       f.IsNew = False
+                       f.IsLocked = False
+                       f.Group = lesson.Group
+                       f.SelectedDate = #3/15/2027#
+                       OnShown(f, Sub()
+                                      For Each typed In {#10:17:00 AM#, #10:52:00 AM#}
+                                          f.UcLessonStartTime1.StartTimeInput.Value = Today.Add(typed.TimeOfDay)
+                                          shown.Add(f.UcLessonStartTime1.StartTime)
+                                      Next
+                                  End Sub)
+                       f.ShowDialog()
+                   End Using
+               End Sub)
+        Assert.Equal({#10:15:00 AM#, #10:45:00 AM#}, shown)
+    End Sub
+
     <Fact>
     Public Sub MovingALessonShowsItsSourceAndTheTeacherOfTheTargetSlot()
         Dim shown As String = ""
