@@ -256,13 +256,13 @@ Partial Public Class OptionsForm
         DirectCast(AppContext.Configuration.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
         AppContext.Configuration.PayrollSettings.Option4.Value = CheckBox4.Checked
-        DirectCast(AppContext.Configuration.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Configuration.PayrollSettings.Option4, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
         AppContext.Configuration.PayrollSettings.AllowOvertime.Value = AllowOvertimeCheckBox.Checked
-        DirectCast(AppContext.Configuration.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Configuration.PayrollSettings.AllowOvertime, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
         AppContext.Configuration.PayrollSettings.Option2.Value = CheckBox2.Checked
-        DirectCast(AppContext.Configuration.PayrollSettings.Option6, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
+        DirectCast(AppContext.Configuration.PayrollSettings.Option2, IEditable(Of PersistentValue(Of Boolean))).EndEdit()
 
         ' An empty or non-numeric value is stored as 0.
         If IsNumeric(DirectCast(PercentageNumericEdit, C1.Win.C1Input.C1TextBox).Value) Then
