@@ -26,10 +26,14 @@ Public Class SchedulePrintForm
     Private _columnsPerPage As Byte
 
     ''' <summary>
-    ''' When set before the form opens, gives the initial daily date and is the schedule used
-    ''' for email.
+    ''' When set before the form opens, gives the initial daily date and is the schedule printed
+    ''' while that date is picked.
     ''' </summary>
     Friend _currentSchedule As AttendanceStatus
+    ''' <summary>
+    ''' The schedule the last daily document was built from; the staff email is sent for it.
+    ''' </summary>
+    Private _dailySchedule As AttendanceStatus
     ''' <summary>
     ''' True opens on the daily tab, False on the regular tab.
     ''' </summary>
@@ -537,6 +541,7 @@ Public Class SchedulePrintForm
         Else
             schedule = LoadSchedule(DailyDatePicker.Value)
         End If
+        _dailySchedule = schedule
 
         prtDocument = PrintDispatcher.BuildDailySchedule(schedule, printSize, AppContext.Configuration)
 
@@ -590,9 +595,9 @@ Public Class SchedulePrintForm
             End Try
 
             emailReport = New ScheduleEmailReport
-            ' Schedule and date come from _currentSchedule, which must be set when this runs.
-            emailReport.Schedule = _currentSchedule
-            emailReport.FieldValue(ContactReport.RequestField.ScheduleDate) = _currentSchedule.ScheduleDate
+            ' Schedule and date come from the schedule the attached document was built from.
+            emailReport.Schedule = _dailySchedule
+            emailReport.FieldValue(ContactReport.RequestField.ScheduleDate) = _dailySchedule.ScheduleDate
             emailReport.Staff = staff
             emailReport.Attachment = prtDocument
             emailReport.LoadRecipients()
