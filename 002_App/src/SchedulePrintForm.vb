@@ -190,13 +190,14 @@ Public Class SchedulePrintForm
                 combinedDocument = New C1PrintDocument
 
                 ' The first day's document becomes the preview document; each later day adds
-                ' only page 1 of its own document, as a metafile, so the preview and the PDF
-                ' hold one page for each later day.
+                ' every page of its own document, each as a metafile.
                 For Each pageDocument In documents
                     If pageIndex = 1 Then
                         previewForm.PrintPreview.Document = pageDocument
                     Else
-                        previewForm.PrintPreview.Pages.AddPage(pageDocument.PageAsMetafile(1, True))
+                        For i = 1 To pageDocument.PageCount
+                            previewForm.PrintPreview.Pages.AddPage(pageDocument.PageAsMetafile(i, True))
+                        Next
                     End If
                     pageIndex += 1
                 Next
