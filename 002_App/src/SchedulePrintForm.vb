@@ -233,10 +233,10 @@ Public Class SchedulePrintForm
         Dim records As DetailBinder
         Dim pageTable As RenderTable = Nothing
 
-        ' Records of this day, sorted; the first and last are taken as the earliest and latest
-        ' lessons.
+        ' Records of this day, sorted by slot; the first and last are taken as the earliest and
+        ' latest lessons.
         records = _detailBinder.ForDay(dayIndex)
-        records.Sort()
+        records.Sort(Function(a, b) a.Slot.CompareTo(b.Slot))
 
         Dim tablesPerPage As Byte
         Dim lastRecord As ResultRecord
