@@ -237,6 +237,8 @@ Public Class SchedulePrintForm
         ' latest lessons.
         records = _detailBinder.ForDay(dayIndex)
         records.Sort(Function(a, b) a.Slot.CompareTo(b.Slot))
+        ' A day without lessons gives no document, and the caller skips it.
+        If records.Count = 0 Then Return Nothing
 
         Dim tablesPerPage As Byte
         Dim lastRecord As ResultRecord
@@ -267,8 +269,7 @@ Public Class SchedulePrintForm
         ' first lesson at slot 9 gives 9 - 2 = 7, then 6.
         If Not (firstSlot Mod 2 = 0) Then firstSlot = CByte(firstSlot - 1)
 
-        ' The day needs at least one record, and the last record after sorting is taken as the
-        ' latest slot.
+        ' The last record after sorting is taken as the latest slot.
         lastRecord = records(records.Count - 1)
         lastSlot = lastRecord.Slot
         ' Extend the grid two slots past the start of the last lesson so its two-row cell
