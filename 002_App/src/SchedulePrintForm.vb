@@ -26,10 +26,14 @@ Public Class SchedulePrintForm
     Private _columnsPerPage As Byte
 
     ''' <summary>
-    ''' When set before the form opens, gives the initial daily date and is the schedule used
-    ''' for email.
+    ''' When set before the form opens, gives the initial daily date and is the schedule printed
+    ''' while that date is picked.
     ''' </summary>
     Friend _currentSchedule As AttendanceStatus
+    ''' <summary>
+    ''' The schedule the last daily document was built from; the staff email is sent for it.
+    ''' </summary>
+    Private _dailySchedule As AttendanceStatus
     ''' <summary>
     ''' True opens on the daily tab, False on the regular tab.
     ''' </summary>
@@ -186,13 +190,14 @@ Public Class SchedulePrintForm
                 combinedDocument = New C1PrintDocument
 
                 ' The first day's document becomes the preview document; each later day adds
-                ' only page 1 of its own document, as a metafile, so the preview and the PDF
-                ' hold one page for each later day.
+                ' every page of its own document, each as a metafile.
                 For Each pageDocument In documents
                     If pageIndex = 1 Then
                         previewForm.PrintPreview.Document = pageDocument
                     Else
-                        previewForm.PrintPreview.Pages.AddPage(pageDocument.PageAsMetafile(1, True))
+                        For i = 1 To pageDocument.PageCount
+                            previewForm.PrintPreview.Pages.AddPage(pageDocument.PageAsMetafile(i, True))
+                        Next
                     End If
                     pageIndex += 1
                 Next
@@ -228,10 +233,12 @@ Public Class SchedulePrintForm
         Dim records As DetailBinder
         Dim pageTable As RenderTable = Nothing
 
-        ' Records of this day, sorted; the first and last are taken as the earliest and latest
-        ' lessons.
+        ' Records of this day, sorted by slot; the first and last are taken as the earliest and
+        ' latest lessons.
         records = _detailBinder.ForDay(dayIndex)
-        records.Sort()
+        records.Sort(Function(a, b) a.Slot.CompareTo(b.Slot))
+        ' A day without lessons gives no document, and the caller skips it.
+        If records.Count = 0 Then Return Nothing
 
         Dim tablesPerPage As Byte
         Dim lastRecord As ResultRecord
@@ -262,8 +269,7 @@ Public Class SchedulePrintForm
         ' first lesson at slot 9 gives 9 - 2 = 7, then 6.
         If Not (firstSlot Mod 2 = 0) Then firstSlot = CByte(firstSlot - 1)
 
-        ' The day needs at least one record, and the last record after sorting is taken as the
-        ' latest slot.
+        ' The last record after sorting is taken as the latest slot.
         lastRecord = records(records.Count - 1)
         lastSlot = lastRecord.Slot
         ' Extend the grid two slots past the start of the last lesson so its two-row cell
@@ -537,6 +543,7 @@ Public Class SchedulePrintForm
         Else
             schedule = LoadSchedule(DailyDatePicker.Value)
         End If
+        _dailySchedule = schedule
 
         prtDocument = PrintDispatcher.BuildDailySchedule(schedule, printSize, AppContext.Configuration)
 
@@ -590,9 +597,9 @@ Public Class SchedulePrintForm
             End Try
 
             emailReport = New ScheduleEmailReport
-            ' Schedule and date come from _currentSchedule, which must be set when this runs.
-            emailReport.Schedule = _currentSchedule
-            emailReport.FieldValue(ContactReport.RequestField.ScheduleDate) = _currentSchedule.ScheduleDate
+            ' Schedule and date come from the schedule the attached document was built from.
+            emailReport.Schedule = _dailySchedule
+            emailReport.FieldValue(ContactReport.RequestField.ScheduleDate) = _dailySchedule.ScheduleDate
             emailReport.Staff = staff
             emailReport.Attachment = prtDocument
             emailReport.LoadRecipients()
