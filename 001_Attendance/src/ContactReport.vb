@@ -51,10 +51,8 @@ Public Class ContactReport
                     Try
                         ' The file goes to the temp folder and is named from the display name
                         ' and report date, so exporting the same person for the same date
-                        ' reuses one path. Characters a file name cannot hold, and "\", which
-                        ' Mono's path mapping also takes as a separator, become "_" so the file
-                        ' stays in the temp folder.
-                        fileName = Path.GetTempPath() & String.Join("_", record.DisplayText.Split(Path.GetInvalidFileNameChars().Concat({"\"c}).ToArray())) & EmbeddedStrings.ReadString(77161) & reportDate.ToString(EmbeddedStrings.ReadString(26148)) & EmbeddedStrings.ReadString(76544)
+                        ' reuses one path; ToFileName keeps the file in the temp folder.
+                        fileName = Path.GetTempPath() & TextHelper.ToFileName(record.DisplayText) & EmbeddedStrings.ReadString(77161) & reportDate.ToString(EmbeddedStrings.ReadString(26148)) & EmbeddedStrings.ReadString(76544)
                         ' Any earlier export at that path is removed first; File.Delete does
                         ' not fail when the file is absent.
                         File.Delete(fileName)

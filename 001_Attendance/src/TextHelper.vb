@@ -69,6 +69,12 @@ Public Module TextHelper
         Return CleanText(value).ToUpperInvariant()
     End Function
 
+    ' Characters a file name cannot hold, and "", which Mono's path mapping also takes as a
+    ' separator, become "_", so a name built from the text stays in its folder.
+    Public Function ToFileName(ByVal value As String) As String
+        Return String.Join("_", value.Split(IO.Path.GetInvalidFileNameChars().Concat({"\"c}).ToArray()))
+    End Function
+
     Public Function IsEmpty(ByVal items As ICollection) As Boolean
         Return items Is Nothing OrElse items.Count = 0
     End Function

@@ -614,9 +614,9 @@ Public Class WeeklyAttendanceReport
         Try
             ' The file goes to the temp folder, named from the contact's full name and the
             ' period. Deleting first lets the export replace a file left by an earlier run;
-            ' File.Delete does not fail when no file exists. Characters a file name cannot
-            ' hold, and "\", become "_" so the file stays in the temp folder.
-            sFileName = Path.GetTempPath() & String.Join("_", oCallRecord.FullName.Split(Path.GetInvalidFileNameChars().Concat({"\"c}).ToArray())) & EmbeddedStrings.ReadString(77918) & dPeriod.ToString(EmbeddedStrings.ReadString(72081)) & EmbeddedStrings.ReadString(76544)
+            ' File.Delete does not fail when no file exists. ToFileName keeps the file in the
+            ' temp folder.
+            sFileName = Path.GetTempPath() & TextHelper.ToFileName(oCallRecord.FullName) & EmbeddedStrings.ReadString(77918) & dPeriod.ToString(EmbeddedStrings.ReadString(72081)) & EmbeddedStrings.ReadString(76544)
             File.Delete(sFileName)
             oPrintDoc.ExportToPDF(sFileName, False)
             Return sFileName
