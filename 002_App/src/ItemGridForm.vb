@@ -211,6 +211,7 @@ Public Class ItemGridForm
 
     Private Sub ItemGridForm_Closed(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles Me.Closed
         CurrentInstance = Nothing
+        ChangeBroadcaster.Unsubscribe(Me)
     End Sub
 
     Private Sub ItemGridForm_Load(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
