@@ -78,7 +78,7 @@ Partial Public Class AttendanceForm
 		Dim isEnded As Boolean = (document Is Nothing OrElse document.Period Is Nothing OrElse document.ActiveBook Is Nothing)
 
 		If (isEnded) Then
-			DataGrid.Rows.Count = 2
+			DetailGrid.Rows.Count = 2
 			Exit Sub
 		Else
 			_canEdit = False

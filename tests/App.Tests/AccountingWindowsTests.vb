@@ -145,6 +145,17 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
+    ' Teacher pay: a sheet without a period empties the sheet's schedule grid and leaves the list of periods as it is.
+    <Fact>
+    Public Sub ASheetWithoutAPeriodEmptiesTheScheduleGridOnly()
+        Using f As New AttendanceForm
+            f.DataGrid.Rows.Count = 4
+            GetType(AttendanceForm).GetMethod("LoadSchedule", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {New PageDocument})
+            Assert.Equal(4, f.DataGrid.Rows.Count)
+            Assert.Equal(2, f.DetailGrid.Rows.Count)
+        End Using
+    End Sub
+
     ' Teacher pay, File > New: the dialog offers the period after the last one and stores it on OK. The insert
     ' (PayPeriod.Save) is hidden SQL 60141, so OK stops with error 60646 and the file keeps only the old period.
     <Fact>
