@@ -123,6 +123,7 @@ Partial Public Class ConfigurationForm
         ' The shared Instance is cleared so a closed form is not reused, and a term change no longer reloads it.
         Instance = Nothing
         Dispatcher.Unregister(New Dispatcher.DataChangedHandler(AddressOf SaveAndReset))
+        ChangeBroadcaster.Unsubscribe(Me)
     End Sub
 
     Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -104,6 +104,7 @@ Partial Public Class EntryForm
     Private Sub Form_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         ' Clearing the shared reference stops a closed form from being reused.
         Instance = Nothing
+        ChangeBroadcaster.Unsubscribe(Me)
     End Sub
 
     Private Sub Form_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

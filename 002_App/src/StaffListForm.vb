@@ -431,6 +431,7 @@ Public Class StaffListForm
     Private Sub frmSecurity_Closed(sender As Object, e As EventArgs) Handles Me.Closed
         ' The shared instance is cleared so a closed form is no longer reachable through it.
         ActiveInstance = Nothing
+        ChangeBroadcaster.Unsubscribe(Me)
     End Sub
 
     Private Sub frmSecurity_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -610,4 +610,8 @@ Public Class TeacherEditForm : Implements ChangeBroadcaster.ISubscriber
         Me.isLoaded = True
     End Sub
 
+    Private Sub TeacherEditForm_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+        ChangeBroadcaster.Unsubscribe(Me)
+    End Sub
+
 End Class

@@ -740,6 +740,7 @@ Public Class TeacherScheduleForm
   Private Sub TimeTable_Closed(sender As Object, e As System.EventArgs) Handles Me.Closed
     MainForm2.Instance.UnregisterForm(Me)
     Instance = Nothing
+    ChangeBroadcaster.Unsubscribe(Me)
   End Sub
 
   Private Sub RestoreLayout()

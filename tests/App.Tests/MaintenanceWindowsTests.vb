@@ -117,6 +117,7 @@ Public Class MaintenanceWindowsTests
                 f.Close()
                 Assert.Empty(boxes.Texts)
                 Assert.Null(StaffListForm.ActiveInstance)
+                Assert.DoesNotContain(f, DirectCast(GetType(StaffListForm).Assembly.GetType("App.ChangeBroadcaster").GetField("Subscribers", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), IEnumerable).Cast(Of Object)())
             End Using
             Assert.NotNull(AccessChecker.Login("bob", "", cs.Split(""""c)(1), False))
         Finally
