@@ -367,9 +367,8 @@ Partial Public Class AttendanceRecord2
     Public Property DurationMinutes() As Byte
         Get
             ' Each slot is 15 minutes, so start 36 and end 40 give 4 × 15 = 60. An end before the
-            ' start, or a span of more than 17 slots (over 255 minutes), overflows Byte and
-            ' throws.
-            Return CType((Me._endSlot - Me._startSlot) * 15, Byte)
+            ' start reads as 0, a span of more than 17 slots (over 255 minutes) as 255.
+            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(Me._endSlot) - CInt(Me._startSlot)) * 15)))
         End Get
 
         Set(ByVal Value As Byte)
@@ -463,7 +462,7 @@ Partial Public Class AttendanceRecord2
     Private Property IRecordBase_DurationMinutes() As Byte _
          Implements IRecordBase.DurationMinutes
         Get
-            Return CType((Me._endSlot2 - Me._startSlot2) * 15, Byte)
+            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(Me._endSlot2) - CInt(Me._startSlot2)) * 15)))
         End Get
 
         Set(ByVal Value As Byte)

@@ -509,9 +509,8 @@ Partial Public Class AttendanceRecord5
     Public Property Duration() As Byte Implements IRecordBase.DurationMinutes
         Get
             ' The stored span is in whole 15-minute slots. For example, slots 36 to 40 give 60
-            ' minutes. CByte only accepts results up to 255, so a span of more than 17 slots
-            ' cannot be read here.
-            Return CByte((Me._endSlot - Me._startSlot) * 15)
+            ' minutes. A span of more than 17 slots reads as 255, an end before the start as 0.
+            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(Me._endSlot) - CInt(Me._startSlot)) * 15)))
         End Get
         Set(ByVal value As Byte)
             ' The minutes are divided by 15 and the fraction is cut off. For example, 50 minutes

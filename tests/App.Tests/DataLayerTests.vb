@@ -191,6 +191,17 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub LessonLengthOverFourHoursOrEndingBeforeItsStartIsReadWithoutOverflow()
+        For Each lesson As IRecordBase In New IRecordBase() {New AttendanceRecord5(), New AttendanceRecord2(), New Attachment(), New HierarchyNode()}
+            lesson.StartSlot = 36
+            lesson.EndSlot = 56
+            Assert.Equal(CByte(255), lesson.DurationMinutes)
+            lesson.EndSlot = 30
+            Assert.Equal(CByte(0), lesson.DurationMinutes)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub TermOrClosureIsFoundByDate()
         Dim cs = NewDatabase()
         Insert(cs, "INSERT INTO CounterBalance_C (E38911, E27190, E38930, E38951) VALUES ('Spring', '2027-01-04 00:00:00', '2027-03-26 00:00:00', 1), ('Easter', '2027-03-29 00:00:00', '2027-04-09 00:00:00', 1)")
