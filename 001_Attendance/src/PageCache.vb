@@ -1586,19 +1586,20 @@ Partial Public Class PageCache
 
         ''' <summary>
         ''' Returns the largest count of unpaid weeks over the linked accounts, never less than
-        ''' zero. dtmStart and dtmEnd start at sentinels far in the future and far in the past, and
-        ''' narrow to the dates of the active, current entries.
+        ''' zero. For each account, dtmStart and dtmEnd start at sentinels far in the future and far
+        ''' in the past, and narrow to the dates of its active, current entries.
         ''' </summary>
         Public Function GetMaxWeeksBehind(ByVal strConnection As String, ByVal intSequence As Integer) As Integer
             Dim dtmStart As Date
             Dim intMax As Integer = 0
-            dtmStart = DateSerial(2100, 1, 1)
-            Dim dtmEnd As Date = DateSerial(1900, 1, 1)
+            Dim dtmEnd As Date
             Dim intPaid As Integer
             Dim activeItems As IEnumerable(Of IActivatable)
             Dim intWeeks As Integer
 
             For Each acct As Account In _owner.EntryList
+                dtmStart = DateSerial(2100, 1, 1)
+                dtmEnd = DateSerial(1900, 1, 1)
                 activeItems = From item In acct.Entries Where CType(item, IRankedItem).Active(Nothing) And CType(item, IRankedItem).Locked(Nothing)
                 For Each item As IActivatable In activeItems
                     If CType(item, IRankedItem)(Nothing) < dtmStart Then dtmStart = CType(item, IRankedItem)(acct)
