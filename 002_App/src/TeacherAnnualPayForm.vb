@@ -59,8 +59,9 @@ Public Class TeacherAnnualPayForm
     Private Sub LoadReportDefinition()
         ' Load the report definition from file
         Dim definitionPath As String = AppHost.Application2.Info.DirectoryPath & "\Reports\_Ed-21AnnualPayRecordReport.xml"
-        If AppContext.ShowWarnings Then ' TEST USE 2-5-13
-            definitionPath = "C:\2SellatraDeploy\Reports\_Ed-21AnnualPayRecordReport.xml"
+        Dim developerPath As String = "C:\2SellatraDeploy\Reports\_Ed-21AnnualPayRecordReport.xml"
+        If AppContext.ShowWarnings AndAlso IO.File.Exists(developerPath) Then ' TEST USE 2-5-13: the developer's copy, only on a machine that has it
+            definitionPath = developerPath
         End If
         Try
             ' A load failure only shows a message. The report then goes on with whatever

@@ -127,6 +127,10 @@ Public Class AccountingWindowsTests
             f.ProduceReportButton.PerformClick()
             Assert.Contains("(Ann) Tj", shown)
             Assert.DoesNotContain("(Tom) Tj", shown)
+            shown = ""
+            AppContext.ShowWarnings = True ' the developer's copy is not on this machine; the session restores the switch
+            f.ProduceReportButton.PerformClick()
+            Assert.Contains("(Ann) Tj", shown)
             s.AssertNothingRaised()
         End Using
     End Sub
