@@ -250,7 +250,7 @@ Public Class AttendanceReportForm
     Private Sub LoadTemplate(ByVal pReportName As String)
         Dim _reportDirectoryDebug As String = My.Application.Info.DirectoryPath + "\Reports\rosterAttendanceList.xml"
 
-        If AppContext.ShowWarnings Then
+        If AppContext.ShowWarnings AndAlso IO.File.Exists("\Reports\rosterAttendanceList.xml") Then ' a developer's copy, only where the machine has it
             _reportDirectoryDebug = "\Reports\rosterAttendanceList.xml"
         End If
 

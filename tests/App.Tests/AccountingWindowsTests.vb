@@ -229,6 +229,12 @@ Public Class AccountingWindowsTests
             Assert.NotNull(f.C1Report1.Fields("Label1"))
             Dim refused = Assert.Throws(Of TargetInvocationException)(Sub() loadTemplate("Attendance Roster"))
             Assert.IsType(Of ArgumentException)(refused.InnerException)
+            AppContext.ShowWarnings = True ' the developer's copy is not on this machine
+            Try
+                loadTemplate("Attendance Roster List")
+            Finally
+                AppContext.ShowWarnings = False
+            End Try
         End Using
     End Sub
 
