@@ -94,8 +94,9 @@ Public Class TeacherAnnualPayForm
         If TeacherSelect.SelectedTeacher Is Nothing Then
             Exit Sub
         End If
-        ' The teacher goes both into this grid and into the selector control. Duplicates are not
-        ' checked here.
+        ' The teacher goes both into this grid and into the selector control. A teacher already on
+        ' the list is not added again, as Remove takes the teacher out of the selector only once.
+        If TeacherListGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Any(Function(r) r.UserData Is TeacherSelect.SelectedTeacher) Then Exit Sub
         Me.AddTeacherRow(TeacherSelect.SelectedTeacher)
         Me.TeacherSelect.AddTeacher(TeacherSelect.SelectedTeacher)
     End Sub

@@ -135,6 +135,23 @@ Public Class AccountingWindowsTests
         End Using
     End Sub
 
+    ' Teachers' annual pay: Add clicked twice on the same teacher lists the teacher once, so Remove takes the teacher off again.
+    <Fact>
+    Public Sub ATeacherAddedTwiceIsListedOnceForTheAnnualPayRecord()
+        Using s As New Session
+            Call New Teacher With {.FirstName = "Ann", .LastName = "Lee", .StartDate = #9/1/2020#}.Save(s.Cs)
+            Dim f = DirectCast(s.Open("OpenCategoryList"), TeacherAnnualPayForm)
+            f.TeacherSelect.TeacherGrid.Row = 1
+            f.AddTeacherButton.PerformClick()
+            f.AddTeacherButton.PerformClick()
+            Assert.Equal(1, f.TeacherListGrid.Rows.Count)
+            f.RemoveTeacherButton.PerformClick()
+            f.RemoveTeacherButton.PerformClick()
+            Assert.Equal(0, f.TeacherListGrid.Rows.Count)
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
     ' Teacher pay: the file's pay periods are listed by year, newest first, and by month, the latest month chosen.
     ' (The month's periods grid stays empty: DateRangeHelpers.ParseMonthName compares with hidden strings.)
     <Fact>
