@@ -59,8 +59,9 @@ Public Class TeacherAnnualPayForm
     Private Sub LoadReportDefinition()
         ' Load the report definition from file
         Dim definitionPath As String = AppHost.Application2.Info.DirectoryPath & "\Reports\_Ed-21AnnualPayRecordReport.xml"
-        If AppContext.ShowWarnings Then ' TEST USE 2-5-13
-            definitionPath = "C:\2SellatraDeploy\Reports\_Ed-21AnnualPayRecordReport.xml"
+        Dim developerPath As String = "C:\2SellatraDeploy\Reports\_Ed-21AnnualPayRecordReport.xml"
+        If AppContext.ShowWarnings AndAlso IO.File.Exists(developerPath) Then ' TEST USE 2-5-13: the developer's copy, only on a machine that has it
+            definitionPath = developerPath
         End If
         Try
             ' A load failure only shows a message. The report then goes on with whatever
@@ -93,8 +94,9 @@ Public Class TeacherAnnualPayForm
         If TeacherSelect.SelectedTeacher Is Nothing Then
             Exit Sub
         End If
-        ' The teacher goes both into this grid and into the selector control. Duplicates are not
-        ' checked here.
+        ' The teacher goes both into this grid and into the selector control. A teacher already on
+        ' the list is not added again, as Remove takes the teacher out of the selector only once.
+        If TeacherListGrid.Rows.Cast(Of C1.Win.C1FlexGrid.Row).Any(Function(r) r.UserData Is TeacherSelect.SelectedTeacher) Then Exit Sub
         Me.AddTeacherRow(TeacherSelect.SelectedTeacher)
         Me.TeacherSelect.AddTeacher(TeacherSelect.SelectedTeacher)
     End Sub

@@ -127,6 +127,27 @@ Public Class AccountingWindowsTests
             f.ProduceReportButton.PerformClick()
             Assert.Contains("(Ann) Tj", shown)
             Assert.DoesNotContain("(Tom) Tj", shown)
+            shown = ""
+            AppContext.ShowWarnings = True ' the developer's copy is not on this machine; the session restores the switch
+            f.ProduceReportButton.PerformClick()
+            Assert.Contains("(Ann) Tj", shown)
+            s.AssertNothingRaised()
+        End Using
+    End Sub
+
+    ' Teachers' annual pay: Add clicked twice on the same teacher lists the teacher once, so Remove takes the teacher off again.
+    <Fact>
+    Public Sub ATeacherAddedTwiceIsListedOnceForTheAnnualPayRecord()
+        Using s As New Session
+            Call New Teacher With {.FirstName = "Ann", .LastName = "Lee", .StartDate = #9/1/2020#}.Save(s.Cs)
+            Dim f = DirectCast(s.Open("OpenCategoryList"), TeacherAnnualPayForm)
+            f.TeacherSelect.TeacherGrid.Row = 1
+            f.AddTeacherButton.PerformClick()
+            f.AddTeacherButton.PerformClick()
+            Assert.Equal(1, f.TeacherListGrid.Rows.Count)
+            f.RemoveTeacherButton.PerformClick()
+            f.RemoveTeacherButton.PerformClick()
+            Assert.Equal(0, f.TeacherListGrid.Rows.Count)
             s.AssertNothingRaised()
         End Using
     End Sub
@@ -236,6 +257,12 @@ Public Class AccountingWindowsTests
             Assert.NotNull(f.C1Report1.Fields("Label1"))
             Dim refused = Assert.Throws(Of TargetInvocationException)(Sub() loadTemplate("Attendance Roster"))
             Assert.IsType(Of ArgumentException)(refused.InnerException)
+            AppContext.ShowWarnings = True ' the developer's copy is not on this machine
+            Try
+                loadTemplate("Attendance Roster List")
+            Finally
+                AppContext.ShowWarnings = False
+            End Try
         End Using
     End Sub
 
