@@ -364,13 +364,15 @@ Partial Public Class Account
     End Property
 
     ''' <summary>
-    ''' DateDiff with Year counts calendar-year boundaries, not full years. Opened on 31 December
-    ''' and checked on 1 January gives 1. The setter moves OpenedOn without marking the record
-    ''' dirty.
+    ''' Completed years since OpenedOn: DateDiff with Year counts calendar-year boundaries, so one
+    ''' is taken off while this year's anniversary is still to come. The setter moves OpenedOn
+    ''' without marking the record dirty.
     ''' </summary>
     Public Property AgeInYears() As Integer
         Get
-            Return CInt(DateDiff(DateInterval.Year, m_OpenedOn, Date.Today))
+            Dim years As Integer = CInt(DateDiff(DateInterval.Year, m_OpenedOn, Date.Today))
+            If m_OpenedOn.AddYears(years) > Date.Today Then years -= 1
+            Return years
         End Get
         Set(ByVal value As Integer)
             m_OpenedOn = Today.AddYears(value * -1)
@@ -380,13 +382,15 @@ Partial Public Class Account
     ''' <summary>
     ''' Under 1 year shows months, 1 year has its own text, 2 to 20 years show the number, and 21 to
     ''' 119 share one text. 120 or more, including an unset OpenedOn in year 1, gives "". A future
-    ''' date gives a negative month count.
+    ''' date gives a negative month count. Years and months are completed ones, as in AgeInYears.
     ''' </summary>
     Public ReadOnly Property AgeDescription() As String
         Get
             Dim lMonths As Long
             Dim lYears As Long = DateDiff(DateInterval.Year, m_OpenedOn, Date.Today)
+            If m_OpenedOn.AddYears(CInt(lYears)) > Date.Today Then lYears -= 1
             lMonths = DateDiff(DateInterval.Month, m_OpenedOn, Date.Today)
+            If m_OpenedOn.AddMonths(CInt(lMonths)) > Date.Today Then lMonths -= 1
             If lYears < 1 Then
                 Return lMonths.ToString() & EmbeddedStrings.ReadString(41409)
             ElseIf lYears = 1 Then

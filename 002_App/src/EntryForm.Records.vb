@@ -12,10 +12,11 @@ Partial Public Class EntryForm
         If TypeOf (BirthDateInput.Value) Is Date Then
 
             Dim birthDate As Date = CDate(BirthDateInput.Value)
-            ' DateDiff by year counts calendar-year boundaries, not completed years: born 31 Dec
-            ' 2000, on 1 Jan 2001 it gives 1. A future date gives a negative value, which is still
-            ' shown.
+            ' DateDiff by year counts calendar-year boundaries, so one is taken off while this
+            ' year's birthday is still to come, giving completed years. A future date gives a
+            ' negative value, which is still shown.
             Dim age As Integer = DateDiff(DateInterval.Year, CommonHelpers.AsDate(BirthDateInput.Value), Today)
+            If birthDate.AddYears(age) > Today Then age -= 1
 
             ' An age of 130 or more is treated as implausible and shown blank.
             If age < 130 Then

@@ -314,4 +314,11 @@ Public Class DataLayerTests
         Assert.Equal(#4/1/2027#, monthly.StartDate)
         Assert.Equal(#4/30/2027#, monthly.EndDate)
     End Sub
+
+    <Fact>
+    Public Sub AgeCountsCompletedYearsBeforeThisYearsBirthday()
+        Dim person As New Account With {.OpenedOn = Today.AddYears(-10).AddDays(1)}
+        Assert.Equal(9, person.AgeInYears)
+        Assert.StartsWith(person.AgeInYears.ToString(), person.AgeDescription)
+    End Sub
 End Class
