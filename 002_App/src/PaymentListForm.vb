@@ -497,9 +497,9 @@ Public Class PaymentListForm
             rowx("FirstName") = rw("Is Registration Fee?")
             rowx("Balance") = rw("Student")
             rowx("AmountDue") = rw("Amount Due")
-            ' The report's DateObligated field is filled from the grid's ObligatedFeeCollection
-            ' column.
-            If rw("DateObligated") IsNot Nothing Then rowx("DateObligated") = rw("ObligatedFeeCollection")
+            ' An empty DateObligated cell is not copied, because the report's date column refuses
+            ' Nothing; the printed date is then blank.
+            If rw("DateObligated") IsNot Nothing Then rowx("DateObligated") = rw("DateObligated")
             rowx("PrefixStudentName") = rw("PrefixStudentName")
             ' An empty fee cell prints as 0, because the report column is typed Single.
             If rw("ActualObligatedFee") Is Nothing Then
