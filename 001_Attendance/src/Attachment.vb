@@ -488,7 +488,7 @@ Public Class Attachment
 
     Public Property DurationMinutes As Byte Implements IRecordBase.DurationMinutes
         Get
-            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(_endSlot) - CInt(_startSlot)) * 15)))
+            Return TextHelper.SpanMinutes(_startSlot, _endSlot)
         End Get
         Set(ByVal value As Byte)
             EndSlot = CByte(_startSlot + value \ 15)

@@ -581,7 +581,7 @@ Partial Public Class AttendanceRecord
 
     Public Property DurationMinutes As Byte Implements IRecordBase.DurationMinutes
         Get
-            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(_endPeriod) - CInt(_startPeriod)) * 15)))
+            Return TextHelper.SpanMinutes(_startPeriod, _endPeriod)
         End Get
         Set(ByVal value As Byte)
             _endPeriod = _startPeriod + CByte(Math.Truncate(value / 15))

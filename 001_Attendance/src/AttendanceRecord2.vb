@@ -368,7 +368,7 @@ Partial Public Class AttendanceRecord2
         Get
             ' Each slot is 15 minutes, so start 36 and end 40 give 4 × 15 = 60. An end before the
             ' start reads as 0, a span of more than 17 slots (over 255 minutes) as 255.
-            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(Me._endSlot) - CInt(Me._startSlot)) * 15)))
+            Return TextHelper.SpanMinutes(Me._startSlot, Me._endSlot)
         End Get
 
         Set(ByVal Value As Byte)
@@ -462,7 +462,7 @@ Partial Public Class AttendanceRecord2
     Private Property IRecordBase_DurationMinutes() As Byte _
          Implements IRecordBase.DurationMinutes
         Get
-            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(Me._endSlot2) - CInt(Me._startSlot2)) * 15)))
+            Return TextHelper.SpanMinutes(Me._startSlot2, Me._endSlot2)
         End Get
 
         Set(ByVal Value As Byte)

@@ -510,7 +510,7 @@ Partial Public Class AttendanceRecord5
         Get
             ' The stored span is in whole 15-minute slots. For example, slots 36 to 40 give 60
             ' minutes. A span of more than 17 slots reads as 255, an end before the start as 0.
-            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(Me._endSlot) - CInt(Me._startSlot)) * 15)))
+            Return TextHelper.SpanMinutes(Me._startSlot, Me._endSlot)
         End Get
         Set(ByVal value As Byte)
             ' The minutes are divided by 15 and the fraction is cut off. For example, 50 minutes

@@ -640,7 +640,7 @@ Partial Public Class HierarchyNode
     End Property
     Public Property Duration() As Byte Implements IRecordBase.DurationMinutes
         Get
-            Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (CInt(_endSlot) - CInt(_startSlot)) * 15)))
+            Return TextHelper.SpanMinutes(_startSlot, _endSlot)
         End Get
         Set(ByVal newValue As Byte)
             _endSlot = CType(_startSlot + (Math.Truncate(newValue / 15)), Byte)

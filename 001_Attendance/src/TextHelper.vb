@@ -18,6 +18,12 @@ Public Module TextHelper
         Return CByte((value.Hour * 60 + value.Minute) \ SlotMinutes)
     End Function
 
+    ' Minutes from one slot to another; an end before the start gives 0 and a span over 255
+    ' minutes gives 255, as the durations are Byte.
+    Public Function SpanMinutes(ByVal startSlot As Integer, ByVal endSlot As Integer) As Byte
+        Return CByte(Math.Max(0, Math.Min(CInt(Byte.MaxValue), (endSlot - startSlot) * SlotMinutes)))
+    End Function
+
     Public Function PeriodToTime(ByVal period As Integer) As DateTime
         Return SlotToTime(period)
     End Function
