@@ -544,8 +544,9 @@ Public Class PaymentListForm
         rn = My.Application.Info.DirectoryPath & "\reports\rpt_classAllstudentpayments.xml"
         ' ShowWarnings switches to a developer's demo definition file where the machine has it. Both
         ' files must contain a report named rpt_ClassAllStudentPayments.
-        If AppContext.ShowWarnings AndAlso IO.File.Exists("C:\Documents and Settings\All Users\Documents\jasper data\reports\rpt_ClassAllStudentPaymentDemo.xml") Then
-            rn = "C:\Documents and Settings\All Users\Documents\jasper data\reports\rpt_ClassAllStudentPaymentDemo.xml"
+        Dim demoPath As String = "C:\Documents and Settings\All Users\Documents\jasper data\reports\rpt_ClassAllStudentPaymentDemo.xml"
+        If AppContext.ShowWarnings AndAlso IO.File.Exists(demoPath) Then
+            rn = demoPath
         End If
         C1Report1.Load(rn, "rpt_ClassAllStudentPayments")
     End Sub
